@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tcVMatAMPTTest As TabControlC.TabControlC
+    Friend WithEvents tpVMatDTAspMProp As System.Windows.Forms.TabPage
+    Friend WithEvents tcVMatAMPTEstar As TabControlC.TabControlC
+    Friend WithEvents tpVMatAMPTEStar As System.Windows.Forms.TabPage
+    Friend WithEvents gbVMatAMPTEStar As System.Windows.Forms.GroupBox
+    Friend WithEvents gbVMatAMPTUW As System.Windows.Forms.GroupBox
+    Friend WithEvents lblVMatAMPTUWu As System.Windows.Forms.Label
+    Friend WithEvents lblVMatAMPTUW As System.Windows.Forms.Label
+    Friend WithEvents txtVMatAMPTUW As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatAMPTEstarRefTempU As System.Windows.Forms.Label
+    Friend WithEvents dgVMatAMPTEStar As MultiEditDataGridViewApplication.MultiEditDataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcXCoord As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcYCoord As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents txtVMatAMPTEstarRefTemp As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatAMPTEstarNoTemp As System.Windows.Forms.Label
+    Friend WithEvents lblVMatAMPTEstarRefTemp As System.Windows.Forms.Label
+    Friend WithEvents cbbVMatAMPTEstarNoFreq As System.Windows.Forms.ComboBox
+    Friend WithEvents lblVMatAMPTEstarNoFreq As System.Windows.Forms.Label
+    Friend WithEvents cbbVMatAMPTEstarNoTemp As System.Windows.Forms.ComboBox
+    Friend WithEvents tpVMatAMPTDampv As System.Windows.Forms.TabPage
+    Friend WithEvents gbVMatAMPTPoiss As System.Windows.Forms.GroupBox
+    Friend WithEvents btnVMatAMPTFreqPoissAdd As System.Windows.Forms.Button
+    Friend WithEvents btnVMatAMPTFreqPoissDelete As System.Windows.Forms.Button
+    Friend WithEvents dgVMatAMPTFreqPoiss As MultiEditDataGridViewApplication.MultiEditDataGridView
+    Friend WithEvents rbVMatAMPTFreqPoiss As System.Windows.Forms.RadioButton
+    Friend WithEvents btnVMatAMPTModelPoissEqn As System.Windows.Forms.Button
+    Friend WithEvents txtVMatAMPTModelPoissb As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatAMPTModelPoissb As System.Windows.Forms.Label
+    Friend WithEvents rbVMatAMPTModelPoiss As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatAMPTConstPoiss As System.Windows.Forms.RadioButton
+    Friend WithEvents txtVMatAMPTModelPoissa As System.Windows.Forms.TextBox
+    Friend WithEvents txtVMatAMPTConstPoiss As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatAMPTModelPoissa As System.Windows.Forms.Label
+    Friend WithEvents gbVMatAMPTDamp As System.Windows.Forms.GroupBox
+    Friend WithEvents dgVMatAMPTPhaseDamp As MultiEditDataGridViewApplication.MultiEditDataGridView
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents lblVMatAMPTConstDamp As System.Windows.Forms.Label
+    Friend WithEvents txtVMatAMPTConstDamp As System.Windows.Forms.TextBox
+    Friend WithEvents rbVMatAMPTPhaseDamp As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatAMPTConstDamp As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,143 @@
+Imports NPOI.HSSF.UserModel
+Imports NPOI.HSSF.Util
+Imports NPOI.HSSF.UserModel.Contrib
+
+Partial Public Class FunWriteXlNPOIInput
+    ''' <summary>
+    ''' Merges rows FRow to LRow and columns FCol to LCol (zero-based), then right-aligns and
+    ''' vertically centres the merged block.
+    ''' </summary>
+    Public Sub NMergeCellsRAlign(ByVal ws As HSSFSheet, ByVal FRow As Integer,
+                                 ByVal FCol As Integer, ByVal LRow As Integer,
+                                 ByVal LCol As Integer)
+        ' CellRangeAddress takes first row, last row, first column, last column, an order unlike
+        ' this method's parameters; for example FRow 2, FCol 1, LRow 4, LCol 3 merges rows 2 to 4
+        ' and columns 1 to 3.
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        ws.AddMergedRegion(cellAddresses)
+        ' Only the top-left cell of a merged region is displayed, so its style governs the whole
+        ' block.
+        Dim arngro As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        arngro.CellStyle.Alignment = CellHorizontalAlignment.RIGHT
+        arngro.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+    End Sub
+    Public Sub MergeCellsWithThinBorder(ByVal ws As HSSFSheet, ByVal FRow As Integer,
+                                        ByVal FCol As Integer, ByVal LRow As Integer,
+                                        ByVal LCol As Integer)
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        ws.AddMergedRegion(cellAddresses)
+        ' A merged block's border is drawn by its edge cells, so each of the four sides is set
+        ' across the region.
+        HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
+    End Sub
+    Public Sub MergeCellsWithMediumBorder(ByVal ws As HSSFSheet, ByVal FRow As Integer,
+                                        ByVal FCol As Integer, ByVal LRow As Integer,
+                                        ByVal LCol As Integer)
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        ws.AddMergedRegion(cellAddresses)
+        HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+    End Sub
+    Public Sub MCThinBorderTaTitleCC(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        ws.AddMergedRegion(cellAddresses)
+        HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
+
+        ' CShort throws an OverflowException if FCol exceeds 32767.
+        Dim Title As New HSSFCell(wb, ws, FRow, CShort(FCol))
+        ' Each call adds another font to the workbook; font15 keeps only the latest one.
+        font15 = wb.CreateFont
+        font15.FontName = "Calibri"
+        font15.Color = HSSFColor.BLACK.index
+        font15.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font15.Underline = HSSFFont.U_NONE
+        font15.FontHeightInPoints = 11
+        Title.CellStyle.SetFont(font15)
+        Title.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+        Title.CellStyle.Alignment = CellHorizontalAlignment.CENTER
+    End Sub
+    Public Sub MCThinBorderTaTitleCJW(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        ws.AddMergedRegion(cellAddresses)
+        HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
+
+        Dim Title As New HSSFCell(wb, ws, FRow, CShort(FCol))
+        font16 = wb.CreateFont
+        font16.FontName = "Calibri"
+        font16.Color = HSSFColor.BLACK.index
+        font16.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font16.Underline = HSSFFont.U_NONE
+        font16.FontHeightInPoints = 11
+        Title.CellStyle.SetFont(font16)
+        Title.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+        Title.CellStyle.Alignment = CellHorizontalAlignment.JUSTIFY
+        ' Wrapping lets justified text break over several lines inside the merged block.
+        Title.CellStyle.WrapText = True
+    End Sub
+    Public Sub MCThinBorderTaNText(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        ws.AddMergedRegion(cellAddresses)
+        HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
+
+        Dim Title As New HSSFCell(wb, ws, FRow, CShort(FCol))
+        font17 = wb.CreateFont
+        font17.FontName = "Calibri"
+        font17.Color = HSSFColor.BLACK.index
+        font17.Boldweight = 1
+        font17.Underline = HSSFFont.U_NONE
+        font17.FontHeightInPoints = 11
+        Title.CellStyle.SetFont(font17)
+        Title.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+        Title.CellStyle.Alignment = CellHorizontalAlignment.CENTER
+    End Sub
+    ''' <summary>
+    ''' Draws a medium frame around the region without merging it, so the inner cells remain
+    ''' separate.
+    ''' </summary>
+    Public Sub OutLineBorder(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
+        Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+        HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, cellAddresses, ws, wb)
+    End Sub
+    Public Sub CCenterAlign(ByVal cell As HSSFCell)
+        cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
+        cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+    End Sub
+    Public Sub LCenterAlign(ByVal cell As HSSFCell)
+        cell.CellStyle.Alignment = CellHorizontalAlignment.LEFT
+        cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+    End Sub
+    Public Sub RCenterAlign(ByVal cell As HSSFCell)
+        cell.CellStyle.Alignment = CellHorizontalAlignment.RIGHT
+        cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
+    End Sub
+    Public Sub CJustifyAlign(ByVal cell As HSSFCell)
+        cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
+        ' Vertical justify spreads wrapped lines evenly over the cell height.
+        cell.CellStyle.VerticalAlignment = CellVerticalAlignment.JUSTIFY
+    End Sub
+    Public Sub LJustifyAlign(ByVal cell As HSSFCell)
+        cell.CellStyle.Alignment = CellHorizontalAlignment.LEFT
+        cell.CellStyle.VerticalAlignment = CellVerticalAlignment.JUSTIFY
+    End Sub
+    Public Sub RJustifyAlign(ByVal cell As HSSFCell)
+        cell.CellStyle.Alignment = CellHorizontalAlignment.RIGHT
+        cell.CellStyle.VerticalAlignment = CellVerticalAlignment.JUSTIFY
+    End Sub
+End Class

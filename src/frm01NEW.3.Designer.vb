@@ -1,0 +1,4 @@
+Partial Class frm01NEW
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,431 @@
+Partial Public Class frm07_4UserLoadVech
+    Inherits System.Windows.Forms.Form
+
+#Region "Declaration"
+#End Region
+
+#Region "Routines"
+
+#Region "Contact Area Calculation"
+    Private Sub txtEllipseCalL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEllipseCalL.TextChanged
+        d_tireload = txtTireLoad1.Text
+        ' Pressure must be numeric and above zero. Otherwise the active shape's dimensions are set
+        ' to zero and shown in red, so no size is computed from a bad pressure.
+        If (Not IsNumeric(txtTirePressure.Text) OrElse (IsNumeric(txtTirePressure.Text) And txtTirePressure.Text <= 0)) Then
+            txtTirePressure.ForeColor = Color.Red
+            If rbCircle.Checked = True Then
+                d_cirr = 0
+                txtCircleCalR.ForeColor = Color.Red
+                txtCircleCalR.Text = String.Format("{0:n3}", d_cirr)
+            ElseIf rbEllipse.Checked = True Then
+                d_elll = 0
+                txtEllipseCalL.Text = String.Format("{0:n3}", d_elll)
+                txtEllipseCalL.ForeColor = Color.Red
+            ElseIf rbRectangle.Checked = True Then
+                d_recta = 0
+                d_rectb = 0
+                txtRectCala.Text = String.Format("{0:n3}", d_recta)
+                txtRectCalb.Text = String.Format("{0:n3}", d_rectb)
+                txtRectCala.ForeColor = Color.Red
+                txtRectCalb.ForeColor = Color.Red
+            End If
+        Else
+            If IsNumeric(txtTirePressure.Text) Then
+                txtTirePressure.ForeColor = Color.Black
+                d_tirepressure = txtTirePressure.Text
+                If rbCircle.Checked Then
+                    ' The contact area is load / pressure = pi * r^2, so r = sqrt(load / (pi *
+                    ' p)). For example, load 20 and pressure 0.7 give an area of 28.571 and r =
+                    ' 3.016.
+                    d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
+                    txtCircleCalR.Text = String.Format("{0:n3}", d_cirr)
+                    txtCircleCalR.ForeColor = Color.Black
+                ElseIf rbEllipse.Checked Then
+                    ' The ellipse area is taken as 0.5227 * L^2, so L = sqrt(load / (0.5227 * p)).
+                    ' For example, load 20 and pressure 0.7 give L = 7.393.
+                    d_elll = Math.Sqrt(d_tireload / (0.5227 * d_tirepressure))
+                    txtEllipseCalL.Text = String.Format("{0:n3}", d_elll)
+                    txtEllipseCalL.ForeColor = Color.Black
+                ElseIf rbRectangle.Checked Then
+                    If (Not IsNumeric(txtRectAspRatio.Text) OrElse (IsNumeric(txtRectAspRatio.Text) And txtRectAspRatio.Text <= 0)) Then
+                        d_recta = 0
+                        d_rectb = 0
+                        txtRectCala.Text = String.Format("{0:n3}", d_recta)
+                        txtRectCalb.Text = String.Format("{0:n3}", d_rectb)
+                        txtRectCala.ForeColor = Color.Red
+                        txtRectCalb.ForeColor = Color.Red
+                    Else
+                        d_rectasp = txtRectAspRatio.Text
+                        ' The area is a * b with b = aspect * a, so area = aspect * a^2. For
+                        ' example, load 20, pressure 0.7 and aspect 2 give a^2 = 14.286, so a =
+                        ' 3.780 and b = 7.559.
+                        d_recta = Math.Sqrt(d_tireload / d_tirepressure / d_rectasp)
+                        d_rectb = d_rectasp * d_recta
+                        txtRectCala.Text = String.Format("{0:n3}", d_recta)
+                        txtRectCalb.Text = String.Format("{0:n3}", d_rectb)
+                        txtRectCala.ForeColor = Color.Black
+                        txtRectCalb.ForeColor = Color.Black
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrevious.Click
+        ' iPRECLICK = 1 tells the axle handler not to overwrite dTIRELOADpx and sSELAXLETYPEpx
+        ' when this screen is used again.
+        iPRECLICK = 1
+        Me.Close()
+        frm07_3UserLoadVech.Show(frm01NEW)
+    End Sub
+
+#Region "Changes in Combo Boxes - cbbSelAxle"
+    Private Sub cbbSelAxle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbbSelAxle.SelectedIndexChanged
+        ' The tire, pressure and speed lists are rebuilt below, so any index kept from the
+        ' previous axle would point at the wrong entry.
+        i_tireindextomonitor = -1 'reset index of selected i_tireindextomonitor
+        i_deviceindextomonitor = -1 'reset index of selected i_deviceindextomonitor
+        i_pressureindextomonitor = -1 'reset index of selected i_pressureindextomonitor
+        i_speedindextomonitor = -1  'reset index of selected i_speedindextomonitor
+        'change load and fric based on selindex
+        If cbbSelAxle.SelectedIndex = 0 Then  ' steer axle
+            ' Change Number and selaxle type
+            If iPRECLICK = 1 Then
+            Else
+                ' The px load and axle type are updated only when the screen was not reached
+                ' through the back button.
+                dTIRELOADpx = d_stireload
+                sSELAXLETYPEpx = sSAXLECONFIGc
+            End If
+            txtTireLoad1.Text = String.Format("{0:n1}", d_stireload)
+            ' The load goes through a one-decimal string, so the range checks below compare the
+            ' rounded value. For example, 25.46 becomes 25.5.
+            d_tireload = String.Format("{0:n1}", d_stireload)
+            ' Both friction bounds take the same value from the selected axle.
+            d_fricdb = String.Format("{0:n3}", d_sfbc)
+            d_fricub = String.Format("{0:n3}", d_sfbc)
+            i_selAxle = 0
+        ElseIf cbbSelAxle.SelectedIndex = 1 Then
+            ' Change Number and selaxle type
+            If iPRECLICK = 1 Then
+            Else
+                dTIRELOADpx = d_dtireload
+                sSELAXLETYPEpx = sDAXLECONFIGc
+            End If
+            txtTireLoad1.Text = String.Format("{0:n1}", d_dtireload)
+            d_tireload = String.Format("{0:n1}", d_dtireload)
+            d_fricdb = String.Format("{0:n3}", d_dfbc)
+            d_fricub = String.Format("{0:n3}", d_dfbc)
+            i_selAxle = 1
+        ElseIf cbbSelAxle.SelectedIndex = 2 Then
+            ' Change Number and selaxle type
+            If iPRECLICK = 1 Then
+            Else
+                dTIRELOADpx = d_ttireload
+                sSELAXLETYPEpx = sTAXLECONFIGc
+            End If
+            txtTireLoad1.Text = String.Format("{0:n1}", d_ttireload)
+            d_tireload = String.Format("{0:n1}", d_ttireload)
+            d_fricdb = String.Format("{0:n3}", d_tfbc)
+            d_fricub = String.Format("{0:n3}", d_tfbc)
+            i_selAxle = 2
+        End If
+
+        ' With friction condition 1, the axle's friction is copied straight into the brake box
+        ' that matches the chosen tire mode.
+        If i_friccondition = 1 Then
+            If rbPreDefinedTire.Checked = True And chbBrackFriULoad.Checked = True Then
+                txtBrakeFriULoad.Text = FormatNumber(d_fricub, 3)
+            ElseIf rbTireData.Checked = True Then
+                txtBrakeFricDLoadV.Text = FormatNumber(d_fricdb, 3)
+            End If
+        End If
+
+        ' Selections are cleared before the items are removed, so the list handlers see index -1
+        ' rather than a stale row.
+        lbTireType.SelectedIndex = -1
+        lbTireConfig.SelectedIndex = -1
+        lbTirePressure.SelectedIndex = -1
+        lbSpeed.SelectedIndex = -1
+        ' With friction condition 0, friction must be chosen again after a speed is picked, so the
+        ' friction controls are reset and locked.
+        If i_friccondition = 0 Then
+            i_fricdtype = 0
+            chbRollFricDLoad.Checked = False
+            chbRollFricDLoadD.Checked = False
+            chbRollFricDLoadV.Checked = False
+            txtRollFricDLoadV.Text = ""
+            gbFricDLoad.Enabled = False
+        End If
+        If lbTireType.Items.Count > 0 Then
+            lbTireType.Items.Clear()
+        End If
+
+        'Add tire info to lbTireType
+        If cbbSelAxle.SelectedIndex = 0 Then  'steer axle
+            ' FormatNumber(..., 0) rounds each bound to a whole number before the compare. With
+            ' d_loadfactor = 1, 4.45 becomes 4, so the second range is 4 to 41.
+            If d_tireload >= FormatNumber(26 * d_loadfactor, 0) And d_tireload <= FormatNumber(56 * d_loadfactor, 0) Then
+                lbTireType.Items.Add("GoodYear G159 A,11R22.5 Tire")
+            End If
+            If d_tireload >= FormatNumber(4.45 * d_loadfactor, 0) And d_tireload <= FormatNumber(41 * d_loadfactor, 0) Then
+                lbTireType.Items.Add("GoodYear 295/75R22.5 Tire")
+            End If
+
+        ElseIf cbbSelAxle.SelectedIndex = 1 Then  ' Drive axle
+            ' Drive and trailer tire lists depend on the configuration text. Any configuration
+            ' other than these two leaves the list empty.
+            If sDAXLECONFIGc = "Dual Tires" Then
+                If d_tireload >= FormatNumber(26 * d_loadfactor, 0) And d_tireload <= FormatNumber(56 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear G159 A,11R22.5 Tire")
+                End If
+                If d_tireload >= FormatNumber(4.45 * d_loadfactor, 0) And d_tireload <= FormatNumber(41 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear 295/75R22.5 Tire")
+                End If
+            ElseIf sDAXLECONFIGc = "Wide Base Tires" Then
+                If d_tireload >= FormatNumber(36 * d_loadfactor, 0) And d_tireload <= FormatNumber(56 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear 385/65R22.5 G178 Tire")
+                End If
+                If d_tireload >= FormatNumber(8.6 * d_loadfactor, 0) And d_tireload <= FormatNumber(106 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear 425/65R22.5 Wide Base Tire")
+                End If
+            End If
+
+        ElseIf cbbSelAxle.SelectedIndex = 2 Then  ' Trailer axle
+            If sTAXLECONFIGc = "Dual Tires" Then
+                If d_tireload >= FormatNumber(26 * d_loadfactor, 0) And d_tireload <= FormatNumber(56 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear G159 A,11R22.5 Tire")
+                End If
+                If d_tireload >= FormatNumber(4.45 * d_loadfactor, 0) And d_tireload <= FormatNumber(41 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear 295/75R22.5 Tire")
+                End If
+            ElseIf sTAXLECONFIGc = "Wide Base Tires" Then
+                If d_tireload >= FormatNumber(36 * d_loadfactor, 0) And d_tireload <= FormatNumber(56 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear 385/65R22.5 G178 Tire")
+                End If
+                If d_tireload >= FormatNumber(8.6 * d_loadfactor, 0) And d_tireload <= FormatNumber(106 * d_loadfactor, 0) Then
+                    lbTireType.Items.Add("GoodYear 425/65R22.5 Wide Base Tire")
+                End If
+            End If
+
+        End If
+        lbTireConfig.Items.Clear()
+        lbTirePressure.Items.Clear()
+        lbSpeed.Items.Clear()
+
+        ' A placeholder line is added and every list is disabled, so no tire can be chosen for
+        ' this load.
+        If lbTireType.Items.Count = 0 Then
+            lbTireType.Items.Add("No tires avaliable for selected Loads")
+            lbTireType.Enabled = False
+            lbTireConfig.Enabled = False
+            lbTirePressure.Enabled = False
+            lbSpeed.Enabled = False
+        End If
+
+        If lbTireType.Items.Count < 1 Then
+            rbTireData.Enabled = False
+            rbPreDefinedTire.Checked = True
+        Else
+            rbTireData.Enabled = True
+        End If
+        txtTirePressure.Focus()
+
+        If rbPreDefinedTire.Checked = True Then
+            If rbCircle.Checked = True Then
+                ' The text boxes are only checked here. The radius itself uses d_tireload set
+                ' above and the last stored d_tirepressure.
+                If IsNumeric(txtTireLoad1.Text) And IsNumeric(txtTirePressure.Text) Then
+                    If CDbl(txtTireLoad1.Text) > 0 And CDbl(txtTirePressure.Text) > 0 Then
+
+                        d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
+                        txtCircleCalR.Text = FormatNumber(d_cirr, 3)
+                    Else : txtCircleCalR.Text = ""
+                    End If
+                Else : txtCircleCalR.Text = ""
+                End If
+            ElseIf rbEllipse.Checked = True Then
+                If IsNumeric(txtTireLoad1.Text) And IsNumeric(txtTirePressure.Text) Then
+                    If CDbl(txtTireLoad1.Text) > 0 And CDbl(txtTirePressure.Text) > 0 Then
+                        d_elll = Math.Sqrt(d_tireload / (0.5227 * d_tirepressure))
+                        txtEllipseCalL.Text = FormatNumber(d_elll, 3)
+                    Else : txtEllipseCalL.Text = ""
+                    End If
+                Else : txtEllipseCalL.Text = ""
+                End If
+            ElseIf rbRectangle.Checked = True Then
+                If Not (IsNumeric(txtRectAspRatio.Text)) Then
+                    d_recta = 0
+                    d_rectb = 0
+                    txtRectCala.ForeColor = Color.Red
+                    txtRectCalb.ForeColor = Color.Red
+                ElseIf IsNumeric(txtRectAspRatio.Text) Then
+                    If txtRectAspRatio.Text <= 0 Then
+                        txtRectAspRatio.ForeColor = Color.Red
+                        d_recta = 0
+                        d_rectb = 0
+                        txtRectCala.ForeColor = Color.Red
+                        txtRectCalb.ForeColor = Color.Red
+                    ElseIf txtRectAspRatio.Text > 0 Then
+                        txtRectAspRatio.ForeColor = Color.Black
+                        d_rectasp = txtRectAspRatio.Text
+                        ' This flag marks the aspect ratio as valid. OK needs all three i_monitoru
+                        ' flags set.
+                        i_monitoru(1) = 1
+
+                        If IsNumeric(txtTirePressure.Text) And IsNumeric(txtTireLoad1.Text) Then
+                            If CDbl(txtTirePressure.Text) > 0 And CDbl(txtTireLoad1.Text) > 0 Then
+                                d_tirepressure = txtTirePressure.Text
+                                d_tireload = txtTireLoad1.Text
+                                ' Same relation as the rectangle case in the contact-area handler:
+                                ' a = sqrt(load / p / aspect) and b = aspect * a.
+                                d_recta = (d_tireload / d_tirepressure / d_rectasp) ^ (0.5)
+                                d_rectb = d_rectasp * d_recta
+                                txtRectCala.Text = FormatNumber(d_recta, 3)
+                                txtRectCalb.Text = FormatNumber(d_rectb, 3)
+                                txtRectCala.ForeColor = Color.Black
+                                txtRectCalb.ForeColor = Color.Black
+                            Else
+                                txtRectCala.Text = ""
+                                txtRectCalb.Text = ""
+                                d_recta = 0.0
+                                d_rectb = 0.0
+                            End If
+                        Else
+                            txtRectCala.Text = ""
+                            txtRectCalb.Text = ""
+                            d_recta = 0.0
+                            d_rectb = 0.0
+                        End If
+                    Else
+                        txtRectCala.Text = ""
+                        txtRectCalb.Text = ""
+                        d_recta = 0.0
+                        d_rectb = 0.0
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+#End Region
+
+#Region " Changes in Combo Boxes - lbSpeed"
+    Private Sub lbSpeed_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbSpeed.SelectedIndexChanged
+        If lbSpeed.Items.Count > 0 Then
+            If lbSpeed.SelectedIndex <> -1 Then
+                i_speedindextomonitor = lbSpeed.SelectedIndex
+                ' Under friction condition 0, picking a speed unlocks the friction group. A
+                ' rolling type (0) leaves the rolling box unticked, and any other type ticks it.
+                ' Brake input stays off in both cases.
+                If i_friccondition = 0 Then
+                    gbFricDLoad.Enabled = True
+                    If i_fricdtype = 0 Then 'if it is rolling friction
+                        chbRollFricDLoad.Enabled = True
+                        chbRollFricDLoad.Checked = False
+                        chbBrakeFricDLoad.Checked = False
+                        chbBrakeFricDLoad.Enabled = False
+                        txtBrakeFricDLoadV.Text = ""
+                        txtBrakeFricDLoadV.Enabled = False
+                    ElseIf i_fricdtype >= 1 Then
+                        chbBrakeFricDLoad.Checked = False
+                        chbBrakeFricDLoad.Enabled = False
+                        txtBrakeFricDLoadV.Text = ""
+                        txtBrakeFricDLoadV.Enabled = False
+                        chbRollFricDLoad.Enabled = True
+                        chbRollFricDLoad.Checked = True
+                    End If
+                Else
+                    btnOK.Enabled = True
+                End If
+
+            End If
+            btnOK.Enabled = True
+        End If
+    End Sub
+#End Region
+
+    Private Sub btnCancel_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        ' Load case 4 keeps iFRM07_3DONE because that case marks it done below.
+        If iLCASENO <> 4 Then iFRM07_3DONE = 0
+        'call specific forms based on iLCASE
+        'frm01 button disable & reinvoke frm05 (load case)
+        'if none of the vehicle call form 5
+        If iLCASENO = 1 Then
+            'frm01
+            frm01NEW.dgProInfo(1, 3).Value = "Pre-Defined Load Cases"
+            ' The done flags let the main form treat this load case as entered once the dialog
+            ' closes.
+            iFRM05DONE = 1
+            iFRMLOADFINISH = 1
+        ElseIf iLCASENO = 2 Then
+            frm01NEW.dgProInfo(1, 3).Value = "User-Selected  Pre-Defined " & vbNewLine & "Axle/Tire Configuration (Uniform Pressure)"
+            iFRM07DONE = 1
+            iFRMLOADFINISH = 1
+        ElseIf iLCASENO = 3 Then 'case 3
+            frm01NEW.dgProInfo(1, 3).Value = "User-Selected Tire Configuration and Contact Pressure Distribution from Database"
+            iFRM07_1DONE = 1
+            iFRM07_2DONE = 1
+            iFRMLOADFINISH = 1
+        ElseIf iLCASENO = 4 Then
+
+            frm01NEW.dgProInfo(1, 3).Value = "Semi-Trailor Truck Including Vehicle Dynamics"
+            iFRM07_3DONE = 1
+            iFRM07_4DONE = 1
+            iFRMLOADFINISH = 1
+        ElseIf iLCASENO = 5 Then
+
+            frm01NEW.dgProInfo(1, 3).Value = "Special Non-Highway Vehicles"
+            iFRM07_05DONE = 1
+            iFRM07_06DONE = 1
+            iFRMLOADFINISH = 1
+        ElseIf iLCASENO = 6 Then
+
+            frm01NEW.dgProInfo(1, 3).Value = "User-Input Tire Configuration and Contact Pressure Distribution"
+            iFRM06DONE = 1
+            iFRM06DONE = 1
+            iFRMLOADFINISH = 1
+        End If
+
+        'set forms for revisiting
+
+        frm01NEW.Enabled = True
+        ' The main form and its trees are re-enabled so the user can move on.
+        frm01NEW.tvProject.Enabled = True
+        frm01NEW.tvInput.Enabled = True
+        frm01NEW.tvProInfo.Enabled = True
+        frm01NEW.tvResults.Enabled = True
+        ' Clearing the selected node lets the same input node be picked again and raise its
+        ' selection event.
+        frm01NEW.tvInput.SelectedNode = Nothing
+        GC.Collect()
+        Me.Dispose()
+
+        Me.Close()
+
+    End Sub
+
+    Private Sub txtTireLoad1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTireLoad1.TextChanged
+
+    End Sub
+
+#Region "Changes in Brake Checkbox"
+    Private Sub chbBrackFriULoad_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbBrackFriULoad.CheckedChanged
+        ' While enabled, this box cannot be cleared. Unticking it ticks it again, which re-enters
+        ' this handler.
+        If chbBrackFriULoad.Enabled Then
+            If chbBrackFriULoad.Checked = False Then
+                chbBrackFriULoad.Checked = True
+            End If
+        End If
+        i_monitoru(2) = 1
+        ' OK is enabled only when all three input flags are set and iANALYSIS is 0.
+        If i_monitoru(0) + i_monitoru(1) + i_monitoru(2) = 3 And iANALYSIS = 0 Then btnOK.Enabled = True Else btnOK.Enabled = False
+    End Sub
+
+#End Region
+
+#End Region
+#End Region
+
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm10AspMat
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dgVMatDTAsBPSuperBTD As MultiEditDataGridViewApplication.MultiEditDataGridView
+    Friend WithEvents paVMatDtSolver As System.Windows.Forms.Panel
+    Friend WithEvents lblVMatDTSolPer As System.Windows.Forms.Label
+    Friend WithEvents pgbVMatDTSolPer As System.Windows.Forms.ProgressBar
+    Friend WithEvents dgVMatDTEStar As MultiEditDataGridViewApplication.MultiEditDataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcXCoord As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgcYCoord As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cbbVMatDTEvDNoFreq As System.Windows.Forms.ComboBox
+    Friend WithEvents lblVMatDTEvDRefTempU As System.Windows.Forms.Label
+    Friend WithEvents txtVMatDTEvDRefTemp As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatDTEvDNoTemp As System.Windows.Forms.Label
+    Friend WithEvents lblVMatDTEvDRefTemp As System.Windows.Forms.Label
+    Friend WithEvents cbbVMatDTEvDNoTemp As System.Windows.Forms.ComboBox
+    Friend WithEvents lblVMatDTEvDNoFreq As System.Windows.Forms.Label
+    Friend WithEvents tcVMatDTest As TabControlC.TabControlC
+    Friend WithEvents tpVMatDTAspMProp As System.Windows.Forms.TabPage
+    Friend WithEvents tpVMatDTAsBProp As System.Windows.Forms.TabPage
+    Friend WithEvents tpVMatDTMCurve As System.Windows.Forms.TabPage
+    Friend WithEvents tpVMatDTAspGen As System.Windows.Forms.TabPage
+    Friend WithEvents tcVMatDTEvD As TabControlC.TabControlC
+    Friend WithEvents tpVMatdDTEStar As System.Windows.Forms.TabPage
+    Friend WithEvents gbVMatDTEStar As System.Windows.Forms.GroupBox
+    Friend WithEvents tpVMatDTDampv As System.Windows.Forms.TabPage
+    Friend WithEvents gbVMatDTPoiss As System.Windows.Forms.GroupBox
+    Friend WithEvents btnVMatDTModelPoissEqn As System.Windows.Forms.Button
+    Friend WithEvents txtVMatDTModelPoissb As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatDTModelPoissb As System.Windows.Forms.Label
+    Friend WithEvents rbVMatDTModelPoiss As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatDTConstPoiss As System.Windows.Forms.RadioButton
+    Friend WithEvents txtVMatDTModelPoissa As System.Windows.Forms.TextBox
+    Friend WithEvents txtVMatDTConstPoiss As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatDTModelPoissa As System.Windows.Forms.Label
+    Friend WithEvents gbVMatDTDamp As System.Windows.Forms.GroupBox
+    Friend WithEvents dgVMatDTPhaseDamp As MultiEditDataGridViewApplication.MultiEditDataGridView
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents txtVMatDTCostDamp As System.Windows.Forms.TextBox
+    Friend WithEvents rbVMatDTPhaseDamp As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatDTCostDamp As System.Windows.Forms.RadioButton
+    Friend WithEvents gbVMatDTAsBPACG As System.Windows.Forms.GroupBox
+    Friend WithEvents rbVMatDTAsBPACG40 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatDTAsBPACG30 As System.Windows.Forms.RadioButton
+End Class

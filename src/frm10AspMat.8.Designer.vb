@@ -1,0 +1,52 @@
+Partial Class frm10AspMat
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbVMatDTAsBPPenG As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatDTAsBPACG As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatDTAsBPSuperBT As System.Windows.Forms.RadioButton
+    Friend WithEvents gbVmatDTAsBPILevel As System.Windows.Forms.GroupBox
+    Friend WithEvents lblVMatDTAsBPILevel As System.Windows.Forms.Label
+    Friend WithEvents gbVMatDTAsBPSuperBTD As System.Windows.Forms.GroupBox
+    Friend WithEvents cbbVMatDTAsBPSuperBTDNoTemp As System.Windows.Forms.ComboBox
+    Friend WithEvents btnVMatDTAsBPSuperBTDPressUC As System.Windows.Forms.Button
+    Friend WithEvents lblVMatDTAsBPSuperBTDNoTemp As System.Windows.Forms.Label
+    Friend WithEvents rbVMatDTAsBPSuperBG As System.Windows.Forms.RadioButton
+    Friend WithEvents rtxtVMatDTNote As System.Windows.Forms.RichTextBox
+    Friend WithEvents gbVMatDTAspGeneral As System.Windows.Forms.GroupBox
+    Friend WithEvents txtVMatDTAsGenAnaVisco As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatDTAsGenAnaVisco As System.Windows.Forms.Label
+    Friend WithEvents txtVMatDTAsGenAnaTemp As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatDTAsGenAnaTemp As System.Windows.Forms.Label
+    Friend WithEvents lblVMatDTAsGenAnaViscoU As System.Windows.Forms.Label
+    Friend WithEvents lblVMatDTAsGenAnaTempU As System.Windows.Forms.Label
+    Friend WithEvents rtxtVMatWMNote As System.Windows.Forms.RichTextBox
+    Friend WithEvents gbVMatWMAsBPSuperG As System.Windows.Forms.GroupBox
+    Friend WithEvents lblVMatWMAsBPSuperG As System.Windows.Forms.Label
+    Friend WithEvents cbbVMatWMAsBPSuperGLT As System.Windows.Forms.ComboBox
+    Friend WithEvents lblVMatWMAsBPSuperGLT As System.Windows.Forms.Label
+    Friend WithEvents lblVMatWMAsBPSuperGHT As System.Windows.Forms.Label
+    Friend WithEvents cbbVMatWMAsBPSuperGHT As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents gbVMatWMAsBPCTestD As System.Windows.Forms.GroupBox
+    Friend WithEvents dgVMatWMAsBPCTestD As System.Windows.Forms.DataGridView
+    Friend WithEvents gbVMatWMAsBPACG As System.Windows.Forms.GroupBox
+    Friend WithEvents rbVMatWMAsBPACG40 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPACG30 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPACG20 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPACG10 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPACG5 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPACG2 As System.Windows.Forms.RadioButton
+    Friend WithEvents gbVMatWMAsBPPenG As System.Windows.Forms.GroupBox
+    Friend WithEvents rbVMatWMAsBPPenG200300 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPPenG120150 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPPenG85100 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPPenG6070 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbVMatWMAsBPPenG4050 As System.Windows.Forms.RadioButton
+    Friend WithEvents gbVMatWMAsBPAVTS As System.Windows.Forms.GroupBox
+    Friend WithEvents txtVMatWMAsBPVTS As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatWMAsBPVTS As System.Windows.Forms.Label
+    Friend WithEvents txtVMatWMAsBPA As System.Windows.Forms.TextBox
+    Friend WithEvents lblVMatWMAsBPA As System.Windows.Forms.Label
+    Friend WithEvents gbVMatWMAsBPType As System.Windows.Forms.GroupBox
+    Friend WithEvents rbVMatWMAsBPSuperBG As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frm12ResPointsStatic
+    Inherits System.Windows.Forms.Form
+
+End Class
