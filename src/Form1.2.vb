@@ -1,7 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim d_vmatampt_estar()(), d_vmatampt_phasedamp()() As Double
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dgVMatAMPTEStar.Cursor = Cursors.Arrow

@@ -23,12 +23,10 @@ Partial Public Class Form1
     Dim xxxx As String
 
     'VMA----------------------------------------------VMA Module
-    Dim d_vmatampt_estarfreq(), d_vmatampt_estartemp(), d_vmatampt_estar()(), d_vmatampt_phasedamp()() As Double 'Temperature and Frequency of each Dynamic Modulus Test
 
     Dim d_vmatampt_dtefreq(), d_vmatampt_dteE() As Double
     Dim d_vmatampt_eafreq() As Double
 
-    Dim i_mon_vmatampt_estar()(), i_mon_vmatampt_pdamp()() As Integer
 
     Private Sub rbVMatAMPTTest_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbVMatAMPTTest.CheckedChanged
         Dim strunit As String

@@ -12,11 +12,9 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Jagged array indexed [temperature row][frequency column].
     ''' </summary>
-    Private d_vmatampt_estar()() As Double
     ''' <summary>
     ''' Same shape as the modulus array; 1 marks a valid cell, 0 an invalid or empty one.
     ''' </summary>
-    Private i_mon_vmatampt_estar()() As Integer
 
 #Region "Grid-Paint Event"
 

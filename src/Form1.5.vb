@@ -24,7 +24,6 @@ Partial Public Class Form1
     ''' Indexed [temperature row][frequency column]. It must match the sizes of i_mon_vmatampt_estar
     ''' and both grids.
     ''' </summary>
-    Dim d_vmatampt_estar()() As Double
     'DataDefaultValues
     'Input Poissons Ratio
     'INPUT DATA: END
@@ -32,7 +31,6 @@ Partial Public Class Form1
     'INPUT DATA : MONITOR: END
 
     'INPUT INDICATOR : START
-    Dim i_mon_vmatampt_estar()() As Integer
 
     'Solver : 
 

@@ -5,15 +5,12 @@ Partial Public Class Form1
     ''Mandatory inputs
     'Uw
     'Estar
-    Dim d_vmatampt_estar()() As Double
     'phase damp
-    Dim d_vmatampt_phasedamp()() As Double
     'Input Type
     'Freq Poisson
     'VMA's
     'Solver
     ''Monitor Variable
-    Dim i_mon_vmatampt_pdamp()() As Integer
     'Solve Monitor
     'As General
     Private Sub dgVMatAMPTFreqPoiss_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgVMatAMPTFreqPoiss.CellValueChanged

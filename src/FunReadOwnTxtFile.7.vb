@@ -4,7 +4,6 @@ Partial Public Class FunReadOwnTxtFile
     ''' Each entry is one line of the project file split into fields. Readers take a line index and
     ''' then a field index, so field positions below are fixed by the file layout.
     ''' </summary>
-    Friend Shared TextSubLine()() As String
 
 #Region "ReadAspLMat_()"
     Public Shared Sub ReadAspLMatC(ByVal MatNo As Integer)

@@ -1627,7 +1627,7 @@ Public Class FunWriteExcelDynamic
     ''' Draws a thin black line on all four outer edges and on every inner horizontal and vertical
     ''' line of the range.
     ''' </summary>
-    Sub DrawThinBorders(ByVal xlrange As Range)
+    Sub DrawThinBorders(ByVal xlrange As Microsoft.Office.Interop.Excel.Range)
         With xlrange.Borders(XlBordersIndex.xlEdgeBottom)
             .LineStyle = XlLineStyle.xlContinuous
             .Weight = XlBorderWeight.xlThin

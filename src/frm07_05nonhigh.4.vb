@@ -1,8 +1,6 @@
 Partial Public Class frm07_05nonhigh
     Inherits System.Windows.Forms.Form
 
-    Dim d_FrontTELoad, d_RearTELoad, d_FrontALoad, d_RearALoad, d_FrontALoadP, d_RearALoadP, _
-        d_PayLoad As Double
 
     'This value will store the no
 

@@ -7,9 +7,6 @@ Partial Public Class frm07_4UserLoadVech
 
 #Region " GLOBAL VARIABLES "
 
-    Private d_rectb As Double
-    Private d_fricur As Double
-    Private d_fricdb As Double
 
 #End Region
 

@@ -9,7 +9,6 @@ Partial Public Class frm07_4UserLoadVech
 
     ' Module level variables
     '------------------------
-    Dim d_fricdr As Double
     'Integer array to monitor if an event is occured or not before doing the analysis.
     ' For example, the kinetic sections require to have the friction inputs that 
     ' will monitor on both rows.

@@ -1,5 +1,4 @@
 Imports System.ComponentModel.BackgroundWorker
-Imports System.ComponentModel.ISynchronizeInvoke
 Imports System.Math
 Imports System.Threading.Thread
 Imports MultiEditDataGridViewApplication.MultiEditDataGridView

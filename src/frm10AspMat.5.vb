@@ -9,7 +9,6 @@ Partial Public Class frm10AspMat
     ''' i_mon_vmatdtestatt, i_mon_vmatdtpdampt, i_mon_vmatdtestatfreqt and i_mon_vmatdtestattempt
     ''' hold the sums over the flag arrays.
     ''' </summary>
-    Private i_mon_vmatdtestar()() As Integer
 
     Private Sub rbVMatDTest_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles rbVMatDTest.CheckedChanged

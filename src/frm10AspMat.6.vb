@@ -6,7 +6,6 @@ Partial Public Class frm10AspMat
     ''' 1 means the matching cell holds a valid positive value, 0 means empty or invalid. These
     ''' flags feed the OK button check.
     ''' </summary>
-    Private i_mon_vmatdtestar()() As Integer 'to monitor the vStar Values and damping phase angle values to check all cells are empty or not-0, not empty
 
     Private Sub cbbVMatDTEvDNoTemp_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbbVMatDTEvDNoTemp.SelectedIndexChanged
         If (i_SolverMonitor = 0) Then

@@ -9,7 +9,6 @@ Partial Public Class frm10AspMat
     ''' Each monitor flag is 1 for a valid entry and 0 otherwise. The flags are summed to decide
     ''' whether OK is enabled.
     ''' </summary>
-    Private i_mon_vmatdtestar()() As Int32
 #End Region
 
 #Region "05.2.01 dgVMatDT_EStar, Edit"

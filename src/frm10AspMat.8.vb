@@ -11,7 +11,6 @@ Partial Public Class frm10AspMat
     ''' Indexed (temperature row)(frequency column); 1 means the cell holds a valid phase angle, 0
     ''' means it does not.
     ''' </summary>
-    Dim i_mon_vmatdtpdamp()() As Int32 ' Monitor Variable for Phase angle damping in VMATDTEvD Anlysis
 
     ''' <summary>
     ''' Switches to constant damping: hides the phase-angle grid, shrinks the damping box and moves

@@ -60,8 +60,6 @@ Partial Class frm10AspMat
     ''' length to i_dtevdnofreq or i_dtevdnotemp, so code that fills them has to keep the counts and
     ''' the arrays equal.
     ''' </summary>
-    Private d_vmatdtestar()() As Double
-    Private d_vmatdtphasedamp()() As Double
 
     '-------------------------------------------------
     Private d_vmatdtconstdamp As Double
@@ -127,9 +125,7 @@ Partial Class frm10AspMat
     Private i_mon_vmatdtestattempt As Integer
     Private i_mon_vmatdtestatfreqt As Integer
 
-    Private i_mon_vmatdtpdamp()() As Integer
 
-    Private i_mon_vmatdtsbt()() As Integer
     Private i_mon_vmatdtsbtt As Integer
     Private i_mon_vmatdtcbtt As Integer
 
@@ -180,7 +176,6 @@ Partial Class frm10AspMat
 
     Private pgval As Integer
 
-    Private i_mon_vmatwmsbt()() As Integer
     Private i_mon_vmatwmsbtt As Integer
 
     Private i_mon_vmatwmcbtt As Integer

@@ -7,7 +7,6 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class frm12ResPointsStatic
     Inherits System.Windows.Forms.Form
 
-    Private countblackcell()() As Integer
 
     Private Sub responsestatic_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim m As Integer

@@ -5,7 +5,6 @@ Partial Public Class frm12ResPointsStatic
     ''' countblackcell(row)(coordinate) is 1 when that cell holds an accepted value. Its sum is
     ''' totalcountblackcell.
     ''' </summary>
-    Dim countblackcell()() As Integer
 
     Private Sub btnResStaAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResStaAdd.Click
 

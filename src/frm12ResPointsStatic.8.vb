@@ -1,7 +1,6 @@
 Partial Public Class frm12ResPointsStatic
     Inherits System.Windows.Forms.Form
 
-    Private countblackcell()() As Integer
 
     Private Sub cmsmAddRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsmAddRow.Click
         dgResStaticIndi.Rows.Add(1)

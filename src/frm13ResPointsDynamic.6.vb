@@ -13,7 +13,6 @@ Partial Public Class frm13ResPointsDynamic
     ''' One two-element row per grid row: slot 0 for y, slot 1 for z, each 1 when that cell is
     ''' valid.
     ''' </summary>
-    Private countblackcell()() As Integer   'count black cell in a row
 
 #End Region
 
