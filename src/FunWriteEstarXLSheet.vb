@@ -245,10 +245,10 @@ Public Class FunWriteEstarXLSheet
         ws.Footer.Center = "&P"
         ws.Footer.Right = "Estar Summary"
         ws.PrintSetup.FooterMargin = 0.3
-        ws.SetMargin(HSSF.Model.MarginType.TopMargin, 0.75)
-        ws.SetMargin(HSSF.Model.MarginType.BottomMargin, 0.6)
-        ws.SetMargin(HSSF.Model.MarginType.LeftMargin, 0.7)
-        ws.SetMargin(HSSF.Model.MarginType.RightMargin, 0.5)
+        ws.SetMargin(MarginType.TopMargin, 0.75)
+        ws.SetMargin(MarginType.BottomMargin, 0.6)
+        ws.SetMargin(MarginType.LeftMargin, 0.7)
+        ws.SetMargin(MarginType.RightMargin, 0.5)
 
 
         Dim oCell As NPOI.HSSF.UserModel.HSSFCell
@@ -473,10 +473,10 @@ Public Class FunWriteEstarXLSheet
         ws.Footer.Center = "&P"
         ws.Footer.Right = "Estar Summary"
         ws.PrintSetup.FooterMargin = 0.3
-        ws.SetMargin(HSSF.Model.MarginType.TopMargin, 0.75)
-        ws.SetMargin(HSSF.Model.MarginType.BottomMargin, 0.6)
-        ws.SetMargin(HSSF.Model.MarginType.LeftMargin, 0.7)
-        ws.SetMargin(HSSF.Model.MarginType.RightMargin, 0.5)
+        ws.SetMargin(MarginType.TopMargin, 0.75)
+        ws.SetMargin(MarginType.BottomMargin, 0.6)
+        ws.SetMargin(MarginType.LeftMargin, 0.7)
+        ws.SetMargin(MarginType.RightMargin, 0.5)
 
 
         Dim oCell As NPOI.HSSF.UserModel.HSSFCell
@@ -545,10 +545,10 @@ Public Class FunWriteEstarXLSheet
         ws.Footer.Center = "&P"
         ws.Footer.Right = "Estar Summary"
         ws.PrintSetup.FooterMargin = 0.3
-        ws.SetMargin(HSSF.Model.MarginType.TopMargin, 0.75)
-        ws.SetMargin(HSSF.Model.MarginType.BottomMargin, 0.6)
-        ws.SetMargin(HSSF.Model.MarginType.LeftMargin, 0.7)
-        ws.SetMargin(HSSF.Model.MarginType.RightMargin, 0.5)
+        ws.SetMargin(MarginType.TopMargin, 0.75)
+        ws.SetMargin(MarginType.BottomMargin, 0.6)
+        ws.SetMargin(MarginType.LeftMargin, 0.7)
+        ws.SetMargin(MarginType.RightMargin, 0.5)
 
 
         Dim oCell As NPOI.HSSF.UserModel.HSSFCell
@@ -621,10 +621,10 @@ Public Class FunWriteEstarXLSheet
         ws.Footer.Center = "&P"
         ws.Footer.Right = "Estar Summary"
         ws.PrintSetup.FooterMargin = 0.3
-        ws.SetMargin(HSSF.Model.MarginType.TopMargin, 0.75)
-        ws.SetMargin(HSSF.Model.MarginType.BottomMargin, 0.6)
-        ws.SetMargin(HSSF.Model.MarginType.LeftMargin, 0.7)
-        ws.SetMargin(HSSF.Model.MarginType.RightMargin, 0.5)
+        ws.SetMargin(MarginType.TopMargin, 0.75)
+        ws.SetMargin(MarginType.BottomMargin, 0.6)
+        ws.SetMargin(MarginType.LeftMargin, 0.7)
+        ws.SetMargin(MarginType.RightMargin, 0.5)
 
 
         Dim oCell As NPOI.HSSF.UserModel.HSSFCell
@@ -692,10 +692,10 @@ Public Class FunWriteEstarXLSheet
         ws.Footer.Center = "&P"
         ws.Footer.Right = "Estar Summary"
         ws.PrintSetup.FooterMargin = 0.3
-        ws.SetMargin(HSSF.Model.MarginType.TopMargin, 0.75)
-        ws.SetMargin(HSSF.Model.MarginType.BottomMargin, 0.6)
-        ws.SetMargin(HSSF.Model.MarginType.LeftMargin, 0.7)
-        ws.SetMargin(HSSF.Model.MarginType.RightMargin, 0.5)
+        ws.SetMargin(MarginType.TopMargin, 0.75)
+        ws.SetMargin(MarginType.BottomMargin, 0.6)
+        ws.SetMargin(MarginType.LeftMargin, 0.7)
+        ws.SetMargin(MarginType.RightMargin, 0.5)
 
 
         Dim oCell As NPOI.HSSF.UserModel.HSSFCell
@@ -754,10 +754,10 @@ Public Class FunWriteEstarXLSheet
         ws.Footer.Center = "&P"
         ws.Footer.Right = "Estar Summary"
         ws.PrintSetup.FooterMargin = 0.3
-        ws.SetMargin(HSSF.Model.MarginType.TopMargin, 0.75)
-        ws.SetMargin(HSSF.Model.MarginType.BottomMargin, 0.6)
-        ws.SetMargin(HSSF.Model.MarginType.LeftMargin, 0.7)
-        ws.SetMargin(HSSF.Model.MarginType.RightMargin, 0.5)
+        ws.SetMargin(MarginType.TopMargin, 0.75)
+        ws.SetMargin(MarginType.BottomMargin, 0.6)
+        ws.SetMargin(MarginType.LeftMargin, 0.7)
+        ws.SetMargin(MarginType.RightMargin, 0.5)
 
 
         Dim oCell As NPOI.HSSF.UserModel.HSSFCell
@@ -837,8 +837,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLUE.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_SINGLE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
 
         font1.FontHeightInPoints = CType(18, Short)
         style1 = wb.CreateCellStyle
@@ -864,8 +864,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLUE.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_SINGLE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
 
         font1.FontHeightInPoints = CType(11, Short)
         style1 = wb.CreateCellStyle
@@ -889,8 +889,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLUE.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_NORMAL
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_SINGLE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Normal
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
 
         font1.FontHeightInPoints = CType(11, Short)
         style1 = wb.CreateCellStyle
@@ -915,7 +915,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = CType(1, Short)
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1 = wb.CreateCellStyle
@@ -940,7 +940,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = CType(1, Short)
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1 = wb.CreateCellStyle
@@ -965,7 +965,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = CType(1, Short)
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_SINGLE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
 
         font1.FontHeightInPoints = CType(11, Short)
         style1 = wb.CreateCellStyle
@@ -987,8 +987,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1 = wb.CreateCellStyle
@@ -1009,8 +1009,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_SINGLE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font1.FontHeightInPoints = CType(11, Short)
 
         style1 = wb.CreateCellStyle
@@ -1031,8 +1031,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1 = wb.CreateCellStyle
@@ -1054,7 +1054,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = CType(1, Short)
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1 = wb.CreateCellStyle
@@ -1075,8 +1075,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_NORMAL
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Normal
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         ' The cell's current style is changed in place rather than replaced by a new one. Every
@@ -1105,7 +1105,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = CType(1, Short)
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         ' Same in-place change as TableTitleTextFontCC, with the same effect on cells sharing the
@@ -1166,7 +1166,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = 2
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1.SetFont(font1)
@@ -1198,7 +1198,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = 2
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         style1.SetFont(font1)
@@ -1208,7 +1208,7 @@ Public Class FunWriteEstarXLSheet
     End Sub
     Sub NMergeCellsCAlign(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         'Merge a cell range and then align it to center
-        ws.AddMergedRegion(New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol))
+        ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
         ' CreateRow replaces any row already at FRow, dropping its cells. Merge before writing
         ' values into that row.
         Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
@@ -1221,7 +1221,7 @@ Public Class FunWriteEstarXLSheet
     End Sub
     Sub NMergeCellsLAlign(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         'Merge a cell range and then align it to left
-        ws.AddMergedRegion(New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol))
+        ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
         Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
 
         Dim cs As HSSFCellStyle = cell.CellStyle
@@ -1232,7 +1232,7 @@ Public Class FunWriteEstarXLSheet
     End Sub
     Sub NMergeCellsRAlign(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         'Merge a cell range and then align it to right
-        ws.AddMergedRegion(New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol))
+        ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
         Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
 
         Dim cs As HSSFCellStyle = cell.CellStyle
@@ -1242,23 +1242,23 @@ Public Class FunWriteEstarXLSheet
 
     End Sub
     Sub MergeCellsWithThinBorder(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim region As New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
         ' A merged region's border has to be set on each of its edge cells, which HSSFRegionUtil
         ' does. A border on the top-left cell's style alone would frame only that cell.
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
     End Sub
 
     Sub MergeCellsWithMediumBorder(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim region As New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, region, ws, wb)
     End Sub
 
     ''' <summary>
@@ -1266,12 +1266,12 @@ Public Class FunWriteEstarXLSheet
     ''' its first cell.
     ''' </summary>
     Sub MCThinBorderTaTitleCC(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim region As New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
 
         Dim cell As HSSFCell
@@ -1282,8 +1282,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         cs.SetFont(font1)
@@ -1295,12 +1295,12 @@ Public Class FunWriteEstarXLSheet
     End Sub
 
     Sub MCThinBorderTaTitleCJW(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim region As New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
 
         Dim cell As HSSFCell
@@ -1311,8 +1311,8 @@ Public Class FunWriteEstarXLSheet
         font1 = wb.CreateFont
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = NPOI.HSSF.UserModel.HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         cs.SetFont(font1)
@@ -1327,12 +1327,12 @@ Public Class FunWriteEstarXLSheet
     End Sub
 
     Sub MCThinBorderTaNText(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim region As New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
 
         Dim cell As HSSFCell
@@ -1344,7 +1344,7 @@ Public Class FunWriteEstarXLSheet
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLACK.index
         font1.Boldweight = CType(1, Short)
-        font1.Underline = NPOI.HSSF.UserModel.HSSFFont.U_NONE
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font1.FontHeightInPoints = CType(11, Short)
 
         cs.SetFont(font1)
@@ -1360,11 +1360,11 @@ Public Class FunWriteEstarXLSheet
     ''' are set.
     ''' </summary>
     Sub OutLineBorder(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim region As New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, region, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, region, ws, wb)
+        Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, region, ws, wb)
     End Sub
 
     Sub CCenterAlign(ByVal cell As NPOI.HSSF.UserModel.HSSFCell)

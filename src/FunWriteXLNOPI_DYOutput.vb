@@ -402,10 +402,10 @@ Public Class FunWriteXLNOPI_DYOutput
 
 
         ' NPOI margins are in inches.
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.75)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.6)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.7)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.5)
+        ws.SetMargin(MarginType.LeftMargin, 0.75)
+        ws.SetMargin(MarginType.RightMargin, 0.6)
+        ws.SetMargin(MarginType.TopMargin, 0.7)
+        ws.SetMargin(MarginType.BottomMargin, 0.5)
 
         '----------------------------------------------------------------
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -810,10 +810,10 @@ Public Class FunWriteXLNOPI_DYOutput
         ws.PrintSetup.FooterMargin = 0.3
 
 
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.75)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.6)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.7)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.5)
+        ws.SetMargin(MarginType.LeftMargin, 0.75)
+        ws.SetMargin(MarginType.RightMargin, 0.6)
+        ws.SetMargin(MarginType.TopMargin, 0.7)
+        ws.SetMargin(MarginType.BottomMargin, 0.5)
 
         '----------------------------------------------------------------
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1184,10 +1184,10 @@ Public Class FunWriteXLNOPI_DYOutput
         ws.PrintSetup.FooterMargin = 0.3
 
 
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.75)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.6)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.7)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.5)
+        ws.SetMargin(MarginType.LeftMargin, 0.75)
+        ws.SetMargin(MarginType.RightMargin, 0.6)
+        ws.SetMargin(MarginType.TopMargin, 0.7)
+        ws.SetMargin(MarginType.BottomMargin, 0.5)
 
         '----------------------------------------------------------------
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1554,10 +1554,10 @@ Public Class FunWriteXLNOPI_DYOutput
 
         SetFont()
 
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.75)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.6)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.7)
-        ws.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.5)
+        ws.SetMargin(MarginType.LeftMargin, 0.75)
+        ws.SetMargin(MarginType.RightMargin, 0.6)
+        ws.SetMargin(MarginType.TopMargin, 0.7)
+        ws.SetMargin(MarginType.BottomMargin, 0.5)
 
         '----------------------------------------------------------------
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1803,17 +1803,17 @@ Public Class FunWriteXLNOPI_DYOutput
         Dim cell As HSSFCell
         ' CellRangeAddress takes first row, last row, first column, last column. This Sub's
         ' parameters come in the order FRow, FCol, LRow, LCol.
-        Dim cellRangeAddress As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim cellRangeAddress As CellRangeAddress = New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(cellRangeAddress)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
         cell = New HSSFCell(wb, ws, FRow, FCol)
         font3.FontName = "Segoe UI"
         font3.Color = HSSFColor.BLACK.index
         font3.Boldweight = 1
-        font3.Underline = HSSFFont.U_NONE
+        font3.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font3.FontHeightInPoints = 10
         cell.CellStyle.SetFont(font3)
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -1825,20 +1825,20 @@ Public Class FunWriteXLNOPI_DYOutput
     ''' created in the current workbook.
     ''' </summary>
     Sub ThinTopBorderTaNText(ByVal ws As HSSFSheet, ByVal cell As HSSFCell)
-        Dim cellRangeAddress As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim cellRangeAddress As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellRangeAddress, ws, wb)
         font4.FontName = "Segoe UI"
         font4.Color = HSSFColor.BLACK.index
-        font4.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font4.Underline = HSSFFont.U_NONE
+        font4.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font4.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font4.FontHeightInPoints = 10
         cell.CellStyle.SetFont(font4)
-        cell.CellStyle.FillForegroundColor = HSSFColor.GREY_25_PERCENT.index
-        cell.CellStyle.FillPattern = CellFillPattern.SOLID_FOREGROUND
-        cell.CellStyle.FillBackgroundColor = HSSFColor.GREY_25_PERCENT.index
+        cell.CellStyle.FillForegroundColor = HSSFColor.Grey25Percent.index
+        cell.CellStyle.FillPattern = NPOI.SS.UserModel.FillPattern.SolidForeground
+        cell.CellStyle.FillBackgroundColor = HSSFColor.Grey25Percent.index
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
         cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
 
@@ -1851,19 +1851,19 @@ Public Class FunWriteXLNOPI_DYOutput
     ''' ThinTopBorderTaNText. Uses font5 from SetFont.
     ''' </summary>
     Sub ThinBottomBorderTaNText(ByVal ws As HSSFSheet, ByVal cell As HSSFCell)
-        Dim cellRangeAddress As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellRangeAddress, ws, wb)
+        Dim cellRangeAddress As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellRangeAddress, ws, wb)
         font5.FontName = "Segoe UI"
         font5.Color = HSSFColor.BLACK.index
-        font5.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font5.Underline = HSSFFont.U_NONE
+        font5.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font5.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font5.FontHeightInPoints = 10
         cell.CellStyle.SetFont(font5)
-        cell.CellStyle.FillForegroundColor = HSSFColor.GREY_25_PERCENT.index
-        cell.CellStyle.FillPattern = CellFillPattern.SOLID_FOREGROUND
-        cell.CellStyle.FillBackgroundColor = HSSFColor.GREY_25_PERCENT.index
+        cell.CellStyle.FillForegroundColor = HSSFColor.Grey25Percent.index
+        cell.CellStyle.FillPattern = NPOI.SS.UserModel.FillPattern.SolidForeground
+        cell.CellStyle.FillBackgroundColor = HSSFColor.Grey25Percent.index
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
         cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
 
@@ -1873,17 +1873,17 @@ Public Class FunWriteXLNOPI_DYOutput
     ''' Styles a label cell with a full thin box and 11-point bold text. Uses font6 from SetFont.
     ''' </summary>
     Sub ThinBorderTaBoldText(ByVal ws As HSSFSheet, ByVal cell As HSSFCell)
-        Dim cellRangeAddress As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim cellRangeAddress As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
         ' Border code 1 is the thin border, the same as CellBorderType.THIN used in the helpers
         ' above.
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
         font6.FontName = "Segoe UI"
         font6.Color = HSSFColor.BLACK.index
-        font6.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font6.Underline = HSSFFont.U_NONE
+        font6.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font6.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font6.FontHeightInPoints = 11
 
         cell.CellStyle.SetFont(font6)
@@ -1898,16 +1898,16 @@ Public Class FunWriteXLNOPI_DYOutput
     ''' Styles a value cell with a full thin box and centred 10-point text. Uses font7 from SetFont.
     ''' </summary>
     Sub ThinBorderTaNText(ByVal ws As HSSFSheet, ByVal cell As HSSFCell)
-        Dim cellRangeAddress As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim cellRangeAddress As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
         font7.FontName = "Segoe UI"
         font7.Color = HSSFColor.BLACK.index
         font7.Boldweight = 1
-        font7.Underline = HSSFFont.U_NONE
+        font7.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font7.FontHeightInPoints = 10
 
         cell.CellStyle.SetFont(font7)
@@ -1927,8 +1927,8 @@ Public Class FunWriteXLNOPI_DYOutput
 
         font8.FontName = "Segoe UI"
         font8.Color = HSSFColor.BLACK.index
-        font8.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font8.Underline = HSSFFont.U_SINGLE
+        font8.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font8.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font8.FontHeightInPoints = 11
         cell.CellStyle.SetFont(font8)
 
@@ -1940,11 +1940,11 @@ Public Class FunWriteXLNOPI_DYOutput
     ''' they are.
     ''' </summary>
     Sub OutLineBorder(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
-        Dim cellRangeAddress As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
+        Dim cellRangeAddress As CellRangeAddress = New CellRangeAddress(FRow, LRow, FCol, LCol)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, cellRangeAddress, ws, wb)
 
     End Sub
     ''' <summary>

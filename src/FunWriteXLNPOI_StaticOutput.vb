@@ -1862,19 +1862,19 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         ' CellRangeAddress takes first row, last row, first column, last column. This is a
         ' different order from this method's own parameters, FRow, FCol, LRow, LCol.
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As CellRangeAddress = New CellRangeAddress(FRow, LRow, FCol, LCol)
         ' Excel shows a merged region through its top-left cell, so the text and style belong at
         ' FRow, FCol.
         ws.AddMergedRegion(region)
 
         'Bottom border on the current cell 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
         'mergert cell 
         cell = New HSSFCell(wb, ws, FRow, FCol)
@@ -1883,7 +1883,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font1.FontName = "Segoe UI"
         ' font1 is used only by this helper and is reset here on each call.
         font1.Color = HSSFColor.BLACK.index
-        font1.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font1.Underline = 0
         font1.FontHeightInPoints = 10
         cell.CellStyle.SetFont(font1)
@@ -1902,24 +1902,24 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         Dim cell As NPOI.HSSF.UserModel.HSSFCell
 
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As CellRangeAddress = New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
 
         'Bottom border on the current cell 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
         'mergert cell 
         cell = New HSSFCell(wb, ws, FRow, FCol)
 
         'font cau truc
         font2.FontName = "Segoe UI"
         font2.Color = HSSFColor.BLACK.index
-        font2.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font2.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font2.Underline = 0
         font2.FontHeightInPoints = 10
         cell.CellStyle.SetFont(font2)
@@ -1941,17 +1941,17 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         Dim cell As NPOI.HSSF.UserModel.HSSFCell
 
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As CellRangeAddress = New CellRangeAddress(FRow, LRow, FCol, LCol)
         ws.AddMergedRegion(region)
 
         'Bottom border on the current cell 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
         'mergert cell 
         cell = New HSSFCell(wb, ws, FRow, FCol)
 
@@ -1978,29 +1978,29 @@ Public Class FunWriteXLNPOI_StaticOutput
     Public Sub ThinTopBorderTaNText(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal cell As NPOI.HSSF.UserModel.HSSFCell)
 
         ' The region covers only this one cell.
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim region As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
         'font cau truc
         font4.FontName = "Segoe UI"
         ' font4 is shared by every column-name cell on every sheet.
         font4.Color = HSSFColor.BLACK.index
-        font4.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font4.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font4.Underline = 0
         font4.FontHeightInPoints = 10
         cell.CellStyle.SetFont(font4)
 
         'cau truc mau 'backgraound 
-        cell.CellStyle.FillForegroundColor = HSSFColor.GREY_25_PERCENT.index
+        cell.CellStyle.FillForegroundColor = HSSFColor.Grey25Percent.index
         ' With a solid pattern Excel paints the foreground colour, so the 25 percent grey comes
         ' from FillForegroundColor.
-        cell.CellStyle.FillPattern = CellFillPattern.SOLID_FOREGROUND
-        cell.CellStyle.FillBackgroundColor = HSSFColor.GREY_25_PERCENT.index
+        cell.CellStyle.FillPattern = NPOI.SS.UserModel.FillPattern.SolidForeground
+        cell.CellStyle.FillBackgroundColor = HSSFColor.Grey25Percent.index
 
         'alignment
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -2014,27 +2014,27 @@ Public Class FunWriteXLNPOI_StaticOutput
     ''' </summary>
     Public Sub ThinBottomBorderTaNText(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal cell As NPOI.HSSF.UserModel.HSSFCell)
 
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim region As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
         'font cau truc
         font5.FontName = "Segoe UI"
         font5.Color = HSSFColor.BLACK.index
-        font5.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font5.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font5.Underline = 0
         font5.FontHeightInPoints = 10
         ' font5 is shared by every unit cell.
         cell.CellStyle.SetFont(font5)
 
         'cau truc mau 'backgraound 
-        cell.CellStyle.FillForegroundColor = HSSFColor.GREY_25_PERCENT.index
-        cell.CellStyle.FillPattern = CellFillPattern.SOLID_FOREGROUND
-        cell.CellStyle.FillBackgroundColor = HSSFColor.GREY_25_PERCENT.index
+        cell.CellStyle.FillForegroundColor = HSSFColor.Grey25Percent.index
+        cell.CellStyle.FillPattern = NPOI.SS.UserModel.FillPattern.SolidForeground
+        cell.CellStyle.FillBackgroundColor = HSSFColor.Grey25Percent.index
 
         'alignment
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -2047,20 +2047,20 @@ Public Class FunWriteXLNPOI_StaticOutput
     ''' </summary>
     Public Sub ThinBorderTaBoldText(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal cell As NPOI.HSSF.UserModel.HSSFCell)
 
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim region As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
         'font cau truc
         font6.FontName = "Segoe UI"
         font6.Color = HSSFColor.BLACK.index
-        font6.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font6.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font6.Underline = 0
         font6.FontHeightInPoints = 11
         cell.CellStyle.SetFont(font6)
@@ -2077,15 +2077,15 @@ Public Class FunWriteXLNPOI_StaticOutput
     ''' </summary>
     Public Sub ThinBorderTaNText(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal cell As NPOI.HSSF.UserModel.HSSFCell)
 
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
+        Dim region As CellRangeAddress = New CellRangeAddress(cell.RowIndex, cell.RowIndex, cell.ColumnIndex, cell.ColumnIndex)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
         'font cau truc
         font7.FontName = "Segoe UI"
@@ -2108,9 +2108,9 @@ Public Class FunWriteXLNPOI_StaticOutput
     Public Sub BoldUnTextFontL(ByVal wb As NPOI.HSSF.UserModel.HSSFWorkbook, ByVal cell As NPOI.HSSF.UserModel.HSSFCell)
         font8.FontName = "Segoe UI"
         font8.Color = HSSFColor.BLACK.index
-        font8.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
+        font8.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         ' Single underline together with bold and 11-point size marks the sheet title in row 0.
-        font8.Underline = NPOI.HSSF.UserModel.HSSFFont.U_SINGLE
+        font8.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font8.FontHeightInPoints = 11
         cell.CellStyle.SetFont(font8)
 
@@ -2128,16 +2128,16 @@ Public Class FunWriteXLNPOI_StaticOutput
     ''' </summary>
     Public Sub OutLineBorder(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
 
-        Dim region As NPOI.HSSF.Util.CellRangeAddress = New NPOI.HSSF.Util.CellRangeAddress(FRow, LRow, FCol, LCol)
+        Dim region As CellRangeAddress = New CellRangeAddress(FRow, LRow, FCol, LCol)
 
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, region, ws, wb)
 
-        NPOI.HSSF.UserModel.Contrib.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, region, ws, wb)
+        NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.MEDIUM, region, ws, wb)
 
     End Sub
     ''' <summary>

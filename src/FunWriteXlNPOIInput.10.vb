@@ -42,10 +42,10 @@ Partial Public Class FunWriteXlNPOIInput
             sheet.Footer.Right = "Input Summary"
             ' Excel margins are given in inches.
             sheet.PrintSetup.FooterMargin = 0.3
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+            sheet.SetMargin(MarginType.TopMargin, 0.75)
+            sheet.SetMargin(MarginType.BottomMargin, 0.6)
+            sheet.SetMargin(MarginType.LeftMargin, 0.7)
+            sheet.SetMargin(MarginType.RightMargin, 0.5)
 
             'Creating Empty Column & rows
             If iCANCELBG = 1000 Then
@@ -375,10 +375,10 @@ Partial Public Class FunWriteXlNPOIInput
             sheet.Footer.Center = "&P"
             sheet.Footer.Right = "Input Summary"
             sheet.PrintSetup.FooterMargin = 0.3
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-            sheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+            sheet.SetMargin(MarginType.TopMargin, 0.75)
+            sheet.SetMargin(MarginType.BottomMargin, 0.6)
+            sheet.SetMargin(MarginType.LeftMargin, 0.7)
+            sheet.SetMargin(MarginType.RightMargin, 0.5)
 
             'Creating Empty Column & rows
             If iCANCELBG = 1000 Then

@@ -38,10 +38,10 @@ Partial Public Class FunWriteXlNPOIInput
         sheet2.Footer.Right = "Input Summary"
         sheet2.PrintSetup.FooterMargin = 0.3
         ' Margins are in inches.
-        sheet2.SetMargin(HSSFSheet.TopMargin, (0.75))
-        sheet2.SetMargin(HSSFSheet.BottomMargin, (0.6))
-        sheet2.SetMargin(HSSFSheet.LeftMargin, (0.7))
-        sheet2.SetMargin(HSSFSheet.RightMargin, (0.5))
+        sheet2.SetMargin(MarginType.TopMargin, (0.75))
+        sheet2.SetMargin(MarginType.BottomMargin, (0.6))
+        sheet2.SetMargin(MarginType.LeftMargin, (0.7))
+        sheet2.SetMargin(MarginType.RightMargin, (0.5))
 
 
         'for canceling

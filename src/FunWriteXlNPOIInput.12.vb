@@ -43,10 +43,10 @@ Partial Public Class FunWriteXlNPOIInput
         xlWorkSheet.Footer.Center = "&P"
         xlWorkSheet.Footer.Right = "Input Summary"
         xlWorkSheet.PrintSetup.FooterMargin = 0.3
-        xlWorkSheet.SetMargin(npoi.hssf.Model.MarginType.TopMargin, 0.75)
-        xlWorkSheet.SetMargin(npoi.hssf.Model.MarginType.BottomMargin, 0.6)
-        xlWorkSheet.SetMargin(npoi.hssf.Model.MarginType.LeftMargin, 0.7)
-        xlWorkSheet.SetMargin(npoi.hssf.Model.MarginType.RightMargin, 0.5)
+        xlWorkSheet.SetMargin(MarginType.TopMargin, 0.75)
+        xlWorkSheet.SetMargin(MarginType.BottomMargin, 0.6)
+        xlWorkSheet.SetMargin(MarginType.LeftMargin, 0.7)
+        xlWorkSheet.SetMargin(MarginType.RightMargin, 0.5)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
 

@@ -50,10 +50,10 @@ Partial Public Class FunWriteXlNPOIInput
         ' Footer and page margins are in inches.
         currentSheet.PrintSetup.FooterMargin = 0.3
 
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        currentSheet.SetMargin(MarginType.TopMargin, 0.75)
+        currentSheet.SetMargin(MarginType.BottomMargin, 0.6)
+        currentSheet.SetMargin(MarginType.LeftMargin, 0.7)
+        currentSheet.SetMargin(MarginType.RightMargin, 0.5)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
@@ -298,10 +298,10 @@ CANCEL_Renamed:
         currentSheet.Footer.Right = "Input Summary"
         currentSheet.PrintSetup.FooterMargin = 0.3
 
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        currentSheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        currentSheet.SetMargin(MarginType.TopMargin, 0.75)
+        currentSheet.SetMargin(MarginType.BottomMargin, 0.6)
+        currentSheet.SetMargin(MarginType.LeftMargin, 0.7)
+        currentSheet.SetMargin(MarginType.RightMargin, 0.5)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 

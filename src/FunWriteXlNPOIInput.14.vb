@@ -34,10 +34,10 @@ Partial Public Class FunWriteXlNPOIInput
         sheet(1).Footer.Right = "Input Summary"
         sheet(1).PrintSetup.FooterMargin = 0.3
         ' Margins are in inches.
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        sheet(1).SetMargin(MarginType.TopMargin, 0.75)
+        sheet(1).SetMargin(MarginType.BottomMargin, 0.6)
+        sheet(1).SetMargin(MarginType.LeftMargin, 0.7)
+        sheet(1).SetMargin(MarginType.RightMargin, 0.5)
 
         ' From this point on, a cancel leaves the new sheet in wb half written. Only
         ' iCANCELWRITEXLINPUT records that.
@@ -371,10 +371,10 @@ Partial Public Class FunWriteXlNPOIInput
         sheet(1).Footer.Center = "&P"
         sheet(1).Footer.Right = "Input Summary"
         sheet(1).PrintSetup.FooterMargin = 0.3
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        sheet(1).SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        sheet(1).SetMargin(MarginType.TopMargin, 0.75)
+        sheet(1).SetMargin(MarginType.BottomMargin, 0.6)
+        sheet(1).SetMargin(MarginType.LeftMargin, 0.7)
+        sheet(1).SetMargin(MarginType.RightMargin, 0.5)
 
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1

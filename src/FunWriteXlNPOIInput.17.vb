@@ -270,8 +270,8 @@ Partial Public Class FunWriteXlNPOIInput
         font1 = wb.CreateFont()
         font1.FontName = "Calibri"
         font1.Color = HSSFColor.BLUE.index
-        font1.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font1.Underline = HSSFFont.U_SINGLE
+        font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font1.FontHeightInPoints = 18
 
         cellstyle1 = wb.CreateCellStyle()
@@ -290,8 +290,8 @@ Partial Public Class FunWriteXlNPOIInput
         font2 = wb.CreateFont()
         font2.FontName = "Calibri"
         font2.Color = HSSFColor.BLUE.index
-        font2.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font2.Underline = HSSFFont.U_SINGLE
+        font2.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font2.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font2.FontHeightInPoints = 11
 
         cellstyle2 = wb.CreateCellStyle()
@@ -309,8 +309,8 @@ Partial Public Class FunWriteXlNPOIInput
         font3 = wb.CreateFont()
         font3.FontName = "Calibri"
         font3.Color = HSSFColor.BLUE.index
-        font3.Boldweight = HSSFFont.BOLDWEIGHT_NORMAL
-        font3.Underline = HSSFFont.U_SINGLE
+        font3.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Normal
+        font3.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font3.FontHeightInPoints = 11
 
         cellstyle3 = wb.CreateCellStyle()
@@ -328,7 +328,7 @@ Partial Public Class FunWriteXlNPOIInput
         font4.FontName = "Calibri"
         font4.Color = HSSFColor.BLACK.index
         font4.Boldweight = 1
-        font4.Underline = HSSFFont.U_NONE
+        font4.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font4.FontHeightInPoints = 11
 
         cellstyle4 = wb.CreateCellStyle()
@@ -348,7 +348,7 @@ Partial Public Class FunWriteXlNPOIInput
         font5.FontName = "Calibri"
         font5.Color = HSSFColor.BLACK.index
         font5.Boldweight = 1
-        font5.Underline = HSSFFont.U_NONE
+        font5.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font5.FontHeightInPoints = 11
 
         cellstyle5 = wb.CreateCellStyle()
@@ -372,7 +372,7 @@ Partial Public Class FunWriteXlNPOIInput
         font6.FontName = "Calibri"
         font6.Color = HSSFColor.BLACK.index
         font6.Boldweight = 1
-        font6.Underline = HSSFFont.U_SINGLE
+        font6.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font6.FontHeightInPoints = 11
 
         cellstyle6 = wb.CreateCellStyle()
@@ -388,8 +388,8 @@ Partial Public Class FunWriteXlNPOIInput
         font7 = wb.CreateFont()
         font7.FontName = "Calibri"
         font7.Color = HSSFColor.BLACK.index
-        font7.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font7.Underline = HSSFFont.U_NONE
+        font7.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font7.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font7.FontHeightInPoints = 11
 
         cellstyle7 = wb.CreateCellStyle()
@@ -404,8 +404,8 @@ Partial Public Class FunWriteXlNPOIInput
         font8 = wb.CreateFont()
         font8.FontName = "Calibri"
         font8.Color = HSSFColor.BLACK.index
-        font8.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font8.Underline = HSSFFont.U_SINGLE
+        font8.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font8.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font8.FontHeightInPoints = 11
 
         cellstyle8 = wb.CreateCellStyle()
@@ -420,8 +420,8 @@ Partial Public Class FunWriteXlNPOIInput
         font9 = wb.CreateFont()
         font9.FontName = "Calibri"
         font9.Color = HSSFColor.BLACK.index
-        font9.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font9.Underline = HSSFFont.U_NONE
+        font9.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font9.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font9.FontHeightInPoints = 11
 
         cellstyle9 = wb.CreateCellStyle()
@@ -437,7 +437,7 @@ Partial Public Class FunWriteXlNPOIInput
         font10.FontName = "Calibri"
         font10.Color = HSSFColor.BLACK.index
         font10.Boldweight = 1
-        font10.Underline = HSSFFont.U_NONE
+        font10.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font10.FontHeightInPoints = 11
 
         cellstyle10 = wb.CreateCellStyle()
@@ -459,8 +459,8 @@ Partial Public Class FunWriteXlNPOIInput
         font11 = wb.CreateFont()
         font11.FontName = "Calibri"
         font11.Color = HSSFColor.BLACK.index
-        font11.Boldweight = HSSFFont.BOLDWEIGHT_NORMAL
-        font11.Underline = HSSFFont.U_NONE
+        font11.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Normal
+        font11.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font11.FontHeightInPoints = 11
 
         cells.CellStyle.SetFont(font11)
@@ -484,7 +484,7 @@ Partial Public Class FunWriteXlNPOIInput
         font12.FontName = "Calibri"
         font12.Color = HSSFColor.BLACK.index
         font12.Boldweight = 1
-        font12.Underline = HSSFFont.U_NONE
+        font12.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font12.FontHeightInPoints = 11
 
         cells.CellStyle.SetFont(font12)
@@ -539,7 +539,7 @@ Partial Public Class FunWriteXlNPOIInput
         font13.FontName = "Calibri"
         font13.Color = HSSFColor.BLACK.index
         font13.Boldweight = 2
-        font13.Underline = HSSFFont.U_NONE
+        font13.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font13.FontHeightInPoints = 11
         cell.CellStyle.SetFont(font13)
     End Sub
@@ -564,7 +564,7 @@ Partial Public Class FunWriteXlNPOIInput
         font14.FontName = "Calibri"
         font14.Color = HSSFColor.BLACK.index
         font14.Boldweight = 2
-        font14.Underline = HSSFFont.U_NONE
+        font14.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font14.FontHeightInPoints = 11
         cell.CellStyle.SetFont(font14)
     End Sub

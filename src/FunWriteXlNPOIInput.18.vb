@@ -57,8 +57,8 @@ Partial Public Class FunWriteXlNPOIInput
         font15 = wb.CreateFont
         font15.FontName = "Calibri"
         font15.Color = HSSFColor.BLACK.index
-        font15.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font15.Underline = HSSFFont.U_NONE
+        font15.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font15.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font15.FontHeightInPoints = 11
         Title.CellStyle.SetFont(font15)
         Title.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -76,8 +76,8 @@ Partial Public Class FunWriteXlNPOIInput
         font16 = wb.CreateFont
         font16.FontName = "Calibri"
         font16.Color = HSSFColor.BLACK.index
-        font16.Boldweight = HSSFFont.BOLDWEIGHT_BOLD
-        font16.Underline = HSSFFont.U_NONE
+        font16.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
+        font16.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font16.FontHeightInPoints = 11
         Title.CellStyle.SetFont(font16)
         Title.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -98,7 +98,7 @@ Partial Public Class FunWriteXlNPOIInput
         font17.FontName = "Calibri"
         font17.Color = HSSFColor.BLACK.index
         font17.Boldweight = 1
-        font17.Underline = HSSFFont.U_NONE
+        font17.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font17.FontHeightInPoints = 11
         Title.CellStyle.SetFont(font17)
         Title.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER

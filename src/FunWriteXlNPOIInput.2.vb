@@ -30,10 +30,10 @@ Partial Public Class FunWriteXlNPOIInput
         xlWorkSheet5.Footer.Right = "Input Summary"
         ' Footer margin and page margins are in inches.
         xlWorkSheet5.PrintSetup.FooterMargin = 0.3
-        xlWorkSheet5.SetMargin(HSSFSheet.TopMargin, 0.75)
-        xlWorkSheet5.SetMargin(HSSFSheet.BottomMargin, 0.6)
-        xlWorkSheet5.SetMargin(HSSFSheet.LeftMargin, 0.7)
-        xlWorkSheet5.SetMargin(HSSFSheet.RightMargin, 0.5)
+        xlWorkSheet5.SetMargin(MarginType.TopMargin, 0.75)
+        xlWorkSheet5.SetMargin(MarginType.BottomMargin, 0.6)
+        xlWorkSheet5.SetMargin(MarginType.LeftMargin, 0.7)
+        xlWorkSheet5.SetMargin(MarginType.RightMargin, 0.5)
 
 
 
@@ -164,7 +164,7 @@ Partial Public Class FunWriteXlNPOIInput
         xlMal = xlWorkSheet5.CreateRow(7).CreateCell(12)
         ' A Double here makes a numeric cell, unlike the FormatNumber text used for the geometry
         ' dimensions.
-        xlMal.SetCellValue(dTIREPRESSURE)
+        xlMal.SetCellValue(GlobVar_frm07.dTIREPRESSURE)
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -197,7 +197,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         Call NMergeCellsCAlign(xlWorkSheet5, 8, 12, 8, 15)
         xlMal = xlWorkSheet5.CreateRow(8).CreateCell(12)
-        xlMal.SetCellValue(dTIRELOAD)
+        xlMal.SetCellValue(GlobVar_frm07.dTIRELOAD)
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -301,7 +301,7 @@ Partial Public Class FunWriteXlNPOIInput
             xlMal = xlWorkSheet5.CreateRow(18).CreateCell(21)
             ' FormatNumber returns a String, so the radius is stored as text such as "5.000", not
             ' as a number.
-            xlMal.SetCellValue(FormatNumber(dCIRR, 3))
+            xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dCIRR, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -332,7 +332,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             Call NMergeCellsCAlign(xlWorkSheet5, 18, 21, 18, 23)
             xlMal = xlWorkSheet5.CreateRow(18).CreateCell(21)
-            xlMal.SetCellValue(FormatNumber(dELLL, 3))
+            xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dELLL, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -365,7 +365,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             Call NMergeCellsCAlign(xlWorkSheet5, 14, 21, 14, 23)
             xlMal = xlWorkSheet5.CreateRow(14).CreateCell(21)
-            xlMal.SetCellValue(FormatNumber(dRECTA, 3))
+            xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dRECTA, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -396,7 +396,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             Call NMergeCellsCAlign(xlWorkSheet5, 16, 21, 16, 23)
             xlMal = xlWorkSheet5.CreateRow(16).CreateCell(21)
-            xlMal.SetCellValue(FormatNumber(dRECTB, 3))
+            xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dRECTB, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -430,7 +430,7 @@ Partial Public Class FunWriteXlNPOIInput
             xlMal = xlWorkSheet5.CreateRow(18).CreateCell(21)
             ' The aspect ratio uses two decimals, unlike the three used for the sides, and is text
             ' with no unit cell.
-            xlMal.SetCellValue(FormatNumber(dRECTASP, 2))
+            xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dRECTASP, 2))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -494,9 +494,9 @@ Partial Public Class FunWriteXlNPOIInput
             ' precision. For example, 48.26 becomes "48.3" and then 48.3. iUNITS = 0 keeps one
             ' decimal; any other value keeps three. FormatNumber and CDbl both use the current
             ' culture, so digit grouping such as "1,234.5" parses back the same way.
-            xlMal.SetCellValue(CDbl(FormatNumber(dL1, 1)))
+            xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dL1, 1)))
         Else
-            xlMal.SetCellValue(CDbl(FormatNumber(dL1, 3)))
+            xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dL1, 3)))
         End If
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -528,9 +528,9 @@ Partial Public Class FunWriteXlNPOIInput
         Call NMergeCellsCAlign(xlWorkSheet5, 28, 21, 28, 23)
         xlMal = xlWorkSheet5.CreateRow(28).CreateCell(21)
         If iUNITS = 0 Then
-            xlMal.SetCellValue(CDbl(FormatNumber(dL2, 1)))
+            xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dL2, 1)))
         Else
-            xlMal.SetCellValue(CDbl(FormatNumber(dL2, 3)))
+            xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dL2, 3)))
         End If
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -563,9 +563,9 @@ Partial Public Class FunWriteXlNPOIInput
         Call NMergeCellsCAlign(xlWorkSheet5, 29, 21, 29, 23)
         xlMal = xlWorkSheet5.CreateRow(29).CreateCell(21)
         If iUNITS = 0 Then
-            xlMal.SetCellValue(CDbl(FormatNumber(dS1, 1)))
+            xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dS1, 1)))
         Else
-            xlMal.SetCellValue(CDbl(FormatNumber(dS1, 3)))
+            xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dS1, 3)))
         End If
         Call NormalTextFontC(wb, xlMal)
 

@@ -28,10 +28,10 @@ Partial Public Class FunWriteXlNPOIInput
         Worksheetsheet.Footer.Center = "&P"
         Worksheetsheet.Footer.Right = "Input Summary"
         Worksheetsheet.PrintSetup.FooterMargin = 0.3 'inch
-        Worksheetsheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        Worksheetsheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        Worksheetsheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        Worksheetsheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        Worksheetsheet.SetMargin(MarginType.TopMargin, 0.75)
+        Worksheetsheet.SetMargin(MarginType.BottomMargin, 0.6)
+        Worksheetsheet.SetMargin(MarginType.LeftMargin, 0.7)
+        Worksheetsheet.SetMargin(MarginType.RightMargin, 0.5)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
@@ -105,7 +105,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         cell = Worksheetsheet.CreateRow(7).CreateCell(12)
-        cell.SetCellValue(sTIRETYPE)
+        cell.SetCellValue(GlobVar_frm07_1.sTIRETYPE)
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
@@ -120,7 +120,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         cell = Worksheetsheet.CreateRow(8).CreateCell(12)
-        cell.SetCellValue(sMEASDEVICE)
+        cell.SetCellValue(GlobVar_frm07_1.sMEASDEVICE)
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
@@ -138,7 +138,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' column 11 and the unit in column 16. The same layout repeats for rows 10 to 13.
         NMergeCellsCAlign(Worksheetsheet, 9, 12, 9, 15)
         cell = Worksheetsheet.CreateRow(9).CreateCell(12)
-        sTEXT = sTIREPRESSURE
+        sTEXT = GlobVar_frm07_1.sTIREPRESSURE
         ' Strips the letters of "psi", "k" and "N" so the pressure is stored as a number, e.g.
         ' "100 psi" becomes "100 " and CDbl gives 100. CDbl throws if any other character is left.
         sTEXT = sTEXT.Replace("p", "")

@@ -74,10 +74,10 @@ Partial Public Class FunWriteXlNPOIInput
         ' the footer is kept clear of the sheet body.
         m_objBooksheet.PrintSetup.FooterMargin = 0.3
 
-        m_objBooksheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        m_objBooksheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        m_objBooksheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        m_objBooksheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        m_objBooksheet.SetMargin(MarginType.TopMargin, 0.75)
+        m_objBooksheet.SetMargin(MarginType.BottomMargin, 0.6)
+        m_objBooksheet.SetMargin(MarginType.LeftMargin, 0.7)
+        m_objBooksheet.SetMargin(MarginType.RightMargin, 0.5)
 
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
@@ -977,7 +977,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' The selected axle text can be long, so it spans columns 8 to 18.
             NMergeCellsCAlign(m_objBooksheet, 34, 8, 34, 18)
             oCELL = m_objBooksheet.GetRow(34).GetCell(8)
-            oCELL.SetCellValue(sSELAXLE)
+            oCELL.SetCellValue(GlobVar_frm07_4.sSELAXLE)
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
                 iCANCELWRITEXLINPUT = 1
@@ -1005,7 +1005,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' FormatNumber returns a string, so this cell holds text and not a number. For
             ' example, 4500.25 is shown as "4,500.3", with digit grouping following the regional
             ' settings.
-            oCELL.SetCellValue(FormatNumber(dTIRELOAD, 1))
+            oCELL.SetCellValue(FormatNumber(GlobVar_frm07_4.dTIRELOAD, 1))
             NormalTextFontC(wb, oCELL)
             If iCANCELBG = 1000 Then
                 iCANCELWRITEXLINPUT = 1
@@ -1120,7 +1120,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
                 NMergeCellsCAlign(m_objBooksheet, 39, 11, 39, 13)
                 oCELL = m_objBooksheet.GetRow(39).GetCell(11)
-                oCELL.SetCellValue(dTIREPRESSURE)
+                oCELL.SetCellValue(GlobVar_frm07_4.dTIREPRESSURE)
                 NormalTextFontC(wb, oCELL)
                 If iCANCELBG = 1000 Then
                     iCANCELWRITEXLINPUT = 1
@@ -1364,7 +1364,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ' Tire type and device names can be long, so they span columns 12 to 30.
                 NMergeCellsCAlign(m_objBooksheet, 38, 12, 38, 30)
                 oCELL = m_objBooksheet.GetRow(38).GetCell(12)
-                oCELL.SetCellValue(sTIRETYPE)
+                oCELL.SetCellValue(GlobVar_frm07_4.sTIRETYPE)
                 NormalTextFontL(wb, oCELL)
 
                 If iCANCELBG = 1000 Then
@@ -1389,7 +1389,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(m_objBooksheet, 39, 12, 39, 30)
                 oCELL = m_objBooksheet.GetRow(39).GetCell(12)
-                oCELL.SetCellValue(sMEASDEVICE)
+                oCELL.SetCellValue(GlobVar_frm07_4.sMEASDEVICE)
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
                     iCANCELWRITEXLINPUT = 1
@@ -1414,7 +1414,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(m_objBooksheet, 40, 12, 40, 15)
                 oCELL = m_objBooksheet.GetRow(40).GetCell(12)
-                oCELL.SetCellValue(dTIREPRESSURE)
+                oCELL.SetCellValue(GlobVar_frm07_4.dTIREPRESSURE)
                 NormalTextFontC(wb, oCELL)
                 If iCANCELBG = 1000 Then
                     iCANCELWRITEXLINPUT = 1

@@ -71,10 +71,10 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' Margins are in inches, the unit Excel page setup uses. The bottom margin of 0.6 leaves
         ' room for the footer placed 0.3 inches from the edge.
-        oSheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        oSheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        oSheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        oSheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        oSheet.SetMargin(MarginType.TopMargin, 0.75)
+        oSheet.SetMargin(MarginType.BottomMargin, 0.6)
+        oSheet.SetMargin(MarginType.LeftMargin, 0.7)
+        oSheet.SetMargin(MarginType.RightMargin, 0.5)
 
         ' From here on, a cancel leaves the created sheet in wb. It may be partly written and has
         ' no outline border, because every cancel path returns before the border is drawn.

@@ -25,10 +25,10 @@ Partial Public Class FunWriteXlNPOIInput
         OSheet.Footer.Right = "Input Summary"
         ' Footer and page margins are in inches.
         OSheet.PrintSetup.FooterMargin = 0.3
-        OSheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)  '2
-        OSheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)  '3
-        OSheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)  '0
-        OSheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)  '1
+        OSheet.SetMargin(MarginType.TopMargin, 0.75)  '2
+        OSheet.SetMargin(MarginType.BottomMargin, 0.6)  '3
+        OSheet.SetMargin(MarginType.LeftMargin, 0.7)  '0
+        OSheet.SetMargin(MarginType.RightMargin, 0.5)  '1
         'WRITING CELLS
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
         'CREATING BLANK CELLS 

@@ -51,10 +51,10 @@ Partial Public Class FunWriteXlNPOIInput
         ' Margins are in inches. The 0.3 footer margin sits inside the 0.6 bottom margin, so the
         ' footer prints below the body.
         NewSheet1.PrintSetup.FooterMargin = 0.3
-        NewSheet1.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        NewSheet1.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        NewSheet1.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        NewSheet1.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        NewSheet1.SetMargin(MarginType.TopMargin, 0.75)
+        NewSheet1.SetMargin(MarginType.BottomMargin, 0.6)
+        NewSheet1.SetMargin(MarginType.LeftMargin, 0.7)
+        NewSheet1.SetMargin(MarginType.RightMargin, 0.5)
 
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1

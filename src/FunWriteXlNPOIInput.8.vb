@@ -65,10 +65,10 @@ Partial Public Class FunWriteXlNPOIInput
 
 
         ' Margins are given in inches.
-        newsheet.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-        newsheet.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-        newsheet.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-        newsheet.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+        newsheet.SetMargin(MarginType.TopMargin, 0.75)
+        newsheet.SetMargin(MarginType.BottomMargin, 0.6)
+        newsheet.SetMargin(MarginType.LeftMargin, 0.7)
+        newsheet.SetMargin(MarginType.RightMargin, 0.5)
 
         'Add cells rows 0 to 60 columns 0 to 60
         If (iCANCELBG = 1000) Then

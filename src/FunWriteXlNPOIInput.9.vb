@@ -26,10 +26,10 @@ Partial Public Class FunWriteXlNPOIInput
     sh.Footer.Right = "Input Summary"
     sh.PrintSetup.FooterMargin = 0.3
     ' Margins are given in inches.
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+    sh.SetMargin(MarginType.TopMargin, 0.75)
+    sh.SetMargin(MarginType.BottomMargin, 0.6)
+    sh.SetMargin(MarginType.LeftMargin, 0.7)
+    sh.SetMargin(MarginType.RightMargin, 0.5)
     Dim rowIndex As Integer
     Dim cellindex As Integer
 
@@ -298,10 +298,10 @@ Partial Public Class FunWriteXlNPOIInput
     sh.Footer.Center = "&P"
     sh.Footer.Right = "Input Summary"
     sh.PrintSetup.FooterMargin = 0.3
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.TopMargin, 0.75)
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.BottomMargin, 0.6)
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.LeftMargin, 0.7)
-    sh.SetMargin(NPOI.HSSF.Model.MarginType.RightMargin, 0.5)
+    sh.SetMargin(MarginType.TopMargin, 0.75)
+    sh.SetMargin(MarginType.BottomMargin, 0.6)
+    sh.SetMargin(MarginType.LeftMargin, 0.7)
+    sh.SetMargin(MarginType.RightMargin, 0.5)
     Dim rowIndex As Integer
     Dim cellindex As Integer
 
