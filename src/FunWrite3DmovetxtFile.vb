@@ -101,10 +101,10 @@ Public Class FunWrite3DmovetxtFile
                         iASPMATINDEX += 1
                     End If
                 Next l
-                If iASPMATTYPE(iFL) = 0 Then
+                If iASPMATTYPE(iASPMATINDEX) = 0 Then
                     sLINE = "0" & "," & dASPLMATE(iASPMATINDEX) & "," & dASPLMATCONSTPOISS(iASPMATINDEX) & "," & dASPLMATDAMP(iASPMATINDEX)
                     sw.WriteLine(sLINE)
-                ElseIf iASPMATTYPE(iFL) <> 0 Then
+                ElseIf iASPMATTYPE(iASPMATINDEX) <> 0 Then
                     ' The user material file is named by the one-based layer number, not the
                     ' asphalt slot, so layer 3 reads UserMat3.3DUM.
                     sLINE = sPROJECTFOLDER & "\" & "UserMat" & iFL + 1 & ".3DUM"

@@ -251,14 +251,14 @@ Partial Public Class FunWriteXlNPOIInput
     End Sub
 
     ''' <summary>
-    ''' Reads the whole file and registers it as a JPEG whatever its actual format. A missing file
-    ''' throws. A file over Int32.MaxValue bytes overflows the CInt/CType conversion and throws.
+    ''' Reads the whole file and registers it as a bitmap (DIB) for a .bmp file, else as a JPEG. A
+    ''' missing file throws. A file over Int32.MaxValue bytes overflows the CInt/CType conversion and throws.
     ''' </summary>
     Public Shared Function LoadImage(ByVal path As String, ByVal wb As HSSFWorkbook) As Integer
         Dim file As FileStream = New FileStream(path, FileMode.Open, FileAccess.Read)
         Dim buffer As Byte() = New Byte(CInt(file.Length - 1)) {}
         file.Read(buffer, 0, CType(file.Length, Integer))
-        Return wb.AddPicture(buffer, PictureType.JPEG)
+        Return wb.AddPicture(buffer, If(path.ToLower().EndsWith(".bmp"), PictureType.DIB, PictureType.JPEG))
     End Function
 
     ''' <summary>

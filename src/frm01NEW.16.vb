@@ -373,13 +373,13 @@ Partial Public Class frm01NEW
 
             ' The rebuilt reports go to the run output folder and use the project name plus a
             ' fixed suffix.
-            sDispAccVelExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_AccVel.xlsx"
+            sDispAccVelExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_AccVel.xls"
 
-            sStressExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_Stress.xlsx"
+            sStressExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_Stress.xls"
 
-            sStrainExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_Strain.xlsx"
+            sStrainExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_Strain.xls"
 
-            sDispExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_Disp.xlsx"
+            sDispExcelFile = sPRORUNOUTPUTFOLDER & "\" & sPRONAME & "_Disp.xls"
 
             i_ExcelOutprogress = 28
             bgwWriteDyxlsStress.ReportProgress(i_ExcelOutprogress)

@@ -6,6 +6,40 @@ Partial Public Class frm01NEW
 #Region " 3D-Move Analysis "
 
     ''' <summary>
+    ''' Writes the load file of the chosen load case (none for case 1) and the material file of each
+    ''' asphalt layer that is not linear elastic, named by its layer number.
+    ''' </summary>
+    Private Sub bgwLoadMatFile_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwLoadMatFile.DoWork
+        Dim iFL As Integer
+        Dim iAspMat As Integer = 0
+        If iCANCELBG = 1000 Then
+            iCANCELLOADMAT = 1
+            Exit Sub
+        End If
+        Select Case iLCASENO
+            Case 2 : FunWriteLoadFile.GeneratePreUserLoad_LoadFile()
+            Case 3 : FunWriteLoadFile.GenerateUserDataLoad_LoadFile()
+            Case 4 : FunWriteLoadFile.GenerateTruckLoad_LoadFile()
+            Case 5 : FunWriteLoadFile.GenerateOffTruckLoad_LoadFile()
+            Case 6 : FunWriteLoadFile.GenerateUserLoad_LoadFile()
+        End Select
+        For iFL = 0 To iNLAYERS - 1
+            If iCANCELBG = 1000 Then
+                iCANCELLOADMAT = 1
+                Exit Sub
+            End If
+            If sLAYERTYPE(iFL) = "Asphalt" Then
+                iAspMat += 1
+                Select Case iASPMATTYPE(iAspMat - 1)
+                    Case 1 : WriteEstarMatDataFile(iFL + 1, iFL + 1, iAspMat, dMESTARANAFREQ, dMESTARE, dMESTAERDAMP, dMESTAERPOISS, iTLUNIT, iTFUNIT)
+                    Case 2 : WriteWitzackMatDataFile(iFL + 1, iFL + 1, iAspMat, dMESTAERDAMP, dMESTAERPOISS, dMESTARANAFREQ, dMESTARE, iTLUNIT, iTFUNIT)
+                    Case 3 : WriteUserMatDataFile(iFL + 1, iAspMat)
+                End Select
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Runs when the material load worker ends. The success block and the cancel block are tested
     ''' one after the other, so a single call can run both.
     ''' </summary>
