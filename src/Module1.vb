@@ -349,10 +349,6 @@ Public Class FileInUse
 #End Region
 
 #Region "Local Win32 Declares"
-    Private Declare Function CreateFile Lib "kernel32" Alias "CreateFileA" (ByVal lpFileName As String, ByVal dwDesiredAccess As Int32, ByVal dwShareMode As Int32, ByVal lpSecurityAttributes As Int32, ByVal dwCreationDisposition As Int32, ByVal dwFlagsAndAttributes As Int32, ByVal hTemplateFile As Int32) As Int32
-    Private Declare Function CloseHandle Lib "kernel32" (ByVal hFile As Int32) As Int32
-    Private Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" (ByVal lpFileName As String, ByRef lpFindFileData As WIN32_FIND_DATA) As Int32
-    Private Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Int32) As Int32
 #End Region
 
 #Region "Procedure"
