@@ -85,14 +85,14 @@ Namespace CarlosAg.ExcelXmlWriter
             Using w As XmlWriter = XmlWriter.Create(filename, settings)
                 w.WriteStartDocument()
                 w.WriteProcessingInstruction("mso-application", "progid=""Excel.Sheet""")
-                w.WriteStartElement("Workbook", NsSpreadsheet)
+                w.WriteStartElement("", "Workbook", NsSpreadsheet)
                 w.WriteAttributeString("xmlns", "o", Nothing, NsOffice)
                 w.WriteAttributeString("xmlns", "x", Nothing, NsExcel)
                 w.WriteAttributeString("xmlns", "ss", Nothing, NsSpreadsheet)
                 w.WriteAttributeString("xmlns", "html", Nothing, "http://www.w3.org/TR/REC-html40")
                 Properties.Write(w)
                 ExcelWorkbook.Write(w)
-                w.WriteStartElement("Styles", NsSpreadsheet)
+                w.WriteStartElement("", "Styles", NsSpreadsheet)
                 For Each s As WorksheetStyle In Styles
                     s.Write(w)
                 Next
@@ -114,12 +114,12 @@ Namespace CarlosAg.ExcelXmlWriter
         Public Property Version As String
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("DocumentProperties", NsOffice)
-            If Author IsNot Nothing Then w.WriteElementString("Author", NsOffice, Author)
-            If LastAuthor IsNot Nothing Then w.WriteElementString("LastAuthor", NsOffice, LastAuthor)
-            If Created <> DateTime.MinValue Then w.WriteElementString("Created", NsOffice, Created.ToUniversalTime().ToString("yyyy-MM-dd\THH:mm:ss\Z", CultureInfo.InvariantCulture))
-            If Company IsNot Nothing Then w.WriteElementString("Company", NsOffice, Company)
-            If Version IsNot Nothing Then w.WriteElementString("Version", NsOffice, Version)
+            w.WriteStartElement("", "DocumentProperties", NsOffice)
+            If Author IsNot Nothing Then w.WriteElementString("", "Author", NsOffice, Author)
+            If LastAuthor IsNot Nothing Then w.WriteElementString("", "LastAuthor", NsOffice, LastAuthor)
+            If Created <> DateTime.MinValue Then w.WriteElementString("", "Created", NsOffice, Created.ToUniversalTime().ToString("yyyy-MM-dd\THH:mm:ss\Z", CultureInfo.InvariantCulture))
+            If Company IsNot Nothing Then w.WriteElementString("", "Company", NsOffice, Company)
+            If Version IsNot Nothing Then w.WriteElementString("", "Version", NsOffice, Version)
             w.WriteEndElement()
         End Sub
     End Class
@@ -133,13 +133,13 @@ Namespace CarlosAg.ExcelXmlWriter
         Public Property ProtectWindows As Boolean
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("ExcelWorkbook", NsExcel)
-            w.WriteElementString("WindowHeight", NsExcel, WindowHeight.ToString(CultureInfo.InvariantCulture))
-            w.WriteElementString("WindowWidth", NsExcel, WindowWidth.ToString(CultureInfo.InvariantCulture))
-            w.WriteElementString("WindowTopX", NsExcel, WindowTopX.ToString(CultureInfo.InvariantCulture))
-            w.WriteElementString("WindowTopY", NsExcel, WindowTopY.ToString(CultureInfo.InvariantCulture))
-            w.WriteElementString("ProtectStructure", NsExcel, If(ProtectStructure, "True", "False"))
-            w.WriteElementString("ProtectWindows", NsExcel, If(ProtectWindows, "True", "False"))
+            w.WriteStartElement("", "ExcelWorkbook", NsExcel)
+            w.WriteElementString("", "WindowHeight", NsExcel, WindowHeight.ToString(CultureInfo.InvariantCulture))
+            w.WriteElementString("", "WindowWidth", NsExcel, WindowWidth.ToString(CultureInfo.InvariantCulture))
+            w.WriteElementString("", "WindowTopX", NsExcel, WindowTopX.ToString(CultureInfo.InvariantCulture))
+            w.WriteElementString("", "WindowTopY", NsExcel, WindowTopY.ToString(CultureInfo.InvariantCulture))
+            w.WriteElementString("", "ProtectStructure", NsExcel, If(ProtectStructure, "True", "False"))
+            w.WriteElementString("", "ProtectWindows", NsExcel, If(ProtectWindows, "True", "False"))
             w.WriteEndElement()
         End Sub
     End Class
@@ -167,12 +167,12 @@ Namespace CarlosAg.ExcelXmlWriter
         End Sub
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Style", NsSpreadsheet)
+            w.WriteStartElement("", "Style", NsSpreadsheet)
             WriteSs(w, "ID", ID)
             If Name IsNot Nothing Then WriteSs(w, "Name", Name)
             Alignment.Write(w)
             If Borders.Count > 0 Then
-                w.WriteStartElement("Borders", NsSpreadsheet)
+                w.WriteStartElement("", "Borders", NsSpreadsheet)
                 For Each b As WorksheetStyleBorder In Borders
                     b.Write(w)
                 Next
@@ -180,7 +180,7 @@ Namespace CarlosAg.ExcelXmlWriter
             End If
             Font.Write(w)
             If NumberFormat IsNot Nothing Then
-                w.WriteStartElement("NumberFormat", NsSpreadsheet)
+                w.WriteStartElement("", "NumberFormat", NsSpreadsheet)
                 WriteSs(w, "Format", NumberFormat)
                 w.WriteEndElement()
             End If
@@ -196,7 +196,7 @@ Namespace CarlosAg.ExcelXmlWriter
         Public Property Color As String
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Font", NsSpreadsheet)
+            w.WriteStartElement("", "Font", NsSpreadsheet)
             If FontName IsNot Nothing Then WriteSs(w, "FontName", FontName)
             If Size > 0 Then WriteSs(w, "Size", Size)
             If Color IsNot Nothing Then WriteSs(w, "Color", Color)
@@ -212,7 +212,7 @@ Namespace CarlosAg.ExcelXmlWriter
 
         Friend Sub Write(ByVal w As XmlWriter)
             If Horizontal = StyleHorizontalAlignment.Automatic AndAlso Vertical = StyleVerticalAlignment.Automatic Then Return
-            w.WriteStartElement("Alignment", NsSpreadsheet)
+            w.WriteStartElement("", "Alignment", NsSpreadsheet)
             If Horizontal <> StyleHorizontalAlignment.Automatic Then WriteSs(w, "Horizontal", Horizontal)
             If Vertical <> StyleVerticalAlignment.Automatic Then WriteSs(w, "Vertical", Vertical)
             w.WriteEndElement()
@@ -236,7 +236,7 @@ Namespace CarlosAg.ExcelXmlWriter
         Public Property Color As String
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Border", NsSpreadsheet)
+            w.WriteStartElement("", "Border", NsSpreadsheet)
             WriteSs(w, "Position", Position)
             If LineStyle <> LineStyleOption.NotSet Then WriteSs(w, "LineStyle", LineStyle)
             If Weight > 0 Then WriteSs(w, "Weight", Weight)
@@ -265,7 +265,7 @@ Namespace CarlosAg.ExcelXmlWriter
         End Sub
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Worksheet", NsSpreadsheet)
+            w.WriteStartElement("", "Worksheet", NsSpreadsheet)
             WriteSs(w, "Name", Name)
             Table.Write(w)
             Options.Write(w)
@@ -283,14 +283,14 @@ Namespace CarlosAg.ExcelXmlWriter
         Public ReadOnly Property Rows As New WorksheetRowCollection
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Table", NsSpreadsheet)
+            w.WriteStartElement("", "Table", NsSpreadsheet)
             If ExpandedColumnCount > 0 Then WriteSs(w, "ExpandedColumnCount", ExpandedColumnCount)
             If ExpandedRowCount > 0 Then WriteSs(w, "ExpandedRowCount", ExpandedRowCount)
             If FullColumns > 0 Then WriteX(w, "FullColumns", FullColumns)
             If FullRows > 0 Then WriteX(w, "FullRows", FullRows)
             If DefaultRowHeight > 0 Then WriteSs(w, "DefaultRowHeight", DefaultRowHeight)
             For Each c As WorksheetColumn In Columns
-                w.WriteStartElement("Column", NsSpreadsheet)
+                w.WriteStartElement("", "Column", NsSpreadsheet)
                 If c.Width > 0 Then WriteSs(w, "Width", c.Width)
                 If c.Span > 0 Then WriteSs(w, "Span", c.Span)
                 w.WriteEndElement()
@@ -332,7 +332,7 @@ Namespace CarlosAg.ExcelXmlWriter
         Public ReadOnly Property Cells As New WorksheetCellCollection
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Row", NsSpreadsheet)
+            w.WriteStartElement("", "Row", NsSpreadsheet)
             If Not AutoFitHeight Then WriteSs(w, "AutoFitHeight", 0)
             For Each c As WorksheetCell In Cells
                 c.Write(w)
@@ -357,11 +357,11 @@ Namespace CarlosAg.ExcelXmlWriter
         Public Property StyleID As String
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("Cell", NsSpreadsheet)
+            w.WriteStartElement("", "Cell", NsSpreadsheet)
             If StyleID IsNot Nothing Then WriteSs(w, "StyleID", StyleID)
             ' A cell with no text has no Data element: an empty Number is no number.
             If Not String.IsNullOrEmpty(Text) Then
-                w.WriteStartElement("Data", NsSpreadsheet)
+                w.WriteStartElement("", "Data", NsSpreadsheet)
                 WriteSs(w, "Type", If(Type = DataType.NotSet, DataType.String, Type))
                 w.WriteString(Text)
                 w.WriteEndElement()
@@ -374,7 +374,7 @@ Namespace CarlosAg.ExcelXmlWriter
         Public ReadOnly Property PageSetup As New WorksheetPageSetup
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("WorksheetOptions", NsExcel)
+            w.WriteStartElement("", "WorksheetOptions", NsExcel)
             PageSetup.Write(w)
             w.WriteEndElement()
         End Sub
@@ -386,14 +386,14 @@ Namespace CarlosAg.ExcelXmlWriter
         Public ReadOnly Property PageMargins As New WorksheetPageMargins
 
         Friend Sub Write(ByVal w As XmlWriter)
-            w.WriteStartElement("PageSetup", NsExcel)
-            w.WriteStartElement("Header", NsExcel)
+            w.WriteStartElement("", "PageSetup", NsExcel)
+            w.WriteStartElement("", "Header", NsExcel)
             WriteX(w, "Margin", Header.Margin)
             w.WriteEndElement()
-            w.WriteStartElement("Footer", NsExcel)
+            w.WriteStartElement("", "Footer", NsExcel)
             WriteX(w, "Margin", Footer.Margin)
             w.WriteEndElement()
-            w.WriteStartElement("PageMargins", NsExcel)
+            w.WriteStartElement("", "PageMargins", NsExcel)
             WriteX(w, "Bottom", PageMargins.Bottom)
             WriteX(w, "Left", PageMargins.Left)
             WriteX(w, "Right", PageMargins.Right)
