@@ -133,13 +133,8 @@ Public Class FunrunProcess
                 MsgBox("Selected Excel Sheet does not exist")
             End If
 
-            ' Collecting first lets finalizers drop leftover COM wrappers before the final
-            ' release. Releasing does not close Excel, so a shown workbook stays open for the
-            ' user.
             GC.Collect()
             GC.WaitForPendingFinalizers()
-            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(XLBook)
-            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(XLApp)
 
 
             XLBook = Nothing
