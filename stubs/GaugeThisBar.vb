@@ -29,7 +29,9 @@ Namespace H4xCode
         Private i_MaxValue As Integer = 100
 
         Public Sub New()
-            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint, True)
+            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.UserPaint, True)
+            ' The text shows on the dark background the program's gauges have.
+            ForeColor = Color.White
         End Sub
 
         Public Property BorderSides As Border3DSide = Border3DSide.All
@@ -70,7 +72,12 @@ Namespace H4xCode
             MyBase.OnPaint(e)
             Dim g As Graphics = e.Graphics
             Dim area As New Rectangle(0, 0, Width, Height)
-            g.Clear(BackColor)
+            ' The border first, as Mono's flat border fills the rectangle too, then the inside.
+            ControlPaint.DrawBorder3D(g, area, BorderStyle, BorderSides)
+            area.Inflate(-1, -1)
+            Using back As New SolidBrush(BackColor)
+                g.FillRectangle(back, area)
+            End Using
             Dim fraction As Double = If(i_MaxValue > 0, i_Value / i_MaxValue, 0)
             Dim filled As Integer = CInt(area.Width * fraction)
             If filled > 0 AndAlso area.Height > 0 Then
@@ -78,10 +85,10 @@ Namespace H4xCode
                 Using brush As New LinearGradientBrush(area, GradientColor1, GradientColor2, direction)
                     If Segmented AndAlso SegmentSize > 0 Then
                         For x As Integer = 0 To filled - 1 Step SegmentSize + SegmentGap
-                            g.FillRectangle(brush, x, 0, Math.Min(SegmentSize, filled - x), area.Height)
+                            g.FillRectangle(brush, area.X + x, area.Y, Math.Min(SegmentSize, filled - x), area.Height)
                         Next
                     Else
-                        g.FillRectangle(brush, 0, 0, filled, area.Height)
+                        g.FillRectangle(brush, area.X, area.Y, filled, area.Height)
                     End If
                 End Using
             End If
@@ -100,7 +107,6 @@ Namespace H4xCode
                 End Select
                 TextRenderer.DrawText(g, text, Font, area, ForeColor, flags)
             End If
-            ControlPaint.DrawBorder3D(g, area, BorderStyle, BorderSides)
         End Sub
     End Class
 End Namespace
