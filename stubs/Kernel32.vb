@@ -1,7 +1,8 @@
 ' Stand-in for the four Windows kernel32 calls that FileInUse (Module1.vb) declares: CreateFile
 ' (CreateFileA), CloseHandle, FindFirstFile (FindFirstFileA) and FindClose, under the names the
 ' code calls them by. The work is done with managed file calls; a handle is a number that stands
-' for an open FileStream, and INVALID_HANDLE_VALUE (-1) tells a failure, as in Windows.
+' for an open FileStream, and INVALID_HANDLE_VALUE (-1) tells a failure, as in Windows. Windows'
+' backslashes in a path are read as the system's separator.
 Imports System.IO
 
 Public Module Kernel32
@@ -31,7 +32,7 @@ Public Module Kernel32
         Dim modes As FileMode() = {FileMode.Open, FileMode.CreateNew, FileMode.Create, FileMode.Open, FileMode.OpenOrCreate, FileMode.Truncate}
         Dim mode As FileMode = If(dwCreationDisposition >= 1 AndAlso dwCreationDisposition <= 5, modes(dwCreationDisposition), FileMode.Open)
         Try
-            Dim fs As New FileStream(lpFileName, mode, access, share)
+            Dim fs As New FileStream(lpFileName.Replace("\"c, Path.DirectorySeparatorChar), mode, access, share)
             SyncLock OpenFiles
                 LastHandle += 1
                 OpenFiles(LastHandle) = fs
@@ -56,9 +57,14 @@ Public Module Kernel32
     ''' <summary>Looks for a file or folder that fits the name (which may hold * and ?); returns a
     ''' search handle, or INVALID_HANDLE_VALUE when nothing fits. The find data is left as given.</summary>
     Public Function FindFirstFile(ByVal lpFileName As String, ByRef lpFindFileData As Object) As Int32
+        Dim name As String = lpFileName.Replace("\"c, Path.DirectorySeparatorChar)
         Try
-            Dim folder As String = Path.GetDirectoryName(Path.GetFullPath(lpFileName))
-            If Not Directory.Exists(folder) OrElse Directory.GetFileSystemEntries(folder, Path.GetFileName(lpFileName)).Length = 0 Then Return INVALID_HANDLE_VALUE
+            If name.IndexOfAny({"*"c, "?"c}) < 0 Then
+                If Not File.Exists(name) AndAlso Not Directory.Exists(name) Then Return INVALID_HANDLE_VALUE
+            Else
+                Dim folder As String = Path.GetDirectoryName(Path.GetFullPath(name))
+                If Not Directory.Exists(folder) OrElse Directory.GetFileSystemEntries(folder, Path.GetFileName(name)).Length = 0 Then Return INVALID_HANDLE_VALUE
+            End If
         Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException OrElse TypeOf ex Is ArgumentException OrElse TypeOf ex Is NotSupportedException
             Return INVALID_HANDLE_VALUE
         End Try
