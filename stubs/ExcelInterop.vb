@@ -68,7 +68,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Function Open(ByVal filename As String) As Workbook
-            Dim book As New Workbook(app, Path.GetFullPath(filename))
+            Dim book As New Workbook(app, filename)
             Add(book)
             Return book
         End Function
