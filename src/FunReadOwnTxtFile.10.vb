@@ -35,9 +35,9 @@ Partial Public Class FunReadOwnTxtFile
         For i As Integer = 0 To iRESDYYDIM0
             ReDim iPOINTNO(i)(iRESDYYDIM1(i) - 1)
         Next
-        ReDim iLAYERNO(iRESDYYDIM0)
+        ReDim GlobVar_frm13.iLAYERNO(iRESDYYDIM0)
         For i As Integer = 0 To iRESDYYDIM0
-            ReDim iLAYERNO(i)(iRESDYYDIM1(i) - 1)
+            ReDim GlobVar_frm13.iLAYERNO(i)(iRESDYYDIM1(i) - 1)
         Next
 
         ReDim _sResNumeric(6)
@@ -85,7 +85,7 @@ Partial Public Class FunReadOwnTxtFile
         For i As Integer = 0 To iRESDYYDIM0
             _sResNumeric = ExtractNumbers(TextSubLine(Lineno)(9 + iNOOFARRAY + 3 * iRESDYYDIM0 + i), ",", iRESDYYDIM1(i))
             For j As Integer = 0 To iRESDYYDIM1(i) - 1
-                iLAYERNO(i)(j) = _sResNumeric(j)
+                GlobVar_frm13.iLAYERNO(i)(j) = _sResNumeric(j)
             Next
         Next
 

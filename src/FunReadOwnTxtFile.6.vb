@@ -31,7 +31,7 @@ Partial Public Class FunReadOwnTxtFile
 
         ' ReDim without Preserve drops any earlier values. If iNLAYERS is 0, the upper bound is
         ' -1, so the arrays come out empty and the layer loop is skipped.
-        ReDim iLAYERNO(iNLAYERS - 1), sLAYERTYPE(iNLAYERS - 1), sLAYERMAT(iNLAYERS - 1), dLAYERTHICKNESS(iNLAYERS - 1), dMATUNITWEIGHT(iNLAYERS - 1)
+        ReDim GlobVar_frm09.iLAYERNO(iNLAYERS - 1), sLAYERTYPE(iNLAYERS - 1), sLAYERMAT(iNLAYERS - 1), dLAYERTHICKNESS(iNLAYERS - 1), dMATUNITWEIGHT(iNLAYERS - 1)
         ReDim GlobVar_frm10.iTMTYPE(iNLAYERS - 1)
 
         iNOOFASPMAT = TextSubLine(Lineno)(4)
@@ -44,7 +44,7 @@ Partial Public Class FunReadOwnTxtFile
             ' 14. Each row needs at least five comma-separated parts or the reads below fail.
             myarray = TextSubLine(Lineno)(i + 7).Split(",")
 
-            iLAYERNO(i) = myarray(0)
+            GlobVar_frm09.iLAYERNO(i) = myarray(0)
             sLAYERTYPE(i) = myarray(1)
             sLAYERMAT(i) = myarray(2)
             dLAYERTHICKNESS(i) = myarray(3)

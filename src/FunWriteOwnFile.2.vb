@@ -216,6 +216,7 @@ Partial Public Class FunWriteOwnFile
         ' after counting they hold a zero-based index.
         Dim iNOOFPCCMATS As Integer
         Dim iNOOFUMATS As Integer
+        Dim iLayerNo As Integer
 
         For iLayerNo = 0 To iNLAYERS - 1
             iNOOFAPPAMATS = -1

@@ -209,12 +209,12 @@ Partial Public Class FunWriteOwnFile
                 ' CStr formats numbers with the current culture, so the decimal separator follows
                 ' the machine's regional settings, and the file must be read back under the same
                 ' settings.
-                OffLoadTextFile.WriteLine(CStr(dL1))
-                OffLoadTextFile.WriteLine(CStr(dL2))
-                OffLoadTextFile.WriteLine(CStr(dS1))
+                OffLoadTextFile.WriteLine(CStr(GlobVar_frm07_05.dL1))
+                OffLoadTextFile.WriteLine(CStr(GlobVar_frm07_05.dL2))
+                OffLoadTextFile.WriteLine(CStr(GlobVar_frm07_05.dS1))
                 OffLoadTextFile.WriteLine(CStr(dEDGETOLC))
-                OffLoadTextFile.WriteLine(sTIRETYPE)
-                OffLoadTextFile.WriteLine(CStr(iTIRETYPEINDEX))
+                OffLoadTextFile.WriteLine(GlobVar_frm07_05.sTIRETYPE)
+                OffLoadTextFile.WriteLine(CStr(GlobVar_frm07_05.iTIRETYPEINDEX))
                 OffLoadTextFile.WriteLine(CStr(dLOADEDAREA))
                 OffLoadTextFile.WriteLine(CStr(dFRONTEMPTYLOAD))
                 OffLoadTextFile.WriteLine(CStr(dREAREMPTYLOAD))
@@ -405,7 +405,7 @@ Partial Public Class FunWriteOwnFile
             For i = 0 To iNLAYERS - 1
                 ' Each layer is one comma-separated row of five values. sLAYERTYPE and sLAYERMAT
                 ' are written as they are, so a comma inside either adds a field to the row.
-                LayertxtFileStream.Write((CStr(iLAYERNO(i))))   'line 7-end
+                LayertxtFileStream.Write((CStr(GlobVar_frm09.iLAYERNO(i))))   'line 7-end
                 LayertxtFileStream.Write(",")
                 LayertxtFileStream.Write((sLAYERTYPE(i)))
                 LayertxtFileStream.Write(",")

@@ -44,16 +44,16 @@ Partial Public Class frm01NEW
                     GlobVarFileAccess.i3WDPFILESTREAM = 0
                 End If
 
-                Dim iFileCount As Integer = GetFileCount(sPRORUNINPUTSUBFOLDER)
+                Dim iFileCount As Integer = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
                 Dim i As Integer = 0
                 ' The guard tests the folder's file count, not the array length. Nothing is closed
                 ' when the folder is empty.
-                If iFileCount > 0 And FileAccess Is Nothing = False Then
-                    If FileAccess.GetUpperBound(0) >= 0 Then
-                        For i = 0 To FileAccess.GetUpperBound(0)
-                            If FileAccess(i).i3DEFILESTREAM = 1 Then
-                                FileAccess(i).str3DEFILESTREAM.Close()
-                                FileAccess(i).i3DEFILESTREAM = 0
+                If iFileCount > 0 And Globvar_frm01.FileAccess Is Nothing = False Then
+                    If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
+                        For i = 0 To Globvar_frm01.FileAccess.GetUpperBound(0)
+                            If Globvar_frm01.FileAccess(i).i3DEFILESTREAM = 1 Then
+                                Globvar_frm01.FileAccess(i).str3DEFILESTREAM.Close()
+                                Globvar_frm01.FileAccess(i).i3DEFILESTREAM = 0
                             End If
                         Next i
                     End If
@@ -61,7 +61,7 @@ Partial Public Class frm01NEW
                 FunWriteOwnFile.Write3DMoveWinFile()
                 GlobVarFileAccess.i3WDPFILESTREAM = 1
                 GlobVarFileAccess.str3WDPFILESTREAM = New FileStream(sPROOWNFILENAMEPATH, FileMode.Open, IO.FileAccess.Read)
-                iFileCount = GetFileCount(sPRORUNINPUTSUBFOLDER)
+                iFileCount = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
                 If iFileCount > 0 Then
 
                     Dim di As New IO.DirectoryInfo(sPRORUNINPUTSUBFOLDER)
@@ -70,10 +70,10 @@ Partial Public Class frm01NEW
                     Dim iCount As Integer = -1
                     ' ReDim without Preserve replaces the array, so the old streams must already
                     ' be closed above.
-                    ReDim FileAccess(iFileCount - 1)
-                    For i = 0 To FileAccess.Length - 1
+                    ReDim Globvar_frm01.FileAccess(iFileCount - 1)
+                    For i = 0 To Globvar_frm01.FileAccess.Length - 1
                         Dim aclass As New GlobVarFileAccess
-                        FileAccess(i) = aclass
+                        Globvar_frm01.FileAccess(i) = aclass
                     Next i
                     ' Sized from GetFileCount, but filled with one slot per file that GetFiles
                     ' returns. The two counts have to match.
@@ -85,8 +85,8 @@ Partial Public Class frm01NEW
 
                     ' FileAccess(i) pairs with s3DEFILES(i) in GetFiles order.
                     For i = 0 To iFileCount - 1
-                        FileAccess(i).str3DEFILESTREAM = New FileStream(s3DEFILES(i), FileMode.Open, IO.FileAccess.Read)
-                        FileAccess(i).i3DEFILESTREAM = 1
+                        Globvar_frm01.FileAccess(i).str3DEFILESTREAM = New FileStream(s3DEFILES(i), FileMode.Open, IO.FileAccess.Read)
+                        Globvar_frm01.FileAccess(i).i3DEFILESTREAM = 1
                     Next i
                 End If
 
@@ -190,14 +190,14 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.i3WDPFILESTREAM = 0
             End If
 
-            Dim iFileCount As Integer = GetFileCount(sPRORUNINPUTSUBFOLDER)
+            Dim iFileCount As Integer = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
             Dim i As Integer = 0
-            If iFileCount > 0 And FileAccess Is Nothing = False Then
-                If FileAccess.GetUpperBound(0) >= 0 Then
-                    For i = 0 To FileAccess.GetUpperBound(0)
-                        If FileAccess(i).i3DEFILESTREAM = 1 Then
-                            FileAccess(i).str3DEFILESTREAM.Close()
-                            FileAccess(i).i3DEFILESTREAM = 0
+            If iFileCount > 0 And Globvar_frm01.FileAccess Is Nothing = False Then
+                If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
+                    For i = 0 To Globvar_frm01.FileAccess.GetUpperBound(0)
+                        If Globvar_frm01.FileAccess(i).i3DEFILESTREAM = 1 Then
+                            Globvar_frm01.FileAccess(i).str3DEFILESTREAM.Close()
+                            Globvar_frm01.FileAccess(i).i3DEFILESTREAM = 0
                         End If
                     Next i
                 End If
@@ -209,17 +209,17 @@ Partial Public Class frm01NEW
             ' holding them as during normal editing.
             GlobVarFileAccess.i3WDPFILESTREAM = 1
             GlobVarFileAccess.str3WDPFILESTREAM = New FileStream(sPROOWNFILENAMEPATH, FileMode.Open, IO.FileAccess.Read)
-            iFileCount = GetFileCount(sPRORUNINPUTSUBFOLDER)
+            iFileCount = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
             If iFileCount > 0 Then
 
                 Dim di As New IO.DirectoryInfo(sPRORUNINPUTSUBFOLDER)
                 Dim aryFi As IO.FileInfo() = di.GetFiles()
                 Dim fi As IO.FileInfo
                 Dim iCount As Integer = -1
-                ReDim FileAccess(iFileCount - 1)
-                For i = 0 To FileAccess.Length - 1
+                ReDim Globvar_frm01.FileAccess(iFileCount - 1)
+                For i = 0 To Globvar_frm01.FileAccess.Length - 1
                     Dim aclass As New GlobVarFileAccess
-                    FileAccess(i) = aclass
+                    Globvar_frm01.FileAccess(i) = aclass
                 Next i
                 ReDim s3DEFILES(iFileCount - 1)
                 ' Same pairing as the completion path: slot i holds the i-th file from GetFiles.
@@ -229,8 +229,8 @@ Partial Public Class frm01NEW
                 Next
 
                 For i = 0 To iFileCount - 1
-                    FileAccess(i).str3DEFILESTREAM = New FileStream(s3DEFILES(i), FileMode.Open, IO.FileAccess.Read)
-                    FileAccess(i).i3DEFILESTREAM = 1
+                    Globvar_frm01.FileAccess(i).str3DEFILESTREAM = New FileStream(s3DEFILES(i), FileMode.Open, IO.FileAccess.Read)
+                    Globvar_frm01.FileAccess(i).i3DEFILESTREAM = 1
                 Next i
             End If
 

@@ -62,7 +62,7 @@ Partial Public Class frm01NEW
                 Dim fleccount As Integer
                 ' Streams are closed only if the input subfolder has files and FileAccess holds at
                 ' least one entry. A null or empty FileAccess is skipped.
-                fleccount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                fleccount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 i = 0
                 If fleccount > 0 Then
                     If Not (Globvar_frm01.FileAccess Is Nothing) Then
@@ -85,7 +85,7 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.str3WDPFILESTREAM = New FileStream(GlobVar_frm01_1.sPROOWNFILENAMEPATH, _
                                                                      FileMode.Open, FileAccess.Read)
                 ' Counted again after writing, because the array sizes below depend on it.
-                fleccount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                fleccount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 'LOCK THE 3DE FILES AND IT CAN NOT BE EDITED
                 If fleccount > 0 Then
                     Dim dir As DirectoryInfo = New DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
@@ -205,7 +205,7 @@ Partial Public Class frm01NEW
 
             End If
             'UNLOCK THE 3DE FILE AND ALLOW EDITING
-            fleccount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            fleccount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             i = 0
             If fleccount > 0 Then
                 If Not (Globvar_frm01.FileAccess Is Nothing) Then
@@ -226,7 +226,7 @@ Partial Public Class frm01NEW
             ' The project file is locked again even after a cancel.
             GlobVarFileAccess.str3WDPFILESTREAM = New FileStream(GlobVar_frm01_1.sPROOWNFILENAMEPATH, _
                                                                  FileMode.Open, FileAccess.Read)
-            fleccount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            fleccount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             'LOCK THE 3DE FILES AND IT CAN NOT BE EDITED
             If fleccount > 0 Then
                 Dim dir As DirectoryInfo = New DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)

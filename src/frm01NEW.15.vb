@@ -45,7 +45,7 @@ Partial Public Class frm01NEW
                     GlobVarFileAccess.str3WDPFILESTREAM.Close()
                     GlobVarFileAccess.i3WDPFILESTREAM = 0
                 End If
-                Dim lfilecount As Integer = GetFileCount(sPRORUNINPUTSUBFOLDER)
+                Dim lfilecount As Integer = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
                 Dim a As Integer = 0
                 If lfilecount > 0 And Globvar_frm01.FileAccess IsNot Nothing Then
                     ' An upper bound below 0 means an empty array, so there is nothing to close.
@@ -72,7 +72,7 @@ Partial Public Class frm01NEW
                 Dim FileAccessO As GlobVarFileAccess
                 Dim i1O As Integer
                 Dim i2O As Integer
-                lfileCountOut = GetFileCount(sPRORUNINPUTSUBFOLDER)
+                lfileCountOut = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
                 If lfileCountOut > 0 Then
                     Dim files1O As New DirectoryInfo(sPRORUNINPUTSUBFOLDER)
                     lfilesOut = files1O.GetFiles()
@@ -195,7 +195,7 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.str3WDPFILESTREAM.Close()
                 GlobVarFileAccess.i3WDPFILESTREAM = 0
             End If
-            Dim lfilecount As Integer = GetFileCount(sPRORUNINPUTSUBFOLDER)
+            Dim lfilecount As Integer = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
             Dim a As Integer = 0
             If lfilecount > 0 And Globvar_frm01.FileAccess IsNot Nothing Then
                 If Not Globvar_frm01.FileAccess.GetUpperBound(0) < 0 Then
@@ -219,7 +219,7 @@ Partial Public Class frm01NEW
             Dim FileAccessO As GlobVarFileAccess
             Dim i1O As Integer
             Dim i2O As Integer
-            lfileCountOut = GetFileCount(sPRORUNINPUTSUBFOLDER)
+            lfileCountOut = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
             If lfileCountOut > 0 Then
                 Dim files1O As New DirectoryInfo(sPRORUNINPUTSUBFOLDER)
                 lfilesOut = files1O.GetFiles()

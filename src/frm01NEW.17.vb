@@ -52,7 +52,7 @@ Partial Public Class frm01NEW
 
                 Dim s3DInputFileCounti As Integer
                 Dim s3DInputFileCount As Integer
-                s3DInputFileCounti = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                s3DInputFileCounti = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 s3DInputFileCount = 0
 
                 ' Old input streams are closed only when the folder holds files and the array
@@ -77,7 +77,7 @@ Partial Public Class frm01NEW
 
 
                 Dim s3DInputFileCounte As Integer
-                s3DInputFileCounte = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                s3DInputFileCounte = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 If s3DInputFileCounte > 0 Then
                     Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                     Dim aryFi As IO.FileInfo() = di.GetFiles
@@ -215,7 +215,7 @@ Partial Public Class frm01NEW
 
             Dim s3DInputFileCounti As Integer
             Dim s3DInputFileCount As Integer
-            s3DInputFileCounti = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            s3DInputFileCounti = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             s3DInputFileCount = 0
 
             If s3DInputFileCounti > 0 And Globvar_frm01.FileAccess IsNot Nothing Then
@@ -237,7 +237,7 @@ Partial Public Class frm01NEW
 
 
             Dim s3DInputFileCounte As Integer
-            s3DInputFileCounte = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            s3DInputFileCounte = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             If s3DInputFileCounte > 0 Then
                 Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 Dim aryFi As IO.FileInfo() = di.GetFiles

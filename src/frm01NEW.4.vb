@@ -58,14 +58,14 @@ Partial Public Class frm01NEW
                 ' Design-point handles are closed only when the subfolder still holds files and
                 ' FileAccess exists. They must be released before the subfolder loop below deletes
                 ' those files.
-                i3DMoveFileCount = GetFileCount(sPRORUNINPUTSUBFOLDER)
+                i3DMoveFileCount = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
                 b = 0
-                If i3DMoveFileCount > 0 And Not FileAccess Is Nothing Then
-                    If FileAccess.GetUpperBound(0) >= 0 Then
-                        For b = 0 To FileAccess.GetUpperBound(0)
-                            If FileAccess(b).i3DEFILESTREAM = 1 Then
-                                FileAccess(b).str3DEFILESTREAM.Close()
-                                FileAccess(b).i3DEFILESTREAM = 0
+                If i3DMoveFileCount > 0 And Not Globvar_frm01.FileAccess Is Nothing Then
+                    If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
+                        For b = 0 To Globvar_frm01.FileAccess.GetUpperBound(0)
+                            If Globvar_frm01.FileAccess(b).i3DEFILESTREAM = 1 Then
+                                Globvar_frm01.FileAccess(b).str3DEFILESTREAM.Close()
+                                Globvar_frm01.FileAccess(b).i3DEFILESTREAM = 0
                             End If
                         Next
                     End If
@@ -416,14 +416,14 @@ Partial Public Class frm01NEW
             GlobVarFileAccess.str3WDPFILESTREAM.Close()
             GlobVarFileAccess.i3WDPFILESTREAM = 0
         End If
-        i3DMoveFileCount = GetFileCount(sPRORUNINPUTSUBFOLDER)
+        i3DMoveFileCount = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
         j = 0
-        If i3DMoveFileCount > 0 And Not FileAccess Is Nothing Then
-            If FileAccess.GetUpperBound(0) >= 0 Then
-                For j = 0 To FileAccess.GetUpperBound(0)
-                    If FileAccess(j).i3DEFILESTREAM = 1 Then
-                        FileAccess(j).str3DEFILESTREAM.Close()
-                        FileAccess(j).i3DEFILESTREAM = 0
+        If i3DMoveFileCount > 0 And Not Globvar_frm01.FileAccess Is Nothing Then
+            If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
+                For j = 0 To Globvar_frm01.FileAccess.GetUpperBound(0)
+                    If Globvar_frm01.FileAccess(j).i3DEFILESTREAM = 1 Then
+                        Globvar_frm01.FileAccess(j).str3DEFILESTREAM.Close()
+                        Globvar_frm01.FileAccess(j).i3DEFILESTREAM = 0
                     End If
                 Next
             End If
@@ -445,7 +445,7 @@ Partial Public Class frm01NEW
         ' FileMode.Open throws FileNotFoundException if sPROOWNFILENAMEPATH does not exist after
         ' the write.
         GlobVarFileAccess.str3WDPFILESTREAM = New System.IO.FileStream(sPROOWNFILENAMEPATH, IO.FileMode.Open, IO.FileAccess.Read)
-        i3DMoveFileCount = GetFileCount(sPRORUNINPUTSUBFOLDER)
+        i3DMoveFileCount = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
         ' With no design-point files, FileAccess is not resized and keeps its earlier entries.
         If i3DMoveFileCount > 0 Then
             Dim DirInfo3DRFAFiles As DirectoryInfo
@@ -456,10 +456,10 @@ Partial Public Class frm01NEW
             Dim fi As FileInfo
             ' FileAccess and s3DEFILES are both sized from the count taken just above. Entry j of
             ' one pairs with entry j of the other.
-            ReDim FileAccess(i3DMoveFileCount - 1)
+            ReDim Globvar_frm01.FileAccess(i3DMoveFileCount - 1)
             For iFileAccess = 0 To i3DMoveFileCount - 1
                 Dim FileAccessNew As New GlobVarFileAccess()
-                FileAccess(iFileAccess) = FileAccessNew
+                Globvar_frm01.FileAccess(iFileAccess) = FileAccessNew
             Next
 
 
@@ -470,8 +470,8 @@ Partial Public Class frm01NEW
             Next
 
             For j = 0 To i3DMoveFileCount - 1
-                FileAccess(j).str3DEFILESTREAM = New System.IO.FileStream(s3DEFILES(j), IO.FileMode.Open, IO.FileAccess.Read)
-                FileAccess(j).i3DEFILESTREAM = 1
+                Globvar_frm01.FileAccess(j).str3DEFILESTREAM = New System.IO.FileStream(s3DEFILES(j), IO.FileMode.Open, IO.FileAccess.Read)
+                Globvar_frm01.FileAccess(j).i3DEFILESTREAM = 1
             Next
         End If
         GlobVarFileAccess.iFILEACTIVE = 1

@@ -199,7 +199,7 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.str3WDPFILESTREAM.Close()
                 GlobVarFileAccess.i3WDPFILESTREAM = 0
             End If
-            totalfilesinsubFolder = GetFileCount(sPRORUNINPUTSUBFOLDER)
+            totalfilesinsubFolder = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
 
             i = 0
             ' This is Or, not OrElse, so the Nothing test does not guard evaluation order.
@@ -230,7 +230,7 @@ Partial Public Class frm01NEW
 
             ' The folder is counted again after the write, so the arrays are sized to the folder
             ' as it is now.
-            totalfilesinsubFolder = GetFileCount(sPRORUNINPUTSUBFOLDER)
+            totalfilesinsubFolder = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
 
             If (totalfilesinsubFolder > 0) Then
 

@@ -58,7 +58,7 @@ Partial Public Class frm01NEW
 
                 ' The count is taken in the previous project's input subfolder, because
                 ' sPRORUNINPUTSUBFOLDER is not reassigned until further down.
-                Dim i_NumFiles As Integer = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                Dim i_NumFiles As Integer = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 Dim i_Index As Integer = 0
 
 

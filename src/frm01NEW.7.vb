@@ -44,7 +44,7 @@ Partial Public Class frm01NEW
                     GlobVarFileAccess.i3WDPFILESTREAM = 0
                 End If
 
-                Dim iSettingFileCount As Integer = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                Dim iSettingFileCount As Integer = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 ' This local shadows the class field i_a() for the rest of this block. Here it is
                 ' only a loop index.
                 Dim i_a As Integer
@@ -70,7 +70,7 @@ Partial Public Class frm01NEW
 
                 ' The folder is counted again after the write, so the arrays below match its
                 ' current contents.
-                iSettingFileCount = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                iSettingFileCount = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 If iSettingFileCount > 0 Then
 
 
@@ -215,7 +215,7 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.i3WDPFILESTREAM = 0
             End If
 
-            Dim iSettingFileCount As Integer = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            Dim iSettingFileCount As Integer = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
             Dim i_a As Integer
             i_a = 0
             If iSettingFileCount > 0 And Not (Globvar_frm01.FileAccess Is Nothing) Then
@@ -230,7 +230,7 @@ Partial Public Class frm01NEW
             End If
             Globvar_frm01.iANALYSIS = 0
 
-            iSettingFileCount = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            iSettingFileCount = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
             If iSettingFileCount > 0 Then
 
 

@@ -55,17 +55,17 @@ Partial Public Class frm01NEW
 
         Dim FileSNo As Integer
         Dim FileCount As Integer
-        FileCount = GetFileCount(sPRORUNINPUTSUBFOLDER)
+        FileCount = frm01_2SaveAsProject.GetFileCount(sPRORUNINPUTSUBFOLDER)
         FileSNo = 0
 
         ' Per-file streams are closed only when the input subfolder holds files and FileAccess
         ' exists. Otherwise nothing is closed here.
-        If (FileCount > 0) And (FileAccess IsNot Nothing) Then
-            If FileAccess.GetUpperBound(0) >= 0 Then
-                For FileSNo = 0 To FileAccess.GetUpperBound(0)
-                    If FileAccess(FileSNo).i3DEFILESTREAM = 1 Then
-                        FileAccess(FileSNo).str3DEFILESTREAM.Close()
-                        FileAccess(FileSNo).i3DEFILESTREAM = 0
+        If (FileCount > 0) And (Globvar_frm01.FileAccess IsNot Nothing) Then
+            If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
+                For FileSNo = 0 To Globvar_frm01.FileAccess.GetUpperBound(0)
+                    If Globvar_frm01.FileAccess(FileSNo).i3DEFILESTREAM = 1 Then
+                        Globvar_frm01.FileAccess(FileSNo).str3DEFILESTREAM.Close()
+                        Globvar_frm01.FileAccess(FileSNo).i3DEFILESTREAM = 0
                     End If
                 Next
             End If

@@ -71,7 +71,7 @@ Partial Public Class frm01NEW
                     GlobVarFileAccess.i3WDPFILESTREAM = 0
                 End If
 
-                iFileCount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                iFileCount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 iFile = 0
                 If iFileCount > 0 And Not (Globvar_frm01.FileAccess Is Nothing) Then
                     If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
@@ -91,7 +91,7 @@ Partial Public Class frm01NEW
 
                 ' The folder is counted again after the file write. FileAccess and s3DEFILES are
                 ' both resized from this new count.
-                iFileCount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                iFileCount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 If iFileCount > 0 Then
                     dirInput = New DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                     filesInput = dirInput.GetFiles()
@@ -220,7 +220,7 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.i3WDPFILESTREAM = 0
             End If
 
-            iFileCount2 = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            iFileCount2 = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             iFile2 = 0
             If iFileCount2 > 0 And Not (Globvar_frm01.FileAccess Is Nothing) Then
                 If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
@@ -240,7 +240,7 @@ Partial Public Class frm01NEW
             GlobVarFileAccess.i3WDPFILESTREAM = 1
             GlobVarFileAccess.str3WDPFILESTREAM = New FileStream(GlobVar_frm01_1.sPROOWNFILENAMEPATH, FileMode.Open, System.IO.FileAccess.Read)
 
-            iFileCount2 = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            iFileCount2 = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             If iFileCount2 > 0 Then
                 dirInput2 = New DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 filesInput2 = dirInput2.GetFiles()

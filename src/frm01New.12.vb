@@ -55,7 +55,7 @@ Partial Public Class frm01NEW
                 'Read files for 3DMoveOut file
                 Dim icount As Integer
                 Dim ifnd As Integer
-                icount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                icount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 ifnd = 0
                 ' The null check comes before GetUpperBound because that call throws on Nothing.
                 ' The check runs in a separate nested If since And does not short-circuit.
@@ -84,7 +84,7 @@ Partial Public Class frm01NEW
                 ' open until the next completion or cancel closes it.
                 GlobVarFileAccess.str3WDPFILESTREAM = New System.IO.FileStream(GlobVar_frm01_1.sPROOWNFILENAMEPATH, IO.FileMode.Open, IO.FileAccess.Read)
 
-                icount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                icount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 If (icount > 0) Then
 
                     Dim orun As New IO.DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
@@ -210,7 +210,7 @@ Partial Public Class frm01NEW
             End If
             Dim icount As Integer
             Dim ifnd As Integer
-            icount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            icount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             ifnd = 0
             If icount > 0 And Not Globvar_frm01.FileAccess Is Nothing Then
                 If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then
@@ -234,7 +234,7 @@ Partial Public Class frm01NEW
             GlobVarFileAccess.i3WDPFILESTREAM = 1
             GlobVarFileAccess.str3WDPFILESTREAM = New System.IO.FileStream(GlobVar_frm01_1.sPROOWNFILENAMEPATH, IO.FileMode.Open, IO.FileAccess.Read)
 
-            icount = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            icount = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
             If (icount > 0) Then
 
                 Dim orun As New IO.DirectoryInfo(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)

@@ -482,7 +482,7 @@ DeleteFolder:
     ''' Counts only top-level files. Directory.GetFiles throws DirectoryNotFoundException when the
     ''' folder does not exist.
     ''' </summary>
-    Public Function GetFileCount(ByVal strPath As String) As Integer
+    Public Shared Function GetFileCount(ByVal strPath As String) As Integer
         Return System.IO.Directory.GetFiles(strPath).Length
     End Function
 
