@@ -24,15 +24,10 @@ Partial Public Class frm01NEW
         frmOPENWINDOW.Hide()
 
         'ALL OTHER PROPERTIES
-        Dim idegLoc As Integer
-        Dim imenuStartY As Integer
         Dim sTUNITS As String = "°" 'Variable to store the type of temperature units currently selected
         Dim sDEGFLABEL As String
         Dim sDEGCLABEL As String
         Dim i As Integer
-        Dim y1 As Integer
-        Dim WorkingAreaHeight As Integer
-        Dim WorkingAreaWidth As Integer
 
         sDEGFLABEL = sTUNITS & "F"
         sDEGCLABEL = sTUNITS & "C"
@@ -89,6 +84,65 @@ Partial Public Class frm01NEW
         pbNewImage.Visible = True
         pbNewImage.Location = New Size(5, 27)
         pbNewImage.BringToFront()
+
+        frm01NEW_Resize(Me, e)
+
+        ' Every panel, label and bar starts hidden. Only pbNewImage is shown until a project is
+        ' loaded.
+        tvInput.Visible = False
+        tvProject.Visible = False
+        tvResults.Visible = False
+        tvProInfo.Visible = False
+        tvRunAnalysis.Visible = False
+        tvAnalysis.Visible = False
+
+        lblAnaStatus.Visible = False
+        lblAnaStatus.Visible = False
+        lblVerInput.Visible = False
+        lblSaveInput.Visible = False
+        lblSaveInputxl.Visible = False
+        lblGenOutput.Visible = False
+        lblGenOutFiles.Visible = False
+
+        pgbGenOutFiles.Visible = False
+        pgbVerifyInput.Visible = False
+        pgbSaveInput.Visible = False
+        pgbSaveInputxl.Visible = False
+
+        dgProInfo.Visible = False
+
+        pgbVerifyInput.Visible = False
+
+        btnRunAnalysis.Visible = False
+        btnCancelAnalysis.Visible = False
+
+        tvProject.ImageList = imSignal
+        tvInput.ImageList = imSignal
+        tvResults.ImageList = imSignal
+
+        ' bgwcheck_DoWork calls ReportProgress and honours cancellation, so both switches are set
+        ' before the worker can be started.
+        bgwCheck.WorkerSupportsCancellation = True
+        bgwCheck.WorkerReportsProgress = True
+
+
+        SetFonts()
+
+    End Sub
+
+    ''' <summary>
+    ''' Lays the panels out for the window's size; Load runs it first.
+    ''' </summary>
+    Private Sub frm01NEW_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        Dim idegLoc As Integer
+        Dim imenuStartY As Integer
+        Dim y1 As Integer
+        Dim WorkingAreaHeight As Integer
+        Dim WorkingAreaWidth As Integer
+
+        If Me.WindowState = FormWindowState.Minimized Then
+            Exit Sub
+        End If
 
         'Store the original height and width of the MDI forrm
         i_meHeight = 741 '' locked in for that resolution
@@ -160,48 +214,6 @@ Partial Public Class frm01NEW
         i_height = 196 'FIXED HEIGHT
         tvRunAnalysis.Width = d_screenfactorx * i_width
         tvRunAnalysis.Height = d_screenfactory * i_height
-
-        ' Every panel, label and bar starts hidden. Only pbNewImage is shown until a project is
-        ' loaded.
-        tvInput.Visible = False
-        tvProject.Visible = False
-        tvResults.Visible = False
-        tvProInfo.Visible = False
-        tvRunAnalysis.Visible = False
-        tvAnalysis.Visible = False
-
-        lblAnaStatus.Visible = False
-        lblAnaStatus.Visible = False
-        lblVerInput.Visible = False
-        lblSaveInput.Visible = False
-        lblSaveInputxl.Visible = False
-        lblGenOutput.Visible = False
-        lblGenOutFiles.Visible = False
-
-        pgbGenOutFiles.Visible = False
-        pgbVerifyInput.Visible = False
-        pgbSaveInput.Visible = False
-        pgbSaveInputxl.Visible = False
-
-        dgProInfo.Visible = False
-
-        pgbVerifyInput.Visible = False
-
-        btnRunAnalysis.Visible = False
-        btnCancelAnalysis.Visible = False
-
-        tvProject.ImageList = imSignal
-        tvInput.ImageList = imSignal
-        tvResults.ImageList = imSignal
-
-        ' bgwcheck_DoWork calls ReportProgress and honours cancellation, so both switches are set
-        ' before the worker can be started.
-        bgwCheck.WorkerSupportsCancellation = True
-        bgwCheck.WorkerReportsProgress = True
-
-
-        SetFonts()
-
     End Sub
 
     Private Sub tvPROJECT_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvProject.AfterSelect

@@ -43,7 +43,8 @@ Partial Public Class frm01NEW
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            s_openfilename = OpenFileDialog1.FileName
+            ' Paths here are built and split with "\"; a dialog under Mono gives "/".
+            s_openfilename = OpenFileDialog1.FileName.Replace("/", "\")
 
             'If previous file is opened (stream) close it before opening another file
 

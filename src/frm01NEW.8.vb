@@ -700,7 +700,7 @@ Partial Public Class frm01NEW
                         End If
                         str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
 
-                        strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2," & iASPDTPOISSTYPE(iAsphaltNo) & ",-10,-10"
+                        strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2," & iASPWMPOISSTYPE(iAsphaltNo) & ",-10,-10"
                         If iASPWMPOISSTYPE(iAsphaltNo) = 0 Then 'pois const
                             If iCANCELBG = 1000 Then
                                 iCANCELWRITE3DWIN = 1
@@ -727,7 +727,7 @@ Partial Public Class frm01NEW
                             str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
                         End If
 
-                        strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2,-10," & iASPDTDAMPTYPE(iAsphaltNo) & ",-10"
+                        strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2,-10,0,-10"
                         If iASPWMPOISSTYPE(iAsphaltNo) = 0 Then 'const damp only
                             If iCANCELBG = 1000 Then
                                 iCANCELWRITE3DWIN = 1

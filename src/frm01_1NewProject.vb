@@ -91,6 +91,7 @@ Public Class frm01_1NewProject
             frm01NEW.mnuOption.Enabled = True
             Globvar_frm01.ReInitialize()                                    'Reinitialise the global  now variables
             GlobVar_frm01_1.Reinitialize()
+            GlobVar_frm01_2.Reinitialize()
             GlobVar_frm02.ReInitializeVar()
             GlobVar_frm03.ReInitializeVar()
             GlobVar_frm04_1.ReInitializeVar()
@@ -108,6 +109,8 @@ Public Class frm01_1NewProject
             GlobVar_frm09.Reinitialze()
             GlobVar_frm10.Reinitialze()
             GlobVar_frm10_Copy.Reinitialze()
+            GlobVar_frm10_1.Reinitialze()
+            GlobVar_frm10_1_Copy.Reinitialze()
             GlobVar_frm11.Reinitialze()
             GlobVar_frm11_Copy.Reinitialze()
             GlobVar_frm12.Reinitialze()
@@ -205,6 +208,7 @@ Public Class frm01_1NewProject
             If Globvar_frm01.iFRM01NOOFLOAD > 0 Then 'if new project is created after project is open( means  having forst load case) , internal variables should be really set to zero
                 Globvar_frm01.ReInitialize()                                    'Reinitialise the gobal  now variables
                 GlobVar_frm01_1.Reinitialize()
+                GlobVar_frm01_2.Reinitialize()
                 GlobVar_frm02.ReInitializeVar()
                 GlobVar_frm03.ReInitializeVar()
                 GlobVar_frm04_1.ReInitializeVar()
@@ -222,6 +226,8 @@ Public Class frm01_1NewProject
                 GlobVar_frm09.Reinitialze()
                 GlobVar_frm10.Reinitialze()
                 GlobVar_frm10_Copy.Reinitialze()
+                GlobVar_frm10_1.Reinitialze()
+                GlobVar_frm10_1_Copy.Reinitialze()
                 GlobVar_frm11.Reinitialze()
                 GlobVar_frm11_Copy.Reinitialze()
                 GlobVar_frm12.Reinitialze()

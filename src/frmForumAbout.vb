@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class frmForumAbout
    
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Friend Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
             ' Any failure to hand the address to the browser is shown in a message box instead of
             ' propagating.
