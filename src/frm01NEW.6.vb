@@ -43,7 +43,8 @@ Partial Public Class frm01NEW
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            s_openfilename = OpenFileDialog1.FileName
+            ' Paths here are built and split with "\"; a dialog under Mono gives "/".
+            s_openfilename = OpenFileDialog1.FileName.Replace("/", "\")
 
             'If previous file is opened (stream) close it before opening another file
 
@@ -58,7 +59,7 @@ Partial Public Class frm01NEW
 
                 ' The count is taken in the previous project's input subfolder, because
                 ' sPRORUNINPUTSUBFOLDER is not reassigned until further down.
-                Dim i_NumFiles As Integer = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                Dim i_NumFiles As Integer = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 Dim i_Index As Integer = 0
 
 
