@@ -2526,7 +2526,7 @@ Public Class FunWriteLoadFile
     ''' system. Any value not in the table gives an empty string. The unit letters are stripped and
     ''' the rest is compared as a number, so "25.0 kN" matches Case 25.
     ''' </summary>
-    Private Function LoadCharr(ByVal LoadValue As String, ByVal iUnits As Integer) As String
+    Friend Shared Function LoadCharr(ByVal LoadValue As String, ByVal iUnits As Integer) As String
         Dim Loadvar As String = ""
 
         LoadValue = LoadValue.Replace("k", String.Empty)
@@ -2642,7 +2642,7 @@ Public Class FunWriteLoadFile
     ''' Same scheme as LoadCharr for pressures. The unit system comes from GlobVar_frm02.iUNITS, not
     ''' from a parameter.
     ''' </summary>
-    Private Function PressureChar(ByVal PressureValue As String) As String
+    Friend Shared Function PressureChar(ByVal PressureValue As String) As String
         Dim Loadvar As String = ""
 
         PressureValue = PressureValue.Replace("k", String.Empty)
@@ -2748,7 +2748,7 @@ Public Class FunWriteLoadFile
     ''' Same scheme for speeds, with one-digit codes. The letters of "km/h" and "mph" are stripped
     ''' before the numeric comparison.
     ''' </summary>
-    Private Function SpeedChar(ByVal SpeedValue As String) As String
+    Friend Shared Function SpeedChar(ByVal SpeedValue As String) As String
         Dim Loadvar As String = ""
 
         SpeedValue = SpeedValue.Replace("k", String.Empty)

@@ -377,37 +377,37 @@ Public Class frm07UserPreLoadCase
                 ' Each assignment raises that box's TextChanged handler, which stores the value in
                 ' its field. The shape is checked last, so its handler computes the contact size
                 ' from those fields.
-                txtTirePressure.Text = dTIREPRESSURE
-                txtTireLoad.Text = dTIRELOAD
-                txtL1.Text = dL1
-                txtL2.Text = dL2
-                txtS1.Text = dS1
+                txtTirePressure.Text = GlobVar_frm07.dTIREPRESSURE
+                txtTireLoad.Text = GlobVar_frm07.dTIRELOAD
+                txtL1.Text = GlobVar_frm07.dL1
+                txtL2.Text = GlobVar_frm07.dL2
+                txtS1.Text = GlobVar_frm07.dS1
 
-                txtCircleCalR.Text = dCIRR
+                txtCircleCalR.Text = GlobVar_frm07.dCIRR
                 rbCircle.Checked = True
             ElseIf sSELUSERPRELOADGEO = "Ellipse" Then
                 txtAXLENAME.Text = sAXLEID
-                txtTirePressure.Text = dTIREPRESSURE
-                txtTireLoad.Text = dTIRELOAD
-                txtL1.Text = dL1
-                txtL2.Text = dL2
-                txtS1.Text = dS1
+                txtTirePressure.Text = GlobVar_frm07.dTIREPRESSURE
+                txtTireLoad.Text = GlobVar_frm07.dTIRELOAD
+                txtL1.Text = GlobVar_frm07.dL1
+                txtL2.Text = GlobVar_frm07.dL2
+                txtS1.Text = GlobVar_frm07.dS1
 
-                txtEllipseCalL.Text = dELLL
+                txtEllipseCalL.Text = GlobVar_frm07.dELLL
                 rbEllipse.Checked = True
             ElseIf sSELUSERPRELOADGEO = "Rectangle" Then
                 txtAXLENAME.Text = sAXLEID
-                txtTirePressure.Text = dTIREPRESSURE
-                txtTireLoad.Text = dTIRELOAD
+                txtTirePressure.Text = GlobVar_frm07.dTIREPRESSURE
+                txtTireLoad.Text = GlobVar_frm07.dTIRELOAD
                 ' The ratio goes in before rbRectangle is checked, so the rectangle handler finds
                 ' a positive ratio and sets flag 5.
-                txtRectAspRatio.Text = dRECTASP
-                txtL1.Text = dL1
-                txtL2.Text = dL2
-                txtS1.Text = dS1
+                txtRectAspRatio.Text = GlobVar_frm07.dRECTASP
+                txtL1.Text = GlobVar_frm07.dL1
+                txtL2.Text = GlobVar_frm07.dL2
+                txtS1.Text = GlobVar_frm07.dS1
 
-                txtRectCala.Text = dRECTA
-                txtRectCalb.Text = dRECTB
+                txtRectCala.Text = GlobVar_frm07.dRECTA
+                txtRectCalb.Text = GlobVar_frm07.dRECTB
                 rbRectangle.Checked = True
 
             End If
@@ -706,11 +706,11 @@ Public Class frm07UserPreLoadCase
         Else
             sAXLEID = s_axlename
         End If
-        dTIREPRESSURE = d_tirepressure
-        dTIRELOAD = d_tireload
-        dL1 = d_l1
-        dL2 = d_l2
-        dS1 = d_s1
+        GlobVar_frm07.dTIREPRESSURE = d_tirepressure
+        GlobVar_frm07.dTIRELOAD = d_tireload
+        GlobVar_frm07.dL1 = d_l1
+        GlobVar_frm07.dL2 = d_l2
+        GlobVar_frm07.dS1 = d_s1
 
         dFRICTION = d_friccoeff
         iFRICTION = i_fric
@@ -719,7 +719,7 @@ Public Class frm07UserPreLoadCase
             ' across, and one diameter plus L1 and L2 along.
             d_LoadBlock = d_cirr / 9
 
-            dCIRR = d_cirr
+            GlobVar_frm07.dCIRR = d_cirr
 
             dimageL1 = d_l1
             dimageL2 = d_l2
@@ -748,7 +748,7 @@ Public Class frm07UserPreLoadCase
             ' half-sizes are 0.5 L and 0.3 L.
             d_LoadBlock = d_elll / 22
 
-            dELLL = d_elll
+            GlobVar_frm07.dELLL = d_elll
             dimageL1 = d_l1
             dimageL2 = d_l2
             dimageS1 = d_s1
@@ -780,9 +780,9 @@ Public Class frm07UserPreLoadCase
             dimageYC = d_rectb * 0.5
             dimageXE = d_recta * 0.5
             dimageYE = d_rectb * 0.5
-            dRECTA = d_recta
-            dRECTB = d_rectb
-            dRECTASP = d_rectasp
+            GlobVar_frm07.dRECTA = d_recta
+            GlobVar_frm07.dRECTB = d_rectb
+            GlobVar_frm07.dRECTASP = d_rectasp
             'calc. for area loading
             dLOADAREAWIDTH = d_rectb + d_s1
             dLOADAREALENGTH = d_recta + d_l1 + d_l2

@@ -30,7 +30,7 @@ Partial Public Class frm07_05nonhigh
         iNOOFFRONTTIRESc = i_NoofFTire
         iNOOFREARTIRESc = i_NoofRTire
 
-        sTIRETYPEc = cbbTireType.SelectedItem
+        GlobVar_frm07_05.sTIRETYPEc = cbbTireType.SelectedItem
         iTIRETYPEINDEXc = cbbTireType.SelectedIndex
 
 

@@ -94,7 +94,7 @@ Public Class frm07_06
         txtTypeVehi.Text = sVEHICLETYPEc
         txtManufact.Text = sVEHICLEMANUc
         txtTireLoad.Text = FormatNumber(d_ftireload, 0)
-        txtTireType.Text = sTIRETYPEc
+        txtTireType.Text = GlobVar_frm07_05.sTIRETYPEc
         ' Pressure is load over loaded area: 100 kN on 0.2 m² gives 500 kPa. A zero area gives
         ' infinity or NaN in Double rather than an exception.
         d_pressure = dFRONTTIRELOADc / dLOADEDAREAc
@@ -113,12 +113,12 @@ Public Class frm07_06
             txtRollFric.Enabled = False
         ElseIf iFRM07_06NOOFLOAD > 0 Then
             ' Axle first, then shape, as on the first visit.
-            cbbAxleAnalysis.SelectedIndex = iSELAXLE
+            cbbAxleAnalysis.SelectedIndex = GlobVar_frm07_06.iSELAXLE
             If iLOADSHAPE = 0 Then
                 ' Checking the radio runs its handler, which recomputes the radius. The stored
                 ' dCIRR then replaces it.
                 rbCircle.Checked = True
-                d_cirr = dCIRR
+                d_cirr = GlobVar_frm07_06.dCIRR
                 If iUNITS = 0 Then
                     txtCircleCalR.Text = FormatNumber(CStr(d_cirr), 1)
                 ElseIf iUNITS = 1 Then
@@ -126,7 +126,7 @@ Public Class frm07_06
                 End If
             ElseIf iLOADSHAPE = 1 Then
                 rbEllipse.Checked = True
-                d_elll = dELLL
+                d_elll = GlobVar_frm07_06.dELLL
                 If iUNITS = 0 Then
                     txtEllipseCalL.Text = FormatNumber(CStr(d_elll), 1)
                 ElseIf iUNITS = 1 Then
@@ -134,9 +134,9 @@ Public Class frm07_06
                 End If
             ElseIf iLOADSHAPE = 2 Then
                 rbRectangle.Checked = True
-                d_recta = dRECTa
-                d_rectb = dRECTb
-                d_rectasp = dRECTASP
+                d_recta = GlobVar_frm07_06.dRECTa
+                d_rectb = GlobVar_frm07_06.dRECTb
+                d_rectasp = GlobVar_frm07_06.dRECTASP
                 ' Setting the ratio runs its TextChanged handler. That handler marks the shape
                 ' ready and recomputes d_recta and d_rectb from the current load and pressure.
                 txtRectAspRatio.Text = d_rectasp
@@ -474,8 +474,8 @@ Public Class frm07_06
         ' of them, so the plain globals keep the last committed load case.
         sLCASE = sLCASEc
         iLCASENO = iLCASENOc
-        iSELAXLE = cbbAxleAnalysis.SelectedIndex
-        sSELAXLE = cbbAxleAnalysis.SelectedItem
+        GlobVar_frm07_06.iSELAXLE = cbbAxleAnalysis.SelectedIndex
+        GlobVar_frm07_06.sSELAXLE = cbbAxleAnalysis.SelectedItem
         If chbRollFric.Checked = True Then
             iFRICTYPE = 0
             dFRIC = txtRollFric.Text
@@ -486,15 +486,15 @@ Public Class frm07_06
             iFRICTYPE = -1
             dFRIC = 0
         End If
-        dTIRELOAD = txtTireLoad.Text
-        dTIREPRESSURE = txtTirePressure.Text
+        GlobVar_frm07_06.dTIRELOAD = txtTireLoad.Text
+        GlobVar_frm07_06.dTIREPRESSURE = txtTirePressure.Text
         dXL1 = d_xl1
         dXS1 = d_xs1
 
         If rbCircle.Checked = True Then
             ' The cell is R/9, so the diameter 2R spans 18 cells.
             d_tempdx = d_cirr / 9
-            dCIRR = d_cirr
+            GlobVar_frm07_06.dCIRR = d_cirr
             sLOADSHAPE = "Circle"
             iLOADSHAPE = 0
 
@@ -522,7 +522,7 @@ Public Class frm07_06
         ElseIf rbEllipse.Checked = True Then
             ' The cell is L/22, so the length L spans 22 cells along X.
             d_tempdx = d_elll / 22
-            dELLL = d_elll
+            GlobVar_frm07_06.dELLL = d_elll
             sLOADSHAPE = "Ellipse"
             dimageL1 = d_xl1
             dimageL2 = 0
@@ -546,9 +546,9 @@ Public Class frm07_06
             ' The cell is a/18, so side a spans 18 cells along X.
             d_tempdx = d_recta / 18
             sLOADSHAPE = "Rectangle"
-            dRECTASP = d_rectasp
-            dRECTa = d_recta
-            dRECTb = d_rectb
+            GlobVar_frm07_06.dRECTASP = d_rectasp
+            GlobVar_frm07_06.dRECTa = d_recta
+            GlobVar_frm07_06.dRECTb = d_rectb
             dimageL1 = d_xl1
             dimageL2 = 0
             dimageS1 = d_xs1
@@ -581,15 +581,15 @@ Public Class frm07_06
         sREARAXLECONFIG = sREARAXLECONFIGc
         iNOOFFRONTTIRES = iNOOFFRONTTIRESc
         iNOOFREARTIRES = iNOOFREARTIRESc
-        dL1 = dL1c
-        dL2 = dL2c
-        dS1 = dS1c
+        GlobVar_frm07_05.dL1 = dL1c
+        GlobVar_frm07_05.dL2 = dL2c
+        GlobVar_frm07_05.dS1 = dS1c
         iFINALWHEELTOANALYSIS = iFINALWHEELTOANALYSISc
         iREARWHEELTOANALYSIS = iREARWHEELTOANALYSISc
         iFRONTWHEELTOANALYSIS = iFRONTWHEELTOANALYSISc
         dEDGETOLC = dEDGETOLCc
-        sTIRETYPE = sTIRETYPEc
-        iTIRETYPEINDEX = iTIRETYPEINDEXc
+        GlobVar_frm07_05.sTIRETYPE = GlobVar_frm07_05.sTIRETYPEc
+        GlobVar_frm07_05.iTIRETYPEINDEX = iTIRETYPEINDEXc
         dLOADEDAREA = dLOADEDAREAc
         dFRONTEMPTYLOAD = dFRONTEMPTYLOADc
         dREAREMPTYLOAD = dREAREMPTYLOADc
@@ -971,7 +971,7 @@ Public Class frm07_06
 
     Private Sub btnPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrevious.Click
         ' iPRECLICK is set before the previous step is reopened, owned by frm01NEW.
-        iPRECLICK = 1
+        GlobVar_frm07_06.iPRECLICK = 1
         frm07_05nonhigh.Show(frm01NEW)
         Me.Close()
     End Sub

@@ -93,17 +93,17 @@ Partial Public Class frm07_1Userdataload
         ElseIf iFRM07_1NOOFLOAD > 0 Then
 
             ' iPREClICK 1 restores the "c" set of saved values instead of the main set.
-            If (iPREClICK <> 1) Then
+            If (GlobVar_frm07_2.iPREClICK <> 1) Then
 
                 'Tire Type
                 lbTireType.SelectedIndex = -1 ' [20160602]
-                lbTireType.SelectedItem = sTIRETYPE
+                lbTireType.SelectedItem = GlobVar_frm07_1.sTIRETYPE
 
                 'tIRE mEASUREMENT DEVICE
-                lbTireConfig.SelectedItem = sMEASDEVICE
+                lbTireConfig.SelectedItem = GlobVar_frm07_1.sMEASDEVICE
 
                 'Tire Pressure
-                lbTirePressure.SelectedItem = sTIREPRESSURE
+                lbTirePressure.SelectedItem = GlobVar_frm07_1.sTIREPRESSURE
 
                 'Speed
                 lbSpeed.SelectedItem = sSPEED
@@ -154,15 +154,15 @@ Partial Public Class frm07_1Userdataload
                 End If
 
 
-            ElseIf (iPREClICK = 1) Then
+            ElseIf (GlobVar_frm07_2.iPREClICK = 1) Then
 
                 ' The flag is cleared before restoring, so the next load uses the main set unless
                 ' something sets it again.
-                iPREClICK = 0
+                GlobVar_frm07_2.iPREClICK = 0
 
                 'Tire Type
                 lbTireType.SelectedIndex = -1 ' [20160602]
-                lbTireType.SelectedItem = sTIRETYPEc
+                lbTireType.SelectedItem = GlobVar_frm07_1.sTIRETYPEc
 
                 'tIRE mEASUREMENT DEVICE
                 lbTireConfig.SelectedItem = sMEASDEVICEc

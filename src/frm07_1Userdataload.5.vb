@@ -82,14 +82,14 @@ Partial Public Class frm07_1Userdataload
                         End If
                     Next
                     iLOADTYPEc = loadtype
-                    sTIRETYPEc = lbTireType.SelectedItem
+                    GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                     sTIRETYPENOc = s_tiretypeno
                     sMEASDEVICEc = lbTireConfig.SelectedItem
                     sMEASDEVICESDUALc = s_measurementdevice
                     sTIREPRESSUREc = lbTirePressure.SelectedItem
                     sTIREPRESSURENOc = PressureChar(lbTirePressure.SelectedItem)
                     sTIRELOADc = s_tireload
-                    dTIREINTERLOADc = Loadcharremove(s_tireload)
+                    dTIREINTERLOADc = LoadNumberSplit(s_tireload)
                     sSPEEDc = lbSpeed.SelectedItem
                     sSPEEDNOc = SpeedChar(lbSpeed.SelectedItem)
                     sDATABASENAMEc = s_database
@@ -165,14 +165,14 @@ Partial Public Class frm07_1Userdataload
                         End If
                     Next
                     iLOADTYPEc = loadtype
-                    sTIRETYPEc = lbTireType.SelectedItem
+                    GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                     sTIRETYPENOc = s_tiretypeno
                     sMEASDEVICEc = lbTireConfig.SelectedItem
                     sMEASDEVICESDUALc = s_measurementdevice
                     sTIREPRESSUREc = lbTirePressure.SelectedItem
                     sTIREPRESSURENOc = PressureChar(lbTirePressure.SelectedItem)
                     sTIRELOADc = s_tireload
-                    dTIREINTERLOADc = Loadcharremove(s_tireload)
+                    dTIREINTERLOADc = LoadNumberSplit(s_tireload)
                     sSPEEDc = lbSpeed.SelectedItem
                     sSPEEDNOc = SpeedChar(lbSpeed.SelectedItem)
                     sDATABASENAMEc = s_database
@@ -236,14 +236,14 @@ Partial Public Class frm07_1Userdataload
                             End If
                         Next
                         iLOADTYPEc = loadtype
-                        sTIRETYPEc = lbTireType.SelectedItem
+                        GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                         sTIRETYPENOc = s_tiretypeno
                         sMEASDEVICEc = lbTireConfig.SelectedItem
                         sMEASDEVICESDUALc = s_measurementdevice
                         sTIREPRESSUREc = lbTirePressure.SelectedItem
                         sTIREPRESSURENOc = PressureChar(lbTirePressure.SelectedItem)
                         sTIRELOADc = s_tireload
-                        dTIREINTERLOADc = Loadcharremove(s_tireload)
+                        dTIREINTERLOADc = LoadNumberSplit(s_tireload)
                         sSPEEDc = lbSpeed.SelectedItem
                         sSPEEDNOc = SpeedChar(lbSpeed.SelectedItem)
                         sDATABASENAMEc = s_database
@@ -311,14 +311,14 @@ Partial Public Class frm07_1Userdataload
                             End If
                         Next
                         iLOADTYPEc = loadtype
-                        sTIRETYPEc = lbTireType.SelectedItem
+                        GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                         sTIRETYPENOc = s_tiretypeno
                         sMEASDEVICEc = lbTireConfig.SelectedItem
                         sMEASDEVICESDUALc = s_measurementdevice
                         sTIREPRESSUREc = lbTirePressure.SelectedItem
                         sTIREPRESSURENOc = PressureChar(lbTirePressure.SelectedItem)
                         sTIRELOADc = s_tireload
-                        dTIREINTERLOADc = Loadcharremove(s_tireload)
+                        dTIREINTERLOADc = LoadNumberSplit(s_tireload)
                         sSPEEDc = lbSpeed.SelectedItem
                         sSPEEDNOc = SpeedChar(lbSpeed.SelectedItem)
                         sDATABASENAMEc = s_database
@@ -351,7 +351,7 @@ Partial Public Class frm07_1Userdataload
 
                 If chbRollFri.Checked = False And chbBrackFri.Checked = False Then
                     iLOADTYPEc = loadtype
-                    sTIRETYPEc = lbTireType.SelectedItem
+                    GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                     sTIRETYPENOc = s_tiretypeno
                     sMEASDEVICEc = lbTireConfig.SelectedItem
                     sMEASDEVICESDUALc = s_measurementdevice
@@ -385,7 +385,7 @@ Partial Public Class frm07_1Userdataload
 
                 ElseIf chbRollFricD.Checked = True Then
                     iLOADTYPEc = loadtype
-                    sTIRETYPEc = lbTireType.SelectedItem
+                    GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                     sTIRETYPENOc = s_tiretypeno
                     sMEASDEVICEc = lbTireConfig.SelectedItem
                     sMEASDEVICESDUALc = s_measurementdevice
@@ -418,7 +418,7 @@ Partial Public Class frm07_1Userdataload
                         MsgBox("Rolling friction coefficient should be less than 1")
                     ElseIf IsNumeric(txtRollFri.Text) And CDbl(txtRollFri.Text) > 0 And CDbl(txtRollFri.Text) < 1 Then
                         iLOADTYPEc = loadtype
-                        sTIRETYPEc = lbTireType.SelectedItem
+                        GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                         sTIRETYPENOc = s_tiretypeno
                         sMEASDEVICEc = lbTireConfig.SelectedItem
                         sMEASDEVICESDUALc = s_measurementdevice
@@ -457,7 +457,7 @@ Partial Public Class frm07_1Userdataload
 
                         iLOADTYPEc = loadtype
 
-                        sTIRETYPEc = lbTireType.SelectedItem
+                        GlobVar_frm07_1.sTIRETYPEc = lbTireType.SelectedItem
                         sTIRETYPENOc = s_tiretypeno
                         sMEASDEVICEc = lbTireConfig.SelectedItem
                         sMEASDEVICESDUALc = s_measurementdevice

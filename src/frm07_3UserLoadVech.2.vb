@@ -199,7 +199,7 @@ Partial Public Class frm07_3UserLoadVech
 
             ' When iPRECLICK is 1, the values come from the c-suffixed set instead of the primary
             ' set; the two branches otherwise do the same work.
-            If iPRECLICK <> 1 Then
+            If GlobVar_frm07_4.iPRECLICK <> 1 Then
 
                 btnNext.Enabled = True
 
@@ -282,10 +282,10 @@ Partial Public Class frm07_3UserLoadVech
                 btnNext.Enabled = True
 
 
-            ElseIf iPRECLICK = 1 Then
+            ElseIf GlobVar_frm07_4.iPRECLICK = 1 Then
 
 
-                iPRECLICK = 1
+                GlobVar_frm07_4.iPRECLICK = 1
 
                 btnNext.Enabled = True
                 txtAL1.Text = dAL1c

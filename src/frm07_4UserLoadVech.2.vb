@@ -88,12 +88,12 @@ Partial Public Class frm07_4UserLoadVech
         ElseIf iFRM07_4NOOFLOAD > 0 Then ' The tire and load information has already been defined for prior to this loading of frm07_4
             ' iPRECLICK = 1 marks a return after the number of loading conditions changed. In that
             ' case the database branch checks whether the saved list selections still apply.
-            If iPRECLICK <> 1 Then
+            If GlobVar_frm07_4.iPRECLICK <> 1 Then
                 If iSELLOADTYPE = 0 Then    ' iSELLOADTYPE = 0 here, meaning the selected loading type is a predefined tire.
 
-                    cbbSelAxle.SelectedIndex = iSELAXLE
-                    d_tireload = dTIRELOAD                  ' Get the value of tireload from frm007_4 from previous setting
-                    d_tirepressure = dTIREPRESSURE          ' Get the value of tire pressure from frm007_4 from previous setting
+                    cbbSelAxle.SelectedIndex = GlobVar_frm07_4.iSELAXLE
+                    d_tireload = GlobVar_frm07_4.dTIRELOAD                  ' Get the value of tireload from frm007_4 from previous setting
+                    d_tirepressure = GlobVar_frm07_4.dTIREPRESSURE          ' Get the value of tire pressure from frm007_4 from previous setting
                     i_seluserpreloadgeo = iSELLOADGEO       ' Get the value of loading area geometry from frm007_4 from previous setting
                     rbPreDefinedTire.Checked = True         ' Set the adio button of the tire load to checked
                     ' Geometry codes are 0 for circle, 1 for ellipse and 2 for rectangle. Any
@@ -127,13 +127,13 @@ Partial Public Class frm07_4UserLoadVech
                         End If
                     End If
                 ElseIf iSELLOADTYPE = 1 Then    ' iSELLOADTYPE = 1 here, meaning the selected loading type is from the treadmill database.
-                    cbbSelAxle.SelectedIndex = iSELAXLE
+                    cbbSelAxle.SelectedIndex = GlobVar_frm07_4.iSELAXLE
                     rbTireData.Checked = True
                     ' The lists were emptied above, so these indexes hold only if choosing the
                     ' axle and checking rbTireData have refilled them. A ListBox throws
                     ' ArgumentOutOfRangeException for an index at or past its item count. Type,
                     ' configuration, pressure and speed are set in that order.
-                    lbTireType.SelectedIndex = iTIRETYPEINDEX
+                    lbTireType.SelectedIndex = GlobVar_frm07_4.iTIRETYPEINDEX
                     lbTireConfig.SelectedIndex = iMEASDEVICEINDEX
                     lbTirePressure.SelectedIndex = iTIREPRESSUREINDEX
                     lbSpeed.SelectedIndex = iSPEEDINDEX
@@ -163,14 +163,14 @@ Partial Public Class frm07_4UserLoadVech
                         txtBrakeFricDLoadV.Text = d_fricdb
                     End If
                 End If
-            ElseIf iPRECLICK = 1 Then              ' Changes to the numbers of loading conditions
+            ElseIf GlobVar_frm07_4.iPRECLICK = 1 Then              ' Changes to the numbers of loading conditions
                 '   Checking what is the previous vehicle loading condition is (predefined tire or treadmill database tire?)
                 If iSELLOADTYPE = 0 Then
-                    d_tireload = dTIRELOAD                  ' Get the value of tireload from frm007_4 from previous setting
-                    d_tirepressure = dTIREPRESSURE          ' Get the value of tire pressure from frm007_4 from previous setting
+                    d_tireload = GlobVar_frm07_4.dTIRELOAD                  ' Get the value of tireload from frm007_4 from previous setting
+                    d_tirepressure = GlobVar_frm07_4.dTIREPRESSURE          ' Get the value of tire pressure from frm007_4 from previous setting
                     i_seluserpreloadgeo = iSELLOADGEO       ' Get the value of loading area geometry from frm007_4 from previous setting
                     rbPreDefinedTire.Checked = True         ' Set the adio button of the tire load to checked
-                    cbbSelAxle.SelectedIndex = iSELAXLE
+                    cbbSelAxle.SelectedIndex = GlobVar_frm07_4.iSELAXLE
                     If iSELLOADGEO = 0 Then                 '  Circle
                         rbCircle.Checked = True             ' Circle radio button checked
                         txtCircleCalR.Text = dCIRCALR       ' Defined the circle radius 
@@ -198,15 +198,15 @@ Partial Public Class frm07_4UserLoadVech
                 ElseIf iSELLOADTYPE = 1 Then
                     Dim s_axle As String = ""
                     rbTireData.Checked = True
-                    cbbSelAxle.SelectedIndex = iSELAXLE
+                    cbbSelAxle.SelectedIndex = GlobVar_frm07_4.iSELAXLE
 
                     ' Axle indexes 0, 1 and 2 pick sSAXLECONFIGc, sDAXLECONFIGc or sTAXLECONFIGc.
                     ' Any other index leaves s_axle empty for the comparison below.
-                    If iSELAXLE = 0 Then
+                    If GlobVar_frm07_4.iSELAXLE = 0 Then
                         s_axle = sSAXLECONFIGc
-                    ElseIf iSELAXLE = 1 Then
+                    ElseIf GlobVar_frm07_4.iSELAXLE = 1 Then
                         s_axle = sDAXLECONFIGc
-                    ElseIf iSELAXLE = 2 Then
+                    ElseIf GlobVar_frm07_4.iSELAXLE = 2 Then
                         s_axle = sTAXLECONFIGc
                     End If
                     ' If List (treadmill) has changed since last setting, make the selection of treadmill = -1
@@ -218,7 +218,7 @@ Partial Public Class frm07_4UserLoadVech
                         lbTirePressure.SelectedIndex = -1
                         lbSpeed.SelectedIndex = -1
                     Else
-                        lbTireType.SelectedIndex = iTIRETYPEINDEX
+                        lbTireType.SelectedIndex = GlobVar_frm07_4.iTIRETYPEINDEX
                         lbTireConfig.SelectedIndex = iMEASDEVICEINDEX
                         lbTirePressure.SelectedIndex = iTIREPRESSUREINDEX
                         lbSpeed.SelectedIndex = iSPEEDINDEX
@@ -246,7 +246,7 @@ Partial Public Class frm07_4UserLoadVech
                     End If
                     ' iPRECLICK is cleared only in this database branch, so a later opening takes
                     ' the normal restore path. The predefined-tire branch leaves it at 1.
-                    iPRECLICK = 0
+                    GlobVar_frm07_4.iPRECLICK = 0
                 End If
             End If
 

@@ -20,7 +20,7 @@ Partial Public Class frm07_4UserLoadVech
                 Dim s_pressuresplit As String
                 ' The returned code is matched against two-character strings ("01", "02" and so
                 ' on) below. A code with no matching branch leaves the load data unchanged.
-                s_pressuresplit = Userdataload1.PressureChar(lbTirePressure.SelectedItem.ToString)
+                s_pressuresplit = FunWriteLoadFile.PressureChar(lbTirePressure.SelectedItem.ToString)
 
                 ' Speed and OK stay disabled while the lists are rebuilt, so neither can be used
                 ' with a half-built speed or load set. OK is not re-enabled anywhere in this

@@ -74,7 +74,7 @@ Partial Public Class frm07_4UserLoadVech
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrevious.Click
         ' iPRECLICK = 1 tells the axle handler not to overwrite dTIRELOADpx and sSELAXLETYPEpx
         ' when this screen is used again.
-        iPRECLICK = 1
+        GlobVar_frm07_4.iPRECLICK = 1
         Me.Close()
         frm07_3UserLoadVech.Show(frm01NEW)
     End Sub
@@ -90,7 +90,7 @@ Partial Public Class frm07_4UserLoadVech
         'change load and fric based on selindex
         If cbbSelAxle.SelectedIndex = 0 Then  ' steer axle
             ' Change Number and selaxle type
-            If iPRECLICK = 1 Then
+            If GlobVar_frm07_4.iPRECLICK = 1 Then
             Else
                 ' The px load and axle type are updated only when the screen was not reached
                 ' through the back button.
@@ -107,7 +107,7 @@ Partial Public Class frm07_4UserLoadVech
             i_selAxle = 0
         ElseIf cbbSelAxle.SelectedIndex = 1 Then
             ' Change Number and selaxle type
-            If iPRECLICK = 1 Then
+            If GlobVar_frm07_4.iPRECLICK = 1 Then
             Else
                 dTIRELOADpx = d_dtireload
                 sSELAXLETYPEpx = sDAXLECONFIGc
@@ -119,7 +119,7 @@ Partial Public Class frm07_4UserLoadVech
             i_selAxle = 1
         ElseIf cbbSelAxle.SelectedIndex = 2 Then
             ' Change Number and selaxle type
-            If iPRECLICK = 1 Then
+            If GlobVar_frm07_4.iPRECLICK = 1 Then
             Else
                 dTIRELOADpx = d_ttireload
                 sSELAXLETYPEpx = sTAXLECONFIGc
