@@ -851,7 +851,7 @@ Public Class FunWriteLoadFile
     ''' same count, so the grid always has as many points in Y as in X, even though the two cell
     ''' sizes differ.
     ''' </summary>
-    Private Shared Function NoofFourierAreaDiv(ByVal _LoadAreaLength As Double, ByVal _Dx As Double) As Integer
+    Friend Shared Function NoofFourierAreaDiv(ByVal _LoadAreaLength As Double, ByVal _Dx As Double) As Integer
         Dim NOAREADIV As Integer = 1
         NoofFourierAreaDiv = 1
         ' The raw count is 3.2 times the area length in cells, minus one. Assigning it to an

@@ -1,6 +1,82 @@
 Partial Public Class frm07_05nonhigh
     Inherits System.Windows.Forms.Form
 
+    Private Sub frm07_05nonhigh_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim iType, iManu, iPID, iTire As Integer
+        Dim dFront, dRear, dPay, dFrontP, dRearP, dLC, dArea As Double
+
+        Me.BringToFront()
+        frm04LoadCases.Close()
+        frm01NEW.Enabled = False
+        frm01NEW.tvInput.Enabled = False
+        frm01NEW.tvProject.Enabled = False
+        frm01NEW.tvProInfo.Enabled = False
+        frm01NEW.tvResults.Enabled = False
+        frm01NEW.tvInput.Nodes.Item(0).Nodes(0).BackColor = Color.FromKnownColor(KnownColor.Highlight)
+        iFRMLOADFINISH = 0
+
+        ' The catalogue gives lengths in m, loads in kN and loaded areas in sq.in.
+        If iUNITS = 1 Then
+            d_lfactor = 1
+            d_ffactor = 1
+            d_afactor = 0.00064516
+            i_noofldigits = 2
+            i_nooffdigits = 2
+            lblLoadAreaU.Text = "sq.m"
+        Else
+            d_lfactor = 39.37007874
+            d_ffactor = 224.8089431
+            d_afactor = 1
+            i_noofldigits = 1
+            i_nooffdigits = 0
+            lblLoadAreaU.Text = "sq.in"
+        End If
+        lblL1u.Text = sLENGTHUNIT
+        lblL2U.Text = sLENGTHUNIT
+        lblS1u.Text = sLENGTHUNIT
+        lblEdgeFtoLCU.Text = sLENGTHUNIT
+        lblLoadCenterU.Text = sLENGTHUNIT
+        lblFrontLoadEU.Text = sFORCEUNIT
+        lblRearLoadEU.Text = sFORCEUNIT
+        lblPayLoadU.Text = sFORCEUNIT
+        lblFrontAxleLU.Text = sFORCEUNIT
+        lblRearAxleLU.Text = sFORCEUNIT
+
+        lbManufact.Enabled = False
+        lbProductID.Enabled = False
+        gbVehicleDim.Enabled = False
+        gbWheelLoad.Enabled = False
+        gbTire.Enabled = False
+        btnNext.Enabled = False
+        btnOK.Enabled = False
+
+        If iFRM07_05NOOFLOAD > 0 Then
+            ' Previous on frm07_06 brings back the values of the last Next, otherwise those of
+            ' the last OK.
+            If GlobVar_frm07_06.iPRECLICK = 1 Then
+                GlobVar_frm07_06.iPRECLICK = 0
+                iType = iVEHICLETYPEINDEXc : iManu = iVEHICLEMANUINDEXc : iPID = iVEHICLEPIDINDEXc : iTire = iTIRETYPEINDEXc
+                dFront = dFRONTEMPTYLOADc : dRear = dREAREMPTYLOADc : dPay = dPAYLOADc
+                dFrontP = dFRONTAXLELOADPc : dRearP = dREARAXLELOADPc : dLC = dLOADCENTERc : dArea = dLOADEDAREAc
+            Else
+                iType = iVEHICLETYPEINDEX : iManu = iVEHICLEMANUINDEX : iPID = iVEHICLEPIDINDEX : iTire = GlobVar_frm07_05.iTIRETYPEINDEX
+                dFront = dFRONTEMPTYLOAD : dRear = dREAREMPTYLOAD : dPay = dPAYLOAD
+                dFrontP = dFRONTAXLELOADP : dRearP = dREARAXLELOADP : dLC = dLOADCENTER : dArea = dLOADEDAREA
+            End If
+            lbTypeVehicle.SelectedIndex = iType
+            lbManufact.SelectedIndex = iManu
+            lbProductID.SelectedIndex = iPID
+            cbbTireType.SelectedIndex = iTire
+            If cbbTireType.SelectedItem = "Other" Then txtLoadedarea.Text = dArea
+            txtFrontTireELoad.Text = FormatNumber(dFront, i_nooffdigits)
+            txtRearTireELoad.Text = FormatNumber(dRear, i_nooffdigits)
+            If iType = 1 Then txtLoadCenter.Text = dLC
+            txtFrontAxleLoadPer.Text = dFrontP
+            txtRearAxleLoadPer.Text = dRearP
+            txtPayLoad.Text = dPay
+        End If
+    End Sub
+
     Private Sub txtLoadedarea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLoadedarea.TextChanged
 
         If IsNumeric(txtLoadedarea.Text) Then

@@ -344,6 +344,171 @@ Partial Public Class frm07_4UserLoadVech
     End Sub
 #End Region
 
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Dim d_tempdx As Double = 0
+        Dim i_tmp As Integer = 513
+        Dim s_file As String = ""
+        Dim i As Integer
+        Dim d_lf1 As Double = 1.0
+        Dim d_lf2 As Double = 1.0
+
+        If iLCASENO <> iLCASENOc Then
+            iFRM12DONE = 0
+            iFRM12NOOFLOAD = 0
+            iFRM13DONE = 0
+            iFRM13NOOFLOAD = 0
+            iFRM14DONE = 0
+            iFRM14NOOFLOAD = 0
+            frm01NEW.tvInput.Nodes(1).SelectedImageIndex = 0
+            frm01NEW.tvInput.Nodes(1).ImageIndex = 0
+            frm01NEW.tvInput.Nodes(2).SelectedImageIndex = 0
+            frm01NEW.tvInput.Nodes(2).ImageIndex = 0
+        End If
+        sLCASE = sLCASEc
+        iLCASENO = iLCASENOc
+
+        ' The truck of frm07_3UserLoadVech is committed with this load.
+        dAL1 = dAL1c : dAL2 = dAL2c : dH1 = dH1c : dH2 = dH2c : dH3 = dH3c
+        dD1 = dD1c : dD2 = dD2c : dD3 = dD3c : dW1 = dW1c : dW2 = dW2c : dSLOPE = dSLOPEc
+        dLOADEDRADIUS = dLOADEDRADIUSc : dDRIVEDLC = dDRIVEDLCc : dTRAILERDLC = dTRAILERDLCc
+        dSTEERBG = dSTEERBGc : dDRIVEBG = dDRIVEBGc : dTRAILERBG = dTRAILERBGc
+        dSTEERPUSHPRESSURE = dSTEERPUSHPRESSUREc : dDRIVEPUSHPRESSURE = dDRIVEPUSHPRESSUREc : dTRAILERPUSHPRESSURE = dTRAILERPUSHPRESSUREc
+        sSAXLECONFIG = sSAXLECONFIGc : iSAXLECONFIG = iSAXLECONFIGc : sDAXLECONFIG = sDAXLECONFIGc : iDAXLECONFIG = iDAXLECONFIGc
+        sTAXLECONFIG = sTAXLECONFIGc : iTAXLECONFIG = iTAXLECONFIGc
+        dSTOPDIST = dSTOPDISTc : dSPEEDATBRAKE = dSPEEDATBRAKEc : iBRAKINGCONDTION = iBRAKINGCONDTIONc
+        dDL1 = dDL1c : dTL1 = dTL1c : dDS1 = dDS1c : dTS1 = dTS1c
+        iDRIVENOOFTIRES = iDRIVENOOFTIRESc : iTRAILNOOFTIRES = iTRAILNOOFTIRESc
+        dSTEERTIRELOAD = dSTEERTIRELOADc : dDRIVETIRELOAD = dDRIVETIRELOADc : dTRAILTIRELOAD = dTRAILTIRELOADc
+        dSTEERFBC = dSTEERFBCc : dDRIVEFBC = dDRIVEFBCc : dTRAILFBC = dTRAILFBCc
+
+        GlobVar_frm07_4.iSELAXLE = cbbSelAxle.SelectedIndex
+        GlobVar_frm07_4.sSELAXLE = cbbSelAxle.SelectedItem
+        GlobVar_frm07_4.dTIRELOAD = d_tireload
+        iSELLOADTYPE = i_tiredataunitype
+        iFRCORFBC = i_friccondition
+
+        ' The axle's second axle and second tire of the working sketch.
+        dimageL2 = 0
+        If cbbSelAxle.SelectedIndex = 1 Then
+            dimageL1 = dDL1 : dimageS1 = dDS1
+        ElseIf cbbSelAxle.SelectedIndex = 2 Then
+            dimageL1 = dTL1 : dimageS1 = dTS1
+        Else
+            dimageL1 = 0 : dimageS1 = 0
+        End If
+
+        If i_tiredataunitype = 0 Then
+            iROLLFRICTYPE = i_fricutype
+            If i_friccondition = 0 Then dFC = d_fricur Else dFC = d_fricub
+            GlobVar_frm07_4.dTIREPRESSURE = d_tirepressure
+            iSELLOADGEO = i_seluserpreloadgeo
+            sSELLOADGEO = s_seluserpreloadgeo
+            dCIRCALR = d_cirr
+            dELLIPSEL = d_elll
+            dRECTASPRATIO = d_rectasp
+            dRECTCALA = d_recta
+            dRECTCALB = d_rectb
+            ' Cells of the shape templates: R/9, L/22 and a/18.
+            If i_seluserpreloadgeo = 0 Then
+                d_tempdx = d_cirr / 9
+                dimageXC = d_cirr : dimageXE = d_cirr : dimageYC = d_cirr : dimageYE = d_cirr
+            ElseIf i_seluserpreloadgeo = 1 Then
+                d_tempdx = d_elll / 22
+                dimageXC = d_elll * 0.5 : dimageXE = d_elll * 0.5 : dimageYC = d_elll * 0.5 * 0.6 : dimageYE = d_elll * 0.5 * 0.6
+            Else
+                d_tempdx = d_recta / 18
+                dimageXC = d_recta * 0.5 : dimageXE = d_recta * 0.5 : dimageYC = d_rectb * 0.5 : dimageYE = d_rectb * 0.5
+            End If
+        Else
+            iROLLFRICTYPE = i_fricdtype
+            If i_friccondition = 0 Then dFC = d_fricdr Else dFC = d_fricdb
+            GlobVar_frm07_4.sTIRETYPE = lbTireType.SelectedItem
+            GlobVar_frm07_4.iTIRETYPEINDEX = lbTireType.SelectedIndex
+            GlobVar_frm07_4.sMEASDEVICE = lbTireConfig.SelectedItem
+            iMEASDEVICEINDEX = lbTireConfig.SelectedIndex
+            GlobVar_frm07_4.sTIREPRESSURE = lbTirePressure.SelectedItem
+            iTIREPRESSUREINDEX = lbTirePressure.SelectedIndex
+            sAVGSPEED = lbSpeed.SelectedItem
+            iSPEEDINDEX = lbSpeed.SelectedIndex
+            GlobVar_frm07_4.sDATABASENAME = s_database
+            GlobVar_frm07_4.sMEASDEVICESDUAL = s_measurementdevice
+            GlobVar_frm07_4.sTIRETYPENO = s_tiretypeno
+            GlobVar_frm07_4.sTIREPRESSURENO = FunWriteLoadFile.PressureChar(lbTirePressure.SelectedItem)
+            GlobVar_frm07_4.sSPEEDNO = FunWriteLoadFile.SpeedChar(lbSpeed.SelectedItem)
+            ' The data files of the listed loads next to the tire load; one file when it is listed.
+            GlobVar_frm07_4.dTIREINTERMINLOAD = d_tireloadlist(0)
+            GlobVar_frm07_4.dTIREINTERMAXLOAD = d_tireloadlist(0)
+            For i = 0 To d_tireloadlist.GetUpperBound(0)
+                If d_tireloadlist(i) = d_tireload Then
+                    GlobVar_frm07_4.dTIREINTERMINLOAD = d_tireloadlist(i)
+                    GlobVar_frm07_4.dTIREINTERMAXLOAD = d_tireloadlist(i)
+                    Exit For
+                ElseIf i > 0 AndAlso d_tireloadlist(i - 1) < d_tireload And d_tireloadlist(i) > d_tireload Then
+                    GlobVar_frm07_4.dTIREINTERMINLOAD = d_tireloadlist(i - 1)
+                    GlobVar_frm07_4.dTIREINTERMAXLOAD = d_tireloadlist(i)
+                    Exit For
+                End If
+            Next
+            GlobVar_frm07_4.sTIREINTERMINLOADNO = FunWriteLoadFile.LoadCharr(CStr(GlobVar_frm07_4.dTIREINTERMINLOAD), iUNITS)
+            GlobVar_frm07_4.sTIREINTERMAXLOADNO = FunWriteLoadFile.LoadCharr(CStr(GlobVar_frm07_4.dTIREINTERMAXLOAD), iUNITS)
+            s_file = s_tiretypeno & s_measurementdevice & "_" & "P" & GlobVar_frm07_4.sTIREPRESSURENO & "L" & GlobVar_frm07_4.sTIREINTERMINLOADNO & "S" & GlobVar_frm07_4.sSPEEDNO & "_" & s_database
+            sINTERFILENAME1 = s_file
+            GlobVar_frm07_4.sINTERFILENAMEPATH1 = s_dataBaseFolder & "\" & s_file & ".txt"
+            If GlobVar_frm07_4.dTIREINTERMINLOAD = GlobVar_frm07_4.dTIREINTERMAXLOAD Then
+                sINTERFILENAME2 = ""
+                GlobVar_frm07_4.sINTERFILENAMEPATH2 = ""
+            Else
+                s_file = s_tiretypeno & s_measurementdevice & "_" & "P" & GlobVar_frm07_4.sTIREPRESSURENO & "L" & GlobVar_frm07_4.sTIREINTERMAXLOADNO & "S" & GlobVar_frm07_4.sSPEEDNO & "_" & s_database
+                sINTERFILENAME2 = s_file
+                GlobVar_frm07_4.sINTERFILENAMEPATH2 = s_dataBaseFolder & "\" & s_file & ".txt"
+                d_lf1 = (d_tireload - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                d_lf2 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - d_tireload) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+            End If
+            ' The measured contact area gives the centre and extents of the working sketch.
+            Dim frmLoadFile As New FunWriteLoadFile
+            If GlobVar_frm07_4.sINTERFILENAMEPATH2 = "" Then
+                frmLoadFile.InterReadVar(GlobVar_frm07_4.sINTERFILENAMEPATH1, GlobVar_frm07_4.sINTERFILENAMEPATH1, 1.0, 1.0, 1.0, 0, 0, iTFUNIT, iTLUNIT, dimageL1, dimageL2, dimageS1, iUNITS)
+            Else
+                frmLoadFile.InterReadVar(GlobVar_frm07_4.sINTERFILENAMEPATH1, GlobVar_frm07_4.sINTERFILENAMEPATH2, d_lf1, d_lf2, 1.0, 0, 0, iTFUNIT, iTLUNIT, dimageL1, dimageL2, dimageS1, iUNITS)
+            End If
+            If iUNITS = 0 Then d_tempdx = 0.1968503937007874 Else d_tempdx = 0.005
+        End If
+
+        dLOADAREAWIDTH = dimageYC + dimageYE + dimageS1
+        dLOADAREALENGTH = dimageXC + dimageXE + dimageL1 + dimageL2
+        i_tmp = FunWriteLoadFile.NoofFourierAreaDiv(dLOADAREALENGTH, d_tempdx)
+        iLOADNOOFDIVX = i_tmp
+        iLOADNOOFDIVY = i_tmp
+        dLOADINGAREACENTER = (i_tmp * d_tempdx + dLOADAREALENGTH) * 0.5
+        dRESDYX = dLOADINGAREACENTER
+
+        iFRM05DONE = 0
+        iFRM07DONE = 0
+        iFRM07_2DONE = 0
+        iFRM07_4DONE = 1
+        iFRM07_06DONE = 0
+        iFRM06DONE = 0
+        iFRM07_4NOOFLOAD = iFRM07_4NOOFLOAD + 1
+        iFRMLOADFINISH = 1
+        iFRMLOADSIGNAL = 1
+
+        frm01NEW.dgProInfo(1, 3).Value = "Semi-Trailor Truck Including Vehicle Dynamics"
+        frm01NEW.tvInput.Nodes(0).Nodes(0).SelectedImageIndex = 1
+        frm01NEW.tvInput.Nodes(0).Nodes(0).ImageIndex = 1
+
+        frm01NEW.Enabled = True
+        frm01NEW.tvProject.Enabled = True
+        frm01NEW.tvInput.Enabled = True
+        frm01NEW.tvProInfo.Enabled = True
+        frm01NEW.tvResults.Enabled = True
+        frm01NEW.tvInput.SelectedNode = Nothing
+        frm01NEW.btnRunAnalysis_enabled()
+
+        GC.Collect()
+        Me.Dispose()
+        Me.Close()
+    End Sub
+
     Private Sub btnCancel_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Load case 4 keeps iFRM07_3DONE because that case marks it done below.
         If iLCASENO <> 4 Then iFRM07_3DONE = 0
@@ -405,7 +570,7 @@ Partial Public Class frm07_4UserLoadVech
     End Sub
 
     Private Sub txtTireLoad1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTireLoad1.TextChanged
-
+        txtTireLoad_TextChanged(sender, e)
     End Sub
 
 #Region "Changes in Brake Checkbox"
