@@ -1058,7 +1058,7 @@ Public Class FunWriteLoadFile
             EmptyRow = 19
 
             If System.IO.File.Exists(GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE & "Rectangle_00A.dat") = True Then
-                Dim readtextLine As New System.IO.StreamReader(GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE & "Rectangle.dat")
+                Dim readtextLine As New System.IO.StreamReader(GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE & "Rectangle_00A.dat")
                 Dim readtxt As String = ""
                 Do While readtextLine.Peek <> -1
                     readtxt = readtextLine.ReadLine()

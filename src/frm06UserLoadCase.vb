@@ -275,7 +275,7 @@ GoEndProc:
             ReDim dSXZ(i_rowscount - 1)
             ReDim dSYZ(i_rowscount - 1)
 
-            iPOINTX = i_pointx
+            i_pointx.CopyTo(iPOINTX, 0)
             iPOINTY = i_pointy
             dSZZ = d_szz
             dSXZ = d_sxz

@@ -143,7 +143,7 @@ Public Class frm07_06
                 If iUNITS = 0 Then
                     txtRectCala.Text = FormatNumber(CStr(d_recta), 1)
                     txtRectCalb.Text = FormatNumber(CStr(d_rectb), 1)
-                ElseIf iUNITS = 0 Then
+                ElseIf iUNITS = 1 Then
                     txtRectCala.Text = FormatNumber(CStr(d_recta), 3)
                     txtRectCalb.Text = FormatNumber(CStr(d_rectb), 3)
                 End If
@@ -477,13 +477,13 @@ Public Class frm07_06
         GlobVar_frm07_06.iSELAXLE = cbbAxleAnalysis.SelectedIndex
         GlobVar_frm07_06.sSELAXLE = cbbAxleAnalysis.SelectedItem
         If chbRollFric.Checked = True Then
-            iFRICTYPE = 0
+            iFRICTYPE = 1
             dFRIC = txtRollFric.Text
         ElseIf chbBrakingFric.Checked = True Then
-            iFRICTYPE = 1
+            iFRICTYPE = 2
             dFRIC = txtBreakFric.Text
         Else
-            iFRICTYPE = -1
+            iFRICTYPE = 0
             dFRIC = 0
         End If
         GlobVar_frm07_06.dTIRELOAD = txtTireLoad.Text

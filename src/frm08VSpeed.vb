@@ -225,7 +225,7 @@ Public Class frm08VSpeed
         Me.btnOK.Font = New System.Drawing.Font(ThreeDMoveAnalysis.CGetFonts.FntFC.Families(1), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         frmUConvertVSpeed.Show()
     End Sub
 

@@ -29,8 +29,8 @@ Public Class frmUConvertForce
         ' its text here.
         dgUNITFORCE(1, 0).Value = "1.000"
         dgUNITFORCE(2, 0).Value = "0.102"
-        dgUNITFORCE(3, 0).Value = "101.972"
-        dgUNITFORCE(4, 0).Value = "224.809"
+        dgUNITFORCE(3, 0).Value = "224.809"
+        dgUNITFORCE(4, 0).Value = "101.972"
 
         dgUNITFORCE(1, 1).Value = "9.801"
         dgUNITFORCE(2, 1).Value = "1.000"
@@ -42,7 +42,7 @@ Public Class frmUConvertForce
         dgUNITFORCE(3, 2).Value = "1.000"
         dgUNITFORCE(4, 2).Value = "0.454"
 
-        dgUNITFORCE(1, 3).Value = "0.001"
+        dgUNITFORCE(1, 3).Value = "0.010"
         dgUNITFORCE(2, 3).Value = "0.001"
         dgUNITFORCE(3, 3).Value = "2.205"
         dgUNITFORCE(4, 3).Value = "1.000"
