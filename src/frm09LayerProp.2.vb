@@ -18,7 +18,54 @@ Partial Public Class frm09LayerProp
     Friend WithEvents dgPavement As System.Windows.Forms.DataGridView
 
 #Region "DGPAVEMENT"
-    Private Sub btPAVADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frm09LayerProp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim i, na, np, nu As Integer
+        dgchLayerThick.HeaderText = "Thickness (" & sLENGTHUNIT & ")"
+        ' A confirmed structure is brought back into the grid; each layer is tagged with its place
+        ' in its family so that OK can hand its material back to it.
+        If GlobVar_frm09.iFRM09NOOFLOAD > 0 Then
+            rno = GlobVar_frm09.iNLAYERS
+            ReDim i_layerno(rno - 1)
+            ReDim s_layertype(rno - 1)
+            ReDim s_layermat(rno - 1)
+            ReDim s_nodname(rno - 1)
+            ReDim d_layerthick(rno - 1)
+            ReDim i_monitor(rno - 1)
+            ReDim i_LastLayerIndex(rno - 1)
+            ReDim s_LastLayerIndex(rno - 1)
+            For i = 0 To rno - 1
+                i_layerno(i) = GlobVar_frm09.iLAYERNO(i)
+                s_layertype(i) = GlobVar_frm09.sLAYERTYPE(i)
+                s_layermat(i) = GlobVar_frm09.sLAYERMAT(i)
+                d_layerthick(i) = GlobVar_frm09.dLAYERTHICKNESS(i)
+                s_nodname(i) = "Layer" & i_layerno(i) & "- " & s_layertype(i)
+                ReDim i_monitor(i)(3)
+                i_monitor(i)(0) = 1
+                i_monitor(i)(1) = 1
+                i_LastLayerIndex(i) = i + 1
+                If s_layertype(i) = "Asphalt" Then
+                    na = na + 1
+                    s_LastLayerIndex(i) = "A" & na
+                ElseIf s_layertype(i) = "PCC" Then
+                    np = np + 1
+                    s_LastLayerIndex(i) = "P" & np
+                Else
+                    nu = nu + 1
+                    s_LastLayerIndex(i) = "U" & nu
+                End If
+            Next
+            dgPavement.Rows.Add(rno)
+            For i = 0 To rno - 1
+                dgPavement.Item(0, i).Value = CStr(i + 1)
+                dgPavement.Item(1, i).Value = s_layertype(i)
+                dgPavement.Item(2, i).Value = s_layermat(i)
+                dgPavement.Item(3, i).Value = CStr(d_layerthick(i))
+            Next
+            i_dddd = 1
+        End If
+    End Sub
+
+    Private Sub btPAVADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPAVADD.Click
         Dim i_noofrows As Integer = 0
         Dim j As Integer
         Dim nodename As String = ""
@@ -84,7 +131,7 @@ Partial Public Class frm09LayerProp
         frm01NEW.tvInput.Nodes.Item(0).Nodes.Item(3).ExpandAll()
     End Sub
 
-    Private Sub btPAVDELETE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btPAVDELETE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPAVDELETE.Click
         Dim no As Integer
         Dim nodename As String
         Dim j As Integer
@@ -136,7 +183,7 @@ Partial Public Class frm09LayerProp
         End If
     End Sub
 
-    Private Sub cbtCANCEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbtCANCEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtCANCEL.Click
         Dim layer As String
         layer = ""
         Dim nodename As String
@@ -317,7 +364,7 @@ Partial Public Class frm09LayerProp
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The converter opens only while iUCLENGTH is 0, with this form as its owner.
         If iUCLENGTH = 0 Then
 
@@ -326,7 +373,7 @@ Partial Public Class frm09LayerProp
         End If
     End Sub
 
-    Private Sub dgPavement_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs)
+    Private Sub dgPavement_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgPavement.CellBeginEdit
         ' Header cells report a row index of -1, so only data rows update rowindex.
         If e.RowIndex >= 0 Then
             rowindex = e.RowIndex

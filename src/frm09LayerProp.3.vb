@@ -8,7 +8,7 @@ Partial Public Class frm09LayerProp
     Dim i_totalmonitor As Integer
 #End Region
 
-    Private Sub dgPavement_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgPavement_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgPavement.CellValueChanged
         ' Rows are updated only when both flags agree: no load with i_dddd 0, or some load with
         ' i_dddd 1. Any other pairing skips the edit, but the OK-button recount below still runs.
         If GlobVar_frm09.iFRM09NOOFLOAD = 0 And i_dddd = 0 Then

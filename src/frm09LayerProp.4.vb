@@ -186,7 +186,7 @@ Partial Public Class frm09LayerProp
     ''' The grid reuses its editing control, so removing before adding keeps a single handler
     ''' attached. dgComboBox becomes Nothing for a cell that is not a combo box.
     ''' </summary>
-    Private Sub dgPavement_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub dgPavement_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgPavement.EditingControlShowing
         dgComboBox = TryCast(e.Control, ComboBox)
         If TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
             Dim compBox As DataGridViewComboBoxEditingControl
@@ -274,7 +274,7 @@ Partial Public Class frm09LayerProp
         End If
     End Sub
 
-    Private Sub dgPavement_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub dgPavement_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgPavement.DataError
         ' Only formatting and preferred-size errors are kept from throwing. Other contexts are
         ' left as the grid sets them.
         If e.Context = DataGridViewDataErrorContexts.Formatting Or e.Context = DataGridViewDataErrorContexts.PreferredSize Then

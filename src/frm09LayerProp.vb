@@ -7,7 +7,7 @@ Partial Public Class frm09LayerProp
     ''' storage, and on a repeat setup carries entered values over to layers that still exist. It
     ''' then refreshes the progress grid and hands control back to the main window.
     ''' </summary>
-    Private Sub cbtOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbtOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtOK.Click
         Dim i As Integer
         ' Rows from index 5 down are the layer rows. The rows of the old layer count are cleared
         ' first, because a new setup with fewer layers would otherwise leave old layer rows
@@ -65,7 +65,7 @@ Partial Public Class frm09LayerProp
             ' Layers are counted by exact, case-sensitive type string. A type other than these
             ' five is not counted and gets no material storage or tag. For example, Asphalt,
             ' Asphalt, Base, Subgrade gives 2 asphalt materials, 0 PCC and 2 unbound, with tags
-            ' A1, A2, U3, U4.
+            ' A1, A2, U1, U2.
             For i = 1 To rno
                 GlobVar_frm09.iLAYERNO(i - 1) = i_layerno(i - 1)
                 GlobVar_frm09.sLAYERTYPE(i - 1) = s_layertype(i - 1)
@@ -73,22 +73,22 @@ Partial Public Class frm09LayerProp
                 GlobVar_frm09.dLAYERTHICKNESS(i - 1) = d_layerthick(i - 1)
                 If s_layertype(i - 1) = "Asphalt" Then
                     GlobVar_frm10.iNOOFASPMAT = GlobVar_frm10.iNOOFASPMAT + 1
-                    ' The tag is the family letter followed by the layer's 1-based position in the
-                    ' whole stack. The preserving branch reads this tag back by its first
-                    ' character and the character after it.
-                    s_LastLayerIndex(i - 1) = "A" & i
+                    ' The tag is the family letter followed by the layer's 1-based position among
+                    ' the layers of its family. The preserving branch reads this tag back by its
+                    ' first character and the character after it.
+                    s_LastLayerIndex(i - 1) = "A" & GlobVar_frm10.iNOOFASPMAT
                 ElseIf s_layertype(i - 1) = "PCC" Then
                     GlobVar_frm10_1.iNOOFPCCMAT = GlobVar_frm10_1.iNOOFPCCMAT + 1
-                    s_LastLayerIndex(i - 1) = "P" & i
+                    s_LastLayerIndex(i - 1) = "P" & GlobVar_frm10_1.iNOOFPCCMAT
                 ElseIf s_layertype(i - 1) = "Base" Then
                     GlobVar_frm11.iNOOFUMAT = GlobVar_frm11.iNOOFUMAT + 1
-                    s_LastLayerIndex(i - 1) = "U" & i
+                    s_LastLayerIndex(i - 1) = "U" & GlobVar_frm11.iNOOFUMAT
                 ElseIf s_layertype(i - 1) = "Subbase" Then
                     GlobVar_frm11.iNOOFUMAT = GlobVar_frm11.iNOOFUMAT + 1
-                    s_LastLayerIndex(i - 1) = "U" & i
+                    s_LastLayerIndex(i - 1) = "U" & GlobVar_frm11.iNOOFUMAT
                 ElseIf s_layertype(i - 1) = "Subgrade" Then
                     GlobVar_frm11.iNOOFUMAT = GlobVar_frm11.iNOOFUMAT + 1
-                    s_LastLayerIndex(i - 1) = "U" & i
+                    s_LastLayerIndex(i - 1) = "U" & GlobVar_frm11.iNOOFUMAT
                 End If
             Next
 

@@ -131,7 +131,7 @@ Partial Public Class frm10AspMat
                 d_vmatuserestar = DArrayremove(dgVMatUser.CurrentRow.Index, d_vmatuserestar)
                 d_vmatuserpoiss = DArrayremove(dgVMatUser.CurrentRow.Index, d_vmatuserpoiss)
                 d_vmatuserdamp = DArrayremove(dgVMatUser.CurrentRow.Index, d_vmatuserdamp)
-                i_mon_vmatusertable = IJaggedArrayremove(dgVMatUser.CurrentRow.Index, i_mon_vmatusertable)
+                i_mon_vmatusertable = Function12.IJaggedArrayremove(dgVMatUser.CurrentRow.Index, i_mon_vmatusertable)
 
                 dgVMatUser.Rows.RemoveAt(dgVMatUser.CurrentRow.Index) ' remove the row
                 i_vmatusernoofrows = dgVMatUser.Rows.Count()
