@@ -35,6 +35,7 @@ Public Class frm10_1PCCMat
 
         iTMTYPE(jLNOINDICATOR) = 0
         iFRM10_1DONE(iPCCMATINDEX) = 1
+        iFRM10_1NOOFLOAD(iPCCMATINDEX) = iFRM10_1NOOFLOAD(iPCCMATINDEX) + 1
         frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(jLNOINDICATOR).SelectedImageIndex = 1
         frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(jLNOINDICATOR).ImageIndex = 1
 

@@ -181,13 +181,13 @@ Public Class frm11UBMat
         Dim mt As String = ""
 
 
-        ' Paths are built from the current working directory, not the executable's folder. iUNITS
+        ' Paths are built from the program's material files folder. iUNITS
         ' 0 uses the US files and 1 the SI files. For any other value nothing is read and the
         ' previous values remain.
         If iUNITS = 0 Then
-            Dim mulower As New IO.StreamReader(Directory.GetCurrentDirectory & "\Resources\MatFiles\UMatUC-US.txt")
-            Dim mlower As New IO.StreamReader(Directory.GetCurrentDirectory & "\Resources\MatFiles\UMatLC-US.txt")
-            Dim mtypical As New IO.StreamReader(Directory.GetCurrentDirectory & "\Resources\MatFiles\UMatTVC-US.txt")
+            Dim mulower As New IO.StreamReader(sMATFILESFOLDER & "UMatUC-US.txt")
+            Dim mlower As New IO.StreamReader(sMATFILESFOLDER & "UMatLC-US.txt")
+            Dim mtypical As New IO.StreamReader(sMATFILESFOLDER & "UMatTVC-US.txt")
 
             mrcounter = 0
             index = cbbUMatStandardMat.SelectedIndex
@@ -226,9 +226,9 @@ Public Class frm11UBMat
 
             mt = i_mrlowerlimit & " - " & i_mrupperlimit & "."
         ElseIf iUNITS = 1 Then
-            Dim mulower As New IO.StreamReader(Directory.GetCurrentDirectory & "\resources\Matfiles\UMatUC-SI.txt")
-            Dim mlower As New IO.StreamReader(Directory.GetCurrentDirectory & "\resources\Matfiles\UMatLC-SI.txt")
-            Dim mtypical As New IO.StreamReader(Directory.GetCurrentDirectory & "\resources\Matfiles\UMatTVC-SI.txt")
+            Dim mulower As New IO.StreamReader(sMATFILESFOLDER & "UMatUC-SI.txt")
+            Dim mlower As New IO.StreamReader(sMATFILESFOLDER & "UMatLC-SI.txt")
+            Dim mtypical As New IO.StreamReader(sMATFILESFOLDER & "UMatTVC-SI.txt")
 
             mrcounter = 0
             index = cbbUMatStandardMat.SelectedIndex
@@ -340,6 +340,17 @@ Public Class frm11UBMat
             End If
         Else
             txtUMatR.Text = ""
+        End If
+    End Sub
+
+    Private Sub btnUMatECal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUMatECal.Click
+        ' Shows the relationship that turns the CBR or R value into E, in the project's units.
+        Dim sFactor As String = ""
+        If iUNITS = 1 Then sFactor = " × 6.89475728"
+        If rbUMatCBR.Checked = True Then
+            MsgBox("E (" & sSTRESSUNIT & ") = 2555 × CBR^0.64" & sFactor, MsgBoxStyle.Information, lblrel.Text)
+        ElseIf rbUMatR.Checked = True Then
+            MsgBox("E (" & sSTRESSUNIT & ") = (1155 + 555 × R)" & sFactor, MsgBoxStyle.Information, lblrel.Text)
         End If
     End Sub
 
@@ -515,11 +526,11 @@ Public Class frm11UBMat
                 d_R = CDbl(txtUMatR.Text)
                 txtUMatR.ForeColor = Color.Black
                 If iUNITS = 0 Then
-                    ' E = 1155 + 555 × R. For R 20 that is 12,255 in US units. In SI only the R
-                    ' term is scaled: 1155 + 11,100 × 6.89475728 ≈ 77,687.
+                    ' E = 1155 + 555 × R. For R 20 that is 12,255 in US units, and × 6.89475728
+                    ' ≈ 84,495 in SI.
                     d_ECalc = 1155 + (d_R * 555)
                 Else
-                    d_ECalc = 1155 + (d_R * 555 * 6.89475728)
+                    d_ECalc = (1155 + (d_R * 555)) * 6.89475728
                 End If
                 txtUMatE.Text = FormatNumber(d_ECalc, 0)
                 i_monitor(1) = 1
