@@ -36,23 +36,23 @@ Partial Public Class frm10AspMat
                         dgVMatDTAsBPCTestD(0, 0).Value = "Softening Point(P)"
                         dgVMatDTAsBPCTestD(0, 1).Value = "Absolute Viscosity(P)"
                         dgVMatDTAsBPCTestD(0, 2).Value = "Kinematic Viscosity(CS)"
-                        dgVMatDTAsBPCTestD(0, 3).Value = "Specific Gravity"
-                        dgVMatDTAsBPCTestD(0, 4).Value = "Penetration"
-                        dgVMatDTAsBPCTestD(0, 5).Value = "Brookfield Viscosity"
+                        dgVMatDTAsBPCTestD(0, 3).Value = "Penetration"
+                        dgVMatDTAsBPCTestD(0, 4).Value = "Brookfield Viscosity"
+                        dgVMatDTAsBPCTestD(0, 5).Value = "Specific Gravity"
                         If iUNITS = 1 Then
                             dgVMatDTAsBPCTestD(1, 0).Value = ""
                             dgVMatDTAsBPCTestD(1, 1).Value = "60"
                             dgVMatDTAsBPCTestD(1, 2).Value = "135"
                             dgVMatDTAsBPCTestD(1, 3).Value = "25"
-                            dgVMatDTAsBPCTestD(1, 4).Value = "25"
-                            dgVMatDTAsBPCTestD(1, 5).Value = "135"
+                            dgVMatDTAsBPCTestD(1, 4).Value = "135"
+                            dgVMatDTAsBPCTestD(1, 5).Value = "25"
                         Else
                             dgVMatDTAsBPCTestD(1, 0).Value = ""
                             dgVMatDTAsBPCTestD(1, 1).Value = "140"
                             dgVMatDTAsBPCTestD(1, 2).Value = "275"
                             dgVMatDTAsBPCTestD(1, 3).Value = "77"
-                            dgVMatDTAsBPCTestD(1, 4).Value = "77"
-                            dgVMatDTAsBPCTestD(1, 5).Value = "275"
+                            dgVMatDTAsBPCTestD(1, 4).Value = "275"
+                            dgVMatDTAsBPCTestD(1, 5).Value = "77"
                         End If
                         ' The softening point row has a fixed viscosity in poise. Only its
                         ' temperature is entered, and this cell is locked below.
@@ -79,15 +79,15 @@ Partial Public Class frm10AspMat
                             dgVMatDTAsBPCTestD(1, 1).Value = "60"
                             dgVMatDTAsBPCTestD(1, 2).Value = "135"
                             dgVMatDTAsBPCTestD(1, 3).Value = "25"
-                            dgVMatDTAsBPCTestD(1, 4).Value = "25"
-                            dgVMatDTAsBPCTestD(1, 5).Value = "135"
+                            dgVMatDTAsBPCTestD(1, 4).Value = "135"
+                            dgVMatDTAsBPCTestD(1, 5).Value = "25"
                         Else
                             dgVMatDTAsBPCTestD(1, 0).Value = ""
                             dgVMatDTAsBPCTestD(1, 1).Value = "140"
                             dgVMatDTAsBPCTestD(1, 2).Value = "275"
                             dgVMatDTAsBPCTestD(1, 3).Value = "77"
-                            dgVMatDTAsBPCTestD(1, 4).Value = "77"
-                            dgVMatDTAsBPCTestD(1, 5).Value = "275"
+                            dgVMatDTAsBPCTestD(1, 4).Value = "275"
+                            dgVMatDTAsBPCTestD(1, 5).Value = "77"
                         End If
                         dgVMatDTAsBPCTestD(2, 0).Value = "13000"
                     End If
@@ -104,9 +104,9 @@ Partial Public Class frm10AspMat
                         dgVMatDTAsBPCTestD(0, 0).Value = "Softening Point(P)"
                         dgVMatDTAsBPCTestD(0, 1).Value = "Absolute Viscosity(P)"
                         dgVMatDTAsBPCTestD(0, 2).Value = "Kinematic Viscosity(CS)"
-                        dgVMatDTAsBPCTestD(0, 3).Value = "Specific Gravity"
-                        dgVMatDTAsBPCTestD(0, 4).Value = "Penetration"
-                        dgVMatDTAsBPCTestD(0, 5).Value = "Brookfield Viscosity"
+                        dgVMatDTAsBPCTestD(0, 3).Value = "Penetration"
+                        dgVMatDTAsBPCTestD(0, 4).Value = "Brookfield Viscosity"
+                        dgVMatDTAsBPCTestD(0, 5).Value = "Specific Gravity"
                     End If
                     ' These assignments are outside the n = 0 guard, so every reselection of this
                     ' option rewrites the grid from the stored arrays.

@@ -342,7 +342,7 @@ ShowPenGrade:
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             ElseIf (i_vmatdtasbptype = 2) Then
-                ' Rows 0 to 6 of the conventional test grid feed the setters in a fixed order,
+                ' Rows 0 to 5 of the conventional test grid feed the setters in a fixed order,
                 ' with the value pairs taken from columns 1 and 2. Reordering the rows changes
                 ' which test each pair is taken as.
                 objestar.SetAVTS2SP(dgVMatDTAsBPCTestD.Item(1, 0).Value, dgVMatDTAsBPCTestD.Item(2, 0).Value)
@@ -351,7 +351,7 @@ ShowPenGrade:
                 objestar.SetAVTS2P(dgVMatDTAsBPCTestD.Item(1, 3).Value, dgVMatDTAsBPCTestD.Item(2, 3).Value)
                 objestar.SetAVTS2BV(dgVMatDTAsBPCTestD.Item(1, 4).Value, dgVMatDTAsBPCTestD.Item(2, 4).Value)
                 objestar.SetAVTS2SV(dgVMatDTAsBPCTestD.Item(1, 5).Value, dgVMatDTAsBPCTestD.Item(2, 5).Value)
-                objestar.SetAVTS2SG(dgVMatDTAsBPCTestD.Item(1, 6).Value, dgVMatDTAsBPCTestD.Item(2, 6).Value)
+                objestar.SetAVTS2SG(dgVMatDTAsBPCTestD.Item(1, 5).Value, dgVMatDTAsBPCTestD.Item(2, 5).Value)
                 objestar.SetAVTS2avts(d_cbta, d_cbtvts)
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
@@ -361,11 +361,11 @@ ShowPenGrade:
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             ElseIf (i_vmatdtasbptype = 4) Then
-                objestar.SetAVTS4(s_vmatdtacno, d_vmatdtsbga, d_vmatdtsbgvts)
+                objestar.SetAVTS4(s_vmatdtacno, d_vmatdtaca, d_vmatdtacvts)
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             ElseIf (i_vmatdtasbptype = 5) Then
-                objestar.SetAVTS5(s_vmatdtpenno, d_vmatdtsbga, d_vmatdtsbgvts)
+                objestar.SetAVTS5(s_vmatdtpenno, d_vmatdtpena, d_vmatdtpenvts)
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             End If

@@ -34,6 +34,7 @@ Partial Public Class frm10AspMat
         ElseIf rbVMatUser.Checked = True Then
             iASPMATTYPE(iASPMATINDEX) = 3
             iTMTYPE(jLNOINDICATOR) = 1
+            i_UMlevelmeter = 1
         End If
 
         ' This branches on the stored type, not on the radio buttons. If no option is checked, the
@@ -179,7 +180,7 @@ Partial Public Class frm10AspMat
             ElseIf rbVMatDTAsBPPenG.Checked = True Then
                 sPENG(iASPMATINDEX) = s_vmatdtpenno
                 dA(iASPMATINDEX) = d_vmatdtpena
-                dVTS(iASPMATINDEX) = d_vmatdtacvts
+                dVTS(iASPMATINDEX) = d_vmatdtpenvts
                 iASPDTBINDERDATATYPE(iASPMATINDEX) = 5
 
             End If
