@@ -1,0 +1,147 @@
+Imports ThreeDMoveAnalysis.GlobVar_frm09
+Imports ThreeDMoveAnalysis.GlobVar_frm10
+Imports ThreeDMoveAnalysis.GlobVar_frm11
+
+Public Class MaterialsTests
+    Private Shared ReadOnly Forms As ThreeDMoveAnalysis.My.MyProject.MyForms = ThreeDMoveAnalysis.My.MyProject.Forms
+
+    ''' <summary>Main window up, a fresh structure Asphalt 4 / Base 8 / Subgrade 240 confirmed in frm09.</summary>
+    Private Shared Sub NewStructure()
+        If Not Forms.frm01NEW.Visible Then
+            Forms.frmOpenWindow.Show()
+            Assert.True(Ui.PumpUntil(Function() Forms.frm01NEW.Visible), "frm01NEW never shown")
+        End If
+        If Forms.frm01NEW.dgProInfo.Rows.Count < 15 Then Forms.frm01NEW.dgProInfo.Rows.Add(15)
+        Forms.frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes.Clear()
+        iFRM09NOOFLOAD = 0
+        iNLAYERS = 0
+        ThreeDMoveAnalysis.GlobVar_frm02.iUNITS = 0
+        Dim f = Forms.frm09LayerProp
+        f.Show()
+        Dim types() As String = {"Asphalt", "Base", "Subgrade"}
+        Dim thick() As String = {"4", "8", "240"}
+        For i As Integer = 0 To 2
+            f.btPAVADD.PerformClick()
+            f.dgPavement.Item(1, i).Value = types(i)
+            f.dgPavement.Item(3, i).Value = thick(i)
+        Next
+        Assert.True(f.cbtOK.Enabled)
+        f.cbtOK.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PavementStructureOkSizesMaterialArraysAndReopenKeepsEachLayersMaterial()
+        Ui.Run(Sub()
+                   NewStructure()
+                   Assert.Equal(3, iNLAYERS)
+                   Assert.Equal(1, iNOOFASPMAT)
+                   Assert.Equal(2, iNOOFUMAT)
+                   Assert.Equal(1, dASPLMATE.Length)
+                   Assert.Equal(2, dUMATE.Length)
+                   Assert.Equal("Subgrade (240in)", Forms.frm01NEW.dgProInfo.Item(1, 7).Value)
+                   ' Reopened, the asphalt layer is deleted: the two unbound layers keep their moduli.
+                   dUMATE(0) = 111 : dUMATE(1) = 222
+                   iFRM11NOOFLOAD(0) = 1 : iFRM11NOOFLOAD(1) = 1
+                   Dim f = Forms.frm09LayerProp
+                   f.Show()
+                   Assert.Equal("Base", f.dgPavement.Item(1, 1).Value)
+                   f.dgPavement.CurrentCell = f.dgPavement.Item(0, 0)
+                   f.btPAVDELETE.PerformClick()
+                   f.cbtOK.PerformClick()
+                   Assert.Equal(2, iNLAYERS)
+                   Assert.Equal(0, iNOOFASPMAT)
+                   Assert.Equal(New Double() {111, 222}, dUMATE)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UnboundModulusFromCbrAndFromR()
+        Ui.Run(Sub()
+                   NewStructure()
+                   jLNOINDICATOR = 2
+                   iUMATINDEX = 1
+                   Dim u = Forms.frm11UBMat
+                   u.Show()
+                   u.rbUMatCBR.Checked = True
+                   u.txtUMatCBR.Text = "10"
+                   u.txtUMatPoiss.Text = "0.4"
+                   u.txtUMatDamp.Text = "2"
+                   u.btnOK.PerformClick()
+                   Assert.Equal(2, iMATEIDENTIFIER(1))
+                   Assert.Equal(2555 * 10 ^ 0.64, dUMATE(1), 0)
+                   ' SI units: the whole R relationship is turned into kPa.
+                   ThreeDMoveAnalysis.GlobVar_frm02.iUNITS = 1
+                   u = Forms.frm11UBMat
+                   u.Show()
+                   u.rbUMatR.Checked = True
+                   u.txtUMatR.Text = "20"
+                   u.btnOK.PerformClick()
+                   Assert.Equal(3, iMATEIDENTIFIER(1))
+                   Assert.Equal((1155 + 555 * 20) * 6.89475728, dUMATE(1), 0)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WitczakEstarInUsAndSiUnits()
+        ' 6 % passing No. 200, 40 % retained on No. 4, 5 % on 3/4", 25 % on 3/8", Vbeff 11 %,
+        ' Va 5 %, 10 Hz, PG 64-22 binder (A 10.98, VTS -3.68), 70 °F.
+        Dim us = FunWriteMatfiles.CalcWitzackEStar(0, 6, 40, 5, 25, 11, 5, 10, 10.98, -3.68, 70)
+        Assert.Equal(938667.27, us, 0)
+        Dim si = FunWriteMatfiles.CalcWitzackEStar(1, 6, 40, 5, 25, 11, 5, 10, 10.98, -3.68, (70 - 32) / 1.8)
+        Assert.Equal(us * 6.894757, si, 0)
+    End Sub
+
+    <Fact>
+    Public Sub MasterCurveFitGivesBackTheSigmoidOfItsData()
+        ' log(E*/1000) = 0.5 + 3 / (1 + exp(-1 + 0.6 (log(1/f) + 1.2 S))), S the log-viscosity
+        ' difference to the reference temperature from A-VTS of PG 64-22.
+        Dim p() As Double = {0.5, 3, -1, 0.6, 1.2}
+        Dim temps() As Double = {14, 40, 70, 100, 130}
+        Dim freqs() As Double = {0.1, 0.5, 1, 5, 10, 25}
+        Dim logvis = Function(t As Double) 10 ^ (10.98 - 3.68 * Math.Log10(460.67 + t))
+        Dim sigmoid = Function(x As Double) 10 ^ (p(0) + p(1) / (1 + Math.Exp(p(2) + p(3) * x)))
+        Dim estar(4)() As Double
+        For i As Integer = 0 To 4
+            estar(i) = New Double(5) {}
+            For j As Integer = 0 To 5
+                estar(i)(j) = 1000 * sigmoid(Math.Log10(1 / freqs(j)) + p(4) * (logvis(70) - logvis(temps(i))))
+            Next
+        Next
+        Dim fit As New FunCalcEstar(0, 30, 0)
+        fit.SetVarE(temps, freqs, estar, 70)
+        fit.SetAVTS3(64, -22, 10.98, -3.68)
+        fit.CalcViscosity()
+        fit.RunSolverEStar()
+        fit.CalcRefEstar()
+        Dim ref = fit.GetRefEStar()
+        ' Reference curve over the reduced frequencies the data covers, 1e-4 to 1e4 Hz.
+        For i As Integer = 6 To 14
+            Assert.InRange(ref(i) / sigmoid(10 - i), 0.98, 1.02)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AsphaltLinearElasticOkStoresAndReopenShowsIt()
+        Ui.Run(Sub()
+                   NewStructure()
+                   jLNOINDICATOR = 0
+                   iASPMATINDEX = 0
+                   Dim a = Forms.frm10AspMat
+                   a.Show()
+                   a.rbLMat.Checked = True
+                   a.txtLMatE.Text = "500000"
+                   a.txtLMatDamp.Text = "5"
+                   a.txtLMatConstPoiss.Text = "0.35"
+                   Assert.True(a.btnOK.Enabled)
+                   a.btnOK.PerformClick()
+                   Assert.Equal(500000.0, dASPLMATE(0))
+                   Assert.Equal(1, iFRM10NOOFLOAD(0))
+                   a = Forms.frm10AspMat
+                   a.Show()
+                   Assert.True(a.rbLMat.Checked)
+                   Assert.Equal("500000", a.txtLMatE.Text)
+                   Assert.Equal("0.35", a.txtLMatConstPoiss.Text)
+                   a.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+End Class
