@@ -157,7 +157,7 @@ Partial Public Class frm12ResPointsStatic
         i_okenabled = 0
         ' The offset flag follows IsNumeric only, with no range check.
         If IsNumeric(txtResStaticDArrayOffset.Text) Then
-            d_resst_xoff(i_selectedArray) = CInt(txtResStaticDArrayOffset.Text)
+            d_resst_xoff(i_selectedArray) = CDbl(txtResStaticDArrayOffset.Text)
             txtResStaticDArrayOffset.ForeColor = Color.Black
             i_g(i_selectedArray) = 1
         Else

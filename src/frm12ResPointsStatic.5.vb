@@ -53,13 +53,12 @@ Partial Public Class frm12ResPointsStatic
 
     Sub AddRows()
 
-        Dim i As Integer = 0
         Dim a As Integer
         Dim b As Integer
 
 
         i_noofindipoints = dgResStaticIndi.Rows.Count
-        i_noofcell = i_noofindipoints * 2       'X and Y coordinates -- for absolute analysis
+        i_noofcell = i_noofindipoints * 3       'X,Y,Z coordinates
 
 
         If i_noofindipoints > 14 Then
@@ -77,18 +76,15 @@ Partial Public Class frm12ResPointsStatic
         btnOK.Enabled = False
 
 
-        ' Take the old upper bound before growing, so the loop below creates flag arrays only for
-        ' rows added since the last call. Rows that already exist keep their valid flags. If no
-        ' row was added, the loop body never runs.
-        i = countblackcell.GetUpperBound(0)
-
         ReDim Preserve d_resstaticix(0 To dgResStaticIndi.Rows.Count - 1)
         ReDim Preserve d_resstaticiy(0 To dgResStaticIndi.Rows.Count - 1)
         ReDim Preserve d_resstaticiz(0 To dgResStaticIndi.Rows.Count - 1)
         ReDim Preserve countblackcell(0 To dgResStaticIndi.Rows.Count - 1)
 
-        For a = i + 1 To countblackcell.GetUpperBound(0)
-            ReDim countblackcell(a)(0 To 1)
+        ' Flag arrays are created only for rows that have none yet (the rows just added, and the
+        ' empty first slot of a fresh form). Rows that already exist keep their valid flags.
+        For a = 0 To countblackcell.GetUpperBound(0)
+            If countblackcell(a) Is Nothing Then ReDim countblackcell(a)(0 To 2)
         Next a
 
 
@@ -114,10 +110,10 @@ Partial Public Class frm12ResPointsStatic
                 '************************************
                 '*   Remove values from other arrays
                 '*   *********************************
-                d_resstaticix = DArrayremove(dgResStaticIndi.CurrentRow.Index, d_resstaticix)
-                d_resstaticiy = DArrayremove(dgResStaticIndi.CurrentRow.Index, d_resstaticiy)
-                d_resstaticiz = DArrayremove(dgResStaticIndi.CurrentRow.Index, d_resstaticiz)
-                countblackcell = IJaggedArrayremove(dgResStaticIndi.CurrentRow.Index, countblackcell)
+                d_resstaticix = Function12.DArrayremove(dgResStaticIndi.CurrentRow.Index, d_resstaticix)
+                d_resstaticiy = Function12.DArrayremove(dgResStaticIndi.CurrentRow.Index, d_resstaticiy)
+                d_resstaticiz = Function12.DArrayremove(dgResStaticIndi.CurrentRow.Index, d_resstaticiz)
+                countblackcell = Function12.IJaggedArrayremove(dgResStaticIndi.CurrentRow.Index, countblackcell)
 
                 dgResStaticIndi.Rows.RemoveAt(dgResStaticIndi.CurrentRow.Index)
 
@@ -236,7 +232,7 @@ Partial Public Class frm12ResPointsStatic
         ' before it is committed, so CellValueChanged parses the cleaned value.
         If c.IsInEditMode Then
             With dgResStaticIndi.EditingControl
-                .Text = CleanInputNumber(.Text)
+                .Text = Function12.CleanInputNumber(.Text)
             End With
 
         End If

@@ -985,7 +985,6 @@ Partial Class frm12ResPointsStatic
         Me.lsbResStaArrayList.Location = New System.Drawing.Point(3, 6)
         Me.lsbResStaArrayList.Name = "lsbResStaArrayList"
         Me.lsbResStaArrayList.Size = New System.Drawing.Size(66, 124)
-        Me.lsbResStaArrayList.Sorted = True
         Me.lsbResStaArrayList.TabIndex = 6
         '
         'btnResDArrayAdd

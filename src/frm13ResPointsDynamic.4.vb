@@ -88,7 +88,7 @@ Partial Public Class frm13ResPointsDynamic
             Next
         Next
 
-        zr = ZList(Me.d_resdyiz)
+        zr = Function13.ZList(Me.d_resdyiz)
         ' Sorting zr fixes the order of the depth groups built below from it.
         Array.Sort(zr)
         ' This stores the upper bound, which is one less than the number of entries in zr.
@@ -101,7 +101,7 @@ Partial Public Class frm13ResPointsDynamic
 
         ReDim GlobVar_frm13.dRESDYY(zr.GetUpperBound(0))
         ReDim GlobVar_frm13.dRESDYZ(zr.GetUpperBound(0))
-        zzr = Jaggednumber(Me.d_resdyiz, zr)
+        zzr = Function13.Jaggednumber(Me.d_resdyiz, zr)
         GlobVar_frm13.iRESDYYDIM1 = zzr
         For y = 0 To zr.GetUpperBound(0)
             ReDim GlobVar_frm13.dRESDYY(y)(zzr(y) - 1)
@@ -110,8 +110,8 @@ Partial Public Class frm13ResPointsDynamic
 
         GlobVar_frm13.dRESDYX = dLOADINGAREACENTER
 
-        GlobVar_frm13.dRESDYZ = JaggedArrayZ(Me.d_resdyiz, zr, zzr)
-        GlobVar_frm13.dRESDYY = JaggedArrayY(Me.d_resdyiz, Me.d_resdyiy, zr, zzr)
+        GlobVar_frm13.dRESDYZ = Function13.JaggedArrayZ(Me.d_resdyiz, zr, zzr)
+        GlobVar_frm13.dRESDYY = Function13.JaggedArrayY(Me.d_resdyiz, Me.d_resdyiy, zr, zzr)
 
         ' Point numbers start at 1 and run through the depth groups in order. They follow the
         ' grouped order, not the order the points were entered.
@@ -228,7 +228,6 @@ Partial Public Class frm13ResPointsDynamic
 
 
     Public Sub AddRows()
-        Dim currentnoOfRows As Integer = 0
         Me.i_noofindipoints = dgResDynamicIndi.Rows.Count()
         Me.i_noofcell = Me.i_noofindipoints * 2
         If Me.i_noofindipoints > 13 Then
@@ -244,17 +243,15 @@ Partial Public Class frm13ResPointsDynamic
         End If
 
         Me.btnOK.Enabled = False
-        ' The old upper bound is captured before resizing, so only the rows added since get new
-        ' two-slot arrays and existing counts survive.
-        currentnoOfRows = countblackcell.GetUpperBound(0)
-
         ReDim Preserve Me.d_resdyiy(dgResDynamicIndi.Rows.Count - 1)
         ReDim Preserve Me.d_resdyiz(dgResDynamicIndi.Rows.Count - 1)
         ReDim Preserve Me.i_resdylayerno(dgResDynamicIndi.Rows.Count - 1)
 
         ReDim Preserve Me.countblackcell(dgResDynamicIndi.Rows.Count - 1)
-        For i As Integer = currentnoOfRows + 1 To Me.countblackcell.GetUpperBound(0)
-            ReDim Me.countblackcell(i)(1)
+        ' Only rows with no flag array yet (the rows just added, and the empty first slot of a
+        ' fresh form) get new two-slot arrays, so existing counts survive.
+        For i As Integer = 0 To Me.countblackcell.GetUpperBound(0)
+            If Me.countblackcell(i) Is Nothing Then ReDim Me.countblackcell(i)(1)
         Next
         ' Every row is renumbered because rows may have been added anywhere.
         For i As Integer = 1 To dgResDynamicIndi.Rows.Count
@@ -271,10 +268,10 @@ Partial Public Class frm13ResPointsDynamic
             If dgResDynamicIndi.CurrentRow.Index >= 0 Then
                 ' The parallel arrays are trimmed at the current index before RemoveAt, because
                 ' the current row and its index change once the row is gone.
-                Me.d_resdyiy = DArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.d_resdyiy)
-                Me.d_resdyiz = DArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.d_resdyiz)
-                Me.i_resdylayerno = IArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.i_resdylayerno)
-                Me.countblackcell = IJaggedArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.countblackcell)
+                Me.d_resdyiy = Function13.DArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.d_resdyiy)
+                Me.d_resdyiz = Function13.DArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.d_resdyiz)
+                Me.i_resdylayerno = Function13.IArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.i_resdylayerno)
+                Me.countblackcell = Function13.IJaggedArrayremove(dgResDynamicIndi.CurrentRow.Index, Me.countblackcell)
 
                 dgResDynamicIndi.Rows.RemoveAt(dgResDynamicIndi.CurrentRow.Index)
                 i_noofindipoints = dgResDynamicIndi.Rows.Count()

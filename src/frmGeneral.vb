@@ -43,6 +43,7 @@ Public Class frmGeneral
         ' CInt of a combo with no selection yields 0, and CStr yields Nothing. SelectedIndex is
         ' then -1.
         iBORDERLINETHICKNESS = CInt(cbbBLINETHICK.SelectedItem)
+        iBORDERLINETHICKNESSINDEX = cbbBLINETHICK.SelectedIndex
         sBORDERLINECOLOR = CStr(cbbBLINECOLOR.SelectedItem)
         iBORDERLINECOLORINDEX = cbbBLINECOLOR.SelectedIndex
 
