@@ -325,6 +325,18 @@ Partial Public Class frm12ResPointsStatic
             If lsbResStaArrayList.SelectedIndex > -1 Then
                 'removing index
                 lsbResStaArrayList.Items.RemoveAt(lsbResStaArrayList.SelectedIndex)
+                ' With no items the selection handler never loads a grid, so the boxes are cleared
+                ' here instead, while the removed grid still has its slots: clearing a box runs its
+                ' handler on the selected grid.
+                If lsbResStaArrayList.Items.Count = 0 Then
+                    txtResStaticDArrayOriginYmin.Text = ""
+                    txtResStaticDArrayOriginZmin.Text = ""
+                    txtResStaticDArrayOriginYmax.Text = ""
+                    txtResStaticDArrayOriginZmax.Text = ""
+                    txtResStaticDArrayGeoN.Text = ""
+                    txtResStaticDArrayGeoM.Text = ""
+                    txtResStaticDArrayOffset.Text = ""
+                End If
                 ' The arrays are cut at i_selectedArray, the position last loaded by the selection
                 ' handler. That handler ignores index -1, so losing the selection on removal does
                 ' not change it. The same index goes to every array to keep them aligned.
@@ -401,17 +413,6 @@ Partial Public Class frm12ResPointsStatic
                     btnOK.Enabled = False
                 End If
 
-                ' With no items the selection handler never loads a grid, so the boxes are cleared
-                ' here instead.
-                If lsbResStaArrayList.Items.Count = 0 Then
-                    txtResStaticDArrayOriginYmin.Text = ""
-                    txtResStaticDArrayOriginZmin.Text = ""
-                    txtResStaticDArrayOriginYmax.Text = ""
-                    txtResStaticDArrayOriginZmax.Text = ""
-                    txtResStaticDArrayGeoN.Text = ""
-                    txtResStaticDArrayGeoM.Text = ""
-                    txtResStaticDArrayOffset.Text = ""
-                End If
 
             End If
 
