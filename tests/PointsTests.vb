@@ -1,0 +1,169 @@
+Imports ThreeDMoveAnalysis.My
+
+''' <summary>
+''' Response points (static and dynamic) and the graphical results, driven through the main
+''' window's trees as the program joins them.
+''' </summary>
+Public Class PointsTests
+
+    ''' <summary>Shows the main window through the splash and gives it two layers, 4 and 6 thick.</summary>
+    Private Shared Sub StartWithLayers(ByVal speed As Double)
+        If Not MyProject.Forms.frm01NEW.Visible Then
+            MyProject.Forms.frmOpenWindow.Show()
+            Assert.True(Ui.PumpUntil(Function() MyProject.Forms.frm01NEW.Visible))
+        End If
+        GlobVar_frm09.iNLAYERS = 2
+        GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
+        GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
+        GlobVar_frm04_1.dVSPEED = speed
+        Globvar_frm01.iANALYSIS = 0
+        GlobVar_frm12.iFRM12NOOFLOAD = 0
+        GlobVar_frm13.iFRM13NOOFLOAD = 0
+    End Sub
+
+    Private Shared Sub OpenResponsePoints()
+        Dim tv = MyProject.Forms.frm01NEW.tvInput
+        tv.SelectedNode = Nothing
+        tv.SelectedNode = tv.Nodes(1)
+    End Sub
+
+    Private Shared Sub SetCell(ByVal grid As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal value As String)
+        grid(col, row).Value = value
+    End Sub
+
+    <Fact>
+    Public Sub StaticOkStoresPointsThenGridPointsInOrder()
+        Ui.Run(Sub()
+                   StartWithLayers(0)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm12ResPointsStatic
+                   Assert.True(f.Visible)
+                   f.btnResStaAdd.PerformClick()
+                   f.btnResStaAdd.PerformClick()
+                   Dim pts = {{"1", "2", "3"}, {"4", "5", "6"}}
+                   For r = 0 To 1
+                       For c = 0 To 2
+                           SetCell(f.dgResStaticIndi, c + 1, r, pts(r, c))
+                       Next
+                   Next
+                   ' One grid at X = 2.5: Y 0 to 10 in two segments, a single Z of 1.
+                   f.btnResDArrayAdd.PerformClick()
+                   f.txtResStaticDArrayOriginZmin.Text = "1"
+                   f.txtResStaticDArrayOriginZmax.Text = "1"
+                   f.txtResStaticDArrayOriginYmin.Text = "0"
+                   f.txtResStaticDArrayOriginYmax.Text = "10"
+                   f.txtResStaticDArrayGeoM.Text = "2"
+                   f.txtResStaticDArrayOffset.Text = "2.5"
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnOK.PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Assert.Equal(5, GlobVar_frm12.iSTATICNOOFPOINTS)
+                   Assert.Equal(New Double() {1, 4, 2.5, 2.5, 2.5}, GlobVar_frm12.dRESSTATICX)
+                   Assert.Equal(New Double() {2, 5, 0, 5, 10}, GlobVar_frm12.dRESSTATICY)
+                   Assert.Equal(New Double() {3, 6, 1, 1, 1}, GlobVar_frm12.dRESSTATICZ)
+                   Assert.Equal(1, GlobVar_frm12.iFRM12DONE)
+                   Assert.True(MyProject.Forms.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DynamicOkGroupsPointsByDepth()
+        Ui.Run(Sub()
+                   StartWithLayers(10)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm13ResPointsDynamic
+                   Assert.True(f.Visible)
+                   ' Two rows through Add Rows on the fresh form, one through Add.
+                   f.cmsmAddRows.PerformClick()
+                   MyProject.Forms.frmAddRows.txtAddRows.Text = "2"
+                   MyProject.Forms.frmAddRows.btnOK.PerformClick()
+                   f.btnResDyAdd.PerformClick()
+                   Dim pts = {{"0", "5"}, {"1", "2"}, {"2", "5"}}
+                   For r = 0 To 2
+                       SetCell(f.dgResDynamicIndi, 1, r, pts(r, 0))
+                       SetCell(f.dgResDynamicIndi, 2, r, pts(r, 1))
+                   Next
+                   Assert.Equal("2", CStr(f.dgResDynamicIndi(3, 0).Value))
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnOK.PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Assert.Equal(New Double() {2}, GlobVar_frm13.dRESDYZ(0))
+                   Assert.Equal(New Double() {5, 5}, GlobVar_frm13.dRESDYZ(1))
+                   Assert.Equal(New Double() {1}, GlobVar_frm13.dRESDYY(0))
+                   Assert.Equal(New Double() {0, 2}, GlobVar_frm13.dRESDYY(1))
+                   Assert.Equal(New Integer() {2, 3}, GlobVar_frm13.iPOINTNO(1))
+                   Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERNO(1))
+                   Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERLIST)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The results file in the layout ExtractResponse reads: 17 header lines, then per point 18
+    ''' lines (point, layer and coordinates at 6, 8 and 10) and one line a time step.
+    ''' </summary>
+    Private Shared Function ResultFile(ByVal points As Integer, ByVal steps As Integer) As String()
+        Dim lines As New Collections.Generic.List(Of String)
+        For i = 1 To 17 : lines.Add("header") : Next
+        For p = 1 To points
+            Dim block(17) As String
+            For i = 0 To 17 : block(i) = "" : Next
+            block(6) = "Point No   " & p
+            block(8) = "Layer No   1"
+            block(10) = "(Y, Z) = ( 0.0, 1.0 )"
+            lines.AddRange(block)
+            For t = 0 To steps - 1
+                lines.Add(String.Format("  {0}  {1}  {2}  {3}", (t * 0.01).ToString("0.0000E+00"), (p * 1.0).ToString("0.0000E+00"), (p * 2.0).ToString("0.0000E+00"), (p * 10 + Math.Sin(t)).ToString("0.0000E+00")))
+            Next
+        Next
+        Return lines.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub GraphReadsResultFileDrawsAndRedrawsAfterFormatChart()
+        Ui.Run(Sub()
+                   StartWithLayers(10)
+                   ' Points as the dynamic OK stores them: depth 1 holds points 1 and 2.
+                   GlobVar_frm13.dRESDYY = {New Double() {0, 3}}
+                   GlobVar_frm13.dRESDYZ = {New Double() {1, 1}}
+                   GlobVar_frm13.iPOINTNO = {New Integer() {1, 2}}
+                   GlobVar_frm13.iLAYERLIST = {1}
+                   GlobVar_frm13.iLAYERLISTNO = 1
+                   Dim dir = Path.Combine(Path.GetTempPath(), "pointsgraph")
+                   Directory.CreateDirectory(dir)
+                   File.WriteAllLines(Path.Combine(dir, "G_Disp.txt"), ResultFile(2, 20))
+                   GlobVar_frm01_1.sPRONAME = "G"
+                   GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = dir
+                   Globvar_frm01.iANALYSIS = 1000
+                   Dim tv = MyProject.Forms.frm01NEW.tvResults
+                   tv.SelectedNode = tv.Nodes.Find("GMode", True)(0)
+                   Dim g = MyProject.Forms.frmDrawGraph
+                   Assert.True(g.Visible)
+                   g.cbbResponse.SelectedIndex = 14
+                   g.cbbY.SelectedIndex = 1
+                   Assert.Equal("Point No = 2", g.lblPointNo.Text)
+                   g.btnDraw.PerformClick()
+                   Assert.Equal(20, Genvar.nooftimei)
+                   Assert.Equal(2.0E+1, CDbl(Genvar.resvaluee(0)), 3)
+                   Assert.Equal("Displacement in Z Direction Vs Time", Genvar.s_GraphTitle)
+                   Assert.NotNull(g.pbGraph.Image)
+                   ' Format Chart: a 100 px left margin and a line border; the graph is drawn again.
+                   Dim first = g.pbGraph.Image
+                   g.BeginInvoke(Sub()
+                                     MyProject.Forms.frmGeneral.txtLeft.Text = "100"
+                                     MyProject.Forms.frmGeneral.rbLineBorder.Checked = True
+                                     MyProject.Forms.frmGeneral.btnOK.PerformClick()
+                                 End Sub)
+                   g.btnFormat.PerformClick()
+                   Assert.Equal(100, Genvar.iLEFT)
+                   Assert.Equal(1, Genvar.iBORDER)
+                   Assert.NotSame(first, g.pbGraph.Image)
+                   ' The border's right edge runs at x = 738 - 30 only in the second picture.
+                   Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
+                   Assert.Equal(255, CType(g.pbGraph.Image, Drawing.Bitmap).GetPixel(708, 300).A)
+                   g.Close()
+                   Genvar.iLEFT = 80
+                   Genvar.iBORDER = 0
+                   Globvar_frm01.iANALYSIS = 0
+               End Sub)
+    End Sub
+End Class
