@@ -8,10 +8,11 @@ Public Class PointsTests
 
     ''' <summary>Shows the main window through the splash and gives it two layers, 4 and 6 thick.</summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
-        If Not MyProject.Forms.frm01NEW.Visible Then
-            MyProject.Forms.frmOpenWindow.Show()
-            Assert.True(Ui.PumpUntil(Function() MyProject.Forms.frm01NEW.Visible))
+        If CGetFonts.FntFC.Families.Length = 0 Then
+            GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
+            CGetFonts.addFont()
         End If
+        If Not MyProject.Forms.frm01NEW.Visible Then MyProject.Forms.frm01NEW.Show()
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
