@@ -1,0 +1,154 @@
+Imports ThreeDMoveAnalysis.My
+
+''' <summary>
+''' Run Analysis (static and dynamic) and Stop Analysis through the main window's buttons, on a small
+''' project made through the program's own forms; the result readers on a made engine output.
+''' </summary>
+Public Class RunTests
+    ''' <summary>Exceptions the forms raise while a message is handled (the program's exception dialog).</summary>
+    Private Shared ReadOnly Errors As New List(Of String)
+    Private Shared Listening As Boolean
+
+    ''' <summary>
+    ''' A new project in a fresh folder: predefined load case 1, Asphalt 6 in (linear, 500000 psi) on
+    ''' Subgrade 240 in (20000 psi), two response points under the load, static or dynamic at 30 mph.
+    ''' </summary>
+    Private Shared Function NewProject(ByVal name As String, ByVal dynamic As Boolean) As String
+        Dim forms = MyProject.Forms
+        If CGetFonts.FntFC.Families.Length = 0 Then
+            GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
+            CGetFonts.addFont()
+        End If
+        If Not Listening Then
+            AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
+            Listening = True
+        End If
+        If Not forms.frm01NEW.Visible Then forms.frm01NEW.Show()
+        ' After a finished run the input dialogs are locked until New Run / Modify Inputs.
+        If forms.frm01NEW.btnRunAnalysis.Text.Contains("New Run") Then forms.frm01NEW.btnRunAnalysis.PerformClick()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "RunTests" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim n = forms.frm01_1NewProject
+        n.Show()
+        n.txtProFolder.Text = folder
+        n.txtProName.Text = name
+        n.btnOK.PerformClick()
+
+        Dim a = forms.frm04_1AnalysisType
+        a.Show()
+        a.rbDynamic.Checked = dynamic
+        a.rbStatic.Checked = Not dynamic
+        a.txtVSpeed.Text = "30"
+        a.btnOK.PerformClick()
+        forms.frm03SiteInfo.Show()
+        forms.frm03SiteInfo.btOK.PerformClick()
+
+        forms.frm04LoadCases.Show()
+        forms.frm04LoadCases.rbPreLoadCase.Checked = True
+        forms.frm04LoadCases.btnOK.PerformClick()
+        forms.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
+        forms.frm05PreLoadCase.btnOK.PerformClick()
+        forms.frm08VSpeed.Show()
+        forms.frm08VSpeed.btnOK.PerformClick()
+
+        Dim lp = forms.frm09LayerProp
+        lp.Show()
+        Dim types() As String = {"Asphalt", "Subgrade"}
+        Dim thick() As String = {"6", "240"}
+        For i As Integer = 0 To 1
+            lp.btPAVADD.PerformClick()
+            lp.dgPavement.Item(1, i).Value = types(i)
+            lp.dgPavement.Item(3, i).Value = thick(i)
+        Next
+        lp.cbtOK.PerformClick()
+
+        GlobVar_frm09.jLNOINDICATOR = 0
+        GlobVar_frm10.iASPMATINDEX = 0
+        Dim am = forms.frm10AspMat
+        am.Show()
+        am.rbLMat.Checked = True
+        am.txtLMatE.Text = "500000"
+        am.txtLMatDamp.Text = "5"
+        am.txtLMatConstPoiss.Text = "0.35"
+        am.txtLMatUW.Text = "0.08"
+        am.btnOK.PerformClick()
+        GlobVar_frm09.jLNOINDICATOR = 1
+        GlobVar_frm11.iUMATINDEX = 0
+        Dim u = forms.frm11UBMat
+        u.Show()
+        u.txtUMatE.Text = "20000"
+        u.txtUMatPoiss.Text = "0.4"
+        u.txtUMatDamp.Text = "2"
+        u.txtUMatUW.Text = "0.07"
+        u.btnOK.PerformClick()
+
+        Dim x As String = CStr(GlobVar_frm04.dLOADINGAREACENTER)
+        If dynamic Then
+            Dim d = forms.frm13ResPointsDynamic
+            d.Show()
+            d.btnResDyAdd.PerformClick()
+            d.btnResDyAdd.PerformClick()
+            d.dgResDynamicIndi(1, 0).Value = "0" : d.dgResDynamicIndi(2, 0).Value = "0"
+            d.dgResDynamicIndi(1, 1).Value = "0" : d.dgResDynamicIndi(2, 1).Value = "10"
+            d.btnOK.PerformClick()
+        Else
+            Dim s = forms.frm12ResPointsStatic
+            s.Show()
+            s.btnResStaAdd.PerformClick()
+            s.btnResStaAdd.PerformClick()
+            s.dgResStaticIndi(1, 0).Value = x : s.dgResStaticIndi(2, 0).Value = "0" : s.dgResStaticIndi(3, 0).Value = "0"
+            s.dgResStaticIndi(1, 1).Value = x : s.dgResStaticIndi(2, 1).Value = "0" : s.dgResStaticIndi(3, 1).Value = "10"
+            s.btnOK.PerformClick()
+        End If
+        forms.frm14OUTPUT.Show()
+        forms.frm14OUTPUT.btnOK.PerformClick()
+        Assert.True(forms.frm01NEW.btnRunAnalysis.Enabled AndAlso forms.frm01NEW.btnRunAnalysis.Visible, "Run Analysis not offered " & String.Join(",", New Integer() {GlobVar_frm13.iFRM13DONE, GlobVar_frm14.iFRM14DONE, GlobVar_frm05.iFRM05DONE, GlobVar_frm08.iFRM8DONE, GlobVar_frm10.iFRM10DONE(0), GlobVar_frm11.iFRM11DONE(0), GlobVar_frm09.iFRM09DONE, Globvar_frm01.iPROJECTDONE, GlobVar_frm03.iFRM03DONE}) & MyProject.Forms.frm13ResPointsDynamic.btnOK.Enabled & String.Join(vbLf, Errors))
+        Errors.Clear()
+        Return Path.Combine(folder, name)
+    End Function
+
+    Private Shared Sub RunAndWait()
+        Dim f = MyProject.Forms.frm01NEW
+        f.btnRunAnalysis.PerformClick()
+        Assert.True(Ui.PumpUntil(Function() f.btnRunAnalysis.Text.Contains("New Run") AndAlso Not f.bgwWriteStaticXLsOut.IsBusy AndAlso Not f.bgwWriteDyxlsStress.IsBusy, 120000),
+                    "the run did not finish: " & String.Join(vbLf, Errors))
+        Assert.Empty(Errors)
+        Assert.True(f.tvResults.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub StaticRunWritesTheInputsRunsTheEngineAndReadsItsResults()
+        Ui.Run(Sub()
+                   Dim pro As String = NewProject("RunS", False)
+                   RunAndWait()
+                   For Each f As String In {"InputFiles/RunS.3dtd", "InputFiles/RunS.ANA", "InputFiles/RunS_InputSummary.xls", "OutputFiles/RunS_Output.txt", "OutputFiles/RunS_Output.xls"}
+                       Assert.True(File.Exists(Path.Combine(pro, f)), f)
+                   Next
+                   ' Two points, the surface one deflecting more under the load than the one 10 in down.
+                   Assert.Equal(2, StaticResponseVar.Noofpoints)
+                   Assert.InRange(CDbl(StaticResponseVar.sdz(0)), CDbl(StaticResponseVar.sdz(1)) * 1.01, 1)
+                   Assert.True(CDbl(StaticResponseVar.sSzz(0)) < 0)
+                   Dim summary As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(pro, "InputFiles/RunS_InputSummary.xls")))
+                   Assert.True(summary.NumberOfSheets >= 4)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DynamicRunWritesTheTimeHistoriesAndTheirWorkbooks()
+        Ui.Run(Sub()
+                   Dim pro As String = NewProject("RunD", True)
+                   RunAndWait()
+                   For Each s As String In {"Acc", "Vel", "NStress", "SStress", "NStrain", "SStrain", "Disp"}
+                       Assert.True(File.Exists(Path.Combine(pro, "OutputFiles/RunD_" & s & ".txt")), s)
+                   Next
+                   For Each s As String In {"Stress", "Strain", "AccVel", "Disp"}
+                       Assert.True(File.Exists(Path.Combine(pro, "OutputFiles/RunD_" & s & ".xls")), s)
+                   Next
+                   Assert.Equal(2, DynamicResponseVar.iNoofPoints)
+                   ' The deflection under the passing load peaks mid-history.
+                   Dim nt As Integer = DynamicResponseVar.iNoofTime
+                   Dim dz = Enumerable.Range(0, nt).Select(Function(t) CDbl(DynamicResponseVar.sDz(0, t))).ToArray()
+                   Assert.Equal(dz.Max(), dz(nt \ 2), 6)
+               End Sub)
+    End Sub
+End Class
