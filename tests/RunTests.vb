@@ -151,4 +151,43 @@ Public Class RunTests
                    Assert.Equal(dz.Max(), dz(nt \ 2), 6)
                End Sub)
     End Sub
+
+    ''' <summary>Answers the next message box with the button whose text is answer.</summary>
+    Private Shared Sub Answer(ByVal answer As String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In System.Windows.Forms.Application.OpenForms
+                                   For Each b As Button In f.Controls.OfType(Of Button)()
+                                       If f.GetType().Name.Contains("MessageBox") AndAlso b.Text.Replace("&", "") = answer Then
+                                           t.Stop()
+                                           b.PerformClick()
+                                           Return
+                                       End If
+                                   Next
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub StopAnalysisDuringARunLeavesNoResultsAndOffersRunAgain()
+        Ui.Run(Sub()
+                   Dim pro As String = NewProject("RunC", True)
+                   Dim f = MyProject.Forms.frm01NEW
+                   f.btnRunAnalysis.PerformClick()
+                   Assert.True(Ui.PumpUntil(Function() f.btnCancelAnalysis.Visible), "no Stop Analysis")
+                   Answer("Yes")
+                   f.btnCancelAnalysis.PerformClick()
+                   Assert.True(Ui.PumpUntil(Function() f.btnRunAnalysis.Text = "     Run Analysis" AndAlso Not f.btnCancelAnalysis.Visible AndAlso
+                                                       Not (f.bgwCheck.IsBusy OrElse f.bgwLoadMatFile.IsBusy OrElse f.bgw3DMovetxtFile.IsBusy OrElse f.bgw3DMoveWin.IsBusy OrElse
+                                                            f.bgwExcelInput.IsBusy OrElse f.bgwRun3DMove.IsBusy OrElse f.bgwWriteDyxlsStress.IsBusy), 60000), "not stopped")
+                   Assert.Empty(Errors)
+                   Assert.Equal(0, Globvar_frm01.iCANCELBG)
+                   Assert.Empty(Directory.GetFiles(Path.Combine(pro, "OutputFiles")))
+                   Assert.False(f.tvResults.Enabled)
+                   ' Started again, the stopped project runs to the end.
+                   RunAndWait()
+                   Assert.True(File.Exists(Path.Combine(pro, "OutputFiles/RunC_Disp.txt")))
+               End Sub)
+    End Sub
 End Class
