@@ -7,7 +7,6 @@ Partial Public Class FunWriteOwnFile
     ''' </summary>
     Public Sub WriteOwnTxtFiles()
         Dim sPath As String = sPRORUNFOLDER
-        Dim sPRoName As String = sPRONAME
         Dim sOwnMainOwnFile As String = ""
         Dim iFileNo As Integer = 1
         Dim sFileList As String = ""

@@ -31,7 +31,8 @@ Partial Public Class frm01NEW
 
         ' The dialog starts at the root of the drive that holds the system folder, e.g.
         ' "C:\Windows\System32" gives "C:\".
-        s_path2 = System.IO.Directory.GetDirectoryRoot(s_path1)
+        ' Mono gives an empty system folder; the separator makes its root the file system's root.
+        s_path2 = System.IO.Directory.GetDirectoryRoot(s_path1 & System.IO.Path.DirectorySeparatorChar)
 
         OpenFileDialog1.Title = "Open 3D-Move Analysis File "
         OpenFileDialog1.InitialDirectory = s_path2

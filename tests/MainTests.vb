@@ -1,0 +1,205 @@
+Imports ThreeDMoveAnalysis
+
+''' <summary>
+''' The main window's jobs: New, the project dialogs, Save, Close and Open, through the menus and
+''' trees of frm01NEW as a user reaches them.
+''' </summary>
+Public Class MainTests
+
+    ''' <summary>The program's default forms; My.Forms holds one set a thread, so it is read on the UI thread.</summary>
+    Private Shared ReadOnly Property F As ThreeDMoveAnalysis.My.MyProject.MyForms
+        Get
+            Return ThreeDMoveAnalysis.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Shows the main window from the start and makes a new project in a fresh folder.</summary>
+    Private Shared Function NewProject(ByVal name As String) As String
+        If Not F.frm01NEW.Visible Then
+            ' Under Mono a form's private fonts cannot be measured; the error dialog would block.
+            AddHandler Application.ThreadException, Sub(s, e) Console.WriteLine(e.Exception.Message)
+            F.frmOpenWindow.Show()
+            Assert.True(Ui.PumpUntil(Function() F.frm01NEW.Visible), "main window not shown")
+        End If
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "main" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        F.frm01NEW.mnuNew.PerformClick()
+        F.frm01_1NewProject.txtProName.Text = name
+        F.frm01_1NewProject.txtProFolder.Text = folder
+        F.frm01_1NewProject.btnOK.PerformClick()
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>Site information, SI units and a dynamic analysis at 60, through the project tree and Tools.</summary>
+    Private Shared Sub DescribeProject()
+        F.frm01NEW.tvProject.SelectedNode = F.frm01NEW.tvProject.Nodes(0).Nodes("tvncSInfo")
+        F.frm03SiteInfo.txtProLocation.Text = "Reno"
+        F.frm03SiteInfo.txtProID.Text = "P7"
+        F.frm03SiteInfo.btOK.PerformClick()
+        F.frm01NEW.mnuUnits.PerformClick()
+        F.frm02GIandUnits.rbSI.Checked = True
+        F.frm02GIandUnits.btnOK.PerformClick()
+        F.frm01NEW.tvProject.SelectedNode = F.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+        F.frm04_1AnalysisType.rbDynamic.Checked = True
+        F.frm04_1AnalysisType.txtVSpeed.Text = "60"
+        F.frm04_1AnalysisType.btnOK.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub NewWritesTheFoldersAndTheProjectFile()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road1")
+                   Assert.True(Directory.Exists(Path.Combine(run, "InputFiles", "Inputdata")))
+                   Assert.True(Directory.Exists(Path.Combine(run, "OutputFiles")))
+                   Assert.Equal("This file is associated with 3D-Move Analysis.", File.ReadAllLines(Path.Combine(run, "Road1.3dwp"))(0))
+                   Assert.Equal("Road1", F.frm01NEW.dgProInfo(1, 0).Value)
+                   Assert.True(F.frm01NEW.tvProject.Visible)
+                   Assert.True(F.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProjectDialogsStoreTheirValuesAndUnlockTheInputs()
+        Ui.Run(Sub()
+                   NewProject("Road2")
+                   F.frm01NEW.tvProject.SelectedNode = F.frm01NEW.tvProject.Nodes(0).Nodes("tvncSInfo")
+                   F.frm03SiteInfo.btOK.PerformClick()
+                   ' The site alone leaves the inputs locked.
+                   Assert.NotEqual(1000, Globvar_frm01.iPROJECTDONE)
+                   DescribeProject()
+                   Assert.Equal(1000, Globvar_frm01.iPROJECTDONE)
+                   Assert.Equal("Reno", GlobVar_frm03.sPROLOCATION)
+                   Assert.Equal(1, GlobVar_frm02.iUNITS)
+                   Assert.Equal("kPa", GlobVar_frm02.sSTRESSUNIT)
+                   Assert.Equal("SI Units", F.frm01NEW.dgProInfo(1, 1).Value)
+                   Assert.Equal(1, GlobVar_frm04_1.iANATYPE)
+                   Assert.Equal(60.0, GlobVar_frm04_1.dVSPEED)
+                   Assert.Equal("Dynamic Analysis - (60km/h)", F.frm01NEW.dgProInfo(1, 2).Value)
+                   Assert.Equal(3, F.frm01NEW.tvResults.Nodes(0).Nodes(1).Nodes.Count)
+                   Assert.True(F.frm01NEW.tvInput.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnalysisTypeRefusesADynamicRunWithoutSpeedAndStaticSkipsTheSuspension()
+        Ui.Run(Sub()
+                   NewProject("Road3")
+                   F.frm01NEW.tvProject.SelectedNode = F.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+                   F.frm04_1AnalysisType.rbDynamic.Checked = True
+                   F.frm04_1AnalysisType.txtVSpeed.Text = "0"
+                   ' The refusal is a message box, answered by the timer below.
+                   AnswerMessageBox()
+                   F.frm04_1AnalysisType.btnOK.PerformClick()
+                   Assert.Equal(0, GlobVar_frm04_1.iFRM04_1DONE)
+                   F.frm04_1AnalysisType.rbStatic.Checked = True
+                   F.frm04_1AnalysisType.btnOK.PerformClick()
+                   Assert.Equal(0, GlobVar_frm04_1.iANATYPE)
+                   Assert.Equal(1, GlobVar_frm08.iFRM8DONE)
+                   Assert.Equal("Static Analysis", F.frm01NEW.dgProInfo(1, 2).Value)
+                   Assert.Equal(2, F.frm01NEW.tvResults.Nodes(0).Nodes(1).Nodes.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OutputChoiceIsStoredFromTheInputTree()
+        Ui.Run(Sub()
+                   NewProject("Road4")
+                   DescribeProject()
+                   GlobVar_frm13.iFRM13DONE = 1
+                   GlobVar_frm08.iFRM8DONE = 1
+                   F.frm01NEW.tvInput.SelectedNode = F.frm01NEW.tvInput.Nodes("tvnrOutput")
+                   F.frm14OUTPUT.chkPStrain.Checked = True
+                   F.frm14OUTPUT.btnOK.PerformClick()
+                   Assert.Equal(1, GlobVar_frm14.iFRM14DONE)
+                   Assert.Equal(1, GlobVar_frm14.iPSTRAIN)
+                   Assert.Equal(0, GlobVar_frm14.iPSTRESS)
+                   Assert.True(F.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveCloseAndOpenBringTheValuesBack()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road5")
+                   DescribeProject()
+                   F.frm01NEW.mnuSave.PerformClick()
+                   Assert.True(File.Exists(Path.Combine(run, "InputFiles", "Inputdata", "Road5_Site.3de")))
+
+                   F.frm01NEW.mnuClose.PerformClick()
+                   Assert.Null(GlobVar_frm03.sPROLOCATION)
+                   Assert.Equal(0, GlobVar_frm02.iUNITS)
+                   Assert.Equal(0, GlobVar_frm04_1.iANATYPE)
+                   Assert.False(F.frm01NEW.tvProject.Visible)
+                   Assert.False(F.frm01NEW.mnuSave.Enabled)
+
+                   ' The file dialog is answered by the timer below, as a user types the name.
+                   Dim t As New Timer With {.Interval = 1000}
+                   AddHandler t.Tick, Sub()
+                                          For Each dlg As Form In Application.OpenForms
+                                              If dlg.Text.StartsWith("Open 3D-Move") Then
+                                                  t.Stop()
+                                                  For Each c As Control In AllControls(dlg)
+                                                      If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = Path.Combine(run, "Road5.3dwp")
+                                                  Next
+                                                  For Each c As Control In AllControls(dlg)
+                                                      If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "Open" Then CType(c, Button).PerformClick()
+                                                  Next
+                                                  Exit For
+                                              End If
+                                          Next
+                                      End Sub
+                   t.Start()
+                   F.frm01NEW.mnuOpen.PerformClick()
+                   Assert.True(Ui.PumpUntil(Function() Not F.frm01NEW.bgwOpen.IsBusy AndAlso F.frm01NEW.Enabled, 60000), "open did not finish")
+                   Assert.Equal("Reno", GlobVar_frm03.sPROLOCATION)
+                   Assert.Equal("P7", GlobVar_frm03.sPROID)
+                   Assert.Equal(1, GlobVar_frm02.iUNITS)
+                   Assert.Equal(1, GlobVar_frm04_1.iANATYPE)
+                   Assert.Equal(60.0, GlobVar_frm04_1.dVSPEED)
+                   Assert.Equal(1000, Globvar_frm01.iPROJECTDONE)
+                   Assert.Equal("SI Units", F.frm01NEW.dgProInfo(1, 1).Value)
+                   Assert.Equal("Dynamic Analysis - (60km/h)", F.frm01NEW.dgProInfo(1, 2).Value)
+                   Assert.Equal(1, F.frm01NEW.tvProject.Nodes(0).Nodes(0).ImageIndex)
+                   ' Open holds the project file again, so it cannot be written over.
+                   Assert.Throws(Of IOException)(Sub() File.WriteAllText(Path.Combine(run, "Road5.3dwp"), ""))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AProjectFileIsRefusedWhenItsHeaderOrAListedFileIsWrong()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road6")
+                   Dim pf As String = Path.Combine(run, "Road6.3dwp")
+                   F.frm01NEW.mnuClose.PerformClick()
+                   Assert.True(F.frm01NEW.read3dwpfile(pf.Replace("/", "\")))
+                   File.AppendAllText(pf, vbCrLf & "Site,0,0,0,0" & vbCrLf & "Road6_Site.3de")
+                   Assert.False(F.frm01NEW.read3dwpfile(pf.Replace("/", "\")))
+                   File.WriteAllText(pf, "another file")
+                   Assert.False(F.frm01NEW.read3dwpfile(pf.Replace("/", "\")))
+               End Sub)
+    End Sub
+
+    ''' <summary>Closes the next message box, as a user clicks its button.</summary>
+    Private Shared Sub AnswerMessageBox()
+        Dim t As New Timer With {.Interval = 500}
+        AddHandler t.Tick, Sub()
+                               For Each box As Form In Application.OpenForms
+                                   If box.GetType().Name = "MessageBoxForm" Then
+                                       t.Stop()
+                                       box.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each d As Control In AllControls(c)
+                Yield d
+            Next
+        Next
+    End Function
+End Class
