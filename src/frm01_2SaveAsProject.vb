@@ -114,7 +114,7 @@ Partial Public Class frm01_2SaveAsProject
         GlobVar_frm01_1.sPROFOLDER = s_profolder
         GlobVar_frm01_1.sPRORUNFOLDER = s_prorunfolder
         GlobVar_frm01_1.sPRORUNINPUTFOLDER = s_prorunfolder & "\" & "InputFiles"
-        GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER = s_prorunfolder & "\" & "InputFiles" & "\" & "InputData"
+        GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER = s_prorunfolder & "\" & "InputFiles" & "\" & "Inputdata"
         GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = s_prorunfolder & "\" & "OutputFiles"
 
         GlobVar_frm01_1.s3DMOVEFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\3DMove\"

@@ -166,6 +166,25 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub SaveAsWritesTheProjectUnderTheNewName()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road7")
+                   DescribeProject()
+                   Dim folder As String = Path.Combine(Path.GetTempPath(), "main" & Guid.NewGuid().ToString("N"))
+                   F.frm01NEW.mnuSaveas.PerformClick()
+                   Assert.Equal("Road7", F.frm01_2SaveAsProject.txtProName.Text)
+                   F.frm01_2SaveAsProject.txtProName.Text = "Road7b"
+                   F.frm01_2SaveAsProject.txtProFolder.Text = folder
+                   F.frm01_2SaveAsProject.btnOK.PerformClick()
+                   Dim lines() As String = File.ReadAllLines(Path.Combine(folder, "Road7b", "Road7b.3dwp"))
+                   Assert.Contains("Road7b_Site.3de", lines)
+                   Assert.True(File.Exists(Path.Combine(folder, "Road7b", "InputFiles", "Inputdata", "Road7b_Site.3de")))
+                   Assert.Equal("Road7b", F.frm01NEW.dgProInfo(1, 0).Value)
+                   Assert.True(F.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProjectFileIsRefusedWhenItsHeaderOrAListedFileIsWrong()
         Ui.Run(Sub()
                    Dim run As String = NewProject("Road6")
