@@ -229,25 +229,12 @@ Partial Public Class frm01NEW
             btnRunAnalysis.Enabled = True
             btnRunAnalysis.Text = "     New Run /" & vbCrLf & "   Modify Inputs"
             btnCancelAnalysis.Visible = False
-            frm02GIandUnits.btnOK.Enabled = False
-            frm03SiteInfo.btOK.Enabled = False
-            frm04_1AnalysisType.btnOK.Enabled = False
-            frm04LoadCases.btnOK.Enabled = False
-            frm05PreLoadCase.btnOK.Enabled = False
-            frm06UserLoadCase.btnOK.Enabled = False
-            frm07UserPreLoadCase.btnOK.Enabled = False
-            frm07_1Userdataload.btnOK.Enabled = False
-            frm07_2Userdataload.btnOK.Enabled = False
-            frm07_3UserLoadVech.btnOK.Enabled = False
-            frm07_4UserLoadVech.btnOK.Enabled = False
-            frm07_05nonhigh.btnOK.Enabled = False
-            frm07_06.btnOK.Enabled = False
-            frm08VSpeed.btnOK.Enabled = False
-            frm09LayerProp.cbtOK.Enabled = False
-            frm10AspMat.btnOK.Enabled = False
-            frm11UBMat.btnOK.Enabled = False
-            frm12ResPointsStatic.btnOK.Enabled = False
-            frm13ResPointsDynamic.btnOK.Enabled = False
+            For Each btnDialogOK As Button In New Button() {frm02GIandUnits.btnOK, frm03SiteInfo.btOK, frm04_1AnalysisType.btnOK, _
+                    frm04LoadCases.btnOK, frm05PreLoadCase.btnOK, frm06UserLoadCase.btnOK, frm07UserPreLoadCase.btnOK, frm07_1Userdataload.btnOK, _
+                    frm07_2Userdataload.btnOK, frm07_3UserLoadVech.btnOK, frm07_4UserLoadVech.btnOK, frm07_05nonhigh.btnOK, frm07_06.btnOK, _
+                    frm08VSpeed.btnOK, frm09LayerProp.cbtOK, frm10AspMat.btnOK, frm11UBMat.btnOK, frm12ResPointsStatic.btnOK, frm13ResPointsDynamic.btnOK}
+                btnDialogOK.Enabled = False
+            Next
             mnuOption.Enabled = False
             mnuUnits.Enabled = False
         Else
@@ -263,35 +250,7 @@ Partial Public Class frm01NEW
     Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
         ReleaseFileLocks()
 
-        Globvar_frm01.ReInitialize()
-        GlobVar_frm01_1.Reinitialize()
-        GlobVar_frm01_2.Reinitialize()
-        GlobVar_frm02.ReInitializeVar()
-        GlobVar_frm03.ReInitializeVar()
-        GlobVar_frm04_1.ReInitializeVar()
-        GlobVar_frm04.ReInitialize()
-        GlobVar_frm05.Reinitialze()
-        GlobVar_frm06.Reinitialze()
-        GlobVar_frm07.Reinitialze()
-        GlobVar_frm07_1.Reinitialze()
-        GlobVar_frm07_2.Reinitialze()
-        GlobVar_frm07_3.Reinitialze()
-        GlobVar_frm07_4.Reinitialze()
-        GlobVar_frm07_05.Reinitialze()
-        GlobVar_frm07_06.Reinitialze()
-        GlobVar_frm08.Reinitialze()
-        GlobVar_frm09.Reinitialze()
-        GlobVar_frm10.Reinitialze()
-        GlobVar_frm10_Copy.Reinitialze()
-        GlobVar_frm10_1.Reinitialze()
-        GlobVar_frm10_1_Copy.Reinitialze()
-        GlobVar_frm11.Reinitialze()
-        GlobVar_frm11_Copy.Reinitialze()
-        GlobVar_frm12.Reinitialze()
-        GlobVar_frm13.ReInitialize()
-        GlobVar_frm14.ReInitialize()
-        GlobVarFileAccess.Reinitilize()
-        StaticResponseVar.Reinitialize()
+        ReInitializeProject()
 
         dgProInfo.Rows.Clear()
         tvInput.Visible = False

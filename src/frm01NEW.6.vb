@@ -246,42 +246,7 @@ Partial Public Class frm01NEW
                     Me.Text = s_projectfilename & " - 3D-Move Analysis"
 
                     'Clear Variables
-                    Globvar_frm01.ReInitialize()
-
-                    GlobVar_frm01_1.Reinitialize()
-                    GlobVar_frm01_2.Reinitialize()
-                    GlobVar_frm02.ReInitializeVar()
-                    GlobVar_frm03.ReInitializeVar()
-                    GlobVar_frm04_1.ReInitializeVar()
-                    GlobVar_frm04.ReInitialize()
-                    GlobVar_frm05.Reinitialze()
-                    GlobVar_frm06.Reinitialze()
-                    GlobVar_frm07.Reinitialze()
-                    GlobVar_frm07_1.Reinitialze()
-                    GlobVar_frm07_2.Reinitialze()
-                    GlobVar_frm07_3.Reinitialze()
-                    GlobVar_frm07_4.Reinitialze()
-                    GlobVar_frm07_05.Reinitialze()
-                    GlobVar_frm07_06.Reinitialze()
-                    GlobVar_frm08.Reinitialze()
-                    GlobVar_frm09.Reinitialze()
-
-                    GlobVar_frm10.Reinitialze()
-                    GlobVar_frm10_Copy.Reinitialze()
-
-                    GlobVar_frm10_1.Reinitialze()
-                    GlobVar_frm10_1_Copy.Reinitialze()
-
-                    GlobVar_frm11.Reinitialze()
-                    GlobVar_frm11_Copy.Reinitialze()
-
-                    GlobVar_frm12.Reinitialze()
-
-                    GlobVar_frm13.ReInitialize()
-                    GlobVar_frm14.ReInitialize()
-
-                    GlobVarFileAccess.Reinitilize()  'changed in 2.0 27-06-2011
-                    StaticResponseVar.Reinitialize()
+                    ReInitializeProject()
 
                     ' The same icon resets and node removals as above run again after the globals
                     ' are cleared.
@@ -516,6 +481,48 @@ Partial Public Class frm01NEW
         End If
 
     End Sub 'changed in 2.0.1.0
+
+    ''' <summary>
+    ''' Clears every project setting; Open runs it before reading a file and Close to empty the window.
+    ''' </summary>
+    Private Sub ReInitializeProject()
+        Globvar_frm01.ReInitialize()
+
+        GlobVar_frm01_1.Reinitialize()
+        GlobVar_frm01_2.Reinitialize()
+        GlobVar_frm02.ReInitializeVar()
+        GlobVar_frm03.ReInitializeVar()
+        GlobVar_frm04_1.ReInitializeVar()
+        GlobVar_frm04.ReInitialize()
+        GlobVar_frm05.Reinitialze()
+        GlobVar_frm06.Reinitialze()
+        GlobVar_frm07.Reinitialze()
+        GlobVar_frm07_1.Reinitialze()
+        GlobVar_frm07_2.Reinitialze()
+        GlobVar_frm07_3.Reinitialze()
+        GlobVar_frm07_4.Reinitialze()
+        GlobVar_frm07_05.Reinitialze()
+        GlobVar_frm07_06.Reinitialze()
+        GlobVar_frm08.Reinitialze()
+        GlobVar_frm09.Reinitialze()
+
+        GlobVar_frm10.Reinitialze()
+        GlobVar_frm10_Copy.Reinitialze()
+
+        GlobVar_frm10_1.Reinitialze()
+        GlobVar_frm10_1_Copy.Reinitialze()
+
+        GlobVar_frm11.Reinitialze()
+        GlobVar_frm11_Copy.Reinitialze()
+
+        GlobVar_frm12.Reinitialze()
+
+        GlobVar_frm13.ReInitialize()
+        GlobVar_frm14.ReInitialize()
+
+        GlobVarFileAccess.Reinitilize()  'changed in 2.0 27-06-2011
+        StaticResponseVar.Reinitialize()
+    End Sub
 
     Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveas.Click
         ' Save As opens as a separate window, without blocking this form.
