@@ -185,6 +185,29 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub OptionSetsTheShareOfWaves()
+        Ui.Run(Sub()
+                   NewProject("Road8")
+                   F.frm01NEW.mnuOption.PerformClick()
+                   F.frmOption.ComboBox1.SelectedIndex = 1
+                   F.frmOption.btnOK.PerformClick()
+                   Assert.Equal(75, Globvar_frm01.i3DMOVEOPT)
+                   Assert.True(F.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheMainWindowEndsTheProgramAndFreesTheFiles()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road9")
+                   F.frm01NEW.mnuSave.PerformClick()
+                   F.frm01NEW.Close()
+                   Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(fm) fm.Name = "frmOpenWindow" OrElse fm.Name = "frm01NEW")
+                   File.WriteAllText(Path.Combine(run, "Road9.3dwp"), "")
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProjectFileIsRefusedWhenItsHeaderOrAListedFileIsWrong()
         Ui.Run(Sub()
                    Dim run As String = NewProject("Road6")
