@@ -50,7 +50,7 @@ Public Class frmOpenWindow
     Private Sub frmOpenWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Create a new collection. 
-        Dim fonts As PrivateFontCollection = New PrivateFontCollection()
+        Dim fonts As New CGetFonts.FontFiles
 
         GlobVar_frm01_1.sFONTSFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
         CGetFonts.addFont()
