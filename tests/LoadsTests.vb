@@ -1,0 +1,262 @@
+Imports ThreeDMoveAnalysis.My
+
+''' <summary>
+''' The load cases, vehicle speed and unit converters, opened from the main window's input tree as
+''' the program joins them. Load files come from the program's own writers.
+''' </summary>
+Public Class LoadsTests
+    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "LoadsTests")
+
+    ''' <summary>Main window, unit system and a project folder for the load file.</summary>
+    Private Shared Sub Start(ByVal units As Integer)
+        If CGetFonts.FntFC.Families.Length = 0 Then
+            GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
+            CGetFonts.addFont()
+        End If
+        If Not MyProject.Forms.frm01NEW.Visible Then MyProject.Forms.frm01NEW.Show()
+        GlobVar_frm02.iUNITS = units
+        GlobVar_frm02.sFORCEUNIT = If(units = 1, "kN", "lb")
+        GlobVar_frm02.sLENGTHUNIT = If(units = 1, "m", "in")
+        GlobVar_frm02.sSTRESSUNIT = If(units = 1, "kPa", "psi")
+        GlobVar_frm02.sSPEEDUNIT = If(units = 1, "km/h", "mph")
+        Directory.CreateDirectory(Dir)
+        GlobVar_frm01_1.sPROJECTFOLDER = Dir
+        GlobVar_frm01_1.sPRORUNINPUTFOLDER = Dir
+        GlobVar_frm01_1.sPRONAME = "t"
+        Globvar_frm01.iANALYSIS = 0
+    End Sub
+
+    Private Shared Sub OpenNode(ByVal name As String)
+        Dim tv = MyProject.Forms.frm01NEW.tvInput
+        tv.SelectedNode = Nothing
+        tv.SelectedNode = tv.Nodes.Find(name, True)(0)
+    End Sub
+
+    ''' <summary>Opens the load node and takes a case on frm04LoadCases.</summary>
+    Private Shared Sub ChooseCase(ByVal pick As Func(Of frm04LoadCases, RadioButton))
+        GlobVar_frm05.iFRM05DONE = 0 : GlobVar_frm07.iFRM07DONE = 0 : GlobVar_frm07_1.iFRM07_1DONE = 0
+        GlobVar_frm07_3.iFRM07_3DONE = 0 : GlobVar_frm07_05.iFRM07_05DONE = 0 : GlobVar_frm06.iFRM06DONE = 0
+        OpenNode("tvncAxleConfigContPressure")
+        Dim f = MyProject.Forms.frm04LoadCases
+        Assert.True(f.Visible)
+        pick(f).Checked = True
+        f.btnOK.PerformClick()
+    End Sub
+
+    ''' <summary>Total vertical force of a load file: the sum of Szz times the cell area.</summary>
+    Private Shared Function TotalLoad(ByVal file As String) As Double
+        Dim lines = IO.File.ReadAllLines(file)
+        Dim sys = Array.FindIndex(lines, Function(l) l.ToUpper().Contains("SYSTEM DATA LINE") OrElse l.ToUpper().Contains("SYSTEMS DATA LINE"))
+        Dim v = lines(sys + 1).Split({" "c, vbTab(0)}, StringSplitOptions.RemoveEmptyEntries)
+        Dim sum As Double = 0
+        For Each l In lines.Skip(Array.FindIndex(lines, Function(x) x.ToUpper().Contains("POINTS DATA BLOCK")) + 1)
+            Dim p = l.Split({" "c, vbTab(0)}, StringSplitOptions.RemoveEmptyEntries)
+            If p.Length >= 3 Then sum += CDbl(p(2))
+        Next
+        Return sum * CDbl(v(2)) * CDbl(v(3))
+    End Function
+
+    Private Shared Function LoadFile() As String
+        Return Path.Combine(Dir, "Userload.3DUL")
+    End Function
+
+    <Fact>
+    Public Sub PredefinedCaseOkStoresItAndReopensIt()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbPreLoadCase)
+                   Dim f5 = MyProject.Forms.frm05PreLoadCase
+                   Assert.True(f5.Visible)
+                   f5.btnPreLoadCase3.PerformClick()
+                   f5.btnOK.PerformClick()
+                   Assert.Equal(3, GlobVar_frm05.iPRELOADCASE)
+                   Assert.Equal(1, GlobVar_frm04.iLCASENO)
+                   Assert.True(MyProject.Forms.frm01NEW.Enabled)
+                   OpenNode("tvncAxleConfigContPressure")
+                   Assert.Contains("3", MyProject.Forms.frm05PreLoadCase.lblSelLoadCase.Text)
+                   MyProject.Forms.frm05PreLoadCase.btnCancel.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UniformPressureOkGivesLoadFileOfTheTireLoad()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbUserPreLoadCase)
+                   Dim f7 = MyProject.Forms.frm07UserPreLoadCase
+                   f7.txtTireLoad.Text = "40"
+                   f7.txtTirePressure.Text = "700"
+                   f7.txtL1.Text = "0" : f7.txtL2.Text = "0" : f7.txtS1.Text = "0"
+                   f7.rbEllipse.Checked = True
+                   f7.btnOK.PerformClick()
+                   Assert.Equal(2, GlobVar_frm04.iLCASENO)
+                   Assert.Equal("Ellipse", GlobVar_frm07.sSELUSERPRELOADGEO)
+                   FunWriteLoadFile.GeneratePreUserLoad_LoadFile()
+                   Assert.Equal(40, TotalLoad(LoadFile()), 0)
+               End Sub)
+    End Sub
+
+    ''' <summary>A listed tire load reads one data file; a typed load between two listed ones
+    ''' reads the two files around it.</summary>
+    <Fact>
+    Public Sub TireDatabaseNextAndOkReadTheDataFiles()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbUserLoadCaseData)
+                   Dim f1 = MyProject.Forms.frm07_1Userdataload
+                   f1.lbTireType.SelectedIndex = 1
+                   f1.lbTireConfig.SelectedIndex = 0
+                   f1.lbTirePressure.SelectedItem = f1.lbTirePressure.Items.Cast(Of String).First(Function(s) s.Contains("690"))
+                   f1.lbSpeed.SelectedIndex = 0
+                   f1.lbTireLoad.SelectedItem = f1.lbTireLoad.Items.Cast(Of String).First(Function(s) s.Trim().StartsWith("36"))
+                   f1.btnNext.PerformClick()
+                   Dim f2 = MyProject.Forms.frm07_2Userdataload
+                   Assert.True(f2.Visible)
+                   f2.txtL1.Text = "0" : f2.txtL2.Text = "0" : f2.txtS1.Text = "0"
+                   f2.btnOK.PerformClick()
+                   Assert.EndsWith("2S_P08L08S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH1)
+                   FunWriteLoadFile.GenerateUserDataLoad_LoadFile()
+                   Assert.Equal(36, TotalLoad(LoadFile()), 0)
+
+                   OpenNode("tvncAxleConfigContPressure")
+                   f1 = MyProject.Forms.frm07_1Userdataload
+                   f1.chbInterLoad.Checked = True
+                   f1.txtInterLoad.Text = "33"
+                   f1.btnNext.PerformClick()
+                   Assert.EndsWith("2S_P08L07S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH1c)
+                   Assert.EndsWith("2S_P08L08S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH2c)
+                   MyProject.Forms.frm07_2Userdataload.btnCancel.PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>The truck's steering-axle tire load comes from the braking friction calculation;
+    ''' a database tire then reads the data files around it.</summary>
+    <Fact>
+    Public Sub TruckNextAndOkGiveTheSteeringTireLoad()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbVehicleDyna)
+                   MyProject.Forms.frm07_3UserLoadVech.btnNext.PerformClick()
+                   Dim f4 = MyProject.Forms.frm07_4UserLoadVech
+                   Assert.True(f4.Visible)
+                   Assert.InRange(GlobVar_frm07_3.dSTEERTIRELOADc, 1, 200)
+                   Assert.Equal(0.0, GlobVar_frm07_3.dSTEERFBCc, 3)
+                   f4.txtTirePressure.Text = "700"
+                   f4.rbCircle.Checked = True
+                   f4.btnOK.PerformClick()
+                   Assert.Equal(1, GlobVar_frm07_4.iFRM07_4DONE)
+                   Assert.Equal(5.7, GlobVar_frm07_3.dAL1)
+                   FunWriteLoadFile.GenerateTruckLoad_LoadFile()
+                   Assert.Equal(GlobVar_frm07_4.dTIRELOAD, TotalLoad(LoadFile()), 0)
+               End Sub)
+    End Sub
+
+    ''' <summary>OK on frm07_06 writes the load file; rolling friction gives shear against the
+    ''' travel, and reopening shows the vehicle again.</summary>
+    <Fact>
+    Public Sub NonHighwayNextAndOkWriteTheLoadFile()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbNonHighVehiLoad)
+                   Dim f5 = MyProject.Forms.frm07_05nonhigh
+                   f5.lbTypeVehicle.SelectedIndex = 0
+                   f5.lbManufact.SelectedIndex = 0
+                   f5.lbProductID.SelectedIndex = 1
+                   f5.txtPayLoad.Text = "1000"
+                   Assert.True(f5.btnNext.Enabled)
+                   f5.btnNext.PerformClick()
+                   Dim f6 = MyProject.Forms.frm07_06
+                   f6.chbRollFric.Checked = True
+                   f6.txtRollFric.Text = "0.3"
+                   f6.btnOK.PerformClick()
+                   Assert.Equal(1, GlobVar_frm07_06.iFRICTYPE)
+                   Dim pts = IO.File.ReadAllLines(LoadFile()).Where(Function(l) l.Split(vbTab(0)).Length = 5).Select(Function(l) l.Split(vbTab(0)))
+                   Assert.All(pts, Sub(p) Assert.Equal(-0.3 * CDbl(p(2)), CDbl(p(3)), 2))
+                   Assert.Equal(CDbl(f6.txtTireLoad.Text), TotalLoad(LoadFile()), -1)
+
+                   OpenNode("tvncAxleConfigContPressure")
+                   f5 = MyProject.Forms.frm07_05nonhigh
+                   Assert.Equal(1, f5.lbProductID.SelectedIndex)
+                   Assert.Equal("1000", f5.txtPayLoad.Text)
+                   f5.btnCancel.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UserPointsOkGivesTheirLoadAndHelpOpens()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbUserLoadCase)
+                   Dim f6 = MyProject.Forms.frm06UserLoadCase
+                   f6.btnHelp.PerformClick()
+                   Assert.True(MyProject.Forms.UserLoadHelp.Visible)
+                   MyProject.Forms.UserLoadHelp.Close()
+                   f6.rbUserLoadDirect.Checked = True
+                   f6.txtEleSizeDX.Text = "0.01" : f6.txtEleSizeDY.Text = "0.01"
+                   f6.btnAdd.PerformClick()
+                   f6.btnAdd.PerformClick()
+                   Dim rows = {{"3", "1", "500", "0", "0"}, {"1", "2", "300", "0", "0"}}
+                   For r = 0 To 1
+                       For c = 0 To 4
+                           f6.dgUserContactPressDist(c + 1, r).Value = rows(r, c)
+                       Next
+                   Next
+                   f6.btnOK.PerformClick()
+                   Assert.Equal(New Integer() {3, 1}, GlobVar_frm06.iPOINTX)
+                   Assert.Equal(New Integer() {1, 2}, GlobVar_frm06.iPOINTY)
+                   FunWriteLoadFile.GenerateUserLoad_LoadFile()
+                   Assert.Equal(0.08, TotalLoad(LoadFile()), 3)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VehicleSpeedOkStoresSuspensionAndReopensIt()
+        Ui.Run(Sub()
+                   Start(1)
+                   GlobVar_frm04_1.dVSPEED = 60
+                   OpenNode("tvncVSus")
+                   Dim f8 = MyProject.Forms.frm08VSpeed
+                   f8.cbbVSUSPENSION.SelectedIndex = 1
+                   f8.cbbROADROUGH.SelectedIndex = 0
+                   f8.cbbSourceData.SelectedIndex = 0
+                   f8.btnOK.PerformClick()
+                   Assert.Equal(1, GlobVar_frm08.iFRM8DONE)
+                   Assert.Equal(1, GlobVar_frm08.iVSUSPENSIONINDEX)
+                   Assert.True(GlobVar_frm08.dDLC > 0)
+                   OpenNode("tvncVSus")
+                   Assert.Equal(1, MyProject.Forms.frm08VSpeed.cbbVSUSPENSION.SelectedIndex)
+                   MyProject.Forms.frm08VSpeed.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ForceConverterFromToolsMenuConvertsKilonewtons()
+        Ui.Run(Sub()
+                   Start(1)
+                   MyProject.Forms.frm01NEW.mnuFUnitConv.PerformClick()
+                   Dim fc = MyProject.Forms.frmUConvertForce
+                   Assert.Equal("224.809", fc.dgUNITFORCE(3, 0).Value)
+                   Assert.Equal("101.972", fc.dgUNITFORCE(4, 0).Value)
+                   fc.btOK.PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>US units: the same tire load in lb and pressure in psi gives a file in lb.</summary>
+    <Fact>
+    Public Sub UniformPressureInUsUnitsWritesPoundsAndInches()
+        Ui.Run(Sub()
+                   Start(0)
+                   ChooseCase(Function(f) f.rbUserPreLoadCase)
+                   Dim f7 = MyProject.Forms.frm07UserPreLoadCase
+                   f7.txtTireLoad.Text = "9000"
+                   f7.txtTirePressure.Text = "100"
+                   f7.txtL1.Text = "0" : f7.txtL2.Text = "0" : f7.txtS1.Text = "0"
+                   f7.rbRectangle.Checked = True
+                   f7.txtRectAspRatio.Text = "0.6"
+                   f7.btnOK.PerformClick()
+                   FunWriteLoadFile.GeneratePreUserLoad_LoadFile()
+                   Assert.Contains("5" & vbTab & "5", IO.File.ReadAllText(LoadFile()))
+                   Assert.Equal(9000, TotalLoad(LoadFile()), 0)
+               End Sub)
+    End Sub
+End Class
