@@ -220,6 +220,12 @@ Partial Class frm10AspMat
         lblVMatWMAsBPSuperGLTU.Text = "°C"
         h = 1
         btnOK.Enabled = False
+        ' Unit weight is asked for a dynamic analysis only; otherwise it counts as given.
+        If iANATYPE <> 1 Then
+            n_lmatuw = 1
+            i_mon_vmatdtuw = 1
+            i_mon_vmatwmuw = 1
+        End If
 
         ' A and VTS of the RTFO-aged binder by Superpave grade: one row a high temperature (46 to
         ' 82), one entry a low temperature in the order the low-temperature list offers them.

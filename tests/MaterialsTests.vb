@@ -3,14 +3,22 @@ Imports ThreeDMoveAnalysis.GlobVar_frm10
 Imports ThreeDMoveAnalysis.GlobVar_frm11
 
 Public Class MaterialsTests
-    Private Shared ReadOnly Forms As ThreeDMoveAnalysis.My.MyProject.MyForms = ThreeDMoveAnalysis.My.MyProject.Forms
+    ''' <summary>The UI thread's default forms (My.Forms is one set a thread).</summary>
+    Private Shared ReadOnly Property Forms As ThreeDMoveAnalysis.My.MyProject.MyForms
+        Get
+            Return ThreeDMoveAnalysis.My.MyProject.Forms
+        End Get
+    End Property
 
-    ''' <summary>Main window up, a fresh structure Asphalt 4 / Base 8 / Subgrade 240 confirmed in frm09.</summary>
+    ''' <summary>The state the main window's start leaves (fonts, folders, summary rows), then a
+    ''' fresh structure Asphalt 4 / Base 8 / Subgrade 240 confirmed in frm09.</summary>
     Private Shared Sub NewStructure()
-        If Not Forms.frm01NEW.Visible Then
-            Forms.frmOpenWindow.Show()
-            Assert.True(Ui.PumpUntil(Function() Forms.frm01NEW.Visible), "frm01NEW never shown")
+        If ThreeDMoveAnalysis.CGetFonts.FntFC.Families.Length < 2 Then
+            ThreeDMoveAnalysis.GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "/Resources/Fonts/"
+            ThreeDMoveAnalysis.CGetFonts.addFont()
         End If
+        ThreeDMoveAnalysis.GlobVar_frm01_1.sMATFILESFOLDER = AppDomain.CurrentDomain.BaseDirectory & "/Resources/MatFiles/"
+        ThreeDMoveAnalysis.GlobVar_frm01_1.sIMAGESFOLDER = AppDomain.CurrentDomain.BaseDirectory & "/Resources/Images/"
         If Forms.frm01NEW.dgProInfo.Rows.Count < 15 Then Forms.frm01NEW.dgProInfo.Rows.Add(15)
         Forms.frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes.Clear()
         iFRM09NOOFLOAD = 0
