@@ -529,10 +529,10 @@ ShowPenGrade:
             '--------------------------------------------------------------------------------
             ' Display E* Fit Parameters in Data Grid
             '--------------------------------------------------------------------------------
-            dgEstarEqn.Item(1, 0).Value = FormatNumber(d_delta, 4)
-            dgEstarEqn.Item(1, 1).Value = FormatNumber(d_alpha, 4)
-            dgEstarEqn.Item(1, 2).Value = FormatNumber(d_gama, 4)
-            dgEstarEqn.Item(1, 3).Value = FormatNumber(d_beta, 4)
+            dgEstarEqn.Item(1, 0).Value = FormatNumber(d_alpha, 4)
+            dgEstarEqn.Item(1, 1).Value = FormatNumber(d_beta, 4)
+            dgEstarEqn.Item(1, 2).Value = FormatNumber(d_delta, 4)
+            dgEstarEqn.Item(1, 3).Value = FormatNumber(d_gama, 4)
             dgEstarEqn.Item(1, 4).Value = FormatNumber(d_c, 4)
 
             '--------------------------------------------------------------------------------

@@ -70,8 +70,9 @@ Partial Public Class frm10AspMat
                 If IsNumeric(astr1) Then
                     If CDbl(astr1) > 0 Then
                         ' Writing the cell raises CellValueChanged again. The regex above lets
-                        ' that re-entry read "10 Hz" back as 10.
-                        dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Value = astr1 + " Hz"
+                        ' that re-entry read "10 Hz" back as 10; an unchanged text is not written
+                        ' again (Mono raises the event for an equal value too).
+                        If CStr(dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Value) <> astr1 + " Hz" Then dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Value = astr1 + " Hz"
                         dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Black
                         'Frequencies Edit
                         d_dtevdfreq(e.ColumnIndex - 1) = CDbl(astr1)

@@ -252,12 +252,26 @@ Partial Class frm10AspMat
             dgVMatDTEStar.Rows(ii).Height = 25
             dgVMatDTPhaseDamp.Rows(ii).Height = 25
         Next
+        ' Poisson's ratio against frequency: a label column and three frequencies.
+        For Each dg As DataGridView In New DataGridView() {dgFreq, dgWMFreqPoiss}
+            For ii = 1 To 4
+                dg.Columns.Add("Col" & ii, "col" & ii)
+                dg.Columns(ii - 1).Width = 50
+            Next
+            dg.Columns(0).Width = 125
+            dg.Columns(0).ReadOnly = True
+            dg.Rows.Add(2)
+            dg.Rows(0).Height = 25
+            dg.Rows(1).Height = 25
+            dg.Width = 278
+            dg.Height = 53
+        Next
         ' Fit and shift parameter tables of the master curve.
         dgEstarEqn.Rows.Add(5)
-        dgEstarEqn.Item(0, 0).Value = "δ"
-        dgEstarEqn.Item(0, 1).Value = "α"
-        dgEstarEqn.Item(0, 2).Value = "γ"
-        dgEstarEqn.Item(0, 3).Value = "β"
+        dgEstarEqn.Item(0, 0).Value = "α"
+        dgEstarEqn.Item(0, 1).Value = "β"
+        dgEstarEqn.Item(0, 2).Value = "δ"
+        dgEstarEqn.Item(0, 3).Value = "γ"
         dgEstarEqn.Item(0, 4).Value = "c"
         dgEstarShift.Rows.Add(3)
         dgEstarShift.Item(0, 0).Value = "a"
@@ -433,10 +447,10 @@ Partial Class frm10AspMat
             End If
             If iASPMATTYPE(k) = 1 Then
                 i_SolverMonitor = 1
-                dgEstarEqn.Item(1, 0).Value = FormatNumber(d_delta, 4)
-                dgEstarEqn.Item(1, 1).Value = FormatNumber(d_alpha, 4)
-                dgEstarEqn.Item(1, 2).Value = FormatNumber(d_gama, 4)
-                dgEstarEqn.Item(1, 3).Value = FormatNumber(d_beta, 4)
+                dgEstarEqn.Item(1, 0).Value = FormatNumber(d_alpha, 4)
+                dgEstarEqn.Item(1, 1).Value = FormatNumber(d_beta, 4)
+                dgEstarEqn.Item(1, 2).Value = FormatNumber(d_delta, 4)
+                dgEstarEqn.Item(1, 3).Value = FormatNumber(d_gama, 4)
                 dgEstarEqn.Item(1, 4).Value = FormatNumber(d_c, 4)
                 dgEstarShift.Item(1, 0).Value = FormatNumber(d_aaaa, 4)
                 dgEstarShift.Item(1, 1).Value = FormatNumber(d_bbbb, 4)
