@@ -6,7 +6,10 @@ Imports ThreeDMoveAnalysis.My
 ''' </summary>
 Public Class PointsTests
 
-    ''' <summary>Shows the main window through the splash and gives it two layers, 4 and 6 thick.</summary>
+    ''' <summary>
+    ''' Shows the main window with a project whose two layers (4 and 6 thick) and their materials
+    ''' are done, so the input tree lets the response points step open.
+    ''' </summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
         If CGetFonts.FntFC.Families.Length = 0 Then
             GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
@@ -16,6 +19,12 @@ Public Class PointsTests
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
+        GlobVar_frm10.iNOOFASPMAT = 2
+        GlobVar_frm10.iFRM10DONE = New Integer() {1, 1}
+        GlobVar_frm10_1.iNOOFPCCMAT = 0
+        GlobVar_frm11.iNOOFUMAT = 0
+        GlobVar_frm08.iFRM8DONE = 1
+        Globvar_frm01.iPROJECTDONE = 1000
         GlobVar_frm04_1.dVSPEED = speed
         Globvar_frm01.iANALYSIS = 0
         GlobVar_frm12.iFRM12NOOFLOAD = 0
