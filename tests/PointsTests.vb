@@ -57,6 +57,7 @@ Public Class PointsTests
                        Next
                    Next
                    ' One grid at X = 2.5: Y 0 to 10 in two segments, a single Z of 1.
+                   f.tcResponseStatic.SelectedTab = f.tpRESSTATICARRAY
                    f.btnResDArrayAdd.PerformClick()
                    f.txtResStaticDArrayOriginZmin.Text = "1"
                    f.txtResStaticDArrayOriginZmax.Text = "1"
@@ -102,7 +103,8 @@ Public Class PointsTests
                    Assert.Equal(New Double() {1}, GlobVar_frm13.dRESDYY(0))
                    Assert.Equal(New Double() {0, 2}, GlobVar_frm13.dRESDYY(1))
                    Assert.Equal(New Integer() {2, 3}, GlobVar_frm13.iPOINTNO(1))
-                   Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERNO(1))
+                   Assert.Equal(New Integer() {1}, GlobVar_frm13.iLAYERNO(0))
+                   Assert.Equal(New Integer() {2, 2}, GlobVar_frm13.iLAYERNO(1))
                    Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERLIST)
                End Sub)
     End Sub
