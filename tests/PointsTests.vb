@@ -124,10 +124,17 @@ Public Class PointsTests
             block(10) = "(Y, Z) = ( 0.0, 1.0 )"
             lines.AddRange(block)
             For t = 0 To steps - 1
-                lines.Add(String.Format("  {0}  {1}  {2}  {3}", (t * 0.01).ToString("0.0000E+00"), (p * 1.0).ToString("0.0000E+00"), (p * 2.0).ToString("0.0000E+00"), (p * 10 + Math.Sin(t)).ToString("0.0000E+00")))
+                lines.Add(Sci(t * 0.01) & " " & Sci(p) & " " & Sci(2 * p) & " " & Sci(10 * p + Math.Sin(t)))
             Next
         Next
         Return lines.ToArray()
+    End Function
+
+    ''' <summary>A number as the result files write it, e.g. 20.84 as " .20840E+02".</summary>
+    Private Shared Function Sci(ByVal v As Double) As String
+        If v = 0 Then Return " .00000E+00"
+        Dim e As Integer = CInt(Math.Floor(Math.Log10(Math.Abs(v)))) + 1
+        Return If(v < 0, "-", " ") & "." & Math.Round(Math.Abs(v) / 10 ^ e * 100000).ToString("00000") & "E" & If(e < 0, "-", "+") & Math.Abs(e).ToString("00")
     End Function
 
     <Fact>
@@ -172,6 +179,10 @@ Public Class PointsTests
                    ' The border's right edge runs at x = 738 - 30 only in the second picture.
                    Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
                    Assert.Equal(255, CType(g.pbGraph.Image, Drawing.Bitmap).GetPixel(708, 300).A)
+                   g.pbGraph.Image.Save("/tmp/graph.png")
+                   Dim bm As New Drawing.Bitmap(g.Width, g.Height)
+                   g.DrawToBitmap(bm, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                   bm.Save("/tmp/graphform.png")
                    g.Close()
                    Genvar.iLEFT = 80
                    Genvar.iBORDER = 0
