@@ -1661,50 +1661,45 @@ Public Class GraphFunVar
     End Function
     ''' <summary>
     ''' Returns the element with the largest value as its original string, so AxisVal can parse its
-    ''' exponent. The search starts at 0, so if no element is above 0, the first element is
-    ''' returned. Spaces are removed from the elements of the passed array, and the caller sees this
+    ''' exponent. The search starts at 0, so if no element is above 0, "0" is returned and the axis
+    ''' gets no positive side. Spaces are removed from the elements of the passed array, and the caller sees this
     ''' because the array itself is shared. Each element is converted to Double for the comparison,
     ''' so a non-numeric element throws.
     ''' </summary>
     Public Function MaxNo(ByVal x() As String) As String
         Dim mxno As Double
-        Dim index As Integer
         mxno = 0
+        MaxNo = "0"
         For i As Integer = 0 To x.Length - 1
             x(i) = x(i).Replace(" ", String.Empty)
             If mxno < x(i) Then
                 mxno = x(i)
-                index = i
+                MaxNo = x(i)
             End If
 
 
         Next
 
-        MaxNo = x(index)
-
     End Function
 
     ''' <summary>
-    ''' Same as MaxNo for the smallest value. If no element is below 0, the first element is
-    ''' returned.
+    ''' Same as MaxNo for the smallest value. If no element is below 0, "0" is returned.
     ''' </summary>
     Public Function MinNo(ByVal x() As String) As String
         Dim mnno As Double
-        Dim index As Integer
         mnno = 0
+        MinNo = "0"
         For i As Integer = 0 To x.Length - 1
 
             x(i) = x(i).Replace(" ", String.Empty)
             If mnno > x(i) Then
 
                 mnno = x(i)
-                index = i
+                MinNo = x(i)
             End If
 
 
         Next
-
-        MinNo = x(index)
 
 
     End Function
@@ -1991,8 +1986,7 @@ Public Class GraphFunVar
     End Function
     ''' <summary>
     ''' Returns the index of the largest Y as a string. The loop runs over the bounds of X, so Y
-    ''' needs at least as many elements as X. The search starts at 0, so if no Y is above 0, the
-    ''' index is 0.
+    ''' needs at least as many elements as X. The search starts at the first Y.
     ''' </summary>
     Public Function MaxXY(ByVal X() As String, ByVal Y() As String) As String
 
@@ -2002,7 +1996,7 @@ Public Class GraphFunVar
 
         SizeX = X.GetUpperBound(0)
         Dim MaxY As Double
-        MaxY = 0
+        MaxY = Y(0)
         Index = 0
 
         For i As Integer = 0 To SizeX
@@ -2019,7 +2013,7 @@ Public Class GraphFunVar
     End Function
 
     ''' <summary>
-    ''' Same as MaxXY for the smallest Y. If no Y is below 0, the index is 0.
+    ''' Same as MaxXY for the smallest Y.
     ''' </summary>
     Public Function MinXY(ByVal X() As String, ByVal Y() As String) As String
 
@@ -2029,7 +2023,7 @@ Public Class GraphFunVar
 
         SizeX = X.GetUpperBound(0)
         Dim MinY As Double
-        MinY = 0
+        MinY = Y(0)
         Index = 0
 
         For i As Integer = 0 To SizeX
