@@ -6,7 +6,10 @@ Imports ThreeDMoveAnalysis.My
 ''' </summary>
 Public Class PointsTests
 
-    ''' <summary>Shows the main window through the splash and gives it two layers, 4 and 6 thick.</summary>
+    ''' <summary>
+    ''' Shows the main window with a project whose two layers (4 and 6 thick) and their materials
+    ''' are done, so the input tree lets the response points step open.
+    ''' </summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
         If CGetFonts.FntFC.Families.Length = 0 Then
             GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
@@ -16,6 +19,12 @@ Public Class PointsTests
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
+        GlobVar_frm10.iNOOFASPMAT = 2
+        GlobVar_frm10.iFRM10DONE = New Integer() {1, 1}
+        GlobVar_frm10_1.iNOOFPCCMAT = 0
+        GlobVar_frm11.iNOOFUMAT = 0
+        GlobVar_frm08.iFRM8DONE = 1
+        Globvar_frm01.iPROJECTDONE = 1000
         GlobVar_frm04_1.dVSPEED = speed
         Globvar_frm01.iANALYSIS = 0
         GlobVar_frm12.iFRM12NOOFLOAD = 0
@@ -48,6 +57,7 @@ Public Class PointsTests
                        Next
                    Next
                    ' One grid at X = 2.5: Y 0 to 10 in two segments, a single Z of 1.
+                   f.tcResponseStatic.SelectedTab = f.tpRESSTATICARRAY
                    f.btnResDArrayAdd.PerformClick()
                    f.txtResStaticDArrayOriginZmin.Text = "1"
                    f.txtResStaticDArrayOriginZmax.Text = "1"
@@ -93,7 +103,8 @@ Public Class PointsTests
                    Assert.Equal(New Double() {1}, GlobVar_frm13.dRESDYY(0))
                    Assert.Equal(New Double() {0, 2}, GlobVar_frm13.dRESDYY(1))
                    Assert.Equal(New Integer() {2, 3}, GlobVar_frm13.iPOINTNO(1))
-                   Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERNO(1))
+                   Assert.Equal(New Integer() {1}, GlobVar_frm13.iLAYERNO(0))
+                   Assert.Equal(New Integer() {2, 2}, GlobVar_frm13.iLAYERNO(1))
                    Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERLIST)
                End Sub)
     End Sub
@@ -113,10 +124,17 @@ Public Class PointsTests
             block(10) = "(Y, Z) = ( 0.0, 1.0 )"
             lines.AddRange(block)
             For t = 0 To steps - 1
-                lines.Add(String.Format("  {0}  {1}  {2}  {3}", (t * 0.01).ToString("0.0000E+00"), (p * 1.0).ToString("0.0000E+00"), (p * 2.0).ToString("0.0000E+00"), (p * 10 + Math.Sin(t)).ToString("0.0000E+00")))
+                lines.Add(Sci(t * 0.01) & " " & Sci(p) & " " & Sci(2 * p) & " " & Sci(10 * p + Math.Sin(t)))
             Next
         Next
         Return lines.ToArray()
+    End Function
+
+    ''' <summary>A number as the result files write it, e.g. 20.84 as " .20840E+02".</summary>
+    Private Shared Function Sci(ByVal v As Double) As String
+        If v = 0 Then Return " .00000E+00"
+        Dim e As Integer = CInt(Math.Floor(Math.Log10(Math.Abs(v)))) + 1
+        Return If(v < 0, "-", " ") & "." & Math.Round(Math.Abs(v) / 10 ^ e * 100000).ToString("00000") & "E" & If(e < 0, "-", "+") & Math.Abs(e).ToString("00")
     End Function
 
     <Fact>
@@ -161,6 +179,10 @@ Public Class PointsTests
                    ' The border's right edge runs at x = 738 - 30 only in the second picture.
                    Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
                    Assert.Equal(255, CType(g.pbGraph.Image, Drawing.Bitmap).GetPixel(708, 300).A)
+                   g.pbGraph.Image.Save("/tmp/graph.png")
+                   Dim bm As New Drawing.Bitmap(g.Width, g.Height)
+                   g.DrawToBitmap(bm, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                   bm.Save("/tmp/graphform.png")
                    g.Close()
                    Genvar.iLEFT = 80
                    Genvar.iBORDER = 0
