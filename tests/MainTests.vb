@@ -5,6 +5,7 @@ Imports ThreeDMoveAnalysis
 ''' trees of frm01NEW as a user reaches them.
 ''' </summary>
 Public Class MainTests
+    Implements IDisposable
 
     ''' <summary>The program's default forms; My.Forms holds one set a thread, so it is read on the UI thread.</summary>
     Private Shared ReadOnly Property F As ThreeDMoveAnalysis.My.MyProject.MyForms
@@ -234,6 +235,11 @@ Public Class MainTests
                                Next
                            End Sub
         t.Start()
+    End Sub
+
+    ''' <summary>Leaves the window as File > New does (US units, an empty project) for the tests after.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub() NewProject("Idle"))
     End Sub
 
     Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
