@@ -14,11 +14,18 @@ Public Class MainTests
         End Get
     End Property
 
+    Private Shared Watching As Boolean = False
+    Private Shared ReadOnly Unexpected As New List(Of Exception)
+
     ''' <summary>Shows the main window from the start and makes a new project in a fresh folder.</summary>
     Private Shared Function NewProject(ByVal name As String) As String
+        If Not Watching Then
+            ' An error in an event the message loop raises would show a dialog that waits for a click.
+            AddHandler Application.ThreadException, Sub(s, e) Unexpected.Add(e.Exception)
+            Watching = True
+        End If
+        Unexpected.Clear()
         If Not F.frm01NEW.Visible Then
-            ' Under Mono a form's private fonts cannot be measured; the error dialog would block.
-            AddHandler Application.ThreadException, Sub(s, e) Console.WriteLine(e.Exception.Message)
             F.frmOpenWindow.Show()
             Assert.True(Ui.PumpUntil(Function() F.frm01NEW.Visible), "main window not shown")
         End If
@@ -239,7 +246,9 @@ Public Class MainTests
 
     ''' <summary>Leaves the window as File > New does (US units, an empty project) for the tests after.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        Dim thrown As String = String.Join("; ", Unexpected.Select(Function(ex) ex.Message))
         Ui.Run(Sub() NewProject("Idle"))
+        Assert.True(thrown = "", "raised in the message loop: " & thrown)
     End Sub
 
     Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
