@@ -274,7 +274,8 @@ DeleteFolder:
                     Dim olddirfiles() = System.IO.Directory.GetFiles(oldmainfilepath & "\" & "OutputFiles")
                     For Each oldfile In olddirfiles
                         If System.IO.File.Exists(oldfile) = True Then
-                            oldprofilename1 = filesaveasname(oldfile, oldprofilename, GlobVar_frm01_1.sPRONAME)
+                            ' filesaveasname splits at "\"; under Mono the folder listing joins the name with "/".
+                            oldprofilename1 = filesaveasname(oldfile.Replace("/", "\"), oldprofilename, GlobVar_frm01_1.sPRONAME)
                             If oldprofilename1 <> "" Then
                                 newfilepath = GlobVar_frm01_1.sPRORUNOUTPUTFOLDER & "\" & oldprofilename1
                                 System.IO.File.Copy(oldfile, newfilepath)

@@ -179,6 +179,7 @@ Public Class MainTests
                    Dim run As String = NewProject("Road7")
                    DescribeProject()
                    Dim folder As String = Path.Combine(Path.GetTempPath(), "main" & Guid.NewGuid().ToString("N"))
+                   File.WriteAllText(Path.Combine(run, "OutputFiles", "Road7_Out.txt"), "1")
                    F.frm01NEW.mnuSaveas.PerformClick()
                    Assert.Equal("Road7", F.frm01_2SaveAsProject.txtProName.Text)
                    F.frm01_2SaveAsProject.txtProName.Text = "Road7b"
@@ -187,6 +188,7 @@ Public Class MainTests
                    Dim lines() As String = File.ReadAllLines(Path.Combine(folder, "Road7b", "Road7b.3dwp"))
                    Assert.Contains("Road7b_Site.3de", lines)
                    Assert.True(File.Exists(Path.Combine(folder, "Road7b", "InputFiles", "Inputdata", "Road7b_Site.3de")))
+                   Assert.True(File.Exists(Path.Combine(folder, "Road7b", "OutputFiles", "Road7b_Out.txt")))
                    Assert.Equal("Road7b", F.frm01NEW.dgProInfo(1, 0).Value)
                    Assert.True(F.frm01NEW.Enabled)
                End Sub)
