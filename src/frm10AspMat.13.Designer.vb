@@ -16,9 +16,9 @@ Partial Class frm10AspMat
         '
         'txtVMatWMVPVbeff
         '
-        Me.txtVMatWMVPVbeff.Location = New System.Drawing.Point(140, 22)
+        Me.txtVMatWMVPVbeff.Location = New System.Drawing.Point(152, 22)
         Me.txtVMatWMVPVbeff.Name = "txtVMatWMVPVbeff"
-        Me.txtVMatWMVPVbeff.Size = New System.Drawing.Size(63, 23)
+        Me.txtVMatWMVPVbeff.Size = New System.Drawing.Size(52, 23)
         Me.txtVMatWMVPVbeff.TabIndex = 17
         '
         'lblVMatWMVPVbeff
@@ -32,9 +32,9 @@ Partial Class frm10AspMat
         '
         'txtVMatWMVPVa
         '
-        Me.txtVMatWMVPVa.Location = New System.Drawing.Point(140, 56)
+        Me.txtVMatWMVPVa.Location = New System.Drawing.Point(152, 56)
         Me.txtVMatWMVPVa.Name = "txtVMatWMVPVa"
-        Me.txtVMatWMVPVa.Size = New System.Drawing.Size(63, 23)
+        Me.txtVMatWMVPVa.Size = New System.Drawing.Size(52, 23)
         Me.txtVMatWMVPVa.TabIndex = 18
         '
         'lblVMatWMVPVa
@@ -48,9 +48,9 @@ Partial Class frm10AspMat
         '
         'txtVMatWMVPUw
         '
-        Me.txtVMatWMVPUw.Location = New System.Drawing.Point(140, 91)
+        Me.txtVMatWMVPUw.Location = New System.Drawing.Point(152, 91)
         Me.txtVMatWMVPUw.Name = "txtVMatWMVPUw"
-        Me.txtVMatWMVPUw.Size = New System.Drawing.Size(63, 23)
+        Me.txtVMatWMVPUw.Size = New System.Drawing.Size(52, 23)
         Me.txtVMatWMVPUw.TabIndex = 19
         '
         'lblVMatWMVPUw
@@ -651,7 +651,7 @@ Partial Class frm10AspMat
         Me.gbVMatWMAsBPAVTS.Controls.Add(Me.lblVMatWMAsBPVTS)
         Me.gbVMatWMAsBPAVTS.Controls.Add(Me.txtVMatWMAsBPA)
         Me.gbVMatWMAsBPAVTS.Controls.Add(Me.lblVMatWMAsBPA)
-        Me.gbVMatWMAsBPAVTS.Location = New System.Drawing.Point(400, 330)
+        Me.gbVMatWMAsBPAVTS.Location = New System.Drawing.Point(165, 330)
         Me.gbVMatWMAsBPAVTS.Name = "gbVMatWMAsBPAVTS"
         Me.gbVMatWMAsBPAVTS.Size = New System.Drawing.Size(206, 107)
         Me.gbVMatWMAsBPAVTS.TabIndex = 64
