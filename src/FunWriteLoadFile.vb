@@ -851,7 +851,7 @@ Public Class FunWriteLoadFile
     ''' same count, so the grid always has as many points in Y as in X, even though the two cell
     ''' sizes differ.
     ''' </summary>
-    Private Shared Function NoofFourierAreaDiv(ByVal _LoadAreaLength As Double, ByVal _Dx As Double) As Integer
+    Friend Shared Function NoofFourierAreaDiv(ByVal _LoadAreaLength As Double, ByVal _Dx As Double) As Integer
         Dim NOAREADIV As Integer = 1
         NoofFourierAreaDiv = 1
         ' The raw count is 3.2 times the area length in cells, minus one. Assigning it to an
@@ -1058,7 +1058,7 @@ Public Class FunWriteLoadFile
             EmptyRow = 19
 
             If System.IO.File.Exists(GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE & "Rectangle_00A.dat") = True Then
-                Dim readtextLine As New System.IO.StreamReader(GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE & "Rectangle.dat")
+                Dim readtextLine As New System.IO.StreamReader(GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE & "Rectangle_00A.dat")
                 Dim readtxt As String = ""
                 Do While readtextLine.Peek <> -1
                     readtxt = readtextLine.ReadLine()
@@ -2526,7 +2526,7 @@ Public Class FunWriteLoadFile
     ''' system. Any value not in the table gives an empty string. The unit letters are stripped and
     ''' the rest is compared as a number, so "25.0 kN" matches Case 25.
     ''' </summary>
-    Private Function LoadCharr(ByVal LoadValue As String, ByVal iUnits As Integer) As String
+    Friend Shared Function LoadCharr(ByVal LoadValue As String, ByVal iUnits As Integer) As String
         Dim Loadvar As String = ""
 
         LoadValue = LoadValue.Replace("k", String.Empty)
@@ -2642,7 +2642,7 @@ Public Class FunWriteLoadFile
     ''' Same scheme as LoadCharr for pressures. The unit system comes from GlobVar_frm02.iUNITS, not
     ''' from a parameter.
     ''' </summary>
-    Private Function PressureChar(ByVal PressureValue As String) As String
+    Friend Shared Function PressureChar(ByVal PressureValue As String) As String
         Dim Loadvar As String = ""
 
         PressureValue = PressureValue.Replace("k", String.Empty)
@@ -2748,7 +2748,7 @@ Public Class FunWriteLoadFile
     ''' Same scheme for speeds, with one-digit codes. The letters of "km/h" and "mph" are stripped
     ''' before the numeric comparison.
     ''' </summary>
-    Private Function SpeedChar(ByVal SpeedValue As String) As String
+    Friend Shared Function SpeedChar(ByVal SpeedValue As String) As String
         Dim Loadvar As String = ""
 
         SpeedValue = SpeedValue.Replace("k", String.Empty)
