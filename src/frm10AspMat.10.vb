@@ -316,11 +316,11 @@ Partial Public Class frm10AspMat
                 End If
             End If
             ' The fit runs on every keystroke over all entries, including zeroed ones. d_cbta and
-            ' d_cbtvts are therefore overwritten even when the data are incomplete. Element 0 is
-            ' taken as VTS and element 1 as A.
+            ' d_cbtvts are therefore overwritten even when the data are incomplete. Element 0 (the
+            ' intercept) is A and element 1 (the slope) is VTS.
             d_vmatdtcbtcolmon = Regression(d_vmatdtlogtrcbt, d_vmatdtllogetacbt)
-            d_cbtvts = d_vmatdtcbtcolmon(0)
-            d_cbta = d_vmatdtcbtcolmon(1)
+            d_cbtvts = d_vmatdtcbtcolmon(1)
+            d_cbta = d_vmatdtcbtcolmon(0)
             i_mon_vmatdtsbtt = i_vmatdt_supertest_nooftemp * 3
             i_mon_vmatdtcbtt = 0
             For l = 0 To 5

@@ -131,11 +131,11 @@ Partial Public Class frm10AspMat
             End If
 
             aTemp = New Double(1) {}
-            ' The regression runs after every edit, even when rows are incomplete. Index 0 is read
-            ' as VTS and index 1 as A.
+            ' The regression runs after every edit, even when rows are incomplete. Index 0 (the
+            ' intercept) is A and index 1 (the slope) is VTS.
             aTemp = Regression(d_vmatdtlogtrcbt, d_vmatdtllogetacbt)
-            d_cbtvts = aTemp(0)
-            d_cbta = aTemp(1)
+            d_cbtvts = aTemp(1)
+            d_cbta = aTemp(0)
             ' The Superpave test table is not used in this mode, so its counter is set to its full
             ' expected count (supertest temperatures times 3) so it passes the OK check.
             i_mon_vmatdtsbtt = i_vmatdt_supertest_nooftemp * 3

@@ -161,11 +161,11 @@ Partial Public Class frm10AspMat
             End If
         End If
        
-        ' The fit runs after every edit, including rows still at zero. Element 0 of the result is
-        ' stored as VTS and element 1 as A.
+        ' The fit runs after every edit, including rows still at zero. Element 0 of the result
+        ' (the intercept) is A and element 1 (the slope) is VTS.
         Bctestmatcoefcheck = Regression(d_logtrwmcbt, d_llogetawmcbt)
-        d_wmcbtvts = Bctestmatcoefcheck(0)
-        d_wmcbta = Bctestmatcoefcheck(1)
+        d_wmcbtvts = Bctestmatcoefcheck(1)
+        d_wmcbta = Bctestmatcoefcheck(0)
 
         ' This sets the sbtt term to exactly its target share of n*3, so that term always meets
         ' its part of the completeness sum below.
