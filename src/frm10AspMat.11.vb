@@ -64,7 +64,7 @@ Partial Public Class frm10AspMat
                     If e.RowIndex = 0 Then i_mon_vmatdtcbt(e.RowIndex) = 0
                     dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
                 End If
-            ElseIf e.ColumnIndex = 2 And e.RowIndex > 0 Then
+            ElseIf e.ColumnIndex = 2 And e.RowIndex >= 0 Then
                 If (IsNumeric(dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value)) Then
                     If CDbl(dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value) > 0 Then
                         If e.RowIndex > 0 Then

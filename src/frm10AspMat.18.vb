@@ -27,18 +27,23 @@ Partial Public Class frm10AspMat
                 logCheck = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value > 0.0
                 checkA = e.RowIndex <= 4
                 If logCheck = True Then
-                    ' Each temperature becomes 492.67 + 1.8*T and is then logged. For example, 25
-                    ' gives 537.67, whose log10 is about 2.7305. These logs are the x values of
+                    ' Each temperature becomes Rankine (492.67 + 1.8*T in SI, 460.67 + T in US) and
+                    ' is then logged. For example, 25 °C gives 537.67, whose log10 is about 2.7305. These logs are the x values of
                     ' the viscosity fit.
                     If checkA = True Then
                         'Store temperature 
                         d_tempwmcbt(e.RowIndex) = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value
                         'convert to rankine in array d_trwmcbt
-                        d_trwmcbt(e.RowIndex) = 492.67 + d_tempwmcbt(e.RowIndex) * 1.8
+                        If iUNITS = 1 Then
+                            d_trwmcbt(e.RowIndex) = 492.67 + d_tempwmcbt(e.RowIndex) * 1.8
+                        Else
+                            d_trwmcbt(e.RowIndex) = 460.67 + d_tempwmcbt(e.RowIndex)
+                        End If
                         'convert to Log in array d_logtrwmcbt
                         d_logtrwmcbt(e.RowIndex) = Math.Log10(d_trwmcbt(e.RowIndex))
 
                         dgVMatWMAsBPCTestD.Item(1, e.RowIndex).Style.ForeColor = Color.Black
+                        If e.RowIndex = 0 Then i_mon_vmatwmcbt(0) = 1
                     ElseIf e.RowIndex = 5 Then
                         'stores the Material constant
                         d_wmcbtgrat = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value
@@ -58,6 +63,7 @@ Partial Public Class frm10AspMat
                         d_wmcbtgrat = 0.0
                     End If
                     dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
+                    If e.RowIndex = 0 Then i_mon_vmatwmcbt(0) = 0
                 End If
             Else
                 ' Text that is not numeric, including an emptied cell, gets the same reset as a
@@ -72,6 +78,7 @@ Partial Public Class frm10AspMat
                     d_wmcbtgrat = 0.0
                 End If
                 dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
+                If e.RowIndex = 0 Then i_mon_vmatwmcbt(0) = 0
             End If
         ElseIf e.ColumnIndex = 2 And e.RowIndex >= 0 Then
             ' Row 3 skips eta and stores log10(10.5012 - 2.26011*log10(v) + 0.00389*log10(v*v) -
@@ -83,6 +90,7 @@ Partial Public Class frm10AspMat
                 ' above 1. For rows 0, 1 and 4 that means a viscosity above 0.01.
                 If logCheck = True Then
                     dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Black
+                    If e.RowIndex > 0 Then i_mon_vmatwmcbt(e.RowIndex) = 1
                     ' Rows 0, 1 and 4 use eta = viscosity * 100 and store log10(log10(eta)). Row 2
                     ' scales by 0.98 times the material constant from row 5, and row 5 recomputes
                     ' row 2, so the result is the same whichever is entered last. While that
@@ -144,6 +152,7 @@ Partial Public Class frm10AspMat
                         d_wmcbtgra = 0.0
                     End If
                     dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
+                    If e.RowIndex > 0 Then i_mon_vmatwmcbt(e.RowIndex) = 0
                 End If
             Else
                 If e.RowIndex <= 4 Then
@@ -158,6 +167,7 @@ Partial Public Class frm10AspMat
                     d_wmcbtgra = 0.0
                 End If
                 dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
+                If e.RowIndex > 0 Then i_mon_vmatwmcbt(e.RowIndex) = 0
             End If
         End If
        
