@@ -115,7 +115,7 @@ Namespace SmartMathLibrary.Optimization
                     Return value
                 End Function)
             Dim x0 = Vector(Of Double).Build.DenseOfArray(start.VectorData)
-            Dim steps = x0.Map(Function(v) Math.Max(0.1 * Math.Abs(v), 0.1))
+            Dim steps = x0.Map(Function(v) Math.Max(0.1 * Math.Abs(v), 1.0))
             Try
                 NelderMeadSimplex.Minimum(objective, x0, steps, tolerance, MaximumIterations)
             Catch ex As MaximumIterationsException
