@@ -1,12 +1,7 @@
 Public Class StartTests
+    ''' <summary>The start (run on the UI thread before any test): the splash, then the main window, whose Load hides the splash.</summary>
     <Fact>
     Public Sub StartShowsSplashThenMainWindow()
-        Ui.Run(Sub()
-                   Dim forms = ThreeDMoveAnalysis.My.MyProject.Forms
-                   forms.frmOpenWindow.Show()
-                   Assert.True(Ui.PumpUntil(Function() forms.frm01NEW.Visible), "frm01NEW never shown")
-                   ' frm01NEW's Load hides the splash.
-                   Assert.True(Ui.PumpUntil(Function() Not forms.frmOpenWindow.Visible), "splash still shown")
-               End Sub)
+        Ui.Run(Sub() Assert.Equal(New String() {"splash", "main window", "splash hidden"}, Ui.StartSeen.ToArray()))
     End Sub
 End Class

@@ -11,6 +11,9 @@ Public Module Ui
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private ReadOnly Worker As Thread = StartWorker()
 
+    ''' <summary>What the program's start showed on the UI thread before any test ran.</summary>
+    Public ReadOnly StartSeen As New List(Of String)
+
     Private Function StartWorker() As Thread
         Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
         Dim t As New Thread(Sub()
@@ -21,8 +24,22 @@ Public Module Ui
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
+        Work.Add(AddressOf StartProgram)
         Return t
     End Function
+
+    ''' <summary>The program's start as My.Application makes it: the splash as main form.</summary>
+    Private Sub StartProgram()
+        Try
+            Dim forms = ThreeDMoveAnalysis.My.MyProject.Forms
+            forms.frmOpenWindow.Show()
+            If forms.frmOpenWindow.Visible Then StartSeen.Add("splash")
+            If PumpUntil(Function() forms.frm01NEW.Visible) Then StartSeen.Add("main window")
+            If PumpUntil(Function() Not forms.frmOpenWindow.Visible) Then StartSeen.Add("splash hidden")
+        Catch ex As Exception
+            StartSeen.Add(ex.ToString())
+        End Try
+    End Sub
 
     ''' <summary>Runs body on the UI thread and rethrows what it throws.</summary>
     Public Sub Run(ByVal body As Action)
