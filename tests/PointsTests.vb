@@ -109,6 +109,65 @@ Public Class PointsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StaticAddRowsOnAFreshFormAndDeletingTheOnlyArray()
+        Ui.Run(Sub()
+                   StartWithLayers(0)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm12ResPointsStatic
+                   f.cmsmAddRows.PerformClick()
+                   MyProject.Forms.frmAddRowsSta.txtAddRows.Text = "2"
+                   MyProject.Forms.frmAddRowsSta.btnOK.PerformClick()
+                   For r = 0 To 1
+                       For c = 1 To 3
+                           SetCell(f.dgResStaticIndi, c, r, CStr(r + c))
+                       Next
+                   Next
+                   Assert.True(f.btnOK.Enabled)
+                   f.tcResponseStatic.SelectedTab = f.tpRESSTATICARRAY
+                   f.btnResDArrayAdd.PerformClick()
+                   f.txtResStaticDArrayOriginYmin.Text = "1"
+                   Assert.False(f.btnOK.Enabled)
+                   f.btnResDArrayDelete.PerformClick()
+                   Assert.Equal(0, f.lsbResStaArrayList.Items.Count)
+                   Assert.Equal("", f.txtResStaticDArrayOriginYmin.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnCancel.PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Assert.True(MyProject.Forms.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DynamicArrayPointsJoinTheDepthGroups()
+        Ui.Run(Sub()
+                   StartWithLayers(10)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm13ResPointsDynamic
+                   f.tcResponseDynamic.SelectedIndex = 1
+                   ' A column at Y = 0 from Z = 1 to 3 in two segments; M is forced to a locked 0.
+                   f.btnResDArrayAdd.PerformClick()
+                   f.txtResDynamicDArrayOriginYmin.Text = "0"
+                   f.txtResDynamicDArrayOriginYmax.Text = "0"
+                   f.txtResDynamicDArrayOriginZmin.Text = "1"
+                   f.txtResDynamicDArrayOriginZmax.Text = "3"
+                   f.txtResDynamicDArrayN.Text = "2"
+                   Assert.Equal("0", f.txtResDynamicDArrayM.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   ' A second, unfinished array holds OK back until it is deleted.
+                   f.btnResDArrayAdd.PerformClick()
+                   Assert.False(f.btnOK.Enabled)
+                   f.btnResDArrayDelete.PerformClick()
+                   Assert.Equal("3", f.txtResDynamicDArrayOriginZmax.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnOK.PerformClick()
+                   Assert.Equal(3, GlobVar_frm13.iRESDYTOTALPOINTS)
+                   Assert.Equal({New Double() {1}, New Double() {2}, New Double() {3}}, GlobVar_frm13.dRESDYZ)
+                   Assert.Equal(2, GlobVar_frm13.iRESDYDN(0))
+                   Assert.Equal(0, GlobVar_frm13.iRESDYDM(0))
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' The results file in the layout ExtractResponse reads: 17 header lines, then per point 18
     ''' lines (point, layer and coordinates at 6, 8 and 10) and one line a time step.
@@ -165,16 +224,20 @@ Public Class PointsTests
                    Assert.Equal(2.0E+1, CDbl(Genvar.resvaluee(0)), 3)
                    Assert.Equal("Displacement in Z Direction Vs Time", Genvar.s_GraphTitle)
                    Assert.NotNull(g.pbGraph.Image)
+                   ' All values are positive, so the Y axis has no negative side.
+                   Assert.Equal(0, Genvar.iNOOFDIVYNEG)
                    ' Format Chart: a 100 px left margin and a line border; the graph is drawn again.
                    Dim first = g.pbGraph.Image
                    g.BeginInvoke(Sub()
                                      MyProject.Forms.frmGeneral.txtLeft.Text = "100"
                                      MyProject.Forms.frmGeneral.rbLineBorder.Checked = True
+                                     MyProject.Forms.frmGeneral.cbbBLINETHICK.SelectedIndex = 2
                                      MyProject.Forms.frmGeneral.btnOK.PerformClick()
                                  End Sub)
                    g.btnFormat.PerformClick()
                    Assert.Equal(100, Genvar.iLEFT)
                    Assert.Equal(1, Genvar.iBORDER)
+                   Assert.Equal(2, Genvar.iBORDERLINETHICKNESSINDEX)
                    Assert.NotSame(first, g.pbGraph.Image)
                    ' The border's right edge runs at x = 738 - 30 only in the second picture.
                    Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
@@ -186,6 +249,8 @@ Public Class PointsTests
                    g.Close()
                    Genvar.iLEFT = 80
                    Genvar.iBORDER = 0
+                   Genvar.iBORDERLINETHICKNESSINDEX = 0
+                   Genvar.iBORDERLINETHICKNESS = 0
                    Globvar_frm01.iANALYSIS = 0
                End Sub)
     End Sub
