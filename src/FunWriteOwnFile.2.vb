@@ -7,7 +7,6 @@ Partial Public Class FunWriteOwnFile
     ''' </summary>
     Public Sub WriteOwnTxtFiles()
         Dim sPath As String = sPRORUNFOLDER
-        Dim sPRoName As String = sPRONAME
         Dim sOwnMainOwnFile As String = ""
         Dim iFileNo As Integer = 1
         Dim sFileList As String = ""
@@ -216,6 +215,7 @@ Partial Public Class FunWriteOwnFile
         ' after counting they hold a zero-based index.
         Dim iNOOFPCCMATS As Integer
         Dim iNOOFUMATS As Integer
+        Dim iLayerNo As Integer
 
         For iLayerNo = 0 To iNLAYERS - 1
             iNOOFAPPAMATS = -1

@@ -31,7 +31,8 @@ Partial Public Class frm01NEW
 
         ' The dialog starts at the root of the drive that holds the system folder, e.g.
         ' "C:\Windows\System32" gives "C:\".
-        s_path2 = System.IO.Directory.GetDirectoryRoot(s_path1)
+        ' Mono gives an empty system folder; the separator makes its root the file system's root.
+        s_path2 = System.IO.Directory.GetDirectoryRoot(s_path1 & System.IO.Path.DirectorySeparatorChar)
 
         OpenFileDialog1.Title = "Open 3D-Move Analysis File "
         OpenFileDialog1.InitialDirectory = s_path2
@@ -43,7 +44,8 @@ Partial Public Class frm01NEW
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            s_openfilename = OpenFileDialog1.FileName
+            ' Paths here are built and split with "\"; a dialog under Mono gives "/".
+            s_openfilename = OpenFileDialog1.FileName.Replace("/", "\")
 
             'If previous file is opened (stream) close it before opening another file
 
@@ -58,7 +60,7 @@ Partial Public Class frm01NEW
 
                 ' The count is taken in the previous project's input subfolder, because
                 ' sPRORUNINPUTSUBFOLDER is not reassigned until further down.
-                Dim i_NumFiles As Integer = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                Dim i_NumFiles As Integer = frm01_2SaveAsProject.GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 Dim i_Index As Integer = 0
 
 

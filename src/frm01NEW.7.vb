@@ -6,6 +6,40 @@ Partial Public Class frm01NEW
 #Region " 3D-Move Analysis "
 
     ''' <summary>
+    ''' Writes the load file of the chosen load case (none for case 1) and the material file of each
+    ''' asphalt layer that is not linear elastic, named by its layer number.
+    ''' </summary>
+    Private Sub bgwLoadMatFile_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwLoadMatFile.DoWork
+        Dim iFL As Integer
+        Dim iAspMat As Integer = 0
+        If iCANCELBG = 1000 Then
+            iCANCELLOADMAT = 1
+            Exit Sub
+        End If
+        Select Case iLCASENO
+            Case 2 : FunWriteLoadFile.GeneratePreUserLoad_LoadFile()
+            Case 3 : FunWriteLoadFile.GenerateUserDataLoad_LoadFile()
+            Case 4 : FunWriteLoadFile.GenerateTruckLoad_LoadFile()
+            Case 5 : FunWriteLoadFile.GenerateOffTruckLoad_LoadFile()
+            Case 6 : FunWriteLoadFile.GenerateUserLoad_LoadFile()
+        End Select
+        For iFL = 0 To iNLAYERS - 1
+            If iCANCELBG = 1000 Then
+                iCANCELLOADMAT = 1
+                Exit Sub
+            End If
+            If sLAYERTYPE(iFL) = "Asphalt" Then
+                iAspMat += 1
+                Select Case iASPMATTYPE(iAspMat - 1)
+                    Case 1 : WriteEstarMatDataFile(iFL + 1, iFL + 1, iAspMat, dMESTARANAFREQ, dMESTARE, dMESTAERDAMP, dMESTAERPOISS, iTLUNIT, iTFUNIT)
+                    Case 2 : WriteWitzackMatDataFile(iFL + 1, iFL + 1, iAspMat, dMESTAERDAMP, dMESTAERPOISS, dMESTARANAFREQ, dMESTARE, iTLUNIT, iTFUNIT)
+                    Case 3 : WriteUserMatDataFile(iFL + 1, iAspMat)
+                End Select
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Runs when the material load worker ends. The success block and the cancel block are tested
     ''' one after the other, so a single call can run both.
     ''' </summary>
@@ -44,7 +78,7 @@ Partial Public Class frm01NEW
                     GlobVarFileAccess.i3WDPFILESTREAM = 0
                 End If
 
-                Dim iSettingFileCount As Integer = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                Dim iSettingFileCount As Integer = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 ' This local shadows the class field i_a() for the rest of this block. Here it is
                 ' only a loop index.
                 Dim i_a As Integer
@@ -70,7 +104,7 @@ Partial Public Class frm01NEW
 
                 ' The folder is counted again after the write, so the arrays below match its
                 ' current contents.
-                iSettingFileCount = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+                iSettingFileCount = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 If iSettingFileCount > 0 Then
 
 
@@ -215,7 +249,7 @@ Partial Public Class frm01NEW
                 GlobVarFileAccess.i3WDPFILESTREAM = 0
             End If
 
-            Dim iSettingFileCount As Integer = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            Dim iSettingFileCount As Integer = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
             Dim i_a As Integer
             i_a = 0
             If iSettingFileCount > 0 And Not (Globvar_frm01.FileAccess Is Nothing) Then
@@ -230,7 +264,7 @@ Partial Public Class frm01NEW
             End If
             Globvar_frm01.iANALYSIS = 0
 
-            iSettingFileCount = Me.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
+            iSettingFileCount = frm01_2SaveAsProject.GetFileCount(Globvar_frm01_1.sPRORUNINPUTSUBFOLDER)
             If iSettingFileCount > 0 Then
 
 
