@@ -7,15 +7,29 @@ Imports ThreeDMoveAnalysis.My
 Public Class PointsTests
 
     ''' <summary>
-    ''' Shows the main window with a project whose two layers (4 and 6 thick) and their materials
-    ''' are done, so the input tree lets the response points step open.
+    ''' Shows the main window, makes a new project (File > New) of the given speed (Analysis Type
+    ''' in the project tree) and gives it two layers, 4 and 6 thick, whose materials are done, so
+    ''' the input tree lets the response points step open.
     ''' </summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
         If CGetFonts.FntFC.Families.Length = 0 Then
             GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
             CGetFonts.addFont()
         End If
-        If Not MyProject.Forms.frm01NEW.Visible Then MyProject.Forms.frm01NEW.Show()
+        Dim forms = MyProject.Forms
+        If Not forms.frm01NEW.Visible Then forms.frm01NEW.Show()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "points" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        forms.frm01NEW.mnuNew.PerformClick()
+        forms.frm01_1NewProject.txtProName.Text = "P"
+        forms.frm01_1NewProject.txtProFolder.Text = folder
+        forms.frm01_1NewProject.btnOK.PerformClick()
+        forms.frm01NEW.tvProject.SelectedNode = Nothing
+        forms.frm01NEW.tvProject.SelectedNode = forms.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+        forms.frm04_1AnalysisType.rbDynamic.Checked = speed > 0
+        forms.frm04_1AnalysisType.rbStatic.Checked = speed = 0
+        forms.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
+        forms.frm04_1AnalysisType.btnOK.PerformClick()
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
@@ -25,10 +39,7 @@ Public Class PointsTests
         GlobVar_frm11.iNOOFUMAT = 0
         GlobVar_frm08.iFRM8DONE = 1
         Globvar_frm01.iPROJECTDONE = 1000
-        GlobVar_frm04_1.dVSPEED = speed
         Globvar_frm01.iANALYSIS = 0
-        GlobVar_frm12.iFRM12NOOFLOAD = 0
-        GlobVar_frm13.iFRM13NOOFLOAD = 0
     End Sub
 
     Private Shared Sub OpenResponsePoints()
@@ -206,11 +217,8 @@ Public Class PointsTests
                    GlobVar_frm13.iPOINTNO = {New Integer() {1, 2}}
                    GlobVar_frm13.iLAYERLIST = {1}
                    GlobVar_frm13.iLAYERLISTNO = 1
-                   Dim dir = Path.Combine(Path.GetTempPath(), "pointsgraph")
-                   Directory.CreateDirectory(dir)
-                   File.WriteAllLines(Path.Combine(dir, "G_Disp.txt"), ResultFile(2, 20))
-                   GlobVar_frm01_1.sPRONAME = "G"
-                   GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = dir
+                   ' The run's displacement file, where the program reads it.
+                   File.WriteAllLines(GlobVar_frm01_1.sPRORUNOUTPUTFOLDER & "\" & GlobVar_frm01_1.sPRONAME & "_Disp.txt", ResultFile(2, 20))
                    Globvar_frm01.iANALYSIS = 1000
                    Dim tv = MyProject.Forms.frm01NEW.tvResults
                    tv.SelectedNode = tv.Nodes.Find("GMode", True)(0)
