@@ -158,6 +158,9 @@ Public Class PointsTests
                    f.tcResponseDynamic.SelectedIndex = 1
                    ' A column at Y = 0 from Z = 1 to 3 in two segments; M is forced to a locked 0.
                    f.btnResDArrayAdd.PerformClick()
+                   f.Button1.PerformClick()
+                   Assert.True(MyProject.Forms.frm13Help.Visible)
+                   MyProject.Forms.frm13Help.Close()
                    f.txtResDynamicDArrayOriginYmin.Text = "0"
                    f.txtResDynamicDArrayOriginYmax.Text = "0"
                    f.txtResDynamicDArrayOriginZmin.Text = "1"
