@@ -7,15 +7,29 @@ Imports ThreeDMoveAnalysis.My
 Public Class PointsTests
 
     ''' <summary>
-    ''' Shows the main window with a project whose two layers (4 and 6 thick) and their materials
-    ''' are done, so the input tree lets the response points step open.
+    ''' Shows the main window, makes a new project (File > New) of the given speed (Analysis Type
+    ''' in the project tree) and gives it two layers, 4 and 6 thick, whose materials are done, so
+    ''' the input tree lets the response points step open.
     ''' </summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
         If CGetFonts.FntFC.Families.Length = 0 Then
             GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
             CGetFonts.addFont()
         End If
-        If Not MyProject.Forms.frm01NEW.Visible Then MyProject.Forms.frm01NEW.Show()
+        Dim forms = MyProject.Forms
+        If Not forms.frm01NEW.Visible Then forms.frm01NEW.Show()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "points" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        forms.frm01NEW.mnuNew.PerformClick()
+        forms.frm01_1NewProject.txtProName.Text = "P"
+        forms.frm01_1NewProject.txtProFolder.Text = folder
+        forms.frm01_1NewProject.btnOK.PerformClick()
+        forms.frm01NEW.tvProject.SelectedNode = Nothing
+        forms.frm01NEW.tvProject.SelectedNode = forms.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+        forms.frm04_1AnalysisType.rbDynamic.Checked = speed > 0
+        forms.frm04_1AnalysisType.rbStatic.Checked = speed = 0
+        forms.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
+        forms.frm04_1AnalysisType.btnOK.PerformClick()
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
@@ -25,10 +39,7 @@ Public Class PointsTests
         GlobVar_frm11.iNOOFUMAT = 0
         GlobVar_frm08.iFRM8DONE = 1
         Globvar_frm01.iPROJECTDONE = 1000
-        GlobVar_frm04_1.dVSPEED = speed
         Globvar_frm01.iANALYSIS = 0
-        GlobVar_frm12.iFRM12NOOFLOAD = 0
-        GlobVar_frm13.iFRM13NOOFLOAD = 0
     End Sub
 
     Private Shared Sub OpenResponsePoints()
@@ -109,6 +120,68 @@ Public Class PointsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StaticAddRowsOnAFreshFormAndDeletingTheOnlyArray()
+        Ui.Run(Sub()
+                   StartWithLayers(0)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm12ResPointsStatic
+                   f.cmsmAddRows.PerformClick()
+                   MyProject.Forms.frmAddRowsSta.txtAddRows.Text = "2"
+                   MyProject.Forms.frmAddRowsSta.btnOK.PerformClick()
+                   For r = 0 To 1
+                       For c = 1 To 3
+                           SetCell(f.dgResStaticIndi, c, r, CStr(r + c))
+                       Next
+                   Next
+                   Assert.True(f.btnOK.Enabled)
+                   f.tcResponseStatic.SelectedTab = f.tpRESSTATICARRAY
+                   f.btnResDArrayAdd.PerformClick()
+                   f.txtResStaticDArrayOriginYmin.Text = "1"
+                   Assert.False(f.btnOK.Enabled)
+                   f.btnResDArrayDelete.PerformClick()
+                   Assert.Equal(0, f.lsbResStaArrayList.Items.Count)
+                   Assert.Equal("", f.txtResStaticDArrayOriginYmin.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnCancel.PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Assert.True(MyProject.Forms.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DynamicArrayPointsJoinTheDepthGroups()
+        Ui.Run(Sub()
+                   StartWithLayers(10)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm13ResPointsDynamic
+                   f.tcResponseDynamic.SelectedIndex = 1
+                   ' A column at Y = 0 from Z = 1 to 3 in two segments; M is forced to a locked 0.
+                   f.btnResDArrayAdd.PerformClick()
+                   f.Button1.PerformClick()
+                   Assert.True(MyProject.Forms.frm13Help.Visible)
+                   MyProject.Forms.frm13Help.Close()
+                   f.txtResDynamicDArrayOriginYmin.Text = "0"
+                   f.txtResDynamicDArrayOriginYmax.Text = "0"
+                   f.txtResDynamicDArrayOriginZmin.Text = "1"
+                   f.txtResDynamicDArrayOriginZmax.Text = "3"
+                   f.txtResDynamicDArrayN.Text = "2"
+                   Assert.Equal("0", f.txtResDynamicDArrayM.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   ' A second, unfinished array holds OK back until it is deleted.
+                   f.btnResDArrayAdd.PerformClick()
+                   Assert.False(f.btnOK.Enabled)
+                   f.btnResDArrayDelete.PerformClick()
+                   Assert.Equal("3", f.txtResDynamicDArrayOriginZmax.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnOK.PerformClick()
+                   Assert.Equal(3, GlobVar_frm13.iRESDYTOTALPOINTS)
+                   Assert.Equal({New Double() {1}, New Double() {2}, New Double() {3}}, GlobVar_frm13.dRESDYZ)
+                   Assert.Equal(2, GlobVar_frm13.iRESDYDN(0))
+                   Assert.Equal(0, GlobVar_frm13.iRESDYDM(0))
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' The results file in the layout ExtractResponse reads: 17 header lines, then per point 18
     ''' lines (point, layer and coordinates at 6, 8 and 10) and one line a time step.
@@ -147,11 +220,8 @@ Public Class PointsTests
                    GlobVar_frm13.iPOINTNO = {New Integer() {1, 2}}
                    GlobVar_frm13.iLAYERLIST = {1}
                    GlobVar_frm13.iLAYERLISTNO = 1
-                   Dim dir = Path.Combine(Path.GetTempPath(), "pointsgraph")
-                   Directory.CreateDirectory(dir)
-                   File.WriteAllLines(Path.Combine(dir, "G_Disp.txt"), ResultFile(2, 20))
-                   GlobVar_frm01_1.sPRONAME = "G"
-                   GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = dir
+                   ' The run's displacement file, where the program reads it.
+                   File.WriteAllLines(GlobVar_frm01_1.sPRORUNOUTPUTFOLDER & "\" & GlobVar_frm01_1.sPRONAME & "_Disp.txt", ResultFile(2, 20))
                    Globvar_frm01.iANALYSIS = 1000
                    Dim tv = MyProject.Forms.frm01NEW.tvResults
                    tv.SelectedNode = tv.Nodes.Find("GMode", True)(0)
@@ -165,16 +235,20 @@ Public Class PointsTests
                    Assert.Equal(2.0E+1, CDbl(Genvar.resvaluee(0)), 3)
                    Assert.Equal("Displacement in Z Direction Vs Time", Genvar.s_GraphTitle)
                    Assert.NotNull(g.pbGraph.Image)
+                   ' All values are positive, so the Y axis has no negative side.
+                   Assert.Equal(0, Genvar.iNOOFDIVYNEG)
                    ' Format Chart: a 100 px left margin and a line border; the graph is drawn again.
                    Dim first = g.pbGraph.Image
                    g.BeginInvoke(Sub()
                                      MyProject.Forms.frmGeneral.txtLeft.Text = "100"
                                      MyProject.Forms.frmGeneral.rbLineBorder.Checked = True
+                                     MyProject.Forms.frmGeneral.cbbBLINETHICK.SelectedIndex = 2
                                      MyProject.Forms.frmGeneral.btnOK.PerformClick()
                                  End Sub)
                    g.btnFormat.PerformClick()
                    Assert.Equal(100, Genvar.iLEFT)
                    Assert.Equal(1, Genvar.iBORDER)
+                   Assert.Equal(2, Genvar.iBORDERLINETHICKNESSINDEX)
                    Assert.NotSame(first, g.pbGraph.Image)
                    ' The border's right edge runs at x = 738 - 30 only in the second picture.
                    Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
@@ -186,6 +260,8 @@ Public Class PointsTests
                    g.Close()
                    Genvar.iLEFT = 80
                    Genvar.iBORDER = 0
+                   Genvar.iBORDERLINETHICKNESSINDEX = 0
+                   Genvar.iBORDERLINETHICKNESS = 0
                    Globvar_frm01.iANALYSIS = 0
                End Sub)
     End Sub
