@@ -1365,7 +1365,7 @@ Public Class FunWriteLoadFile
                     ' The second group is shifted by dDx columns and the third by dDx + dDy. The
                     ' row index is unchanged. Example: with dDx = 240, source column 5 of the
                     ' second group lands in column 245.
-                    sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & iy & vbTab & FormatNumber(Fz, 3) & vbTab & vbTab & FormatNumber(Fx, 3) & vbTab & vbTab & FormatNumber(Fy, 3)
+                    sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & iy & vbTab & FormatNumber(Fz, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fx, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fy, 3).Replace(",", "")
                     writer.WriteLine(sNewText)
                 Next
             Next
@@ -1414,7 +1414,7 @@ Public Class FunWriteLoadFile
                         Fz = splitdata(2) * dconUnits
                         Fx = (splitdata(3) * FRD * dconUnits) + (splitdata(2) * FRC * FBC * dconUnits)
                         Fy = splitdata(4) * dconUnits
-                        sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + dDs1) & vbTab & FormatNumber(Fz, 3) & vbTab & vbTab & FormatNumber(Fx, 3) & vbTab & vbTab & FormatNumber(Fy, 3)
+                        sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + dDs1) & vbTab & FormatNumber(Fz, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fx, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fy, 3).Replace(",", "")
                         writer.WriteLine(sNewText)
                     Next
                 Next
@@ -1628,7 +1628,7 @@ Public Class FunWriteLoadFile
                     End If
 
                     If (loadpt <> 0) Then
-                        header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & vbTab & (iy + 1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4)
+                        header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & vbTab & (iy + 1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4).Replace(",", "")
                         writer.WriteLine(header10)
                     End If
 
@@ -1648,7 +1648,7 @@ Public Class FunWriteLoadFile
                         End If
 
                         If (loadpt <> 0) Then
-                            header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + 1 + dDs1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4)
+                            header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + 1 + dDs1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4).Replace(",", "")
                             writer.WriteLine(header10)
                         End If
 

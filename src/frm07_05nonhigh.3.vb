@@ -46,7 +46,7 @@ Partial Public Class frm07_05nonhigh
                         ' GlobVar_frm01_1.sIMAGESFOLDER has to end in a backslash. If the file is
                         ' missing, the Bitmap constructor throws. The picture is loaded first, so
                         ' in that case no other field of this model gets filled.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Belaz\Belaz7513.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Belaz/Belaz7513.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
                         ' Catalogue spacings are multiplied by d_lfactor and rounded to
@@ -119,7 +119,7 @@ Partial Public Class frm07_05nonhigh
 
                     Case 1
                         ' Key 1 offers five tire entries; the default is still the first one.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Belaz\Belaz7530.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Belaz/Belaz7530.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
 
@@ -154,7 +154,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 2
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Belaz\Belaz7540.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Belaz/Belaz7540.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
 
@@ -189,7 +189,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 3
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Belaz\Belaz7547.PNG")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Belaz/Belaz7547.PNG")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
 
@@ -224,7 +224,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 4
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Belaz\Belaz7555.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Belaz/Belaz7555.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
 
@@ -264,7 +264,7 @@ Partial Public Class frm07_05nonhigh
                         ' Key 10 is type 0, maker 1, model 0 ("010"). Keys 10 to 15 reuse one
                         ' picture and set no axle sketch, so pbAxle keeps the last sketch any Case
                         ' loaded.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Cat\Cat730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Cat/Cat730E.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Tandem Axle - Single Tire"
 
@@ -300,7 +300,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 11
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Cat\Cat730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Cat/Cat730E.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Tandem Axle - Single Tire"
 
@@ -334,7 +334,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 12
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Cat\Cat730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Cat/Cat730E.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Tandem Axle - Single Tire"
 
@@ -368,7 +368,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 13
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Cat\Cat730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Cat/Cat730E.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Tandem Axle - Single Tire"
 
@@ -402,7 +402,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 14
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Cat\Cat730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Cat/Cat730E.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Tandem Axle - Single Tire"
 
@@ -436,7 +436,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 15
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Cat\Cat730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Cat/Cat730E.jpg")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Tandem Axle - Single Tire"
 
@@ -473,7 +473,7 @@ Partial Public Class frm07_05nonhigh
                     Case 20
                         ' Keys 20 to 29 and 210 (maker index 2) are the only dump truck cases that
                         ' set field visibility, the axle sketch and the image pair together.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\K730E.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/K730E.jpg")
 
                         ' Single rear axle: L1 and S1 are shown and L2 is hidden, to match the
                         ' AxleDia1 sketch loaded below.
@@ -527,7 +527,7 @@ Partial Public Class frm07_05nonhigh
 
 
                     Case 21
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\K830E-AC.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/K830E-AC.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -577,7 +577,7 @@ Partial Public Class frm07_05nonhigh
 
 
                     Case 22
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\K930E-4.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/K930E-4.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -625,7 +625,7 @@ Partial Public Class frm07_05nonhigh
 
 
                     Case 23
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\K930E-4.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/K930E-4.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -673,7 +673,7 @@ Partial Public Class frm07_05nonhigh
 
 
                     Case 24
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHD325-7.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHD325-7.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -721,7 +721,7 @@ Partial Public Class frm07_05nonhigh
 
 
                     Case 25
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHD405-7.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHD405-7.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -769,7 +769,7 @@ Partial Public Class frm07_05nonhigh
 
 
                     Case 26
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHD465-7.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHD465-7.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -815,7 +815,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 27
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHD605-7.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHD605-7.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -861,7 +861,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 28
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHM300-2.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHM300-2.jpg")
                         ' Tandem rear axle: L1 and L2 are shown and S1 is hidden, to match the
                         ' AxleDia2 sketch loaded below.
                         lblL1.Visible = True
@@ -911,7 +911,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 29
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHM350-2.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHM350-2.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -960,7 +960,7 @@ Partial Public Class frm07_05nonhigh
                     ' The eleventh model of this maker cannot take key 30, since 30 is type 0,
                     ' maker 3, model 0.
                     Case 210
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Komatsu\KHM400-2.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Komatsu/KHM400-2.jpg")
                         lblL1.Visible = True
                         lblL1u.Visible = True
                         txtL1.Visible = True
@@ -1010,7 +1010,7 @@ Partial Public Class frm07_05nonhigh
                     Case 30
                         ' Keys 30 to 35 (maker index 3) share one picture. Each sets its own axle
                         ' sketch, but none sets field visibility or the image pair.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Terex\TA25.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Terex/TA25.jpg")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia2.bmp")
 
                         txtFrontAxle.Text = "Single Axle - Single Tire"
@@ -1049,7 +1049,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 31
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Terex\TA25.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Terex/TA25.jpg")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia1.bmp")
 
                         txtFrontAxle.Text = "Single Axle - Single Tire"
@@ -1087,7 +1087,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 32
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Terex\TA25.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Terex/TA25.jpg")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia2.bmp")
 
                         txtFrontAxle.Text = "Single Axle - Single Tire"
@@ -1126,7 +1126,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 33
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Terex\TA25.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Terex/TA25.jpg")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia1.bmp")
 
                         txtFrontAxle.Text = "Single Axle - Single Tire"
@@ -1165,7 +1165,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 34
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Terex\TA25.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Terex/TA25.jpg")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia1.bmp")
 
                         txtFrontAxle.Text = "Single Axle - Single Tire"
@@ -1202,7 +1202,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 4
 
                     Case 35
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\EndDumpTruck\Terex\TA25.jpg")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/EndDumpTruck/Terex/TA25.jpg")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia1.bmp")
 
                         txtFrontAxle.Text = "Single Axle - Single Tire"
@@ -1243,7 +1243,7 @@ Partial Public Class frm07_05nonhigh
                     Case 100
                         ' Key 100 is type 1, maker 0, model 0 ("100"). Keys 100 to 108 are the
                         ' forklifts.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H170HD.GIF")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H170HD.GIF")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1298,7 +1298,7 @@ Partial Public Class frm07_05nonhigh
 
                     Case 101
 
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H190HD.JPG")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H190HD.JPG")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1333,7 +1333,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 2
 
                     Case 102
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H210HD.JPG")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H210HD.JPG")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1368,7 +1368,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 2
 
                     Case 103
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H230HD.GIF")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H230HD.GIF")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1403,7 +1403,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 2
 
                     Case 104
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H250HD.JPG")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H250HD.JPG")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1439,7 +1439,7 @@ Partial Public Class frm07_05nonhigh
 
                     Case 105
                         ' Keys 105 to 108 reuse the picture of key 100.
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H170HD.gif")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H170HD.gif")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1476,7 +1476,7 @@ Partial Public Class frm07_05nonhigh
 
                     Case 106
 
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H170HD.gif")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H170HD.gif")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1514,7 +1514,7 @@ Partial Public Class frm07_05nonhigh
 
                     Case 107
 
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H170HD.gif")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H170HD.gif")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
@@ -1552,7 +1552,7 @@ Partial Public Class frm07_05nonhigh
                         i_NoofRTire = 2
 
                     Case 108
-                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay\Forklift\Hyster\H170HD.gif")
+                        pbVehicelImage.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "NonHighWay/Forklift/Hyster/H170HD.gif")
                         pbAxle.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
                         txtFrontAxle.Text = "Single Axle - Single Tire"
                         txtRearAxle.Text = "Single Axle - Dual Tire"
