@@ -264,8 +264,8 @@ Public Class FunWriteLoadFile
                 ElseIf GlobVar_frm07_1.iLOADTYPE = 1 Then 'interpolate load
                     ' Same linear weights as in GenerateTruckLoad_LoadFile. They add up to 1, and
                     ' a zero load range gives NaN or Infinity.
-                    LF1 = (GlobVar_frm07_1.dTIREINTERLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
-                    LF2 = (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
+                    LF1 = (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
+                    LF2 = (GlobVar_frm07_1.dTIREINTERLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
                     GlobVar_frm07_2.dLF1 = LF1
                     GlobVar_frm07_2.dLF2 = LF2
                     FunWriteLoad.interwritefile(Loadfilename1, Loadfilename2, interfilePath, interfilename, interfilename2, LF1, LF2, GlobVar_frm07_1.dFRD, GlobVar_frm07_1.dFRC, GlobVar_frm07_1.dFBC, GlobVar_frm02.iTLUNIT, GlobVar_frm02.iTFUNIT, GlobVar_frm07_2.dUL1, GlobVar_frm07_2.dUL2, GlobVar_frm07_2.dUS1, GlobVar_frm02.iUNITS, GlobVar_frm07_1.sTIRELOAD)
@@ -556,11 +556,11 @@ Public Class FunWriteLoadFile
                             Else
                                 ' LF1 and LF2 always add up to 1 and weight the two data files
                                 ' linearly. Example: minimum 20, maximum 40 and tire load 25 give
-                                ' LF1 = 0.25 and LF2 = 0.75. An equal minimum and maximum divide
+                                ' LF1 = 0.75 and LF2 = 0.25. An equal minimum and maximum divide
                                 ' by zero, which for Double gives NaN or Infinity rather than an
                                 ' exception.
-                                LF1 = (GlobVar_frm07_4.dTIRELOAD - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
-                                LF2 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIRELOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                                LF1 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIRELOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                                LF2 = (GlobVar_frm07_4.dTIRELOAD - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
                                 GlobVar_frm07_4.dLF1 = LF1
                                 GlobVar_frm07_4.dLF2 = LF2
                                 FunWriteLoad.interwritefile(Loadfilename1, Loadfilename2, interfilePath, interfilename, interfilename2, LF1, LF2, Dummy1, Dummy, Dummy2, GlobVar_frm02.iTLUNIT, GlobVar_frm02.iTFUNIT, BK_LoadX1, BK_LoadY1, BK_LoadS1, GlobVar_frm02.iUNITS, CStr(GlobVar_frm07_4.dTIRELOAD))

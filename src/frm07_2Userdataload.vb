@@ -80,11 +80,11 @@ Public Class frm07_2Userdataload
             frmLoadFile.InterReadVar(s_interfilename1, s_interfilename1, 1.0, 1.0, GlobVar_frm07_1.dFRDc, GlobVar_frm07_1.dFRCc, GlobVar_frm07_1.dFBCc, GlobVar_frm02.iTFUNIT, GlobVar_frm02.iTLUNIT, GlobVar_frm07_2.dUL1, GlobVar_frm07_2.dUL2, GlobVar_frm07_2.dUS1, GlobVar_frm02.iUNITS)
         ElseIf (GlobVar_frm07_1.iLOADTYPEc = 1) Then
             ' These are linear interpolation weights between the minimum and maximum load files,
-            ' and they always sum to 1. For example, min 20, max 30 and load 26 give LF1 = 0.6 and
-            ' LF2 = 0.4. If max equals min, the Double division gives NaN or Infinity instead of
+            ' and they always sum to 1. For example, min 20, max 30 and load 26 give LF1 = 0.4 and
+            ' LF2 = 0.6. If max equals min, the Double division gives NaN or Infinity instead of
             ' raising.
-            d_LoadFactor1 = (GlobVar_frm07_1.dTIREINTERLOADc - GlobVar_frm07_1.dTIREINTERMINLOADc) / (GlobVar_frm07_1.dTIREINTERMAXLOADc - GlobVar_frm07_1.dTIREINTERMINLOADc)
-            d_LoadFactor2 = (GlobVar_frm07_1.dTIREINTERMAXLOADc - GlobVar_frm07_1.dTIREINTERLOADc) / (GlobVar_frm07_1.dTIREINTERMAXLOADc - GlobVar_frm07_1.dTIREINTERMINLOADc)
+            d_LoadFactor1 = (GlobVar_frm07_1.dTIREINTERMAXLOADc - GlobVar_frm07_1.dTIREINTERLOADc) / (GlobVar_frm07_1.dTIREINTERMAXLOADc - GlobVar_frm07_1.dTIREINTERMINLOADc)
+            d_LoadFactor2 = (GlobVar_frm07_1.dTIREINTERLOADc - GlobVar_frm07_1.dTIREINTERMINLOADc) / (GlobVar_frm07_1.dTIREINTERMAXLOADc - GlobVar_frm07_1.dTIREINTERMINLOADc)
             GlobVar_frm07_2.dLF1 = d_LoadFactor1
             GlobVar_frm07_2.dLF2 = d_LoadFactor2
             'Below function just calculates and conver file to the units for the console

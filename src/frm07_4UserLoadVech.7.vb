@@ -461,8 +461,8 @@ Partial Public Class frm07_4UserLoadVech
                 s_file = s_tiretypeno & s_measurementdevice & "_" & "P" & GlobVar_frm07_4.sTIREPRESSURENO & "L" & GlobVar_frm07_4.sTIREINTERMAXLOADNO & "S" & GlobVar_frm07_4.sSPEEDNO & "_" & s_database
                 sINTERFILENAME2 = s_file
                 GlobVar_frm07_4.sINTERFILENAMEPATH2 = s_dataBaseFolder & "\" & s_file & ".txt"
-                d_lf1 = (d_tireload - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
-                d_lf2 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - d_tireload) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                d_lf1 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - d_tireload) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                d_lf2 = (d_tireload - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
             End If
             ' The measured contact area gives the centre and extents of the working sketch.
             Dim frmLoadFile As New FunWriteLoadFile

@@ -127,9 +127,13 @@ Public Class LoadsTests
                    f1.chbInterLoad.Checked = True
                    f1.txtInterLoad.Text = "33"
                    f1.btnNext.PerformClick()
-                   Assert.EndsWith("2S_P08L07S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH1c)
-                   Assert.EndsWith("2S_P08L08S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH2c)
-                   MyProject.Forms.frm07_2Userdataload.btnCancel.PerformClick()
+                   f2 = MyProject.Forms.frm07_2Userdataload
+                   f2.txtL1.Text = "0" : f2.txtL2.Text = "0" : f2.txtS1.Text = "0"
+                   f2.btnOK.PerformClick()
+                   Assert.EndsWith("2S_P08L07S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH1)
+                   Assert.EndsWith("2S_P08L08S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH2)
+                   FunWriteLoadFile.GenerateUserDataLoad_LoadFile()
+                   Assert.Equal(33, TotalLoad(LoadFile()), 0)
                End Sub)
     End Sub
 
@@ -150,6 +154,19 @@ Public Class LoadsTests
                    f4.btnOK.PerformClick()
                    Assert.Equal(1, GlobVar_frm07_4.iFRM07_4DONE)
                    Assert.Equal(5.7, GlobVar_frm07_3.dAL1)
+                   FunWriteLoadFile.GenerateTruckLoad_LoadFile()
+                   Assert.Equal(GlobVar_frm07_4.dTIRELOAD, TotalLoad(LoadFile()), 0)
+
+                   OpenNode("tvncAxleConfigContPressure")
+                   MyProject.Forms.frm07_3UserLoadVech.btnNext.PerformClick()
+                   f4 = MyProject.Forms.frm07_4UserLoadVech
+                   f4.rbTireData.Checked = True
+                   f4.lbTireType.SelectedIndex = 0
+                   f4.lbTireConfig.SelectedIndex = 0
+                   f4.lbTirePressure.SelectedIndex = 0
+                   f4.lbSpeed.SelectedIndex = 0
+                   f4.btnOK.PerformClick()
+                   Assert.StartsWith("2S_P", GlobVar_frm07_4.sINTERFILENAME1)
                    FunWriteLoadFile.GenerateTruckLoad_LoadFile()
                    Assert.Equal(GlobVar_frm07_4.dTIRELOAD, TotalLoad(LoadFile()), 0)
                End Sub)
