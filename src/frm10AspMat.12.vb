@@ -98,7 +98,7 @@ ShowPenGrade:
                 '--------------------------------------------------------------------
                 ' Enabling Button "OK"
                 '--------------------------------------------------------------------
-                If (i_mon_vmatdtdatatype + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
+                If (h + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
                     btnOK.Enabled = True
                 Else
                     btnOK.Enabled = False
@@ -234,7 +234,7 @@ ShowPenGrade:
             DeleteMasterCurveAnaTemp()
         End If
         ' The OK check is repeated because the analysis-temperature counter may have changed.
-        If (i_mon_vmatdtdatatype + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
+        If (h + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
             btnOK.Enabled = True
         Else
             btnOK.Enabled = False
@@ -292,7 +292,7 @@ ShowPenGrade:
         '--------------------------------------------------------------------
         ' Enabling Button "OK"
         '--------------------------------------------------------------------
-        If (i_mon_vmatdtdatatype + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
+        If (h + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
             btnOK.Enabled = True
         Else
             btnOK.Enabled = False
@@ -342,7 +342,7 @@ ShowPenGrade:
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             ElseIf (i_vmatdtasbptype = 2) Then
-                ' Rows 0 to 6 of the conventional test grid feed the setters in a fixed order,
+                ' Rows 0 to 5 of the conventional test grid feed the setters in a fixed order,
                 ' with the value pairs taken from columns 1 and 2. Reordering the rows changes
                 ' which test each pair is taken as.
                 objestar.SetAVTS2SP(dgVMatDTAsBPCTestD.Item(1, 0).Value, dgVMatDTAsBPCTestD.Item(2, 0).Value)
@@ -351,7 +351,7 @@ ShowPenGrade:
                 objestar.SetAVTS2P(dgVMatDTAsBPCTestD.Item(1, 3).Value, dgVMatDTAsBPCTestD.Item(2, 3).Value)
                 objestar.SetAVTS2BV(dgVMatDTAsBPCTestD.Item(1, 4).Value, dgVMatDTAsBPCTestD.Item(2, 4).Value)
                 objestar.SetAVTS2SV(dgVMatDTAsBPCTestD.Item(1, 5).Value, dgVMatDTAsBPCTestD.Item(2, 5).Value)
-                objestar.SetAVTS2SG(dgVMatDTAsBPCTestD.Item(1, 6).Value, dgVMatDTAsBPCTestD.Item(2, 6).Value)
+                objestar.SetAVTS2SG(dgVMatDTAsBPCTestD.Item(1, 5).Value, dgVMatDTAsBPCTestD.Item(2, 5).Value)
                 objestar.SetAVTS2avts(d_cbta, d_cbtvts)
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
@@ -361,11 +361,11 @@ ShowPenGrade:
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             ElseIf (i_vmatdtasbptype = 4) Then
-                objestar.SetAVTS4(s_vmatdtacno, d_vmatdtsbga, d_vmatdtsbgvts)
+                objestar.SetAVTS4(s_vmatdtacno, d_vmatdtaca, d_vmatdtacvts)
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             ElseIf (i_vmatdtasbptype = 5) Then
-                objestar.SetAVTS5(s_vmatdtpenno, d_vmatdtsbga, d_vmatdtsbgvts)
+                objestar.SetAVTS5(s_vmatdtpenno, d_vmatdtpena, d_vmatdtpenvts)
                 i_vmatdtsolverper = 20
                 bgwVMatdtSolver.ReportProgress(20)
             End If
@@ -529,10 +529,10 @@ ShowPenGrade:
             '--------------------------------------------------------------------------------
             ' Display E* Fit Parameters in Data Grid
             '--------------------------------------------------------------------------------
-            dgEstarEqn.Item(1, 0).Value = FormatNumber(d_delta, 4)
-            dgEstarEqn.Item(1, 1).Value = FormatNumber(d_alpha, 4)
-            dgEstarEqn.Item(1, 2).Value = FormatNumber(d_gama, 4)
-            dgEstarEqn.Item(1, 3).Value = FormatNumber(d_beta, 4)
+            dgEstarEqn.Item(1, 0).Value = FormatNumber(d_alpha, 4)
+            dgEstarEqn.Item(1, 1).Value = FormatNumber(d_beta, 4)
+            dgEstarEqn.Item(1, 2).Value = FormatNumber(d_delta, 4)
+            dgEstarEqn.Item(1, 3).Value = FormatNumber(d_gama, 4)
             dgEstarEqn.Item(1, 4).Value = FormatNumber(d_c, 4)
 
             '--------------------------------------------------------------------------------
@@ -545,7 +545,7 @@ ShowPenGrade:
 
 
             ' The OK check is repeated after the fit, since the results are now available.
-            If (i_mon_vmatdtdatatype + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
+            If (h + i_mon_vmatdtestatt + i_mon_vmatdtestatfreqt + i_mon_vmatdtestattempt + i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + i_mon_vmatdtuw + i_mon_vmatdtsbtt + i_mon_vmatdtcbtt + i_mon_vmatdtanatemp) = (1 + i_dtevdnotemp * i_dtevdnofreq + i_dtevdnofreq + i_dtevdnotemp + 1 + 1 + 1 + (i_vmatdtfreqnoofcol - 1) * 2 + i_dtevdnotemp * i_dtevdnofreq + 1 + (i_vmatdt_supertest_nooftemp * 3) + 6 + 1) And ((iANALYSIS = 0)) Then
                 btnOK.Enabled = True
             Else
                 btnOK.Enabled = False
