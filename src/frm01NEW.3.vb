@@ -15,7 +15,7 @@ Partial Public Class frm01NEW
         s3DMOVEFOLDERANYSHAPE = System.AppDomain.CurrentDomain.BaseDirectory + "Resources\UniformLoad\"
         sFONTSFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\Fonts\"
         sICONFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\Icon\"
-        sIMAGESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\Images\"
+        sIMAGESFOLDER = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "Resources", "Images") & System.IO.Path.DirectorySeparatorChar
         sMATFILESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\MatFiles\"
         sOFFHIGHLOADFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\OffHighLoads\"
         sHELPFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\Help\"

@@ -406,7 +406,7 @@ Partial Public Class frm01NEW
                     GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE = System.AppDomain.CurrentDomain.BaseDirectory & "Resources" & "\" & "UniformLoad" & "\"
                     GlobVar_frm01_1.sFONTSFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Fonts" & "\"
                     GlobVar_frm01_1.sICONFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Icon" & "\"
-                    GlobVar_frm01_1.sIMAGESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Images" & "\"
+                    GlobVar_frm01_1.sIMAGESFOLDER = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "Resources", "Images") & System.IO.Path.DirectorySeparatorChar
                     GlobVar_frm01_1.sMATFILESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "MatFiles" & "\"
                     GlobVar_frm01_1.sOFFHIGHLOADFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "OffHighLoads" & "\"
                     GlobVar_frm01_1.sHELPFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Help" & "\"
