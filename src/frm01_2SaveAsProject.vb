@@ -114,7 +114,7 @@ Partial Public Class frm01_2SaveAsProject
         GlobVar_frm01_1.sPROFOLDER = s_profolder
         GlobVar_frm01_1.sPRORUNFOLDER = s_prorunfolder
         GlobVar_frm01_1.sPRORUNINPUTFOLDER = s_prorunfolder & "\" & "InputFiles"
-        GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER = s_prorunfolder & "\" & "InputFiles" & "\" & "InputData"
+        GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER = s_prorunfolder & "\" & "InputFiles" & "\" & "Inputdata"
         GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = s_prorunfolder & "\" & "OutputFiles"
 
         GlobVar_frm01_1.s3DMOVEFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\3DMove\"
@@ -274,7 +274,8 @@ DeleteFolder:
                     Dim olddirfiles() = System.IO.Directory.GetFiles(oldmainfilepath & "\" & "OutputFiles")
                     For Each oldfile In olddirfiles
                         If System.IO.File.Exists(oldfile) = True Then
-                            oldprofilename1 = filesaveasname(oldfile, oldprofilename, GlobVar_frm01_1.sPRONAME)
+                            ' filesaveasname splits at "\"; under Mono the folder listing joins the name with "/".
+                            oldprofilename1 = filesaveasname(oldfile.Replace("/", "\"), oldprofilename, GlobVar_frm01_1.sPRONAME)
                             If oldprofilename1 <> "" Then
                                 newfilepath = GlobVar_frm01_1.sPRORUNOUTPUTFOLDER & "\" & oldprofilename1
                                 System.IO.File.Copy(oldfile, newfilepath)

@@ -5,6 +5,7 @@ Imports ThreeDMoveAnalysis
 ''' trees of frm01NEW as a user reaches them.
 ''' </summary>
 Public Class MainTests
+    Implements IDisposable
 
     ''' <summary>The program's default forms; My.Forms holds one set a thread, so it is read on the UI thread.</summary>
     Private Shared ReadOnly Property F As ThreeDMoveAnalysis.My.MyProject.MyForms
@@ -13,11 +14,18 @@ Public Class MainTests
         End Get
     End Property
 
+    Private Shared Watching As Boolean = False
+    Private Shared ReadOnly Unexpected As New List(Of Exception)
+
     ''' <summary>Shows the main window from the start and makes a new project in a fresh folder.</summary>
     Private Shared Function NewProject(ByVal name As String) As String
+        If Not Watching Then
+            ' An error in an event the message loop raises would show a dialog that waits for a click.
+            AddHandler Application.ThreadException, Sub(s, e) Unexpected.Add(e.Exception)
+            Watching = True
+        End If
+        Unexpected.Clear()
         If Not F.frm01NEW.Visible Then
-            ' Under Mono a form's private fonts cannot be measured; the error dialog would block.
-            AddHandler Application.ThreadException, Sub(s, e) Console.WriteLine(e.Exception.Message)
             F.frmOpenWindow.Show()
             Assert.True(Ui.PumpUntil(Function() F.frm01NEW.Visible), "main window not shown")
         End If
@@ -166,6 +174,50 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub SaveAsWritesTheProjectUnderTheNewName()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road7")
+                   DescribeProject()
+                   Dim folder As String = Path.Combine(Path.GetTempPath(), "main" & Guid.NewGuid().ToString("N"))
+                   File.WriteAllText(Path.Combine(run, "OutputFiles", "Road7_Out.txt"), "1")
+                   F.frm01NEW.mnuSaveas.PerformClick()
+                   Assert.Equal("Road7", F.frm01_2SaveAsProject.txtProName.Text)
+                   F.frm01_2SaveAsProject.txtProName.Text = "Road7b"
+                   F.frm01_2SaveAsProject.txtProFolder.Text = folder
+                   F.frm01_2SaveAsProject.btnOK.PerformClick()
+                   Dim lines() As String = File.ReadAllLines(Path.Combine(folder, "Road7b", "Road7b.3dwp"))
+                   Assert.Contains("Road7b_Site.3de", lines)
+                   Assert.True(File.Exists(Path.Combine(folder, "Road7b", "InputFiles", "Inputdata", "Road7b_Site.3de")))
+                   Assert.True(File.Exists(Path.Combine(folder, "Road7b", "OutputFiles", "Road7b_Out.txt")))
+                   Assert.Equal("Road7b", F.frm01NEW.dgProInfo(1, 0).Value)
+                   Assert.True(F.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OptionSetsTheShareOfWaves()
+        Ui.Run(Sub()
+                   NewProject("Road8")
+                   F.frm01NEW.mnuOption.PerformClick()
+                   F.frmOption.ComboBox1.SelectedIndex = 1
+                   F.frmOption.btnOK.PerformClick()
+                   Assert.Equal(75, Globvar_frm01.i3DMOVEOPT)
+                   Assert.True(F.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheMainWindowEndsTheProgramAndFreesTheFiles()
+        Ui.Run(Sub()
+                   Dim run As String = NewProject("Road9")
+                   F.frm01NEW.mnuSave.PerformClick()
+                   F.frm01NEW.Close()
+                   Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(fm) fm.Name = "frmOpenWindow" OrElse fm.Name = "frm01NEW")
+                   File.WriteAllText(Path.Combine(run, "Road9.3dwp"), "")
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AProjectFileIsRefusedWhenItsHeaderOrAListedFileIsWrong()
         Ui.Run(Sub()
                    Dim run As String = NewProject("Road6")
@@ -192,6 +244,13 @@ Public Class MainTests
                                Next
                            End Sub
         t.Start()
+    End Sub
+
+    ''' <summary>Leaves the window as File > New does (US units, an empty project) for the tests after.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim thrown As String = String.Join("; ", Unexpected.Select(Function(ex) ex.Message))
+        Ui.Run(Sub() NewProject("Idle"))
+        Assert.True(thrown = "", "raised in the message loop: " & thrown)
     End Sub
 
     Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
