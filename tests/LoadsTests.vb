@@ -5,7 +5,13 @@ Imports ThreeDMoveAnalysis.My
 ''' the program joins them. Load files come from the program's own writers.
 ''' </summary>
 Public Class LoadsTests
+    Implements IDisposable
     Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "LoadsTests")
+
+    ''' <summary>Back to the units the main window starts with, for the tests that follow.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub() Start(0))
+    End Sub
 
     ''' <summary>Main window, unit system and a project folder for the load file.</summary>
     Private Shared Sub Start(ByVal units As Integer)
@@ -28,6 +34,8 @@ Public Class LoadsTests
         GlobVar_frm01_1.sPRONAME = "t"
         Globvar_frm01.iANALYSIS = 0
         Globvar_frm01.iPROJECTDONE = 1000
+        GlobVar_frm04_1.iANATYPE = 0
+        GlobVar_frm04_1.dVSPEED = 0
     End Sub
 
     Private Shared Sub OpenNode(ByVal name As String)
