@@ -10,22 +10,16 @@ Public Class MaterialsTests
         End Get
     End Property
 
-    ''' <summary>The state the main window's start leaves (fonts, folders, summary rows), then a
-    ''' fresh structure Asphalt 4 / Base 8 / Subgrade 240 confirmed in frm09.</summary>
+    ''' <summary>A new static US project with its loads done, then a structure Asphalt 4 / Base 8 / Subgrade 240
+    ''' confirmed in frm09, opened from the input tree.</summary>
     Private Shared Sub NewStructure()
-        If ThreeDMoveAnalysis.CGetFonts.FntFC.Families.Length < 2 Then
-            ThreeDMoveAnalysis.GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "/Resources/Fonts/"
-            ThreeDMoveAnalysis.CGetFonts.addFont()
-        End If
-        ThreeDMoveAnalysis.GlobVar_frm01_1.sMATFILESFOLDER = AppDomain.CurrentDomain.BaseDirectory & "/Resources/MatFiles/"
-        ThreeDMoveAnalysis.GlobVar_frm01_1.sIMAGESFOLDER = AppDomain.CurrentDomain.BaseDirectory & "/Resources/Images/"
-        If Forms.frm01NEW.dgProInfo.Rows.Count < 15 Then Forms.frm01NEW.dgProInfo.Rows.Add(15)
-        Forms.frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes.Clear()
-        iFRM09NOOFLOAD = 0
-        iNLAYERS = 0
-        ThreeDMoveAnalysis.GlobVar_frm02.iUNITS = 0
+        Ui.NewProject("Mat")
+        ' The load step is taken as done: the structure step opens only after it.
+        ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
+        Forms.frm01NEW.tvInput.SelectedNode = Nothing
+        Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
         Dim f = Forms.frm09LayerProp
-        f.Show()
+        Assert.True(f.Visible)
         Dim types() As String = {"Asphalt", "Base", "Subgrade"}
         Dim thick() As String = {"4", "8", "240"}
         For i As Integer = 0 To 2

@@ -59,6 +59,37 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ''' <summary>
+    ''' A fresh project as a user makes one: File > New in a new folder, Site information, then
+    ''' Tools > Units (SI for units 1) and Analysis Type (static at speed 0, else dynamic).
+    ''' Returns the project's run folder.
+    ''' </summary>
+    Public Function NewProject(ByVal name As String, Optional ByVal speed As Double = 0, Optional ByVal units As Integer = 0) As String
+        Dim f = ThreeDMoveAnalysis.My.MyProject.Forms
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "t" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        f.frm01NEW.mnuNew.PerformClick()
+        f.frm01_1NewProject.txtProName.Text = name
+        f.frm01_1NewProject.txtProFolder.Text = folder
+        f.frm01_1NewProject.btnOK.PerformClick()
+        f.frm01NEW.tvProject.SelectedNode = Nothing
+        f.frm01NEW.tvProject.SelectedNode = f.frm01NEW.tvProject.Nodes(0).Nodes("tvncSInfo")
+        f.frm03SiteInfo.txtProLocation.Text = "Reno"
+        f.frm03SiteInfo.txtProID.Text = "P1"
+        f.frm03SiteInfo.btOK.PerformClick()
+        f.frm01NEW.mnuUnits.PerformClick()
+        f.frm02GIandUnits.rbSI.Checked = units = 1
+        f.frm02GIandUnits.rbUS.Checked = units = 0
+        f.frm02GIandUnits.btnOK.PerformClick()
+        f.frm01NEW.tvProject.SelectedNode = Nothing
+        f.frm01NEW.tvProject.SelectedNode = f.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+        f.frm04_1AnalysisType.rbDynamic.Checked = speed > 0
+        f.frm04_1AnalysisType.rbStatic.Checked = speed = 0
+        f.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
+        f.frm04_1AnalysisType.btnOK.PerformClick()
+        Return Path.Combine(folder, name)
+    End Function
+
     ''' <summary>Pumps the message loop until cond holds or the time runs out.</summary>
     Public Function PumpUntil(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 10000) As Boolean
         Dim sw = Diagnostics.Stopwatch.StartNew()
