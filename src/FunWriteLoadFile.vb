@@ -264,8 +264,8 @@ Public Class FunWriteLoadFile
                 ElseIf GlobVar_frm07_1.iLOADTYPE = 1 Then 'interpolate load
                     ' Same linear weights as in GenerateTruckLoad_LoadFile. They add up to 1, and
                     ' a zero load range gives NaN or Infinity.
-                    LF1 = (GlobVar_frm07_1.dTIREINTERLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
-                    LF2 = (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
+                    LF1 = (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
+                    LF2 = (GlobVar_frm07_1.dTIREINTERLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD) / (GlobVar_frm07_1.dTIREINTERMAXLOAD - GlobVar_frm07_1.dTIREINTERMINLOAD)
                     GlobVar_frm07_2.dLF1 = LF1
                     GlobVar_frm07_2.dLF2 = LF2
                     FunWriteLoad.interwritefile(Loadfilename1, Loadfilename2, interfilePath, interfilename, interfilename2, LF1, LF2, GlobVar_frm07_1.dFRD, GlobVar_frm07_1.dFRC, GlobVar_frm07_1.dFBC, GlobVar_frm02.iTLUNIT, GlobVar_frm02.iTFUNIT, GlobVar_frm07_2.dUL1, GlobVar_frm07_2.dUL2, GlobVar_frm07_2.dUS1, GlobVar_frm02.iUNITS, GlobVar_frm07_1.sTIRELOAD)
@@ -556,11 +556,11 @@ Public Class FunWriteLoadFile
                             Else
                                 ' LF1 and LF2 always add up to 1 and weight the two data files
                                 ' linearly. Example: minimum 20, maximum 40 and tire load 25 give
-                                ' LF1 = 0.25 and LF2 = 0.75. An equal minimum and maximum divide
+                                ' LF1 = 0.75 and LF2 = 0.25. An equal minimum and maximum divide
                                 ' by zero, which for Double gives NaN or Infinity rather than an
                                 ' exception.
-                                LF1 = (GlobVar_frm07_4.dTIRELOAD - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
-                                LF2 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIRELOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                                LF1 = (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIRELOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
+                                LF2 = (GlobVar_frm07_4.dTIRELOAD - GlobVar_frm07_4.dTIREINTERMINLOAD) / (GlobVar_frm07_4.dTIREINTERMAXLOAD - GlobVar_frm07_4.dTIREINTERMINLOAD)
                                 GlobVar_frm07_4.dLF1 = LF1
                                 GlobVar_frm07_4.dLF2 = LF2
                                 FunWriteLoad.interwritefile(Loadfilename1, Loadfilename2, interfilePath, interfilename, interfilename2, LF1, LF2, Dummy1, Dummy, Dummy2, GlobVar_frm02.iTLUNIT, GlobVar_frm02.iTFUNIT, BK_LoadX1, BK_LoadY1, BK_LoadS1, GlobVar_frm02.iUNITS, CStr(GlobVar_frm07_4.dTIRELOAD))
@@ -1365,7 +1365,7 @@ Public Class FunWriteLoadFile
                     ' The second group is shifted by dDx columns and the third by dDx + dDy. The
                     ' row index is unchanged. Example: with dDx = 240, source column 5 of the
                     ' second group lands in column 245.
-                    sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & iy & vbTab & FormatNumber(Fz, 3) & vbTab & vbTab & FormatNumber(Fx, 3) & vbTab & vbTab & FormatNumber(Fy, 3)
+                    sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & iy & vbTab & FormatNumber(Fz, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fx, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fy, 3).Replace(",", "")
                     writer.WriteLine(sNewText)
                 Next
             Next
@@ -1414,7 +1414,7 @@ Public Class FunWriteLoadFile
                         Fz = splitdata(2) * dconUnits
                         Fx = (splitdata(3) * FRD * dconUnits) + (splitdata(2) * FRC * FBC * dconUnits)
                         Fy = splitdata(4) * dconUnits
-                        sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + dDs1) & vbTab & FormatNumber(Fz, 3) & vbTab & vbTab & FormatNumber(Fx, 3) & vbTab & vbTab & FormatNumber(Fy, 3)
+                        sNewText = (ix + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + dDs1) & vbTab & FormatNumber(Fz, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fx, 3).Replace(",", "") & vbTab & vbTab & FormatNumber(Fy, 3).Replace(",", "")
                         writer.WriteLine(sNewText)
                     Next
                 Next
@@ -1628,7 +1628,7 @@ Public Class FunWriteLoadFile
                     End If
 
                     If (loadpt <> 0) Then
-                        header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & vbTab & (iy + 1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4)
+                        header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & vbTab & (iy + 1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4).Replace(",", "")
                         writer.WriteLine(header10)
                     End If
 
@@ -1648,7 +1648,7 @@ Public Class FunWriteLoadFile
                         End If
 
                         If (loadpt <> 0) Then
-                            header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + 1 + dDs1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4) & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4)
+                            header10 = (ix + 1 + (dDx * ixstart) + (dDy * iystart)) & vbTab & (iy + 1 + dDs1) & vbTab & vbTab & FormatNumber(fFrZZ(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrXY(ix, iy), 4).Replace(",", "") & vbTab & vbTab & FormatNumber(fFrYY(ix, iy), 4).Replace(",", "")
                             writer.WriteLine(header10)
                         End If
 

@@ -31,7 +31,8 @@ Partial Public Class frm01NEW
 
         ' The dialog starts at the root of the drive that holds the system folder, e.g.
         ' "C:\Windows\System32" gives "C:\".
-        s_path2 = System.IO.Directory.GetDirectoryRoot(s_path1)
+        ' Mono gives an empty system folder; the separator makes its root the file system's root.
+        s_path2 = System.IO.Directory.GetDirectoryRoot(s_path1 & System.IO.Path.DirectorySeparatorChar)
 
         OpenFileDialog1.Title = "Open 3D-Move Analysis File "
         OpenFileDialog1.InitialDirectory = s_path2
@@ -245,42 +246,7 @@ Partial Public Class frm01NEW
                     Me.Text = s_projectfilename & " - 3D-Move Analysis"
 
                     'Clear Variables
-                    Globvar_frm01.ReInitialize()
-
-                    GlobVar_frm01_1.Reinitialize()
-                    GlobVar_frm01_2.Reinitialize()
-                    GlobVar_frm02.ReInitializeVar()
-                    GlobVar_frm03.ReInitializeVar()
-                    GlobVar_frm04_1.ReInitializeVar()
-                    GlobVar_frm04.ReInitialize()
-                    GlobVar_frm05.Reinitialze()
-                    GlobVar_frm06.Reinitialze()
-                    GlobVar_frm07.Reinitialze()
-                    GlobVar_frm07_1.Reinitialze()
-                    GlobVar_frm07_2.Reinitialze()
-                    GlobVar_frm07_3.Reinitialze()
-                    GlobVar_frm07_4.Reinitialze()
-                    GlobVar_frm07_05.Reinitialze()
-                    GlobVar_frm07_06.Reinitialze()
-                    GlobVar_frm08.Reinitialze()
-                    GlobVar_frm09.Reinitialze()
-
-                    GlobVar_frm10.Reinitialze()
-                    GlobVar_frm10_Copy.Reinitialze()
-
-                    GlobVar_frm10_1.Reinitialze()
-                    GlobVar_frm10_1_Copy.Reinitialze()
-
-                    GlobVar_frm11.Reinitialze()
-                    GlobVar_frm11_Copy.Reinitialze()
-
-                    GlobVar_frm12.Reinitialze()
-
-                    GlobVar_frm13.ReInitialize()
-                    GlobVar_frm14.ReInitialize()
-
-                    GlobVarFileAccess.Reinitilize()  'changed in 2.0 27-06-2011
-                    StaticResponseVar.Reinitialize()
+                    ReInitializeProject()
 
                     ' The same icon resets and node removals as above run again after the globals
                     ' are cleared.
@@ -405,7 +371,7 @@ Partial Public Class frm01NEW
                     GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE = System.AppDomain.CurrentDomain.BaseDirectory & "Resources" & "\" & "UniformLoad" & "\"
                     GlobVar_frm01_1.sFONTSFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Fonts" & "\"
                     GlobVar_frm01_1.sICONFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Icon" & "\"
-                    GlobVar_frm01_1.sIMAGESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Images" & "\"
+                    GlobVar_frm01_1.sIMAGESFOLDER = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "Resources", "Images") & System.IO.Path.DirectorySeparatorChar
                     GlobVar_frm01_1.sMATFILESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "MatFiles" & "\"
                     GlobVar_frm01_1.sOFFHIGHLOADFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "OffHighLoads" & "\"
                     GlobVar_frm01_1.sHELPFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources" & "\" & "Help" & "\"
@@ -515,6 +481,48 @@ Partial Public Class frm01NEW
         End If
 
     End Sub 'changed in 2.0.1.0
+
+    ''' <summary>
+    ''' Clears every project setting; Open runs it before reading a file and Close to empty the window.
+    ''' </summary>
+    Private Sub ReInitializeProject()
+        Globvar_frm01.ReInitialize()
+
+        GlobVar_frm01_1.Reinitialize()
+        GlobVar_frm01_2.Reinitialize()
+        GlobVar_frm02.ReInitializeVar()
+        GlobVar_frm03.ReInitializeVar()
+        GlobVar_frm04_1.ReInitializeVar()
+        GlobVar_frm04.ReInitialize()
+        GlobVar_frm05.Reinitialze()
+        GlobVar_frm06.Reinitialze()
+        GlobVar_frm07.Reinitialze()
+        GlobVar_frm07_1.Reinitialze()
+        GlobVar_frm07_2.Reinitialze()
+        GlobVar_frm07_3.Reinitialze()
+        GlobVar_frm07_4.Reinitialze()
+        GlobVar_frm07_05.Reinitialze()
+        GlobVar_frm07_06.Reinitialze()
+        GlobVar_frm08.Reinitialze()
+        GlobVar_frm09.Reinitialze()
+
+        GlobVar_frm10.Reinitialze()
+        GlobVar_frm10_Copy.Reinitialze()
+
+        GlobVar_frm10_1.Reinitialze()
+        GlobVar_frm10_1_Copy.Reinitialze()
+
+        GlobVar_frm11.Reinitialze()
+        GlobVar_frm11_Copy.Reinitialze()
+
+        GlobVar_frm12.Reinitialze()
+
+        GlobVar_frm13.ReInitialize()
+        GlobVar_frm14.ReInitialize()
+
+        GlobVarFileAccess.Reinitilize()  'changed in 2.0 27-06-2011
+        StaticResponseVar.Reinitialize()
+    End Sub
 
     Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveas.Click
         ' Save As opens as a separate window, without blocking this form.

@@ -114,7 +114,7 @@ Partial Public Class frm01_2SaveAsProject
         GlobVar_frm01_1.sPROFOLDER = s_profolder
         GlobVar_frm01_1.sPRORUNFOLDER = s_prorunfolder
         GlobVar_frm01_1.sPRORUNINPUTFOLDER = s_prorunfolder & "\" & "InputFiles"
-        GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER = s_prorunfolder & "\" & "InputFiles" & "\" & "InputData"
+        GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER = s_prorunfolder & "\" & "InputFiles" & "\" & "Inputdata"
         GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = s_prorunfolder & "\" & "OutputFiles"
 
         GlobVar_frm01_1.s3DMOVEFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\3DMove\"
@@ -123,7 +123,7 @@ Partial Public Class frm01_2SaveAsProject
         GlobVar_frm01_1.s3DMOVEFOLDERANYSHAPE = System.AppDomain.CurrentDomain.BaseDirectory & "Resources\UniformLoad\"
         GlobVar_frm01_1.sFONTSFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\Fonts\"
         GlobVar_frm01_1.sICONFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\Icon\"
-        GlobVar_frm01_1.sIMAGESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\Images\"
+        GlobVar_frm01_1.sIMAGESFOLDER = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "Resources", "Images") & System.IO.Path.DirectorySeparatorChar
         GlobVar_frm01_1.sMATFILESFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\MatFiles\"
         GlobVar_frm01_1.sOFFHIGHLOADFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\OffHighLoads\"
         GlobVar_frm01_1.sHELPFOLDER = System.AppDomain.CurrentDomain.BaseDirectory & "\" & "Resources\Help\"
@@ -274,7 +274,8 @@ DeleteFolder:
                     Dim olddirfiles() = System.IO.Directory.GetFiles(oldmainfilepath & "\" & "OutputFiles")
                     For Each oldfile In olddirfiles
                         If System.IO.File.Exists(oldfile) = True Then
-                            oldprofilename1 = filesaveasname(oldfile, oldprofilename, GlobVar_frm01_1.sPRONAME)
+                            ' filesaveasname splits at "\"; under Mono the folder listing joins the name with "/".
+                            oldprofilename1 = filesaveasname(oldfile.Replace("/", "\"), oldprofilename, GlobVar_frm01_1.sPRONAME)
                             If oldprofilename1 <> "" Then
                                 newfilepath = GlobVar_frm01_1.sPRORUNOUTPUTFOLDER & "\" & oldprofilename1
                                 System.IO.File.Copy(oldfile, newfilepath)

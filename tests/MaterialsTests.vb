@@ -3,21 +3,23 @@ Imports ThreeDMoveAnalysis.GlobVar_frm10
 Imports ThreeDMoveAnalysis.GlobVar_frm11
 
 Public Class MaterialsTests
-    Private Shared ReadOnly Forms As ThreeDMoveAnalysis.My.MyProject.MyForms = ThreeDMoveAnalysis.My.MyProject.Forms
+    ''' <summary>The UI thread's default forms (My.Forms is one set a thread).</summary>
+    Private Shared ReadOnly Property Forms As ThreeDMoveAnalysis.My.MyProject.MyForms
+        Get
+            Return ThreeDMoveAnalysis.My.MyProject.Forms
+        End Get
+    End Property
 
-    ''' <summary>Main window up, a fresh structure Asphalt 4 / Base 8 / Subgrade 240 confirmed in frm09.</summary>
+    ''' <summary>A new static US project with its loads done, then a structure Asphalt 4 / Base 8 / Subgrade 240
+    ''' confirmed in frm09, opened from the input tree.</summary>
     Private Shared Sub NewStructure()
-        If Not Forms.frm01NEW.Visible Then
-            Forms.frmOpenWindow.Show()
-            Assert.True(Ui.PumpUntil(Function() Forms.frm01NEW.Visible), "frm01NEW never shown")
-        End If
-        If Forms.frm01NEW.dgProInfo.Rows.Count < 15 Then Forms.frm01NEW.dgProInfo.Rows.Add(15)
-        Forms.frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes.Clear()
-        iFRM09NOOFLOAD = 0
-        iNLAYERS = 0
-        ThreeDMoveAnalysis.GlobVar_frm02.iUNITS = 0
+        Ui.NewProject("Mat")
+        ' The load step is taken as done: the structure step opens only after it.
+        ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
+        Forms.frm01NEW.tvInput.SelectedNode = Nothing
+        Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
         Dim f = Forms.frm09LayerProp
-        f.Show()
+        Assert.True(f.Visible)
         Dim types() As String = {"Asphalt", "Base", "Subgrade"}
         Dim thick() As String = {"4", "8", "240"}
         For i As Integer = 0 To 2

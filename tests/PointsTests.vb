@@ -6,20 +6,40 @@ Imports ThreeDMoveAnalysis.My
 ''' </summary>
 Public Class PointsTests
 
-    ''' <summary>Shows the main window through the splash and gives it two layers, 4 and 6 thick.</summary>
+    ''' <summary>
+    ''' Shows the main window, makes a new project (File > New) of the given speed (Analysis Type
+    ''' in the project tree) and gives it two layers, 4 and 6 thick, whose materials are done, so
+    ''' the input tree lets the response points step open.
+    ''' </summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
         If CGetFonts.FntFC.Families.Length = 0 Then
             GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
             CGetFonts.addFont()
         End If
-        If Not MyProject.Forms.frm01NEW.Visible Then MyProject.Forms.frm01NEW.Show()
+        Dim forms = MyProject.Forms
+        If Not forms.frm01NEW.Visible Then forms.frm01NEW.Show()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "points" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        forms.frm01NEW.mnuNew.PerformClick()
+        forms.frm01_1NewProject.txtProName.Text = "P"
+        forms.frm01_1NewProject.txtProFolder.Text = folder
+        forms.frm01_1NewProject.btnOK.PerformClick()
+        forms.frm01NEW.tvProject.SelectedNode = Nothing
+        forms.frm01NEW.tvProject.SelectedNode = forms.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+        forms.frm04_1AnalysisType.rbDynamic.Checked = speed > 0
+        forms.frm04_1AnalysisType.rbStatic.Checked = speed = 0
+        forms.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
+        forms.frm04_1AnalysisType.btnOK.PerformClick()
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
-        GlobVar_frm04_1.dVSPEED = speed
+        GlobVar_frm10.iNOOFASPMAT = 2
+        GlobVar_frm10.iFRM10DONE = New Integer() {1, 1}
+        GlobVar_frm10_1.iNOOFPCCMAT = 0
+        GlobVar_frm11.iNOOFUMAT = 0
+        GlobVar_frm08.iFRM8DONE = 1
+        Globvar_frm01.iPROJECTDONE = 1000
         Globvar_frm01.iANALYSIS = 0
-        GlobVar_frm12.iFRM12NOOFLOAD = 0
-        GlobVar_frm13.iFRM13NOOFLOAD = 0
     End Sub
 
     Private Shared Sub OpenResponsePoints()
@@ -48,6 +68,7 @@ Public Class PointsTests
                        Next
                    Next
                    ' One grid at X = 2.5: Y 0 to 10 in two segments, a single Z of 1.
+                   f.tcResponseStatic.SelectedTab = f.tpRESSTATICARRAY
                    f.btnResDArrayAdd.PerformClick()
                    f.txtResStaticDArrayOriginZmin.Text = "1"
                    f.txtResStaticDArrayOriginZmax.Text = "1"
@@ -93,8 +114,71 @@ Public Class PointsTests
                    Assert.Equal(New Double() {1}, GlobVar_frm13.dRESDYY(0))
                    Assert.Equal(New Double() {0, 2}, GlobVar_frm13.dRESDYY(1))
                    Assert.Equal(New Integer() {2, 3}, GlobVar_frm13.iPOINTNO(1))
-                   Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERNO(1))
+                   Assert.Equal(New Integer() {1}, GlobVar_frm13.iLAYERNO(0))
+                   Assert.Equal(New Integer() {2, 2}, GlobVar_frm13.iLAYERNO(1))
                    Assert.Equal(New Integer() {1, 2}, GlobVar_frm13.iLAYERLIST)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StaticAddRowsOnAFreshFormAndDeletingTheOnlyArray()
+        Ui.Run(Sub()
+                   StartWithLayers(0)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm12ResPointsStatic
+                   f.cmsmAddRows.PerformClick()
+                   MyProject.Forms.frmAddRowsSta.txtAddRows.Text = "2"
+                   MyProject.Forms.frmAddRowsSta.btnOK.PerformClick()
+                   For r = 0 To 1
+                       For c = 1 To 3
+                           SetCell(f.dgResStaticIndi, c, r, CStr(r + c))
+                       Next
+                   Next
+                   Assert.True(f.btnOK.Enabled)
+                   f.tcResponseStatic.SelectedTab = f.tpRESSTATICARRAY
+                   f.btnResDArrayAdd.PerformClick()
+                   f.txtResStaticDArrayOriginYmin.Text = "1"
+                   Assert.False(f.btnOK.Enabled)
+                   f.btnResDArrayDelete.PerformClick()
+                   Assert.Equal(0, f.lsbResStaArrayList.Items.Count)
+                   Assert.Equal("", f.txtResStaticDArrayOriginYmin.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnCancel.PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Assert.True(MyProject.Forms.frm01NEW.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DynamicArrayPointsJoinTheDepthGroups()
+        Ui.Run(Sub()
+                   StartWithLayers(10)
+                   OpenResponsePoints()
+                   Dim f = MyProject.Forms.frm13ResPointsDynamic
+                   f.tcResponseDynamic.SelectedIndex = 1
+                   ' A column at Y = 0 from Z = 1 to 3 in two segments; M is forced to a locked 0.
+                   f.btnResDArrayAdd.PerformClick()
+                   f.Button1.PerformClick()
+                   Assert.True(MyProject.Forms.frm13Help.Visible)
+                   MyProject.Forms.frm13Help.Close()
+                   f.txtResDynamicDArrayOriginYmin.Text = "0"
+                   f.txtResDynamicDArrayOriginYmax.Text = "0"
+                   f.txtResDynamicDArrayOriginZmin.Text = "1"
+                   f.txtResDynamicDArrayOriginZmax.Text = "3"
+                   f.txtResDynamicDArrayN.Text = "2"
+                   Assert.Equal("0", f.txtResDynamicDArrayM.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   ' A second, unfinished array holds OK back until it is deleted.
+                   f.btnResDArrayAdd.PerformClick()
+                   Assert.False(f.btnOK.Enabled)
+                   f.btnResDArrayDelete.PerformClick()
+                   Assert.Equal("3", f.txtResDynamicDArrayOriginZmax.Text)
+                   Assert.True(f.btnOK.Enabled)
+                   f.btnOK.PerformClick()
+                   Assert.Equal(3, GlobVar_frm13.iRESDYTOTALPOINTS)
+                   Assert.Equal({New Double() {1}, New Double() {2}, New Double() {3}}, GlobVar_frm13.dRESDYZ)
+                   Assert.Equal(2, GlobVar_frm13.iRESDYDN(0))
+                   Assert.Equal(0, GlobVar_frm13.iRESDYDM(0))
                End Sub)
     End Sub
 
@@ -113,10 +197,17 @@ Public Class PointsTests
             block(10) = "(Y, Z) = ( 0.0, 1.0 )"
             lines.AddRange(block)
             For t = 0 To steps - 1
-                lines.Add(String.Format("  {0}  {1}  {2}  {3}", (t * 0.01).ToString("0.0000E+00"), (p * 1.0).ToString("0.0000E+00"), (p * 2.0).ToString("0.0000E+00"), (p * 10 + Math.Sin(t)).ToString("0.0000E+00")))
+                lines.Add(Sci(t * 0.01) & " " & Sci(p) & " " & Sci(2 * p) & " " & Sci(10 * p + Math.Sin(t)))
             Next
         Next
         Return lines.ToArray()
+    End Function
+
+    ''' <summary>A number as the result files write it, e.g. 20.84 as " .20840E+02".</summary>
+    Private Shared Function Sci(ByVal v As Double) As String
+        If v = 0 Then Return " .00000E+00"
+        Dim e As Integer = CInt(Math.Floor(Math.Log10(Math.Abs(v)))) + 1
+        Return If(v < 0, "-", " ") & "." & Math.Round(Math.Abs(v) / 10 ^ e * 100000).ToString("00000") & "E" & If(e < 0, "-", "+") & Math.Abs(e).ToString("00")
     End Function
 
     <Fact>
@@ -129,11 +220,8 @@ Public Class PointsTests
                    GlobVar_frm13.iPOINTNO = {New Integer() {1, 2}}
                    GlobVar_frm13.iLAYERLIST = {1}
                    GlobVar_frm13.iLAYERLISTNO = 1
-                   Dim dir = Path.Combine(Path.GetTempPath(), "pointsgraph")
-                   Directory.CreateDirectory(dir)
-                   File.WriteAllLines(Path.Combine(dir, "G_Disp.txt"), ResultFile(2, 20))
-                   GlobVar_frm01_1.sPRONAME = "G"
-                   GlobVar_frm01_1.sPRORUNOUTPUTFOLDER = dir
+                   ' The run's displacement file, where the program reads it.
+                   File.WriteAllLines(GlobVar_frm01_1.sPRORUNOUTPUTFOLDER & "\" & GlobVar_frm01_1.sPRONAME & "_Disp.txt", ResultFile(2, 20))
                    Globvar_frm01.iANALYSIS = 1000
                    Dim tv = MyProject.Forms.frm01NEW.tvResults
                    tv.SelectedNode = tv.Nodes.Find("GMode", True)(0)
@@ -147,23 +235,33 @@ Public Class PointsTests
                    Assert.Equal(2.0E+1, CDbl(Genvar.resvaluee(0)), 3)
                    Assert.Equal("Displacement in Z Direction Vs Time", Genvar.s_GraphTitle)
                    Assert.NotNull(g.pbGraph.Image)
+                   ' All values are positive, so the Y axis has no negative side.
+                   Assert.Equal(0, Genvar.iNOOFDIVYNEG)
                    ' Format Chart: a 100 px left margin and a line border; the graph is drawn again.
                    Dim first = g.pbGraph.Image
                    g.BeginInvoke(Sub()
                                      MyProject.Forms.frmGeneral.txtLeft.Text = "100"
                                      MyProject.Forms.frmGeneral.rbLineBorder.Checked = True
+                                     MyProject.Forms.frmGeneral.cbbBLINETHICK.SelectedIndex = 2
                                      MyProject.Forms.frmGeneral.btnOK.PerformClick()
                                  End Sub)
                    g.btnFormat.PerformClick()
                    Assert.Equal(100, Genvar.iLEFT)
                    Assert.Equal(1, Genvar.iBORDER)
+                   Assert.Equal(2, Genvar.iBORDERLINETHICKNESSINDEX)
                    Assert.NotSame(first, g.pbGraph.Image)
                    ' The border's right edge runs at x = 738 - 30 only in the second picture.
                    Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
                    Assert.Equal(255, CType(g.pbGraph.Image, Drawing.Bitmap).GetPixel(708, 300).A)
+                   g.pbGraph.Image.Save("/tmp/graph.png")
+                   Dim bm As New Drawing.Bitmap(g.Width, g.Height)
+                   g.DrawToBitmap(bm, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                   bm.Save("/tmp/graphform.png")
                    g.Close()
                    Genvar.iLEFT = 80
                    Genvar.iBORDER = 0
+                   Genvar.iBORDERLINETHICKNESSINDEX = 0
+                   Genvar.iBORDERLINETHICKNESS = 0
                    Globvar_frm01.iANALYSIS = 0
                End Sub)
     End Sub

@@ -11,6 +11,9 @@ Public Module Ui
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private ReadOnly Worker As Thread = StartWorker()
 
+    ''' <summary>What the program's start showed on the UI thread before any test ran.</summary>
+    Public ReadOnly StartSeen As New List(Of String)
+
     Private Function StartWorker() As Thread
         Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
         Dim t As New Thread(Sub()
@@ -21,8 +24,22 @@ Public Module Ui
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
+        Work.Add(AddressOf StartProgram)
         Return t
     End Function
+
+    ''' <summary>The program's start as My.Application makes it: the splash as main form.</summary>
+    Private Sub StartProgram()
+        Try
+            Dim forms = ThreeDMoveAnalysis.My.MyProject.Forms
+            forms.frmOpenWindow.Show()
+            If forms.frmOpenWindow.Visible Then StartSeen.Add("splash")
+            If PumpUntil(Function() forms.frm01NEW.Visible) Then StartSeen.Add("main window")
+            If PumpUntil(Function() Not forms.frmOpenWindow.Visible) Then StartSeen.Add("splash hidden")
+        Catch ex As Exception
+            StartSeen.Add(ex.ToString())
+        End Try
+    End Sub
 
     ''' <summary>Runs body on the UI thread and rethrows what it throws.</summary>
     Public Sub Run(ByVal body As Action)
@@ -41,6 +58,37 @@ Public Module Ui
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
+
+    ''' <summary>
+    ''' A fresh project as a user makes one: File > New in a new folder, Site information, then
+    ''' Tools > Units (SI for units 1) and Analysis Type (static at speed 0, else dynamic).
+    ''' Returns the project's run folder.
+    ''' </summary>
+    Public Function NewProject(ByVal name As String, Optional ByVal speed As Double = 0, Optional ByVal units As Integer = 0) As String
+        Dim f = ThreeDMoveAnalysis.My.MyProject.Forms
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "t" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        f.frm01NEW.mnuNew.PerformClick()
+        f.frm01_1NewProject.txtProName.Text = name
+        f.frm01_1NewProject.txtProFolder.Text = folder
+        f.frm01_1NewProject.btnOK.PerformClick()
+        f.frm01NEW.tvProject.SelectedNode = Nothing
+        f.frm01NEW.tvProject.SelectedNode = f.frm01NEW.tvProject.Nodes(0).Nodes("tvncSInfo")
+        f.frm03SiteInfo.txtProLocation.Text = "Reno"
+        f.frm03SiteInfo.txtProID.Text = "P1"
+        f.frm03SiteInfo.btOK.PerformClick()
+        f.frm01NEW.mnuUnits.PerformClick()
+        f.frm02GIandUnits.rbSI.Checked = units = 1
+        f.frm02GIandUnits.rbUS.Checked = units = 0
+        f.frm02GIandUnits.btnOK.PerformClick()
+        f.frm01NEW.tvProject.SelectedNode = Nothing
+        f.frm01NEW.tvProject.SelectedNode = f.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
+        f.frm04_1AnalysisType.rbDynamic.Checked = speed > 0
+        f.frm04_1AnalysisType.rbStatic.Checked = speed = 0
+        f.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
+        f.frm04_1AnalysisType.btnOK.PerformClick()
+        Return Path.Combine(folder, name)
+    End Function
 
     ''' <summary>Pumps the message loop until cond holds or the time runs out.</summary>
     Public Function PumpUntil(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 10000) As Boolean
