@@ -5,44 +5,22 @@ Imports ThreeDMoveAnalysis.My
 ''' project made through the program's own forms; the result readers on a made engine output.
 ''' </summary>
 Public Class RunTests
+    Implements IDisposable
     ''' <summary>Exceptions the forms raise while a message is handled (the program's exception dialog).</summary>
     Private Shared ReadOnly Errors As New List(Of String)
     Private Shared Listening As Boolean
 
     ''' <summary>
-    ''' A new project in a fresh folder: predefined load case 1, Asphalt 6 in (linear, 500000 psi) on
+    ''' A new project (Ui.NewProject) with predefined load case 1, Asphalt 6 in (linear, 500000 psi) on
     ''' Subgrade 240 in (20000 psi), two response points under the load, static or dynamic at 30 mph.
     ''' </summary>
     Private Shared Function NewProject(ByVal name As String, ByVal dynamic As Boolean) As String
         Dim forms = MyProject.Forms
-        If CGetFonts.FntFC.Families.Length = 0 Then
-            GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
-            CGetFonts.addFont()
-        End If
         If Not Listening Then
             AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
             Listening = True
         End If
-        If Not forms.frm01NEW.Visible Then forms.frm01NEW.Show()
-        ' After a finished run the input dialogs are locked until New Run / Modify Inputs.
-        If forms.frm01NEW.btnRunAnalysis.Text.Contains("New Run") Then forms.frm01NEW.btnRunAnalysis.PerformClick()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "RunTests" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Dim n = forms.frm01_1NewProject
-        n.Show()
-        n.txtProFolder.Text = folder
-        n.txtProName.Text = name
-        n.btnOK.PerformClick()
-
-        Dim a = forms.frm04_1AnalysisType
-        a.Show()
-        a.rbDynamic.Checked = dynamic
-        a.rbStatic.Checked = Not dynamic
-        a.txtVSpeed.Text = "30"
-        a.btnOK.PerformClick()
-        forms.frm03SiteInfo.Show()
-        forms.frm03SiteInfo.btOK.PerformClick()
-
+        Dim pro As String = Ui.NewProject(name, If(dynamic, 30, 0))
         forms.frm04LoadCases.Show()
         forms.frm04LoadCases.rbPreLoadCase.Checked = True
         forms.frm04LoadCases.btnOK.PerformClick()
@@ -104,8 +82,16 @@ Public Class RunTests
         forms.frm14OUTPUT.btnOK.PerformClick()
         Assert.True(forms.frm01NEW.btnRunAnalysis.Enabled AndAlso forms.frm01NEW.btnRunAnalysis.Visible, "Run Analysis not offered " & String.Join(",", New Integer() {GlobVar_frm13.iFRM13DONE, GlobVar_frm14.iFRM14DONE, GlobVar_frm05.iFRM05DONE, GlobVar_frm08.iFRM8DONE, GlobVar_frm10.iFRM10DONE(0), GlobVar_frm11.iFRM11DONE(0), GlobVar_frm09.iFRM09DONE, Globvar_frm01.iPROJECTDONE, GlobVar_frm03.iFRM03DONE}) & MyProject.Forms.frm13ResPointsDynamic.btnOK.Enabled & String.Join(vbLf, Errors))
         Errors.Clear()
-        Return Path.Combine(folder, name)
+        Return pro
     End Function
+
+    ''' <summary>New Run / Modify Inputs: a finished run locks the input dialogs until it is pressed.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub()
+                   Dim f = MyProject.Forms.frm01NEW
+                   If f.btnRunAnalysis.Text.Contains("New Run") Then f.btnRunAnalysis.PerformClick()
+               End Sub)
+    End Sub
 
     Private Shared Sub RunAndWait()
         Dim f = MyProject.Forms.frm01NEW
