@@ -176,4 +176,46 @@ Public Class RunTests
                    Assert.True(File.Exists(Path.Combine(pro, "OutputFiles/RunC_Disp.txt")))
                End Sub)
     End Sub
+
+    ''' <summary>Lines 0-22 free, then per point its number, dx dy dz, six strains, six stresses.</summary>
+    <Fact>
+    Public Sub ReadersTakeEachPointsValuesFromAMadeEngineOutput()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RunRead" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim out As New List(Of String)(Enumerable.Repeat("", 23))
+        For p As Integer = 1 To 2
+            out.AddRange({"  " & p, " .1000" & p & "E-02 .2000" & p & "E-02 .3000" & p & "E-02",
+                          " .1E-03 .2E-03 .3E-03 .4E-03 .5E-03 .6E-0" & p, "-.1E+02 -.2E+02 -.3E+0" & p & " .4E+01 .5E+01 .6E+01", ""})
+        Next
+        File.WriteAllLines(Path.Combine(dir, "S_Output.txt"), out)
+        Dim rs As New FunReadStaticResponse
+        rs.SetNoofPoints(2)
+        rs.ReDefineVar()
+        rs.ReadStaticOutFile(Path.Combine(dir, "S_Output.txt"))
+        rs.ExtractStaticResponse()
+        rs.SetRespnseVar()
+        Assert.Equal({"1", "2"}, StaticResponseVar.sPointNo.Take(2))
+        Assert.Equal(0.0030002, CDbl(StaticResponseVar.sdz(1)), 9)
+        Assert.Equal(-30.0, CDbl(StaticResponseVar.sSzz(1)), 9)
+        Assert.Equal(0.06, CDbl(StaticResponseVar.sgyz(0)), 9)
+
+        ' Dynamic: point k at line 23 + k * (NT + 18), layer at +2, "(y, z)" at +4, rows from +12.
+        For Each q As String In {"Acc", "Vel", "NStress", "SStress", "NStrain", "SStrain", "Disp"}
+            Dim d As New List(Of String)(Enumerable.Repeat("", 23))
+            For p As Integer = 1 To 2
+                d.AddRange({"  Point " & p, "", "  Layer " & p, "", "  (Y, Z) ( .00000E+00, .1000" & p & "E+01)", "", "", "", "", "", "", ""})
+                d.Add(" .00000E+00 .1000" & p & "E+01 .20000E+01 .30000E+01")
+                d.Add(" .10000E+00 .4000" & p & "E+01 .50000E+01 .60000E+01")
+                If p = 1 Then d.AddRange(Enumerable.Repeat("", 6))
+            Next
+            File.WriteAllLines(Path.Combine(dir, "D_" & q & ".txt"), d)
+        Next
+        FunReadDynamicResponse.ReadResponse_Dynamic(2, dir, "D")
+        Assert.Equal(2, DynamicResponseVar.iNoofTime)
+        Assert.Equal({"1", "2"}, DynamicResponseVar.sLayerNo)
+        Assert.Equal(1.0002, CDbl(DynamicResponseVar.sZ(1)), 9)
+        Assert.Equal(4.0002, CDbl(DynamicResponseVar.sDx(1, 1)), 9)
+        Assert.Equal(6.0, CDbl(DynamicResponseVar.sAz(0, 1)), 9)
+        Assert.Equal(0.1, CDbl(DynamicResponseVar.sTime(1)), 9)
+    End Sub
 End Class
