@@ -23,8 +23,10 @@ Module Host
             End If
         End If
         Dim f As New Form With {.Text = If(bNotepad, sName & " - Notepad", "Microsoft Excel - " & sName), .Width = 800, .Height = 600}
-        f.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .WordWrap = False, .ScrollBars = ScrollBars.Both,
-                                         .Dock = DockStyle.Fill, .Font = New Font(FontFamily.GenericMonospace, 9), .Text = sText})
+        Dim t As New TextBox With {.Multiline = True, .ReadOnly = True, .WordWrap = False, .ScrollBars = ScrollBars.Both,
+                                   .Dock = DockStyle.Fill, .Font = New Font(FontFamily.GenericMonospace, 9), .Text = sText}
+        f.Controls.Add(t)
+        AddHandler f.Shown, Sub() t.Select(0, 0)
         Application.Run(f)
     End Sub
 End Module
