@@ -262,10 +262,32 @@ Partial Public Class FunWriteXlNPOIInput
     End Function
 
     ''' <summary>
-    ''' Every style helper that calls CreateCellStyle adds a new font and a new style to the
-    ''' workbook on each call. The workbook's font and style counts therefore grow with every cell
-    ''' styled.
+    ''' Every style helper that calls NewStyle adds a new font and a new style to the workbook on
+    ''' each call, so the counts grow with every cell styled.
     ''' </summary>
+    Private Shared Function NewStyle(ByVal wb As HSSFWorkbook) As HSSFCellStyle
+        MergeAlikeStyles(wb)
+        Return wb.CreateCellStyle()
+    End Function
+
+    ''' <summary>
+    ''' Merges the alike fonts and styles once the workbook nears the 4000 styles an .xls can hold;
+    ''' the style helpers and the region borders (which add styles of their own) call it.
+    ''' </summary>
+    Private Shared Sub MergeAlikeStyles(ByVal wb As HSSFWorkbook)
+        If wb.NumCellStyles <= 3000 Then Exit Sub
+        ' Alike fonts are pointed at one of them first, since styles differing in font never merge.
+        Dim fonts As New Dictionary(Of String, Short)
+        For i As Short = 0 To CShort(wb.NumCellStyles - 1)
+            Dim st As HSSFCellStyle = wb.GetCellStyleAt(i)
+            Dim f As HSSFFont = st.GetFont(wb)
+            Dim key As String = f.FontName & "|" & f.Color & "|" & f.Boldweight & "|" & f.Underline & "|" & f.FontHeight & "|" & f.IsItalic
+            If Not fonts.ContainsKey(key) Then fonts(key) = f.Index
+            st.SetFont(wb.GetFontAt(fonts(key)))
+        Next
+        HSSFOptimiser.OptimiseCellStyles(wb)
+    End Sub
+
     Public Sub MainHeadingFont(ByVal wb As HSSFWorkbook, ByVal cells As HSSFCell)
         font1 = wb.CreateFont()
         font1.FontName = "Calibri"
@@ -274,7 +296,7 @@ Partial Public Class FunWriteXlNPOIInput
         font1.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font1.FontHeightInPoints = 18
 
-        cellstyle1 = wb.CreateCellStyle()
+        cellstyle1 = NewStyle(wb)
         cellstyle1.SetFont(font1)
         cellstyle1.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle1.Alignment = CellHorizontalAlignment.LEFT
@@ -294,7 +316,7 @@ Partial Public Class FunWriteXlNPOIInput
         font2.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font2.FontHeightInPoints = 11
 
-        cellstyle2 = wb.CreateCellStyle()
+        cellstyle2 = NewStyle(wb)
         cellstyle2.SetFont(font2)
         cellstyle2.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle2.Alignment = CellHorizontalAlignment.LEFT
@@ -313,7 +335,7 @@ Partial Public Class FunWriteXlNPOIInput
         font3.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font3.FontHeightInPoints = 11
 
-        cellstyle3 = wb.CreateCellStyle()
+        cellstyle3 = NewStyle(wb)
         cellstyle3.SetFont(font3)
         cellstyle3.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle3.Alignment = CellHorizontalAlignment.LEFT
@@ -331,7 +353,7 @@ Partial Public Class FunWriteXlNPOIInput
         font4.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font4.FontHeightInPoints = 11
 
-        cellstyle4 = wb.CreateCellStyle()
+        cellstyle4 = NewStyle(wb)
         cellstyle4.SetFont(font4)
         cellstyle4.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle4.Alignment = CellHorizontalAlignment.CENTER
@@ -351,7 +373,7 @@ Partial Public Class FunWriteXlNPOIInput
         font5.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font5.FontHeightInPoints = 11
 
-        cellstyle5 = wb.CreateCellStyle()
+        cellstyle5 = NewStyle(wb)
         cellstyle5.SetFont(font5)
         cellstyle5.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle5.Alignment = CellHorizontalAlignment.LEFT
@@ -375,7 +397,7 @@ Partial Public Class FunWriteXlNPOIInput
         font6.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font6.FontHeightInPoints = 11
 
-        cellstyle6 = wb.CreateCellStyle()
+        cellstyle6 = NewStyle(wb)
         cellstyle6.SetFont(font6)
         cellstyle6.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle6.Alignment = CellHorizontalAlignment.LEFT
@@ -392,7 +414,7 @@ Partial Public Class FunWriteXlNPOIInput
         font7.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font7.FontHeightInPoints = 11
 
-        cellstyle7 = wb.CreateCellStyle()
+        cellstyle7 = NewStyle(wb)
         cellstyle7.SetFont(font7)
         cellstyle7.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle7.Alignment = CellHorizontalAlignment.LEFT
@@ -408,7 +430,7 @@ Partial Public Class FunWriteXlNPOIInput
         font8.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font8.FontHeightInPoints = 11
 
-        cellstyle8 = wb.CreateCellStyle()
+        cellstyle8 = NewStyle(wb)
         cellstyle8.SetFont(font8)
         cellstyle8.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle8.Alignment = CellHorizontalAlignment.LEFT
@@ -424,7 +446,7 @@ Partial Public Class FunWriteXlNPOIInput
         font9.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font9.FontHeightInPoints = 11
 
-        cellstyle9 = wb.CreateCellStyle()
+        cellstyle9 = NewStyle(wb)
         cellstyle9.SetFont(font9)
         cellstyle9.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle9.Alignment = CellHorizontalAlignment.CENTER
@@ -440,7 +462,7 @@ Partial Public Class FunWriteXlNPOIInput
         font10.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font10.FontHeightInPoints = 11
 
-        cellstyle10 = wb.CreateCellStyle()
+        cellstyle10 = NewStyle(wb)
         cellstyle10.SetFont(font10)
         cellstyle10.VerticalAlignment = CellVerticalAlignment.CENTER
         cellstyle10.Alignment = CellHorizontalAlignment.RIGHT

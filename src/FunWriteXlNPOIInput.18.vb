@@ -14,6 +14,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' this method's parameters; for example FRow 2, FCol 1, LRow 4, LCol 3 merges rows 2 to 4
         ' and columns 1 to 3.
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         ' Only the top-left cell of a merged region is displayed, so its style governs the whole
         ' block.
@@ -25,6 +26,7 @@ Partial Public Class FunWriteXlNPOIInput
                                         ByVal FCol As Integer, ByVal LRow As Integer,
                                         ByVal LCol As Integer)
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         ' A merged block's border is drawn by its edge cells, so each of the four sides is set
         ' across the region.
@@ -37,6 +39,7 @@ Partial Public Class FunWriteXlNPOIInput
                                         ByVal FCol As Integer, ByVal LRow As Integer,
                                         ByVal LCol As Integer)
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, cellAddresses, ws, wb)
@@ -45,6 +48,7 @@ Partial Public Class FunWriteXlNPOIInput
     End Sub
     Public Sub MCThinBorderTaTitleCC(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
@@ -66,6 +70,7 @@ Partial Public Class FunWriteXlNPOIInput
     End Sub
     Public Sub MCThinBorderTaTitleCJW(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
@@ -87,6 +92,7 @@ Partial Public Class FunWriteXlNPOIInput
     End Sub
     Public Sub MCThinBorderTaNText(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         HSSFRegionUtil.SetBorderBottom(CellBorderType.THIN, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderLeft(CellBorderType.THIN, cellAddresses, ws, wb)
@@ -110,6 +116,7 @@ Partial Public Class FunWriteXlNPOIInput
     ''' </summary>
     Public Sub OutLineBorder(ByVal ws As HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         Dim cellAddresses As New CellRangeAddress(FRow, LRow, FCol, LCol)
+        MergeAlikeStyles(wb)
         HSSFRegionUtil.SetBorderBottom(CellBorderType.MEDIUM, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderLeft(CellBorderType.MEDIUM, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderRight(CellBorderType.MEDIUM, cellAddresses, ws, wb)
