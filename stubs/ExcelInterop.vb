@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft.Office.Interop.Excel: Excel is a host program, and there is no COM here.
-' Workbooks are read and written with NPOI; making the application visible opens its workbooks
-' with the desktop's program for the file. Only the members the program calls.
+' Workbooks are read and written with NPOI; making the application visible shows its workbooks in
+' the Excel.exe that the registry's App Paths\excel.exe key names (the host stand-in under
+' stubs/Engine/Host). Only the members the program calls.
 Imports System.IO
 Imports NPOI.SS.UserModel
 
@@ -44,8 +45,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal value As Boolean)
                 If value AndAlso Not b_Visible Then
+                    Dim folder As String = CStr(Global.Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\excel.exe", "Path", ""))
                     For Each book As Workbook In Workbooks
-                        Process.Start(New ProcessStartInfo(book.FullName) With {.UseShellExecute = True})
+                        Process.Start(New ProcessStartInfo(Path.Combine(folder, "Excel.exe"), """" & book.FullName & """") With {.UseShellExecute = False})
                     Next
                 End If
                 b_Visible = value

@@ -16,6 +16,11 @@ Public Module Ui
 
     Private Function StartWorker() As Thread
         Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
+        ' The host stand-ins (Excel.exe, notepad.exe) and the registry value that names them, as the
+        ' README's start command sets them.
+        Dim host As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Engine/Host/bin/Debug/net48"))
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(host, "registry"))
+        Environment.SetEnvironmentVariable("PATH", host & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Dim t As New Thread(Sub()
                                 For Each a In Work.GetConsumingEnumerable()
                                     a()
