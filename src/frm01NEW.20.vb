@@ -103,11 +103,7 @@ Partial Public Class frm01NEW
     End Sub
 
     Private Sub mnuHelpT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpT.Click
-        Try
-            System.Diagnostics.Process.Start(sHELPFOLDER & "Help.htm")
-        Catch ex As Exception
-            MsgBox("Unable to open the help file (" & sHELPFOLDER & "Help.htm).", MsgBoxStyle.Critical, "Error")
-        End Try
+        FunrunProcess.OpentxtFile(sHELPFOLDER & "Help.txt")
     End Sub
 
     Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem1.Click
