@@ -12,7 +12,7 @@ Public Class MaterialsTests
 
     ''' <summary>A new static US project with its loads done, then a structure Asphalt 4 / Base 8 / Subgrade 240
     ''' confirmed in frm09, opened from the input tree.</summary>
-    Private Shared Sub NewStructure()
+    Private Shared Sub NewStructure(Optional ByVal top As String = "Asphalt")
         Ui.NewProject("Mat")
         ' The load step is taken as done: the structure step opens only after it.
         ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
@@ -20,7 +20,7 @@ Public Class MaterialsTests
         Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
         Dim f = Forms.frm09LayerProp
         Assert.True(f.Visible)
-        Dim types() As String = {"Asphalt", "Base", "Subgrade"}
+        Dim types() As String = {top, "Base", "Subgrade"}
         Dim thick() As String = {"4", "8", "240"}
         For i As Integer = 0 To 2
             f.btPAVADD.PerformClick()
@@ -144,6 +144,29 @@ Public Class MaterialsTests
                    Assert.Equal("500000", a.txtLMatE.Text)
                    Assert.Equal("0.35", a.txtLMatConstPoiss.Text)
                    a.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PccLayerOkStoresItsValuesAndReopenShowsThem()
+        Ui.Run(Sub()
+                   NewStructure("PCC")
+                   Dim tv = Forms.frm01NEW.tvInput
+                   tv.SelectedNode = tv.Nodes.Find("Layer 1", True)(0)
+                   Dim p = Forms.frm10_1PCCMat
+                   Assert.True(p.Visible)
+                   Assert.Equal("4", p.txtPCCMatLThick.Text)
+                   p.txtPCCMatE.Text = "4000000"
+                   p.txtPCCMatPoiss.Text = "0.15"
+                   p.txtPCCMatUW.Text = "0.087"
+                   p.btnOK.PerformClick()
+                   Assert.Equal(4000000.0, ThreeDMoveAnalysis.GlobVar_frm10_1.dPCCE(0))
+                   Assert.Equal(1, ThreeDMoveAnalysis.GlobVar_frm10_1.iFRM10_1NOOFLOAD(0))
+                   tv.SelectedNode = tv.Nodes.Find("Layer 1", True)(0)
+                   p = Forms.frm10_1PCCMat
+                   Assert.Equal("4000000", p.txtPCCMatE.Text)
+                   Assert.Equal("0.15", p.txtPCCMatPoiss.Text)
+                   p.btnCancel.PerformClick()
                End Sub)
     End Sub
 End Class
