@@ -232,6 +232,19 @@ Public Class MainTests
     End Sub
 
     ''' <summary>Closes the next message box, as a user clicks its button.</summary>
+    ''' <summary>Help opens the help page in Notepad; About names the program; the forum's About opens its window.</summary>
+    <Fact>
+    Public Sub HelpAndAboutMenus()
+        Ui.Run(Sub()
+                   NewProject("Road10")
+                   Assert.Empty(Ui.BoxesShownBy(Sub() F.frm01NEW.mnuHelpT.PerformClick()))
+                   Assert.Equal({"About"}, Ui.BoxesShownBy(Sub() F.frm01NEW.AboutToolStripMenuItem1.PerformClick()))
+                   F.frm01NEW.AboutToolStripMenuItem2.PerformClick()
+                   Assert.True(F.frmForumAbout.Visible)
+                   F.frmForumAbout.Close()
+               End Sub)
+    End Sub
+
     Private Shared Sub AnswerMessageBox()
         Dim t As New Timer With {.Interval = 500}
         AddHandler t.Tick, Sub()

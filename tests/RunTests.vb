@@ -138,25 +138,6 @@ Public Class RunTests
                End Sub)
     End Sub
 
-    ''' <summary>Message boxes shown while act runs: each is closed and its caption kept.</summary>
-    Private Shared Function BoxesShownBy(ByVal act As Action) As List(Of String)
-        Dim shown As New List(Of String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToArray()
-                                   If f.GetType().Name.Contains("MessageBox") Then
-                                       shown.Add(f.Text)
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        act()
-        Ui.PumpUntil(Function() False, 1000)
-        t.Stop()
-        Return shown
-    End Function
-
     ''' <summary>The results tree opens the summary sheet, the text output and the workbook in the host stand-ins.</summary>
     <Fact>
     Public Sub ViewResultsOpensTheSummarySheetTheTextAndTheWorkbook()
@@ -166,7 +147,7 @@ Public Class RunTests
                    Dim tv = MyProject.Forms.frm01NEW.tvResults
                    For Each node As String In {"tvncProSiteInfoS", "TextMode", "XlMode"}
                        Dim n = tv.Nodes.Find(node, True)(0)
-                       Assert.Empty(BoxesShownBy(Sub() tv.SelectedNode = n))
+                       Assert.Empty(Ui.BoxesShownBy(Sub() tv.SelectedNode = n))
                    Next
                End Sub)
     End Sub

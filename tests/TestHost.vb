@@ -95,6 +95,25 @@ Public Module Ui
         Return Path.Combine(folder, name)
     End Function
 
+    ''' <summary>Message boxes shown while act runs: each is closed and its caption kept.</summary>
+    Public Function BoxesShownBy(ByVal act As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToArray()
+                                   If f.GetType().Name.Contains("MessageBox") Then
+                                       shown.Add(f.Text)
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        act()
+        Ui.PumpUntil(Function() False, 1000)
+        t.Stop()
+        Return shown
+    End Function
+
     ''' <summary>Pumps the message loop until cond holds or the time runs out.</summary>
     Public Function PumpUntil(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 10000) As Boolean
         Dim sw = Diagnostics.Stopwatch.StartNew()
