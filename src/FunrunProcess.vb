@@ -192,7 +192,7 @@ Public Class FunrunProcess
 
     Public Shared Sub CloseopenedXLSProcess(ByVal filename As String)
 
-        Dim ProcessList As Process() = Process.GetProcesses()
+        Dim ProcessList As Process() = Process.GetProcessesByName("EXCEL")
         Dim mywindtitle(0) As String
         ' Each title must equal a process's main window title exactly. Entries 5 to 9 cover a
         ' filename passed without its .xls extension.
@@ -255,7 +255,7 @@ Public Class FunrunProcess
         '     Close notepad 
         '*******************************
 
-        Dim ProcessList As Process() = Process.GetProcesses()
+        Dim ProcessList As Process() = Process.GetProcessesByName("notepad")
         Dim mywindtitle(0) As String
         Dim title(3) As String
         Dim myarrynumb(0) As Integer
@@ -295,7 +295,7 @@ Public Class FunrunProcess
         '     Close help process 
         '*******************************
 
-        Dim ProcessList As Process() = Process.GetProcesses()
+        Dim ProcessList As Process() = Process.GetProcessesByName("hh")
         Dim mywindtitle(0) As String
         Dim myarrynumb(0) As Integer
         Dim i As Integer
