@@ -8,6 +8,7 @@ Public Class frm02GIandUnits
     Private Sub frm02GIandUnits_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Globvar_frm01.disblef()
         frm01NEW.Enabled = False
+        btnOK.Enabled = Globvar_frm01.iANALYSIS <> 1000
         i_units = GlobVar_frm02.iUNITS
         If i_units = 1 Then
             rbSI.Checked = True

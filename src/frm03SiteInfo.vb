@@ -7,6 +7,7 @@ Public Class frm03SiteInfo
     Private Sub frm03SiteInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Globvar_frm01.disblef()
         frm01NEW.Enabled = False
+        btOK.Enabled = Globvar_frm01.iANALYSIS <> 1000
         txtProLocation.Text = GlobVar_frm03.sPROLOCATION
         txtProID.Text = GlobVar_frm03.sPROID
         txtSecID.Text = GlobVar_frm03.sSECID

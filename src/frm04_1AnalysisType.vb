@@ -7,6 +7,7 @@ Public Class frm04_1AnalysisType
     Private Sub frm04_1AnalysisType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Globvar_frm01.disblef()
         frm01NEW.Enabled = False
+        btnOK.Enabled = Globvar_frm01.iANALYSIS <> 1000
         lblSpeedUnit.Text = GlobVar_frm02.sSPEEDUNIT
         If GlobVar_frm04_1.iANATYPE = 1 Then
             rbDynamic.Checked = True
