@@ -1854,9 +1854,9 @@ Public Class GraphFunVar
 
             End If
             ' A lead of 90 or more moves to the next power of ten and restarts at 10. For example,
-            ' "0.95E+03" becomes "E+04" with 5 divisions of "0.02E+04", 1000 in all. The joins
-            ' rely on + binding tighter than &, so the exponent is incremented before it is
-            ' concatenated.
+            ' "0.95E+03" becomes "E+04" with 5 divisions of "0.02E+04", 1000 in all, and "0.95E-03"
+            ' becomes "E-02". The joins rely on + and - binding tighter than &, so the exponent is
+            ' stepped before it is concatenated.
             If l10s >= 90 Then
                 If CInt(pow_value.Replace("E", String.Empty)) > 0 And CInt(pow_value.Replace("E", String.Empty)) < 10 Then
 
@@ -1866,10 +1866,10 @@ Public Class GraphFunVar
                     pow_value = "E+" & CInt(pow_value.Replace("E", String.Empty)) + 1
 
                 ElseIf CInt(pow_value.Replace("E", String.Empty)) < 0 And CInt(pow_value.Replace("E", String.Empty)) > -10 Then
-                    pow_value = "E-0" & CInt(pow_value.Replace("E", String.Empty).Replace("-", String.Empty)) + 1
+                    pow_value = "E-0" & CInt(pow_value.Replace("E", String.Empty).Replace("-", String.Empty)) - 1
 
                 ElseIf CInt(pow_value.Replace("E", String.Empty)) < 0 And CInt(pow_value.Replace("E", String.Empty)) < -10 Then
-                    pow_value = "E-" & CInt(pow_value.Replace("E", String.Empty).Replace("-", String.Empty)) + 1
+                    pow_value = "E-" & CInt(pow_value.Replace("E", String.Empty).Replace("-", String.Empty)) - 1
                 End If
 
                 l10s = 10
@@ -1927,13 +1927,13 @@ Public Class GraphFunVar
             ElseIf l10s = 49 Or l10s = 50 Then
                 l10m = 5
                 l10s = 50
-            ElseIf l10s = 51 Or l10s = 52 Or l10s = 53 Or l10s = 54 Or l10s = 55 Or l10s = 56 Or l10s = 57 Or l10s = 58 Or l10s = 59 Or l10s = 60 Then
+            ElseIf l10s = 51 Or l10s = 52 Or l10s = 53 Or l10s = 54 Or l10s = 55 Or l10s = 56 Then
                 l10m = 7
                 l10s = 56
             ElseIf l10s = 57 Or l10s = 58 Or l10s = 59 Or l10s = 60 Then
                 l10m = 6
                 l10s = 60
-            ElseIf l10s = 61 Or l10s = 62 Or l10s = 63 Or l10s = 64 Or l10s = 65 Or l10s = 66 Or l10s = 67 Or l10s = 68 Or l10s = 69 Or l10s = 70 Then
+            ElseIf l10s = 61 Or l10s = 62 Or l10s = 63 Or l10s = 64 Then
                 l10m = 8
                 l10s = 64
             ElseIf l10s = 65 Or l10s = 66 Or l10s = 67 Or l10s = 68 Or l10s = 69 Or l10s = 70 Then

@@ -251,4 +251,39 @@ Public Class RunTests
         Assert.Equal(6.0, CDbl(DynamicResponseVar.sAz(0, 1)), 9)
         Assert.Equal(0.1, CDbl(DynamicResponseVar.sTime(1)), 9)
     End Sub
+
+    ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
+    <Fact>
+    Public Sub GraphicalModeDrawsTheTimeHistoryAndFormatChartRedraws()
+        Ui.Run(Sub()
+                   NewProject("RunG", True)
+                   RunAndWait()
+                   Dim tv = MyProject.Forms.frm01NEW.tvResults
+                   tv.SelectedNode = tv.Nodes.Find("GMode", True)(0)
+                   Dim g = MyProject.Forms.frmDrawGraph
+                   g.cbbLayer.SelectedIndex = 1
+                   g.cbbResponse.SelectedIndex = 14
+                   Assert.Empty(BoxesShownBy(Sub() g.btnDraw.PerformClick()))
+                   ' Displacement Z of the point 10 in down, the second of the run.
+                   Assert.Equal(2, Genvar.i_SelPointno)
+                   Assert.Equal(DynamicResponseVar.iNoofTime, Genvar.nooftimei)
+                   Assert.Equal(CDbl(DynamicResponseVar.sDz(1, 5)), CDbl(Genvar.resvaluee(5)), 9)
+                   ' The curve lies inside the axes: dark pixels within the margins.
+                   Dim ink = Function(b As System.Drawing.Bitmap) Enumerable.Range(Genvar.iLEFT + 15, b.Width - Genvar.iLEFT - Genvar.iRIGHT - 30).Sum(
+                       Function(x) Enumerable.Range(Genvar.iTOP + 15, b.Height - Genvar.iTOP - Genvar.iBOTTOM - 30).Count(Function(y) b.GetPixel(x, y).A > 128 AndAlso b.GetPixel(x, y).GetBrightness() < 0.5))
+                   Dim first As System.Drawing.Image = g.pbGraph.Image
+                   Assert.InRange(ink(CType(first, System.Drawing.Bitmap)), 300, 20000)
+                   Dim fg = MyProject.Forms.frmGeneral
+                   Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+                   AddHandler t.Tick, Sub()
+                                          If fg.Visible Then t.Stop() : fg.btnOK.PerformClick()
+                                      End Sub
+                   t.Start()
+                   g.btnFormat.PerformClick()
+                   Assert.NotSame(first, g.pbGraph.Image)
+                   Assert.InRange(ink(CType(g.pbGraph.Image, System.Drawing.Bitmap)), 300, 20000)
+                   Assert.Empty(Errors)
+                   g.btnClose.PerformClick()
+               End Sub)
+    End Sub
 End Class
