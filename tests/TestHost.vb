@@ -33,8 +33,28 @@ Public Module Ui
         Return t
     End Function
 
+    Private ReadOnly BoxSeen As New Dictionary(Of Form, Date)
+    Private ReadOnly StrayBoxes As New List(Of String)
+    Private StrayCloser As Windows.Forms.Timer
+
+    ''' <summary>Closes a message box that no test answers within 5 s, so its test fails instead of hanging.</summary>
+    Private Sub CloseStrayBoxes()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If f.GetType().Name.Contains("MessageBox") Then
+                If Not BoxSeen.ContainsKey(f) Then BoxSeen(f) = Date.Now
+                If (Date.Now - BoxSeen(f)).TotalSeconds > 5 Then
+                    StrayBoxes.Add(f.Text)
+                    f.Close()
+                End If
+            End If
+        Next
+    End Sub
+
     ''' <summary>The program's start as My.Application makes it: the splash as main form.</summary>
     Private Sub StartProgram()
+        StrayCloser = New Windows.Forms.Timer With {.Interval = 500}
+        AddHandler StrayCloser.Tick, Sub() CloseStrayBoxes()
+        StrayCloser.Start()
         Try
             Dim forms = ThreeDMoveAnalysis.My.MyProject.Forms
             forms.frmOpenWindow.Show()
@@ -53,9 +73,11 @@ Public Module Ui
             Work.Add(Sub()
                          Try
                              body()
+                             If StrayBoxes.Count > 0 Then Throw New Exception("message box left open: " & String.Join(", ", StrayBoxes))
                          Catch ex As Exception
                              failure = ex
                          Finally
+                             StrayBoxes.Clear()
                              done.Set()
                          End Try
                      End Sub)
