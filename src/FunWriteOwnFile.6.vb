@@ -54,9 +54,7 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine("MatNo " & MatIndex + 1)
         backWriter.WriteLine("Visco Elastic Materials -Witczak Model - ConstPoiss")
         backWriter.WriteLine(CStr(iASPWMPOISSTYPE(AspMatIndex)))
-        ' The branch tests iASPDTPOISSTYPE, while the line above writes iASPWMPOISSTYPE. When the
-        ' branch is skipped, the file ends after that line with a trailing newline.
-        If iASPDTPOISSTYPE(AspMatIndex) = 0 Then
+        If iASPWMPOISSTYPE(AspMatIndex) = 0 Then
             backWriter.WriteLine("Constant Poission Ratio")
             backWriter.Write(CStr(dASPWMECONSTPOISS(AspMatIndex)))
         End If
@@ -72,9 +70,8 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine("MatNo " & MatIndex + 1)
         backWriter.WriteLine("Visco Elastic Materials -Witczak Model- Damp and Poiss")
         backWriter.WriteLine(CStr(iASPWMPOISSTYPE(AspMatIndex)))
-        ' Written only when iASPDTPOISSTYPE is 1. The model value, a and b share one comma-joined
-        ' line with no trailing newline.
-        If iASPDTPOISSTYPE(AspMatIndex) = 1 Then
+        ' The model value, a and b share one comma-joined line with no trailing newline.
+        If iASPWMPOISSTYPE(AspMatIndex) = 1 Then
             backWriter.WriteLine("Model Poission Ratio")
             ' Any value at or below zero, negatives included, is written as "0". For example, -0.2
             ' with a = 1.5 and b = 2 gives "0,1.5,2".
