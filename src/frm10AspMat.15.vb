@@ -376,16 +376,15 @@ Partial Public Class frm10AspMat
             'freq and loading (low)
             i_mon_vmatwmfreqpoisst = (i_vmatwmfreqnoofcol - 1) * 2
 
-            ' When d_vmatwmconstpoiss is zero, the default coefficients -1.63 and 3.84E-6 are
-            ' shown.
-            If d_vmatwmconstpoiss <> 0 Then
+            ' A stored coefficient of 0 counts as unset and is replaced by the default shown.
+            If d_vmatwmmodelpoissa <> 0 Then
                 txtVMatWMPoissModela.Text = d_vmatwmmodelpoissa
             Else
                 txtVMatWMPoissModela.Text = "-1.63"
             End If
 
-            If d_vmatwmconstpoiss <> 0 Then
-                txtVMatWMPoissModelb.Text = d_vmatwmmodelpoissa
+            If d_vmatwmmodelpoissb <> 0 Then
+                txtVMatWMPoissModelb.Text = d_vmatwmmodelpoissb
             Else
                 txtVMatWMPoissModelb.Text = "3.84E-6"
             End If
