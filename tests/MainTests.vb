@@ -140,25 +140,7 @@ Public Class MainTests
                    Assert.False(F.frm01NEW.tvProject.Visible)
                    Assert.False(F.frm01NEW.mnuSave.Enabled)
 
-                   ' The file dialog is answered by the timer below, as a user types the name.
-                   Dim t As New Timer With {.Interval = 1000}
-                   AddHandler t.Tick, Sub()
-                                          For Each dlg As Form In Application.OpenForms
-                                              If dlg.Text.StartsWith("Open 3D-Move") Then
-                                                  t.Stop()
-                                                  For Each c As Control In AllControls(dlg)
-                                                      If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = Path.Combine(run, "Road5.3dwp")
-                                                  Next
-                                                  For Each c As Control In AllControls(dlg)
-                                                      If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "Open" Then CType(c, Button).PerformClick()
-                                                  Next
-                                                  Exit For
-                                              End If
-                                          Next
-                                      End Sub
-                   t.Start()
-                   F.frm01NEW.mnuOpen.PerformClick()
-                   Assert.True(Ui.PumpUntil(Function() Not F.frm01NEW.bgwOpen.IsBusy AndAlso F.frm01NEW.Enabled, 60000), "open did not finish")
+                   OpenThroughTheDialog(Path.Combine(run, "Road5.3dwp"))
                    Assert.Equal("Reno", GlobVar_frm03.sPROLOCATION)
                    Assert.Equal("P7", GlobVar_frm03.sPROID)
                    Assert.Equal(1, GlobVar_frm02.iUNITS)
@@ -231,8 +213,107 @@ Public Class MainTests
                End Sub)
     End Sub
 
-    ''' <summary>Closes the next message box, as a user clicks its button.</summary>
-    Private Shared Sub AnswerMessageBox()
+    ''' <summary>File > Open, the file dialog answered by a timer as a user types the name; waits for the read.</summary>
+    Private Shared Sub OpenThroughTheDialog(ByVal projectFile As String)
+        Dim t As New Timer With {.Interval = 1000}
+        AddHandler t.Tick, Sub()
+                               For Each dlg As Form In Application.OpenForms
+                                   If dlg.Text.StartsWith("Open 3D-Move") Then
+                                       t.Stop()
+                                       For Each c As Control In AllControls(dlg)
+                                           If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = projectFile
+                                       Next
+                                       For Each c As Control In AllControls(dlg)
+                                           If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "Open" Then CType(c, Button).PerformClick()
+                                       Next
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        F.frm01NEW.mnuOpen.PerformClick()
+        Assert.True(Ui.PumpUntil(Function() Not F.frm01NEW.bgwOpen.IsBusy AndAlso F.frm01NEW.Enabled, 60000), "open did not finish")
+    End Sub
+
+    ''' <summary>
+    ''' A complete dynamic project (load case 1, Witczak asphalt with the Poisson model on a subgrade,
+    ''' two dynamic points, principal strains) saved, closed and opened: the values and screens come back.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveCloseAndOpenBringACompleteDynamicProjectBack()
+        Ui.Run(Sub()
+                   NewProject("Idle")
+                   Dim run As String = Ui.NewProject("Road10", 30)
+                   F.frm04LoadCases.Show()
+                   F.frm04LoadCases.rbPreLoadCase.Checked = True
+                   F.frm04LoadCases.btnOK.PerformClick()
+                   F.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
+                   F.frm05PreLoadCase.btnOK.PerformClick()
+                   F.frm08VSpeed.Show()
+                   F.frm08VSpeed.btnOK.PerformClick()
+                   F.frm09LayerProp.Show()
+                   For i As Integer = 0 To 1
+                       F.frm09LayerProp.btPAVADD.PerformClick()
+                       F.frm09LayerProp.dgPavement.Item(1, i).Value = {"Asphalt", "Subgrade"}(i)
+                       F.frm09LayerProp.dgPavement.Item(3, i).Value = {"6", "240"}(i)
+                   Next
+                   F.frm09LayerProp.cbtOK.PerformClick()
+                   GlobVar_frm09.jLNOINDICATOR = 0 : GlobVar_frm10.iASPMATINDEX = 0
+                   Dim am = F.frm10AspMat
+                   am.Show()
+                   am.rbVMat.Checked = True
+                   am.rbVMatWModel.Checked = True
+                   am.txtVMatWMAG34.Text = "5" : am.txtVMatWMAG38.Text = "25" : am.txtVMatWMAG4.Text = "40" : am.txtVMatWMAG200.Text = "6"
+                   am.txtVMatWMVPVbeff.Text = "11" : am.txtVMatWMVPVa.Text = "5" : am.txtVMatWMVPUw.Text = "0.08"
+                   am.rbVMatWMPoissModel.Checked = True
+                   am.txtVMatWMPoissModela.Text = "1.6" : am.txtVMatWMPoissModelb.Text = "-0.4"
+                   am.txtVMatWMDamp.Text = "4"
+                   am.txtVMatWMAsGenAnaTemp.Text = "70"
+                   am.rbVMatWMAsBPACG.Checked = True
+                   am.rbVMatWMAsBPACG20.Checked = True
+                   am.btnOK.PerformClick()
+                   GlobVar_frm09.jLNOINDICATOR = 1 : GlobVar_frm11.iUMATINDEX = 0
+                   F.frm11UBMat.Show()
+                   F.frm11UBMat.txtUMatE.Text = "20000" : F.frm11UBMat.txtUMatPoiss.Text = "0.4" : F.frm11UBMat.txtUMatDamp.Text = "2" : F.frm11UBMat.txtUMatUW.Text = "0.07"
+                   F.frm11UBMat.btnOK.PerformClick()
+                   Dim d = F.frm13ResPointsDynamic
+                   d.Show()
+                   d.btnResDyAdd.PerformClick()
+                   d.btnResDyAdd.PerformClick()
+                   d.dgResDynamicIndi(1, 0).Value = "0" : d.dgResDynamicIndi(2, 0).Value = "0"
+                   d.dgResDynamicIndi(1, 1).Value = "0" : d.dgResDynamicIndi(2, 1).Value = "10"
+                   d.btnOK.PerformClick()
+                   F.frm14OUTPUT.Show()
+                   F.frm14OUTPUT.chkPStrain.Checked = True
+                   F.frm14OUTPUT.btnOK.PerformClick()
+                   Assert.True(F.frm01NEW.btnRunAnalysis.Enabled, "project not complete")
+                   F.frm01NEW.mnuSave.PerformClick()
+                   F.frm01NEW.mnuClose.PerformClick()
+                   Assert.Equal(0, GlobVar_frm14.iFRM14DONE)
+
+                   ' A read error shows a message box; it is answered, and the checks below tell what was lost.
+                   Dim answer As Timer = AnswerMessageBox()
+                   OpenThroughTheDialog(Path.Combine(run, "Road10.3dwp"))
+                   answer.Stop()
+                   Assert.True(F.frm01NEW.btnRunAnalysis.Enabled, "reopened project not complete")
+                   Assert.Equal(2, GlobVar_frm10.iASPMATTYPE(0))
+                   Assert.Equal(-0.4, GlobVar_frm10.dASPWMMODELPOISSb(0))
+                   Assert.Equal(4.0, GlobVar_frm10.dASPWMCONSTDAMP(0))
+                   Assert.Equal(20000.0, GlobVar_frm11.dUMATE(0))
+                   Assert.Equal(New Double() {0, 10}, GlobVar_frm13.dRESDYIZ)
+                   Assert.Equal(1, GlobVar_frm14.iPSTRAIN)
+                   F.frm01NEW.tvInput.SelectedNode = Nothing
+                   F.frm01NEW.tvInput.SelectedNode = F.frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(0)
+                   Assert.True(F.frm10AspMat.rbVMatWMPoissModel.Checked)
+                   Assert.Equal("1.6", F.frm10AspMat.txtVMatWMPoissModela.Text)
+                   Assert.Equal("-0.4", F.frm10AspMat.txtVMatWMPoissModelb.Text)
+                   Assert.True(F.frm10AspMat.btnOK.Enabled)
+                   F.frm10AspMat.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>Closes the next message box, as a user clicks its button; returns the watching timer.</summary>
+    Private Shared Function AnswerMessageBox() As Timer
         Dim t As New Timer With {.Interval = 500}
         AddHandler t.Tick, Sub()
                                For Each box As Form In Application.OpenForms
@@ -244,7 +325,8 @@ Public Class MainTests
                                Next
                            End Sub
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     ''' <summary>Leaves the window as File > New does (US units, an empty project) for the tests after.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
