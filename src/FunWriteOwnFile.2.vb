@@ -349,6 +349,10 @@ Partial Public Class FunWriteOwnFile
                             sOwnMainOwnFile = sPRONAME & "_AspVMatWMPoiss" & iLayerNo + 1 & ".3de"
                             WriteAspVMatWitModelPoiss(sOwnMainOwnFile, iLayerNo, iNOOFAPPAMATS)
                             str3DWPFILEWRITER.WriteLine(sOwnMainOwnFile)
+                        ElseIf iASPWMPOISSTYPE(iNOOFAPPAMATS) = 2 Then
+                            sOwnMainOwnFile = sPRONAME & "_AspVMatWFPoiss" & iLayerNo + 1 & ".3de"
+                            WriteAspVMatWitFreqPoiss(sOwnMainOwnFile, iLayerNo, iNOOFAPPAMATS)
+                            str3DWPFILEWRITER.WriteLine(sOwnMainOwnFile)
                         End If
                         '*********DAMPING***********************************************
                         sFileList = "Mat," & iLayerNo + 1 & ",1," & iNOOFAPPAMATS & ",2,-10,0,-10"

@@ -90,6 +90,22 @@ Partial Public Class FunWriteOwnFile
     End Sub
 
 
+    Public Sub WriteAspVMatWitFreqPoiss(ByVal txtFile As String, ByVal MatIndex As Integer, ByVal AspMatIndex As Integer)
+        Dim backWriter As StreamWriter
+        Dim InputFile As String
+        InputFile = sPRORUNINPUTSUBFOLDER & "\" & txtFile
+        backWriter = New StreamWriter(InputFile)
+        backWriter.WriteLine("MatNo " & MatIndex + 1)
+        backWriter.WriteLine("Visco Elastic Materials -Witczak Model- Damp and Poiss(Freq)")
+        backWriter.WriteLine(CStr(iASPWMPOISSTYPE(AspMatIndex)))
+        ' ReadAspVMatWitfreqPoiss takes the last index, then the Poisson row, then the frequency row.
+        backWriter.WriteLine("Poission's Ratio vs Frequency")
+        backWriter.WriteLine(CStr(dASPWMFREQPOISS(AspMatIndex).GetUpperBound(0)))
+        backWriter.WriteLine(String.Join(",", Array.ConvertAll(dASPWMFREQPOISS(AspMatIndex), Function(v) CStr(v))))
+        backWriter.Write(String.Join(",", Array.ConvertAll(dASPWMFREQFREQ(AspMatIndex), Function(v) CStr(v))))
+        backWriter.Close()
+    End Sub
+
     Public Sub WriteAspVMatWitConstDamp(ByVal txtFile As String, ByVal MatIndex As Integer, ByVal AspMatIndex As Integer)
         Dim backWriter As StreamWriter
         Dim InputFile As String

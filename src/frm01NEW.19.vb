@@ -407,6 +407,11 @@ Partial Public Class frm01NEW
                                 bgwOpen.ReportProgress(38)
                                 Thread.Sleep(1000)
                                 j = j + 1
+                            ElseIf a(5) = "2" Then
+                                FunReadOwnTxtFile.ReadAspVMatWitfreqPoiss(CInt(a(3)) + 1, j + 1)
+                                bgwOpen.ReportProgress(38)
+                                Thread.Sleep(1000)
+                                j = j + 1
                             Else
 
                             End If
