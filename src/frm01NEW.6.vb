@@ -483,9 +483,10 @@ Partial Public Class frm01NEW
     End Sub 'changed in 2.0.1.0
 
     ''' <summary>
-    ''' Clears every project setting; Open runs it before reading a file and Close to empty the window.
+    ''' Clears every project setting; New runs it for the new project, Open before reading a file and
+    ''' Close to empty the window.
     ''' </summary>
-    Private Sub ReInitializeProject()
+    Friend Sub ReInitializeProject()
         Globvar_frm01.ReInitialize()
 
         GlobVar_frm01_1.Reinitialize()

@@ -89,35 +89,7 @@ Public Class frm01_1NewProject
             frm01NEW.mnuTools.Enabled = True
             frm01NEW.mnuUnits.Enabled = True
             frm01NEW.mnuOption.Enabled = True
-            Globvar_frm01.ReInitialize()                                    'Reinitialise the global  now variables
-            GlobVar_frm01_1.Reinitialize()
-            GlobVar_frm01_2.Reinitialize()
-            GlobVar_frm02.ReInitializeVar()
-            GlobVar_frm03.ReInitializeVar()
-            GlobVar_frm04_1.ReInitializeVar()
-            GlobVar_frm04.ReInitialize()
-            GlobVar_frm05.Reinitialze()
-            GlobVar_frm06.Reinitialze()
-            GlobVar_frm07.Reinitialze()
-            GlobVar_frm07_1.Reinitialze()
-            GlobVar_frm07_2.Reinitialze()
-            GlobVar_frm07_3.Reinitialze()
-            GlobVar_frm07_4.Reinitialze()
-            GlobVar_frm07_05.Reinitialze()
-            GlobVar_frm07_06.Reinitialze()
-            GlobVar_frm08.Reinitialze()
-            GlobVar_frm09.Reinitialze()
-            GlobVar_frm10.Reinitialze()
-            GlobVar_frm10_Copy.Reinitialze()
-            GlobVar_frm10_1.Reinitialze()
-            GlobVar_frm10_1_Copy.Reinitialze()
-            GlobVar_frm11.Reinitialze()
-            GlobVar_frm11_Copy.Reinitialze()
-            GlobVar_frm12.Reinitialze()
-            GlobVar_frm13.ReInitialize()
-            GlobVar_frm14.ReInitialize()
-            GlobVarFileAccess.Reinitilize()
-            StaticResponseVar.Reinitialize()
+            frm01NEW.ReInitializeProject()                                  'Reinitialise the global  now variables
             frm01NEW.pbNewImage.Location = New Size(2040, 2040)
 
             frm01NEW.pbNewImage.SendToBack()
