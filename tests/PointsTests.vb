@@ -7,29 +7,11 @@ Imports ThreeDMoveAnalysis.My
 Public Class PointsTests
 
     ''' <summary>
-    ''' Shows the main window, makes a new project (File > New) of the given speed (Analysis Type
-    ''' in the project tree) and gives it two layers, 4 and 6 thick, whose materials are done, so
-    ''' the input tree lets the response points step open.
+    ''' Makes a new project of the given speed (Ui.NewProject) and gives it two layers, 4 and 6
+    ''' thick, whose materials are done, so the input tree lets the response points step open.
     ''' </summary>
     Private Shared Sub StartWithLayers(ByVal speed As Double)
-        If CGetFonts.FntFC.Families.Length = 0 Then
-            GlobVar_frm01_1.sFONTSFOLDER = AppDomain.CurrentDomain.BaseDirectory & "\Resources\Fonts\"
-            CGetFonts.addFont()
-        End If
-        Dim forms = MyProject.Forms
-        If Not forms.frm01NEW.Visible Then forms.frm01NEW.Show()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "points" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        forms.frm01NEW.mnuNew.PerformClick()
-        forms.frm01_1NewProject.txtProName.Text = "P"
-        forms.frm01_1NewProject.txtProFolder.Text = folder
-        forms.frm01_1NewProject.btnOK.PerformClick()
-        forms.frm01NEW.tvProject.SelectedNode = Nothing
-        forms.frm01NEW.tvProject.SelectedNode = forms.frm01NEW.tvProject.Nodes(0).Nodes("tvncAnalysisType")
-        forms.frm04_1AnalysisType.rbDynamic.Checked = speed > 0
-        forms.frm04_1AnalysisType.rbStatic.Checked = speed = 0
-        forms.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
-        forms.frm04_1AnalysisType.btnOK.PerformClick()
+        Ui.NewProject("P", speed)
         GlobVar_frm09.iNLAYERS = 2
         GlobVar_frm09.dLAYERTHICKNESS = New Double() {4, 6}
         GlobVar_frm09.sLAYERTYPE = New String() {"Asphalt", "Base"}
