@@ -29,13 +29,7 @@ Public Class MainTests
             F.frmOpenWindow.Show()
             Assert.True(Ui.PumpUntil(Function() F.frm01NEW.Visible), "main window not shown")
         End If
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "main" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        F.frm01NEW.mnuNew.PerformClick()
-        F.frm01_1NewProject.txtProName.Text = name
-        F.frm01_1NewProject.txtProFolder.Text = folder
-        F.frm01_1NewProject.btnOK.PerformClick()
-        Return Path.Combine(folder, name)
+        Return Ui.NewProjectFile(name)
     End Function
 
     ''' <summary>Site information, SI units and a dynamic analysis at 60, through the project tree and Tools.</summary>

@@ -93,12 +93,7 @@ Public Module Ui
     ''' </summary>
     Public Function NewProject(ByVal name As String, Optional ByVal speed As Double = 0, Optional ByVal units As Integer = 0) As String
         Dim f = ThreeDMoveAnalysis.My.MyProject.Forms
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "t" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        f.frm01NEW.mnuNew.PerformClick()
-        f.frm01_1NewProject.txtProName.Text = name
-        f.frm01_1NewProject.txtProFolder.Text = folder
-        f.frm01_1NewProject.btnOK.PerformClick()
+        Dim run As String = NewProjectFile(name)
         f.frm01NEW.tvProject.SelectedNode = Nothing
         f.frm01NEW.tvProject.SelectedNode = f.frm01NEW.tvProject.Nodes(0).Nodes("tvncSInfo")
         f.frm03SiteInfo.txtProLocation.Text = "Reno"
@@ -114,6 +109,18 @@ Public Module Ui
         f.frm04_1AnalysisType.rbStatic.Checked = speed = 0
         f.frm04_1AnalysisType.txtVSpeed.Text = CStr(speed)
         f.frm04_1AnalysisType.btnOK.PerformClick()
+        Return run
+    End Function
+
+    ''' <summary>File > New with the given name in a new folder; returns the project's run folder.</summary>
+    Public Function NewProjectFile(ByVal name As String) As String
+        Dim f = ThreeDMoveAnalysis.My.MyProject.Forms
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "t" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        f.frm01NEW.mnuNew.PerformClick()
+        f.frm01_1NewProject.txtProName.Text = name
+        f.frm01_1NewProject.txtProFolder.Text = folder
+        f.frm01_1NewProject.btnOK.PerformClick()
         Return Path.Combine(folder, name)
     End Function
 
