@@ -679,7 +679,7 @@ Partial Class frm07UserPreLoadCase
         '
         'ToolTip1
         '
-        Me.ToolTip1.AutomaticDelay = 0
+        Me.ToolTip1.AutomaticDelay = 1
         Me.ToolTip1.ShowAlways = True
         '
         'btnPrevious

@@ -487,7 +487,7 @@ Partial Class frm07_1Userdataload
         '
         'ToolTip1
         '
-        Me.ToolTip1.AutomaticDelay = 0
+        Me.ToolTip1.AutomaticDelay = 1
         '
         'frm07_1Userdataload
         '

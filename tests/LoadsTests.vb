@@ -108,6 +108,19 @@ Public Class LoadsTests
                End Sub)
     End Sub
 
+    ''' <summary>The mouse resting on a text box shows its tooltip and the program goes on.</summary>
+    <Fact>
+    Public Sub UniformPressureTakesAHoveringMouse()
+        Ui.Run(Sub()
+                   Start(1)
+                   ChooseCase(Function(f) f.rbUserPreLoadCase)
+                   Dim f7 = MyProject.Forms.frm07UserPreLoadCase
+                   Cursor.Position = f7.txtTireLoad.PointToScreen(New Drawing.Point(5, 5))
+                   Ui.PumpUntil(Function() False, 300)
+                   f7.btnCancel.PerformClick()
+               End Sub)
+    End Sub
+
     ''' <summary>A listed tire load reads one data file; a typed load between two listed ones
     ''' reads the two files around it.</summary>
     <Fact>
