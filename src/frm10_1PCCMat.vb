@@ -122,7 +122,7 @@ Public Class frm10_1PCCMat
         ' Assigning text raises TextChanged, which sets the matching i_monitor flag and OK state.
         txtPCCMatLThick.Text = dLAYERTHICKNESS(jLNOINDICATOR)
         lblPCCMatLThickU.Text = sLENGTHUNIT
-        lblPCCMatEU.Text = sFORCEUNIT
+        lblPCCMatEU.Text = sSTRESSUNIT
         If iUNITS = 1 Then
             lblPCCMatUWu.Text = "kN/m" & ChrW(179)
         Else
