@@ -79,6 +79,18 @@ Partial Public Class frm01NEW
         dgProInfo.ClearSelection()
     End Sub
 
+    Private Sub dgProInfo_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles dgProInfo.Scroll
+        dgProInfo.ClearSelection()
+    End Sub
+
+    ''' <summary>
+    ''' The project and run panels are edged as the splash window is.
+    ''' </summary>
+    Private Sub tvProInfo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tvProInfo.Paint, tvRunAnalysis.Paint
+        ControlPaint.DrawBorder(e.Graphics, CType(sender, Panel).ClientRectangle, Color.LightSkyBlue, 2, ButtonBorderStyle.Solid, _
+            Color.LightSkyBlue, 2, ButtonBorderStyle.Solid, Color.LightSkyBlue, 2, ButtonBorderStyle.Solid, Color.LightSkyBlue, 2, ButtonBorderStyle.Solid)
+    End Sub
+
     ''' <summary>
     ''' Group nodes open nothing, and no result opens until a run has finished.
     ''' </summary>
