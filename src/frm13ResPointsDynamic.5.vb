@@ -684,6 +684,18 @@ Partial Public Class frm13ResPointsDynamic
         End If
     End Sub
 
+    Private Sub btnResDArrayAdd_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnResDArrayAdd.MouseDown
+        ToolTip1.Show("Adds an array: enter its Y, Z and segments", btnResDArrayAdd)
+    End Sub
+
+    Private Sub btnResDArrayAdd_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnResDArrayAdd.MouseMove
+        ToolTip1.SetToolTip(btnResDArrayAdd, "Adds an array of response points")
+    End Sub
+
+    Private Sub btnResDArrayDelete_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnResDArrayDelete.MouseMove
+        ToolTip1.SetToolTip(btnResDArrayDelete, "Deletes the selected array")
+    End Sub
+
     Private Sub ArrayListRenumber()
         lsbArrayList.Items.Clear()
         For i As Integer = 0 To i_noofarray - 1
