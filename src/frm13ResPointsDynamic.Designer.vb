@@ -719,7 +719,7 @@ Partial Class frm13ResPointsDynamic
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(195, 15)
         Me.Label17.TabIndex = 14123
-        Me.Label17.Text = "No of Segments in Y Direction ( N ) "
+        Me.Label17.Text = "No of Segments in Z Direction ( N ) "
         '
         'txtResDynamicDArrayN
         '
@@ -745,7 +745,7 @@ Partial Class frm13ResPointsDynamic
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(194, 15)
         Me.Label2.TabIndex = 11213
-        Me.Label2.Text = "No of Segments in Z Direction ( M )"
+        Me.Label2.Text = "No of Segments in Y Direction ( M )"
         '
         'lblResDynamicDArrayOriginZmin
         '
