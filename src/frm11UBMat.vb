@@ -343,17 +343,6 @@ Public Class frm11UBMat
         End If
     End Sub
 
-    Private Sub btnUMatECal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUMatECal.Click
-        ' Shows the relationship that turns the CBR or R value into E, in the project's units.
-        Dim sFactor As String = ""
-        If iUNITS = 1 Then sFactor = " × 6.89475728"
-        If rbUMatCBR.Checked = True Then
-            MsgBox("E (" & sSTRESSUNIT & ") = 2555 × CBR^0.64" & sFactor, MsgBoxStyle.Information, lblrel.Text)
-        ElseIf rbUMatR.Checked = True Then
-            MsgBox("E (" & sSTRESSUNIT & ") = (1155 + 555 × R)" & sFactor, MsgBoxStyle.Information, lblrel.Text)
-        End If
-    End Sub
-
     Private Sub rbUMatE_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbUMatE.CheckedChanged
         If rbUMatE.Checked = True Then
             cbbUMatStandardMat.Enabled = True
