@@ -739,7 +739,7 @@ Partial Class frm12ResPointsStatic
         Me.lblResStaticDArrayGeoN.Name = "lblResStaticDArrayGeoN"
         Me.lblResStaticDArrayGeoN.Size = New System.Drawing.Size(195, 15)
         Me.lblResStaticDArrayGeoN.TabIndex = 14232
-        Me.lblResStaticDArrayGeoN.Text = "No of Segments in Y Direction ( N ) "
+        Me.lblResStaticDArrayGeoN.Text = "No of Segments in Z Direction ( N ) "
         '
         'txtResStaticDArrayGeoM
         '
@@ -756,7 +756,7 @@ Partial Class frm12ResPointsStatic
         Me.lblResStaticDArrayGeoM.Name = "lblResStaticDArrayGeoM"
         Me.lblResStaticDArrayGeoM.Size = New System.Drawing.Size(194, 15)
         Me.lblResStaticDArrayGeoM.TabIndex = 112323
-        Me.lblResStaticDArrayGeoM.Text = "No of Segments in Z Direction ( M )"
+        Me.lblResStaticDArrayGeoM.Text = "No of Segments in Y Direction ( M )"
         '
         'txtResStaticDArrayGeoN
         '
