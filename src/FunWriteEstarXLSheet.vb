@@ -1209,9 +1209,7 @@ Public Class FunWriteEstarXLSheet
     Sub NMergeCellsCAlign(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         'Merge a cell range and then align it to center
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
-        ' CreateRow replaces any row already at FRow, dropping its cells. Merge before writing
-        ' values into that row.
-        Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
 
         Dim cs As HSSFCellStyle = cell.CellStyle
         cs.Alignment = CellHorizontalAlignment.CENTER
@@ -1222,7 +1220,7 @@ Public Class FunWriteEstarXLSheet
     Sub NMergeCellsLAlign(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         'Merge a cell range and then align it to left
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
-        Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
 
         Dim cs As HSSFCellStyle = cell.CellStyle
         cs.Alignment = CellHorizontalAlignment.LEFT
@@ -1233,7 +1231,7 @@ Public Class FunWriteEstarXLSheet
     Sub NMergeCellsRAlign(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         'Merge a cell range and then align it to right
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
-        Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
 
         Dim cs As HSSFCellStyle = cell.CellStyle
         cs.Alignment = CellHorizontalAlignment.RIGHT

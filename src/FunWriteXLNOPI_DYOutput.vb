@@ -415,8 +415,8 @@ Public Class FunWriteXLNOPI_DYOutput
         '----------------------------------------------------------------
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next i
 
@@ -459,7 +459,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     ' Block rowNo occupies rows rowNo * 47 to rowNo * 47 + 46. For rowNo = 2, the
                     ' title is at row 94, the point values at 97, the column labels at 99 and the
                     ' data from 101.
-                    cell = ws.CreateRow(rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Sheetname(0))
                     BoldUnTextFontL(wb, cell)
                     '--------------------------------------------------------------------
@@ -471,10 +471,10 @@ Public Class FunWriteXLNOPI_DYOutput
                         Exit Sub
                     End If
                     '--------------------------------------------------------------------
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue("Point No")
                     ThinBorderTaBoldText(ws, cell)
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue("Layer No")
                     ThinBorderTaBoldText(ws, cell)
 
@@ -489,17 +489,17 @@ Public Class FunWriteXLNOPI_DYOutput
                     ' leaves cells 2 and 3 of this row without a label.
                     If i_Unit = 0 Then
 
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
                     ElseIf i_Unit = 1 Then
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
 
@@ -510,22 +510,22 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(0)
                     ' Point and layer numbers must be numeric strings. CInt rounds to the nearest
                     ' whole number, with halves going to the even neighbour.
                     cell.SetCellValue(CInt(s_PointNo(k)))
 
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(CInt(s_LayerNo(k)))
                     ThinBorderTaNText(ws, cell)
 
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
                     ' Coordinates pass through CInt as well, so only the rounded whole value
                     ' reaches the cell. For example, 2.5 becomes 2 and 3.7 becomes 4.
                     cell.SetCellValue(CInt(s_y(k)))
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(CInt(s_z(k)))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -533,7 +533,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Responsename1(0))
                     ThinTopBorderTaNText(ws, cell)
 
@@ -542,7 +542,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_Responsename1(1))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -550,7 +550,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_Responsename1(2))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -560,7 +560,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     End If
 
 
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_Responsename1(3))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -568,7 +568,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_Responsename1(4))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -576,7 +576,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_Responsename1(5))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -584,7 +584,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_Responsename1(6))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -592,7 +592,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit1(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -600,7 +600,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit1(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -608,7 +608,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit1(2))
 
 
@@ -618,7 +618,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit1(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -626,7 +626,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_ResponseUnit1(4))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -634,7 +634,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_ResponseUnit1(5))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -642,7 +642,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_ResponseUnit1(6))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -676,7 +676,7 @@ Public Class FunWriteXLNOPI_DYOutput
                 ' dataincr counts data rows within the current block and goes back to 0 with each
                 ' new block. Row 7 + rowNo * 47 + dataincr therefore never reaches the next
                 ' block's title row.
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
                 ' CDbl turns the rebuilt string into a number, so Excel stores a numeric cell
                 ' rather than text. A string CDbl cannot parse throws InvalidCastException and
                 ' ends the export without saving.
@@ -687,7 +687,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
                 cell.SetCellValue(CDbl(s_data(1)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -695,7 +695,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
                 cell.SetCellValue(CDbl(s_data(2)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -703,7 +703,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
                 cell.SetCellValue(CDbl(s_data(3)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -711,7 +711,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
                 cell.SetCellValue(CDbl(s_data(4)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -719,7 +719,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
                 cell.SetCellValue(CDbl(s_data(5)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -727,7 +727,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
                 cell.SetCellValue(CDbl(s_data(6)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -823,8 +823,8 @@ Public Class FunWriteXLNOPI_DYOutput
         '----------------------------------------------------------------
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next i
 
@@ -856,7 +856,7 @@ Public Class FunWriteXLNOPI_DYOutput
 
                 If rowincr = 0 Or l = 0 Then
                     rowincr = 7
-                    cell = ws.CreateRow(rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Sheetname(1))
                     BoldUnTextFontL(wb, cell)
                     '--------------------------------------------------------------------
@@ -865,10 +865,10 @@ Public Class FunWriteXLNOPI_DYOutput
                         Exit Sub
                     End If
                     '--------------------------------------------------------------------
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue("Point No")
                     ThinBorderTaBoldText(ws, cell)
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue("Layer No")
                     ThinBorderTaBoldText(ws, cell)
 
@@ -881,17 +881,17 @@ Public Class FunWriteXLNOPI_DYOutput
 
                     If i_Unit = 0 Then
 
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
                     ElseIf i_Unit = 1 Then
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
 
@@ -902,18 +902,18 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(CInt(s_PointNo(k)))
 
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(CInt(s_LayerNo(k)))
                     ThinBorderTaNText(ws, cell)
 
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(CInt(s_y(k)))
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(CInt(s_z(k)))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -921,7 +921,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Responsename2(0))
                     ThinTopBorderTaNText(ws, cell)
 
@@ -930,7 +930,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_Responsename2(1))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -938,7 +938,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_Responsename2(2))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -948,7 +948,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     End If
 
 
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_Responsename2(3))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -956,7 +956,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_Responsename2(4))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -964,7 +964,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_Responsename2(5))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -972,7 +972,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_Responsename2(6))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -980,7 +980,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit2(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -988,7 +988,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit2(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -996,7 +996,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit2(2))
 
 
@@ -1006,7 +1006,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit2(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1014,7 +1014,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_ResponseUnit2(4))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1022,7 +1022,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_ResponseUnit2(5))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1030,7 +1030,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_ResponseUnit2(6))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1058,7 +1058,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
                 cell.SetCellValue(CDbl(s_data(0)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1066,7 +1066,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
                 cell.SetCellValue(CDbl(s_data(1)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1074,7 +1074,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
                 cell.SetCellValue(CDbl(s_data(2)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1082,7 +1082,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
                 cell.SetCellValue(CDbl(s_data(3)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1090,7 +1090,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
                 cell.SetCellValue(CDbl(s_data(4)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1098,7 +1098,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
                 cell.SetCellValue(CDbl(s_data(5)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1106,7 +1106,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
                 cell.SetCellValue(CDbl(s_data(6)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1197,8 +1197,8 @@ Public Class FunWriteXLNOPI_DYOutput
         '----------------------------------------------------------------
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next i
 
@@ -1230,7 +1230,7 @@ Public Class FunWriteXLNOPI_DYOutput
 
                 If rowincr = 0 Or l = 0 Then
                     rowincr = 7
-                    cell = ws.CreateRow(rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Sheetname(2))
                     BoldUnTextFontL(wb, cell)
                     '--------------------------------------------------------------------
@@ -1239,10 +1239,10 @@ Public Class FunWriteXLNOPI_DYOutput
                         Exit Sub
                     End If
                     '--------------------------------------------------------------------
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue("Point No")
                     ThinBorderTaBoldText(ws, cell)
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue("Layer No")
                     ThinBorderTaBoldText(ws, cell)
 
@@ -1255,17 +1255,17 @@ Public Class FunWriteXLNOPI_DYOutput
 
                     If i_Unit = 0 Then
 
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
                     ElseIf i_Unit = 1 Then
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
 
@@ -1276,18 +1276,18 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(CInt(s_PointNo(k)))
 
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(CInt(s_LayerNo(k)))
                     ThinBorderTaNText(ws, cell)
 
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(CInt(s_y(k)))
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(CInt(s_z(k)))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1295,7 +1295,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Responsename3(0))
                     ThinTopBorderTaNText(ws, cell)
 
@@ -1304,7 +1304,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_Responsename3(1))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1312,7 +1312,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_Responsename3(2))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1322,7 +1322,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     End If
 
 
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_Responsename3(3))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1330,7 +1330,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_Responsename3(4))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1338,7 +1338,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_Responsename3(5))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1346,7 +1346,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_Responsename3(6))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1354,7 +1354,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit3(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1362,7 +1362,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit3(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1370,7 +1370,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit3(2))
 
 
@@ -1380,7 +1380,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit3(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1388,7 +1388,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_ResponseUnit3(4))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1396,7 +1396,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_ResponseUnit3(5))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1404,7 +1404,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_ResponseUnit3(6))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1432,7 +1432,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
                 cell.SetCellValue(CDbl(s_data(0)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1440,7 +1440,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
                 cell.SetCellValue(CDbl(s_data(1)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1448,7 +1448,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
                 cell.SetCellValue(CDbl(s_data(2)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1456,7 +1456,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
                 cell.SetCellValue(CDbl(s_data(3)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1464,7 +1464,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
                 cell.SetCellValue(CDbl(s_data(4)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1472,7 +1472,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
                 cell.SetCellValue(CDbl(s_data(5)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1480,7 +1480,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
                 cell.SetCellValue(CDbl(s_data(6)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1568,8 +1568,8 @@ Public Class FunWriteXLNOPI_DYOutput
 
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next i
 
@@ -1600,7 +1600,7 @@ Public Class FunWriteXLNOPI_DYOutput
 
                 If rowincr = 0 Or l = 0 Then
                     rowincr = 7
-                    cell = ws.CreateRow(rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Sheetname(3))
                     BoldUnTextFontL(wb, cell)
                     '--------------------------------------------------------------------
@@ -1609,10 +1609,10 @@ Public Class FunWriteXLNOPI_DYOutput
                         Exit Sub
                     End If
                     '--------------------------------------------------------------------
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue("Point No")
                     ThinBorderTaBoldText(ws, cell)
-                    cell = ws.CreateRow(2 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue("Layer No")
                     ThinBorderTaBoldText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1624,17 +1624,17 @@ Public Class FunWriteXLNOPI_DYOutput
 
                     If i_Unit = 0 Then
 
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (in)")
                         ThinBorderTaBoldText(ws, cell)
                     ElseIf i_Unit = 1 Then
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(2)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(2)
                         cell.SetCellValue("Y-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
-                        cell = ws.CreateRow(2 + rowNo * 47).CreateCell(3)
+                        cell = ws.GetOrCreateRow(2 + rowNo * 47).CreateCell(3)
                         cell.SetCellValue("Z-Coord (m)")
                         ThinBorderTaBoldText(ws, cell)
 
@@ -1644,18 +1644,18 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(CInt(s_PointNo(k)))
 
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(CInt(s_LayerNo(k)))
                     ThinBorderTaNText(ws, cell)
 
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(CInt(s_y(k)))
                     ThinBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(3 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(CInt(s_z(k)))
                     ThinBorderTaNText(ws, cell)
 
@@ -1664,7 +1664,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Responsename4(0))
                     ThinTopBorderTaNText(ws, cell)
 
@@ -1673,7 +1673,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_Responsename4(1))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1681,7 +1681,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_Responsename4(2))
                     ThinTopBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1691,10 +1691,10 @@ Public Class FunWriteXLNOPI_DYOutput
                     End If
 
 
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_Responsename4(3))
                     ThinTopBorderTaNText(ws, cell)
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit4(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1702,7 +1702,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit4(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1710,7 +1710,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit4(2))
 
 
@@ -1720,7 +1720,7 @@ Public Class FunWriteXLNOPI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.CreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit4(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1747,7 +1747,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
                 cell.SetCellValue(CDbl(s_data(0)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1755,7 +1755,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
                 cell.SetCellValue(CDbl(s_data(1)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1763,7 +1763,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
                 cell.SetCellValue(CDbl(s_data(2)))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
@@ -1771,7 +1771,7 @@ Public Class FunWriteXLNOPI_DYOutput
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
+                cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
                 cell.SetCellValue(CDbl(s_data(3)))
                 ThinBorderTaNText(ws, cell)
 

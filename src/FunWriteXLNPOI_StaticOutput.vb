@@ -497,7 +497,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         ' Presets rows 0 to i_Noofpoints + 15 at 15 points high. Example: 30 points give rows 0 to
         ' 45, which covers the four header rows and the data.
         For i = 0 To i_Noofpoints + 15
-            ws.CreateRow(i).HeightInPoints = 15
+            ws.GetOrCreateRow(i).HeightInPoints = 15
         Next
 
         ' Widths are in 1/256 of a character. 2560 gives 10 characters for the point number and
@@ -525,7 +525,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             If nchkpagebreak = 0 Then
                 ' First Sheet (Stresses)
 
-                cell = ws.CreateRow(0).CreateCell(0)
+                cell = ws.GetOrCreateRow(0).CreateCell(0)
                 ' The title is written in row 0.
                 cell.SetCellValue(s_Sheetname(0))
                 BoldUnTextFontL(wb, cell)
@@ -538,7 +538,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 ' The header rows sit at 2 + nPageOffset * 47 and 3 + nPageOffset * 47.
                 ' nPageOffset stays 0 in this method, so these evaluate to rows 2 and 3. Row 0
                 ' holds the title and row 1 stays blank.
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_Responsename1(0))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -546,7 +546,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_Responsename1(1))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -554,7 +554,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_Responsename1(2))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -562,7 +562,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_Responsename1(3))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -570,7 +570,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_Responsename1(4))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -578,7 +578,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_Responsename1(5))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -586,7 +586,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_Responsename1(6))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -595,7 +595,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     Exit Sub
                 End If
 
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_ResponseUnit1(0))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -603,7 +603,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_ResponseUnit1(1))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -611,7 +611,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_ResponseUnit1(2))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -619,7 +619,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_ResponseUnit1(3))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -627,7 +627,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_ResponseUnit1(4))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -635,7 +635,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_ResponseUnit1(5))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -643,7 +643,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_ResponseUnit1(6))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -668,7 +668,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             ' A data row index is 4 + nPageOffset * 47 + nmaxrow, with nmaxrow counting from 0
             ' after each header. Example: the third point after a header has nmaxrow = 2 and goes
             ' to row 6.
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
             cell.SetCellValue(CInt(Arg(0)))
             ThinBorderTaNText(ws, cell)
 
@@ -676,7 +676,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
             cell.SetCellValue(CInt(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
@@ -684,7 +684,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
             cell.SetCellValue(CInt(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
@@ -692,7 +692,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
             cell.SetCellValue(CInt(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
@@ -700,7 +700,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
             cell.SetCellValue(CInt(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
@@ -708,7 +708,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
             cell.SetCellValue(CInt(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
@@ -716,7 +716,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
             cell.SetCellValue(CInt(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
@@ -790,8 +790,8 @@ Public Class FunWriteXLNPOI_StaticOutput
         ' count. Rows past 60 keep the default height.
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
@@ -813,7 +813,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             'write the headers relating to each sheet
             If nchkpagebreak = 0 Then
 
-                cell = ws.CreateRow(0).CreateCell(0)
+                cell = ws.GetOrCreateRow(0).CreateCell(0)
                 cell.SetCellValue(s_Sheetname(1))
                 BoldUnTextFontL(wb, cell)
 
@@ -822,7 +822,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_Responsename2(0))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -830,7 +830,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_Responsename2(1))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -838,7 +838,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_Responsename2(2))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -846,7 +846,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_Responsename2(3))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -854,7 +854,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_Responsename2(4))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -862,7 +862,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_Responsename2(5))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -870,7 +870,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_Responsename2(6))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -879,7 +879,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     Exit Sub
                 End If
 
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_ResponseUnit2(0))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -887,7 +887,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_ResponseUnit2(1))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -895,7 +895,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_ResponseUnit2(2))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -903,7 +903,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_ResponseUnit2(3))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -911,7 +911,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_ResponseUnit2(4))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -919,7 +919,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_ResponseUnit2(5))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -927,7 +927,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_ResponseUnit2(6))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -950,7 +950,7 @@ Public Class FunWriteXLNPOI_StaticOutput
 
 
             ' Same row formula as the stress sheet: 4 + nPageOffset * 47 + nmaxrow.
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
             cell.SetCellValue(Arg(0))
             ThinBorderTaNText(ws, cell)
 
@@ -958,7 +958,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
             cell.SetCellValue(Arg(1))
             ThinBorderTaNText(ws, cell)
 
@@ -966,7 +966,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
             cell.SetCellValue(Arg(2))
             ThinBorderTaNText(ws, cell)
 
@@ -974,7 +974,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
             cell.SetCellValue(Arg(3))
             ThinBorderTaNText(ws, cell)
 
@@ -982,7 +982,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
             cell.SetCellValue(Arg(4))
             ThinBorderTaNText(ws, cell)
 
@@ -990,7 +990,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
             cell.SetCellValue(CDbl(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
@@ -998,7 +998,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
             cell.SetCellValue(CDbl(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
@@ -1067,8 +1067,8 @@ Public Class FunWriteXLNPOI_StaticOutput
         ' Same fixed 61 by 61 preset as the shear stress sheet.
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
@@ -1091,7 +1091,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             'write the headers relating to each sheet
             If nchkpagebreak = 0 Then
 
-                cell = ws.CreateRow(0).CreateCell(0)
+                cell = ws.GetOrCreateRow(0).CreateCell(0)
                 cell.SetCellValue(s_Sheetname(2))
                 BoldUnTextFontL(wb, cell)
 
@@ -1099,7 +1099,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_Responsename3(0))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1107,7 +1107,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_Responsename3(1))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1115,7 +1115,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_Responsename3(2))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1123,7 +1123,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_Responsename3(3))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1131,7 +1131,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_Responsename3(4))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1139,7 +1139,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_Responsename3(5))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1147,7 +1147,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_Responsename3(6))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1156,7 +1156,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     Exit Sub
                 End If
 
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_ResponseUnit3(0))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1164,7 +1164,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_ResponseUnit3(1))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1172,7 +1172,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_ResponseUnit3(2))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1180,7 +1180,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_ResponseUnit3(3))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1188,7 +1188,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_ResponseUnit3(4))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1196,7 +1196,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_ResponseUnit3(5))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1204,7 +1204,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_ResponseUnit3(6))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1227,7 +1227,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             Arg(6) = ScientificNumber(4, s_E3(nloopcount))
 
 
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
             cell.SetCellValue(CInt(Arg(0)))
             ThinBorderTaNText(ws, cell)
 
@@ -1235,7 +1235,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
             cell.SetCellValue(CInt(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
@@ -1243,7 +1243,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
             cell.SetCellValue(CInt(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
@@ -1251,7 +1251,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
             cell.SetCellValue(CInt(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
@@ -1259,7 +1259,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
             cell.SetCellValue(CInt(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
@@ -1267,7 +1267,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
             cell.SetCellValue(CInt(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
@@ -1275,7 +1275,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
             cell.SetCellValue(CInt(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
@@ -1343,8 +1343,8 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
@@ -1367,7 +1367,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             'write the headers relating to each sheet
             If nchkpagebreak = 0 Then
 
-                cell = ws.CreateRow(0).CreateCell(0)
+                cell = ws.GetOrCreateRow(0).CreateCell(0)
                 cell.SetCellValue(s_Sheetname(3))
                 BoldUnTextFontL(wb, cell)
 
@@ -1375,7 +1375,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_Responsename4(0))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1383,7 +1383,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_Responsename4(1))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1391,7 +1391,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_Responsename4(2))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1399,7 +1399,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_Responsename4(3))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1407,7 +1407,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_Responsename4(4))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1415,7 +1415,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_Responsename4(5))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1423,7 +1423,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_Responsename4(6))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1432,7 +1432,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     Exit Sub
                 End If
 
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_ResponseUnit4(0))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1440,7 +1440,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_ResponseUnit4(1))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1448,7 +1448,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_ResponseUnit4(2))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1456,7 +1456,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_ResponseUnit4(3))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1464,7 +1464,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_ResponseUnit4(4))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1472,7 +1472,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_ResponseUnit4(5))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1480,7 +1480,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_ResponseUnit4(6))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1502,7 +1502,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             Arg(5) = ScientificNumber(4, s_G2(nloopcount))
             Arg(6) = ScientificNumber(4, s_G3(nloopcount))
 
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
             cell.SetCellValue(CInt(Arg(0)))
             ThinBorderTaNText(ws, cell)
 
@@ -1510,7 +1510,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
             cell.SetCellValue(CInt(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
@@ -1518,7 +1518,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
             cell.SetCellValue(CInt(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
@@ -1526,7 +1526,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
             cell.SetCellValue(CInt(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
@@ -1534,7 +1534,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
             cell.SetCellValue(CInt(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
@@ -1542,7 +1542,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
             cell.SetCellValue(CInt(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
@@ -1550,7 +1550,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
             cell.SetCellValue(CInt(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
@@ -1620,8 +1620,8 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         For i = 0 To 60
             For j = 0 To 60
-                ws.CreateRow(i).CreateCell(j)
-                ws.CreateRow(i).HeightInPoints = 15
+                ws.GetOrCreateRow(i).CreateCell(j)
+                ws.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
@@ -1644,7 +1644,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             'write the headers relating to each sheet
             If nchkpagebreak = 0 Then
 
-                cell = ws.CreateRow(0).CreateCell(0)
+                cell = ws.GetOrCreateRow(0).CreateCell(0)
                 cell.SetCellValue(s_Sheetname(4))
 
                 BoldUnTextFontL(wb, cell)
@@ -1654,7 +1654,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_Responsename5(0))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1662,7 +1662,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_Responsename5(1))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1670,7 +1670,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_Responsename5(2))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1678,7 +1678,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_Responsename5(3))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1686,7 +1686,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_Responsename5(4))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1694,7 +1694,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_Responsename5(5))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1702,7 +1702,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(2 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_Responsename5(6))
                 ThinTopBorderTaNText(ws, cell)
 
@@ -1711,7 +1711,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     Exit Sub
                 End If
 
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(0)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_ResponseUnit5(0))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1719,7 +1719,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(1)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(1)
                 cell.SetCellValue(s_ResponseUnit5(1))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1727,7 +1727,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(2)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(2)
                 cell.SetCellValue(s_ResponseUnit5(2))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1735,7 +1735,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(3)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(3)
                 cell.SetCellValue(s_ResponseUnit5(3))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1743,7 +1743,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(4)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(4)
                 cell.SetCellValue(s_ResponseUnit5(4))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1751,7 +1751,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(5)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(5)
                 cell.SetCellValue(s_ResponseUnit5(5))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1759,7 +1759,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                cell = ws.CreateRow(3 + nPageOffset * 47).CreateCell(6)
+                cell = ws.GetOrCreateRow(3 + nPageOffset * 47).CreateCell(6)
                 cell.SetCellValue(s_ResponseUnit5(6))
                 ThinBottomBorderTaNText(ws, cell)
 
@@ -1781,7 +1781,7 @@ Public Class FunWriteXLNPOI_StaticOutput
             Arg(5) = ScientificNumber(4, s_d2(nloopcount))
             Arg(6) = ScientificNumber(4, s_d3(nloopcount))
 
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(0)
             cell.SetCellValue(CInt(Arg(0)))
             ThinBorderTaNText(ws, cell)
 
@@ -1789,7 +1789,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
             cell.SetCellValue(CInt(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
@@ -1797,7 +1797,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
             cell.SetCellValue(CInt(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
@@ -1805,7 +1805,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
             cell.SetCellValue(CInt(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
@@ -1813,7 +1813,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
             cell.SetCellValue(CInt(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
@@ -1821,7 +1821,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
             cell.SetCellValue(CInt(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
@@ -1829,7 +1829,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 iCANCELOUTPUT = 1
                 Exit Sub
             End If
-            cell = ws.CreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
+            cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
             cell.SetCellValue(CInt(Arg(6)))
             ThinBorderTaNText(ws, cell)
 

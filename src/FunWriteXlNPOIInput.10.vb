@@ -56,14 +56,14 @@ Partial Public Class FunWriteXlNPOIInput
             ' calls and the borders find a uniform grid.
             For IRows = 0 To 60
                 For ICols = 0 To 60
-                    sheet.CreateRow(IRows).CreateCell(ICols)
-                    sheet.CreateRow(IRows).HeightInPoints = 15
+                    sheet.GetOrCreateRow(IRows).CreateCell(ICols)
+                    sheet.GetOrCreateRow(IRows).HeightInPoints = 15
                 Next ICols
             Next IRows
 
             ' This runs after the pre-fill loop so the heading row ends up at 18 pt and is not
             ' reset to 15 pt.
-            sheet.CreateRow(1).HeightInPoints = 18
+            sheet.GetOrCreateRow(1).HeightInPoints = 18
             ' Widths are in 1/256 of a character. 512 gives a 2-character margin column, and 717
             ' gives columns 1-50 about 2.8 characters each, so text is placed by column position
             ' and merged ranges.
@@ -77,7 +77,7 @@ Partial Public Class FunWriteXlNPOIInput
                 iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-        cell = sheet.CreateRow(1).CreateCell(1)
+        cell = sheet.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cell)
 
@@ -86,7 +86,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(3).CreateCell(1)
+        cell = sheet.GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cell)
 
@@ -94,7 +94,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(3).CreateCell(11)
+        cell = sheet.GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -102,7 +102,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(3).CreateCell(12)
+        cell = sheet.GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, cell)
 
@@ -111,7 +111,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(4).CreateCell(1)
+        cell = sheet.GetOrCreateRow(4).CreateCell(1)
         cell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cell)
 
@@ -119,7 +119,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(4).CreateCell(11)
+        cell = sheet.GetOrCreateRow(4).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -130,7 +130,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' Cols 12-16 are merged into one centred value box, and col 17 after it holds the unit.
         ' The same layout is used on every value row.
         NMergeCellsCAlign(sheet, 4, 12, 4, 16)
-        cell = sheet.CreateRow(4).CreateCell(12)
+        cell = sheet.GetOrCreateRow(4).CreateCell(12)
         ' Thickness and unit weight come from the layer arrays, while binder data further down
         ' comes from the material arrays at MatNo - 1.
         cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
@@ -140,7 +140,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(4).CreateCell(17)
+        cell = sheet.GetOrCreateRow(4).CreateCell(17)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, cell)
 
@@ -148,7 +148,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(5).CreateCell(1)
+        cell = sheet.GetOrCreateRow(5).CreateCell(1)
         cell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cell)
 
@@ -156,7 +156,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(5).CreateCell(11)
+        cell = sheet.GetOrCreateRow(5).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -165,7 +165,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet, 5, 12, 5, 16)
-        cell = sheet.CreateRow(5).CreateCell(12)
+        cell = sheet.GetOrCreateRow(5).CreateCell(12)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, cell)
 
@@ -173,7 +173,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(5).CreateCell(17)
+        cell = sheet.GetOrCreateRow(5).CreateCell(17)
         ' iUNITS = 1 selects SI units. Any other value falls back to US units.
         If iUNITS = 1 Then
             ' ChrW(179) is the superscript 3, and ChrW(176) below is the degree sign.
@@ -187,7 +187,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(7).CreateCell(1)
+        cell = sheet.GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, cell)
 
@@ -195,7 +195,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(8).CreateCell(1)
+        cell = sheet.GetOrCreateRow(8).CreateCell(1)
         cell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, cell)
 
@@ -203,7 +203,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(9).CreateCell(2)
+        cell = sheet.GetOrCreateRow(9).CreateCell(2)
         cell.SetCellValue("Input level 1")
         NormalTextFontL(wb, cell)
 
@@ -211,7 +211,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(11).CreateCell(2)
+        cell = sheet.GetOrCreateRow(11).CreateCell(2)
         cell.SetCellValue("Superpave Binder Grade")
         BoldUnTextFontL(wb, cell)
 
@@ -219,7 +219,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(12).CreateCell(2)
+        cell = sheet.GetOrCreateRow(12).CreateCell(2)
         cell.SetCellValue("Highest Temperature")
         NormalTextFontL(wb, cell)
 
@@ -227,7 +227,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(12).CreateCell(11)
+        cell = sheet.GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -256,7 +256,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(13).CreateCell(2)
+        cell = sheet.GetOrCreateRow(13).CreateCell(2)
         cell.SetCellValue("Lowest Temperature")
         NormalTextFontL(wb, cell)
 
@@ -264,7 +264,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(13).CreateCell(11)
+        cell = sheet.GetOrCreateRow(13).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -282,7 +282,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet, 13, 17, 13, 18)
-        cell = sheet.CreateRow(13).CreateCell(17)
+        cell = sheet.GetOrCreateRow(13).CreateCell(17)
         cell.SetCellValue(ChrW(176) & "C")
         NormalTextFontL(wb, cell)
 
@@ -290,7 +290,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(14).CreateCell(2)
+        cell = sheet.GetOrCreateRow(14).CreateCell(2)
         cell.SetCellValue("Superpave Binder Grade")
         NormalTextFontL(wb, cell)
 
@@ -298,7 +298,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(14).CreateCell(11)
+        cell = sheet.GetOrCreateRow(14).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -320,7 +320,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' The table starts at row 16. A goes in row 17 and VTS in row 18, with labels merged over
         ' cols 2-6 and values over cols 7-11.
         row = 16
-        cell = sheet.CreateRow(row).CreateCell(2)
+        cell = sheet.GetOrCreateRow(row).CreateCell(2)
         cell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, cell)
 
@@ -387,12 +387,12 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             For IRows = 0 To 60
                 For ICols = 0 To 60
-                    sheet.CreateRow(IRows).CreateCell(ICols)
-                    sheet.CreateRow(IRows).HeightInPoints = 15
+                    sheet.GetOrCreateRow(IRows).CreateCell(ICols)
+                    sheet.GetOrCreateRow(IRows).HeightInPoints = 15
                 Next ICols
             Next IRows
 
-            sheet.CreateRow(1).HeightInPoints = 18
+            sheet.GetOrCreateRow(1).HeightInPoints = 18
             sheet.SetColumnWidth(0, 512)
             For ICols = 1 To 50
                 sheet.SetColumnWidth(ICols, 717)
@@ -403,7 +403,7 @@ Partial Public Class FunWriteXlNPOIInput
                 iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-        cell = sheet.CreateRow(1).CreateCell(1)
+        cell = sheet.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cell)
 
@@ -412,7 +412,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(3).CreateCell(1)
+        cell = sheet.GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cell)
 
@@ -420,7 +420,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(3).CreateCell(11)
+        cell = sheet.GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -428,7 +428,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(3).CreateCell(12)
+        cell = sheet.GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, cell)
 
@@ -437,7 +437,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(4).CreateCell(1)
+        cell = sheet.GetOrCreateRow(4).CreateCell(1)
         cell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cell)
 
@@ -445,7 +445,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(4).CreateCell(11)
+        cell = sheet.GetOrCreateRow(4).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -454,7 +454,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet, 4, 12, 4, 16)
-        cell = sheet.CreateRow(4).CreateCell(12)
+        cell = sheet.GetOrCreateRow(4).CreateCell(12)
         cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
         NormalTextFontL(wb, cell)
 
@@ -462,7 +462,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(4).CreateCell(17)
+        cell = sheet.GetOrCreateRow(4).CreateCell(17)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, cell)
 
@@ -470,7 +470,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(5).CreateCell(1)
+        cell = sheet.GetOrCreateRow(5).CreateCell(1)
         cell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cell)
 
@@ -478,7 +478,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(5).CreateCell(11)
+        cell = sheet.GetOrCreateRow(5).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -487,7 +487,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet, 5, 12, 5, 16)
-        cell = sheet.CreateRow(5).CreateCell(12)
+        cell = sheet.GetOrCreateRow(5).CreateCell(12)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontL(wb, cell)
 
@@ -495,7 +495,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(5).CreateCell(17)
+        cell = sheet.GetOrCreateRow(5).CreateCell(17)
         If iUNITS = 1 Then
             cell.SetCellValue("kN/m" & ChrW(179))
         Else
@@ -507,7 +507,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(7).CreateCell(1)
+        cell = sheet.GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, cell)
 
@@ -515,7 +515,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(8).CreateCell(1)
+        cell = sheet.GetOrCreateRow(8).CreateCell(1)
         cell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, cell)
 
@@ -523,7 +523,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(9).CreateCell(2)
+        cell = sheet.GetOrCreateRow(9).CreateCell(2)
         cell.SetCellValue("Input level 1")
         NormalTextFontL(wb, cell)
 
@@ -531,7 +531,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(11).CreateCell(2)
+        cell = sheet.GetOrCreateRow(11).CreateCell(2)
         cell.SetCellValue("Conventional AC Grade")
         BoldUnTextFontL(wb, cell)
 
@@ -539,7 +539,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(12).CreateCell(2)
+        cell = sheet.GetOrCreateRow(12).CreateCell(2)
         cell.SetCellValue("Grade")
         NormalTextFontL(wb, cell)
 
@@ -547,7 +547,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet.CreateRow(12).CreateCell(11)
+        cell = sheet.GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -556,7 +556,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet, 12, 12, 12, 16)
-        cell = sheet.CreateRow(12).CreateCell(12)
+        cell = sheet.GetOrCreateRow(12).CreateCell(12)
         ' A single grade string replaces the high, low and PG rows used for Superpave binders, so
         ' rows 13-15 stay empty here.
         cell.SetCellValue(sCONVBG(MatNo - 1))
@@ -568,7 +568,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         row = 16
-        cell = sheet.CreateRow(row).CreateCell(2)
+        cell = sheet.GetOrCreateRow(row).CreateCell(2)
         cell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, cell)
 

@@ -53,11 +53,11 @@ Partial Public Class FunWriteXlNPOIInput
         ' Rows 0 to 60 get a uniform 15-point height before the heading row is raised to 18.
         For i = 0 To 60 Step 1
             For j = 0 To 60 Step 1
-                sheet2.CreateRow(i).CreateCell(j)
-                sheet2.CreateRow(i).HeightInPoints = 15
+                sheet2.GetOrCreateRow(i).CreateCell(j)
+                sheet2.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
-        sheet2.CreateRow(1).HeightInPoints = 18
+        sheet2.GetOrCreateRow(1).HeightInPoints = 18
         ' Widths are in 1/256 of a character. 512 gives a 2-character left gutter, and 717 gives
         ' about 2.8 characters for each of the narrow grid columns 1 to 50.
         sheet2.SetColumnWidth(0, 512)
@@ -73,7 +73,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cel = sheet2.CreateRow(1).CreateCell(1)
+        cel = sheet2.GetOrCreateRow(1).CreateCell(1)
         cel.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cel)
 
@@ -83,7 +83,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cel = sheet2.CreateRow(3).CreateCell(1)
+        cel = sheet2.GetOrCreateRow(3).CreateCell(1)
         cel.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cel)
 
@@ -92,7 +92,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(3).CreateCell(11)
+        cel = sheet2.GetOrCreateRow(3).CreateCell(11)
         cel.SetCellValue(":")
         NormalTextFontL(wb, cel)
 
@@ -101,7 +101,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(3).CreateCell(12)
+        cel = sheet2.GetOrCreateRow(3).CreateCell(12)
         cel.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, cel)
 
@@ -110,7 +110,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(4).CreateCell(1)
+        cel = sheet2.GetOrCreateRow(4).CreateCell(1)
         cel.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cel)
 
@@ -119,7 +119,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(4).CreateCell(11)
+        cel = sheet2.GetOrCreateRow(4).CreateCell(11)
         cel.SetCellValue("=")
         NormalTextFontL(wb, cel)
 
@@ -141,7 +141,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(4).CreateCell(17)
+        cel = sheet2.GetOrCreateRow(4).CreateCell(17)
         cel.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
         NormalTextFontL(wb, cel)
 
@@ -150,7 +150,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(5).CreateCell(1)
+        cel = sheet2.GetOrCreateRow(5).CreateCell(1)
         cel.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cel)
 
@@ -159,7 +159,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(5).CreateCell(11)
+        cel = sheet2.GetOrCreateRow(5).CreateCell(11)
         cel.SetCellValue("=")
         NormalTextFontL(wb, cel)
 
@@ -169,7 +169,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet2, 5, 12, 5, 16)
-        cel = sheet2.CreateRow(5).CreateCell(12)
+        cel = sheet2.GetOrCreateRow(5).CreateCell(12)
         cel.SetCellValue(GlobVar_frm09.dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontL(wb, cel)
 
@@ -178,7 +178,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(5).CreateCell(17)
+        cel = sheet2.GetOrCreateRow(5).CreateCell(17)
         cel.SetCellValue(GlobVar_frm09.dMATUNITWEIGHT(LayerNo - 1))
         ' iUNITS 1 selects the SI label, and any other value gives the US customary one.
         If GlobVar_frm02.iUNITS = 1 Then
@@ -193,7 +193,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(7).CreateCell(1)
+        cel = sheet2.GetOrCreateRow(7).CreateCell(1)
         cel.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, cel)
 
@@ -202,7 +202,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(8).CreateCell(1)
+        cel = sheet2.GetOrCreateRow(8).CreateCell(1)
         cel.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, cel)
 
@@ -211,7 +211,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(9).CreateCell(2)
+        cel = sheet2.GetOrCreateRow(9).CreateCell(2)
         cel.SetCellValue("Input level 1")
         SubSubHeadingFont(wb, cel)
 
@@ -220,7 +220,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(11).CreateCell(2)
+        cel = sheet2.GetOrCreateRow(11).CreateCell(2)
         cel.SetCellValue("Conventional PEN Grade")
         BoldUnTextFontL(wb, cel)
 
@@ -229,7 +229,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(12).CreateCell(2)
+        cel = sheet2.GetOrCreateRow(12).CreateCell(2)
         cel.SetCellValue("Grade")
         NormalTextFontL(wb, cel)
 
@@ -238,7 +238,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cel = sheet2.CreateRow(12).CreateCell(11)
+        cel = sheet2.GetOrCreateRow(12).CreateCell(11)
         cel.SetCellValue(":")
         NormalTextFontL(wb, cel)
 
@@ -248,7 +248,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet2, 12, 12, 12, 16)
-        cel = sheet2.CreateRow(12).CreateCell(12)
+        cel = sheet2.GetOrCreateRow(12).CreateCell(12)
         cel.SetCellValue(GlobVar_frm10.sPENG(MatNo - 1))
         NormalTextFontL(wb, cel)
 
@@ -260,7 +260,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' The A,VTS table starts at row 16 with its title. A is on row 17 and VTS on row 18, with
         ' labels in columns 2 to 6 and values in columns 7 to 11.
         Dim ii As Integer = 16
-        cel = sheet2.CreateRow(ii).CreateCell(2)
+        cel = sheet2.GetOrCreateRow(ii).CreateCell(2)
         cel.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, cel)
         ii = ii + 1

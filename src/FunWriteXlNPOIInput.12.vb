@@ -54,13 +54,13 @@ Partial Public Class FunWriteXlNPOIInput
         ' height of 15 pt.
         For m1 = 0 To 60
             For m2 = 0 To 60
-                xlWorkSheet.CreateRow(m1).CreateCell(m2)
-                xlWorkSheet.CreateRow(m1).HeightInPoints = 15
+                xlWorkSheet.GetOrCreateRow(m1).CreateCell(m2)
+                xlWorkSheet.GetOrCreateRow(m1).HeightInPoints = 15
             Next
         Next
         ' Row 1 is raised to 18 pt after the loop so the main heading fits. Moving this above the
         ' loop would let the loop reset it to 15 pt.
-        xlWorkSheet.CreateRow(1).HeightInPoints = 18
+        xlWorkSheet.GetOrCreateRow(1).HeightInPoints = 18
 
 
         ' Widths are in 1/256 of a character: 512 is 2 characters and 717 is about 2.8. Narrow
@@ -79,35 +79,35 @@ Partial Public Class FunWriteXlNPOIInput
         If iCANCELBG = 1000 Then GoTo FunEXIT
 
         'Pavement Layer Properties
-        xlCell = xlWorkSheet.CreateRow(1).CreateCell(1)
+        xlCell = xlWorkSheet.GetOrCreateRow(1).CreateCell(1)
         xlCell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, xlCell)
 
 
         ''Type of Material
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(3).CreateCell(1)
+        xlCell = xlWorkSheet.GetOrCreateRow(3).CreateCell(1)
         xlCell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(3).CreateCell(11)
+        xlCell = xlWorkSheet.GetOrCreateRow(3).CreateCell(11)
         xlCell.SetCellValue(":")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(3).CreateCell(12)
+        xlCell = xlWorkSheet.GetOrCreateRow(3).CreateCell(12)
         xlCell.SetCellValue("Viscoelastic Material - Witzcak Materials")
         NormalTextFontL(wb, xlCell)
 
         ''Layer Thickness
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(4).CreateCell(1)
+        xlCell = xlWorkSheet.GetOrCreateRow(4).CreateCell(1)
         xlCell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(4).CreateCell(11)
+        xlCell = xlWorkSheet.GetOrCreateRow(4).CreateCell(11)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
@@ -120,31 +120,31 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(4).CreateCell(17)
+        xlCell = xlWorkSheet.GetOrCreateRow(4).CreateCell(17)
         xlCell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, xlCell)
 
 
         'Unit Weight
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(5).CreateCell(1)
+        xlCell = xlWorkSheet.GetOrCreateRow(5).CreateCell(1)
         xlCell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(5).CreateCell(11)
+        xlCell = xlWorkSheet.GetOrCreateRow(5).CreateCell(11)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 5, 12, 5, 16)
-        xlCell = xlWorkSheet.CreateRow(5).CreateCell(12)
+        xlCell = xlWorkSheet.GetOrCreateRow(5).CreateCell(12)
         xlCell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(5).CreateCell(17)
+        xlCell = xlWorkSheet.GetOrCreateRow(5).CreateCell(17)
         xlCell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         ' Only iUNITS = 1 gives SI units. Any other value shows lb/in³.
         If iUNITS = 1 Then
@@ -158,164 +158,164 @@ Partial Public Class FunWriteXlNPOIInput
 
         ''Material Properties Heading
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(7).CreateCell(1)
+        xlCell = xlWorkSheet.GetOrCreateRow(7).CreateCell(1)
         xlCell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, xlCell)
 
 
         'Asphalt Mix Properties
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(8).CreateCell(1)
+        xlCell = xlWorkSheet.GetOrCreateRow(8).CreateCell(1)
         xlCell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, xlCell)
 
         'Aggregate Gradation
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(9).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(9).CreateCell(2)
         xlCell.SetCellValue("Aggregate Gradation")
         SubSubHeadingFont(wb, xlCell)
 
         'AggPr Cum % 3/4 In
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(10).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(10).CreateCell(2)
         xlCell.SetCellValue("Cum % retained 3/4 inch sieve")
         NormalTextFontL(wb, xlCell)
 
         'AggPr %3/4 IN
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(10).CreateCell(13)
+        xlCell = xlWorkSheet.GetOrCreateRow(10).CreateCell(13)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 10, 14, 10, 15)
-        xlCell = xlWorkSheet.CreateRow(10).CreateCell(14)
+        xlCell = xlWorkSheet.GetOrCreateRow(10).CreateCell(14)
         ' CStr writes the gradation and volumetric values as text, not as numeric cells.
         xlCell.SetCellValue(CStr(dASPWMAGG34(MatNo - 1)))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(10).CreateCell(16)
+        xlCell = xlWorkSheet.GetOrCreateRow(10).CreateCell(16)
         xlCell.SetCellValue("%")
         NormalTextFontL(wb, xlCell)
 
 
         'AggPr Cum % retained 3/8 In
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(11).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(11).CreateCell(2)
         xlCell.SetCellValue("Cum % retained 3/8 inch sieve")
         NormalTextFontL(wb, xlCell)
 
         'AggPr %3/8 IN
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(11).CreateCell(13)
+        xlCell = xlWorkSheet.GetOrCreateRow(11).CreateCell(13)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 11, 14, 11, 15)
-        xlCell = xlWorkSheet.CreateRow(11).CreateCell(14)
+        xlCell = xlWorkSheet.GetOrCreateRow(11).CreateCell(14)
         xlCell.SetCellValue(CStr(dASPWMAGG38(MatNo - 1)))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(11).CreateCell(16)
+        xlCell = xlWorkSheet.GetOrCreateRow(11).CreateCell(16)
         xlCell.SetCellValue("%")
         NormalTextFontL(wb, xlCell)
 
         'AggPr Cum % retained #4 sieve
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(12).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(12).CreateCell(2)
         xlCell.SetCellValue("Cum % retained #4 sieve")
         NormalTextFontL(wb, xlCell)
 
         'AggPr %#4
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(12).CreateCell(13)
+        xlCell = xlWorkSheet.GetOrCreateRow(12).CreateCell(13)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 12, 14, 12, 15)
-        xlCell = xlWorkSheet.CreateRow(12).CreateCell(14)
+        xlCell = xlWorkSheet.GetOrCreateRow(12).CreateCell(14)
         xlCell.SetCellValue(CStr(dASPWMAGG4(MatNo - 1)))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(12).CreateCell(16)
+        xlCell = xlWorkSheet.GetOrCreateRow(12).CreateCell(16)
         xlCell.SetCellValue("%")
         NormalTextFontL(wb, xlCell)
 
         'AggPr Cum % # 200 sieve
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(13).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(13).CreateCell(2)
         xlCell.SetCellValue(" % passing #200 sieve")
         NormalTextFontL(wb, xlCell)
 
         'AggPr %#200
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(13).CreateCell(13)
+        xlCell = xlWorkSheet.GetOrCreateRow(13).CreateCell(13)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 13, 14, 13, 15)
-        xlCell = xlWorkSheet.CreateRow(13).CreateCell(14)
+        xlCell = xlWorkSheet.GetOrCreateRow(13).CreateCell(14)
         xlCell.SetCellValue(CStr(dASPWMAGG200(MatNo - 1)))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(13).CreateCell(16)
+        xlCell = xlWorkSheet.GetOrCreateRow(13).CreateCell(16)
         xlCell.SetCellValue("%")
         NormalTextFontL(wb, xlCell)
 
         'Volumetric Properties
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(15).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(15).CreateCell(2)
         xlCell.SetCellValue(" Volumetric Properties")
         SubSubHeadingFont(wb, xlCell)
 
         'Effective Binder Content (by Vol)
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(16).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(16).CreateCell(2)
         xlCell.SetCellValue("Effective Binder Content (by Vol)")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(16).CreateCell(13)
+        xlCell = xlWorkSheet.GetOrCreateRow(16).CreateCell(13)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 16, 14, 16, 15)
-        xlCell = xlWorkSheet.CreateRow(16).CreateCell(14)
+        xlCell = xlWorkSheet.GetOrCreateRow(16).CreateCell(14)
         xlCell.SetCellValue(CStr(dASPWMVPVBEFF(MatNo - 1)))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(16).CreateCell(16)
+        xlCell = xlWorkSheet.GetOrCreateRow(16).CreateCell(16)
         xlCell.SetCellValue("%")
         NormalTextFontL(wb, xlCell)
 
         'Air Voids
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(17).CreateCell(2)
+        xlCell = xlWorkSheet.GetOrCreateRow(17).CreateCell(2)
         xlCell.SetCellValue("Air Voids")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(17).CreateCell(13)
+        xlCell = xlWorkSheet.GetOrCreateRow(17).CreateCell(13)
         xlCell.SetCellValue("=")
         NormalTextFontL(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
         NMergeCellsCAlign(xlWorkSheet, 17, 14, 17, 15)
-        xlCell = xlWorkSheet.CreateRow(17).CreateCell(14)
+        xlCell = xlWorkSheet.GetOrCreateRow(17).CreateCell(14)
         xlCell.SetCellValue(CStr(dASPWMVPVA(MatNo - 1)))
         NormalTextFontC(wb, xlCell)
 
         If iCANCELBG = 1000 Then GoTo FunEXIT
-        xlCell = xlWorkSheet.CreateRow(17).CreateCell(16)
+        xlCell = xlWorkSheet.GetOrCreateRow(17).CreateCell(16)
         xlCell.SetCellValue("%")
         NormalTextFontL(wb, xlCell)
 
@@ -330,17 +330,17 @@ Partial Public Class FunWriteXlNPOIInput
         ' a frequency table. Any other value writes no Poisson block.
         If iASPDTPOISSTYPE(MatNo - 1) = 0 Then 'Constant Poisson's ratio
 
-            xlCell = xlWorkSheet.CreateRow(CX + 2).CreateCell(1)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 2).CreateCell(1)
             xlCell.SetCellValue("Poisson's Ratio")
             SubSubHeadingFont(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 3).CreateCell(2)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 3).CreateCell(2)
             xlCell.SetCellValue("Constant Poisson's Ratio")
             NormalTextFontL(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 3).CreateCell(11)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 3).CreateCell(11)
             xlCell.SetCellValue("=")
             NormalTextFontL(wb, xlCell)
 
@@ -354,17 +354,17 @@ Partial Public Class FunWriteXlNPOIInput
 
         ElseIf iASPDTPOISSTYPE(MatNo - 1) = 1 Then 'Constant Poisson's Ratio from model  
 
-            xlCell = xlWorkSheet.CreateRow(CX + 2).CreateCell(1)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 2).CreateCell(1)
             xlCell.SetCellValue("Poisson's Ratio from Model")
             SubSubHeadingFont(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 3).CreateCell(2)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 3).CreateCell(2)
             xlCell.SetCellValue("a")
             NormalTextFontR(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 3).CreateCell(11)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 3).CreateCell(11)
             xlCell.SetCellValue("=")
             NormalTextFontL(wb, xlCell)
 
@@ -375,29 +375,29 @@ Partial Public Class FunWriteXlNPOIInput
             NormalTextFontC(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 4).CreateCell(2)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 4).CreateCell(2)
             xlCell.SetCellValue("b")
             NormalTextFontL(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 4).CreateCell(11)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 4).CreateCell(11)
             xlCell.SetCellValue("=")
             NormalTextFontL(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
             NMergeCellsLAlign(xlWorkSheet, CX + 4, 12, CX + 4, 16)
-            xlCell = xlWorkSheet.CreateRow(CX + 4).CreateCell(12)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 4).CreateCell(12)
             xlCell.SetCellValue(dASPWMMODELPOISSb(MatNo - 1))
             NormalTextFontC(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
 
-            xlCell = xlWorkSheet.CreateRow(CX + 5).CreateCell(2)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 5).CreateCell(2)
             xlCell.SetCellValue("Poisson's Ratio")
             NormalTextFontL(wb, xlCell)
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
-            xlCell = xlWorkSheet.CreateRow(CX + 5).CreateCell(11)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 5).CreateCell(11)
             xlCell.SetCellValue("=")
             NormalTextFontL(wb, xlCell)
 
@@ -412,7 +412,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ElseIf iASPDTPOISSTYPE(MatNo - 1) = 2 Then
 
-            xlCell = xlWorkSheet.CreateRow(CX + 2).CreateCell(1)
+            xlCell = xlWorkSheet.GetOrCreateRow(CX + 2).CreateCell(1)
             xlCell.SetCellValue("Poisson's Ratio Vs frequency")
             SubSubHeadingFont(wb, xlCell)
 

@@ -63,13 +63,13 @@ Partial Public Class FunWriteXlNPOIInput
             ' Rows 0 to 60 get a 15-point height before any content is written. Row 1 is then
             ' raised to 18 points for the main heading.
             For ic = 0 To 60
-                currentSheet.CreateRow(ir).CreateCell(ic)
-                currentSheet.CreateRow(ir).HeightInPoints = 15
+                currentSheet.GetOrCreateRow(ir).CreateCell(ic)
+                currentSheet.GetOrCreateRow(ir).HeightInPoints = 15
             Next
         Next
 
         ' Give some header rows
-        currentSheet.CreateRow(1).HeightInPoints = 18
+        currentSheet.GetOrCreateRow(1).HeightInPoints = 18
 
         ' Column widths are in 1/256 of a character width. 512 makes the left gutter 2 characters
         ' wide, and 717 makes the 50 grid columns about 2.8 characters each. Merged ranges of
@@ -82,7 +82,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(1).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(1)
         currentCell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, currentCell)
 
@@ -90,19 +90,19 @@ Partial Public Class FunWriteXlNPOIInput
 
         'Material Type ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
-        currentCell = currentSheet.CreateRow(3).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(3).CreateCell(1)
         currentCell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(3).CreateCell(11)
+        currentCell = currentSheet.GetOrCreateRow(3).CreateCell(11)
         currentCell.SetCellValue(":")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(3).CreateCell(12)
+        currentCell = currentSheet.GetOrCreateRow(3).CreateCell(12)
         currentCell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, currentCell)
 
@@ -110,20 +110,20 @@ Partial Public Class FunWriteXlNPOIInput
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(4).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(1)
         currentCell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(4).CreateCell(11)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(11)
         currentCell.SetCellValue("=")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
         NMergeCellsCAlign(currentSheet, 4, 12, 4, 16)
-        currentCell = currentSheet.CreateRow(4).CreateCell(12)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(12)
         ' Thickness is indexed by layer, while binder data and A/VTS further down are indexed by
         ' material.
         currentCell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
@@ -131,31 +131,31 @@ Partial Public Class FunWriteXlNPOIInput
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(4).CreateCell(17)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(17)
         currentCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(5).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(1)
         currentCell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(5).CreateCell(11)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(11)
         currentCell.SetCellValue("=")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
         NMergeCellsCAlign(currentSheet, 5, 12, 5, 16)
-        currentCell = currentSheet.CreateRow(5).CreateCell(12)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(12)
         currentCell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, currentCell)
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(5).CreateCell(17)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(17)
         ' iUNITS = 1 selects the SI label. Any other value gives the US customary label.
         If iUNITS = 1 Then
             currentCell.SetCellValue("kN/m³")
@@ -168,25 +168,25 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' Other Input Vales
 
-        currentCell = currentSheet.CreateRow(7).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(7).CreateCell(1)
         currentCell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(8).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(8).CreateCell(1)
         currentCell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(9).CreateCell(2)
+        currentCell = currentSheet.GetOrCreateRow(9).CreateCell(2)
         currentCell.SetCellValue("Input level 1")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(11).CreateCell(2)
+        currentCell = currentSheet.GetOrCreateRow(11).CreateCell(2)
         currentCell.SetCellValue("Superpave Binder Test Data")
         BoldUnTextFontL(wb, currentCell)
 
@@ -230,7 +230,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' heading lands on row 16.
         RowIndex = 13 + iASPWMSUPERTNOTEMP(MatNo - 1) + 3
 
-        currentCell = currentSheet.CreateRow(RowIndex).CreateCell(2)
+        currentCell = currentSheet.GetOrCreateRow(RowIndex).CreateCell(2)
         currentCell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, currentCell)
 
@@ -255,15 +255,15 @@ Partial Public Class FunWriteXlNPOIInput
         OutLineBorder(currentSheet, 0, 0, 46, 32)
 
         NMergeCellsCAlign(currentSheet, 1, 15, 1, 16)
-        currentCell = currentSheet.CreateRow(1).CreateCell(15)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(15)
         currentCell.SetCellValue("")
-        currentCell = currentSheet.CreateRow(1).CreateCell(16)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(16)
         currentCell.SetCellValue("")
 
         NMergeCellsCAlign(currentSheet, 1, 17, 1, 18)
-        currentCell = currentSheet.CreateRow(1).CreateCell(17)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(17)
         currentCell.SetCellValue("")
-        currentCell = currentSheet.CreateRow(1).CreateCell(18)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(18)
         currentCell.SetCellValue("")
 
         Exit Sub
@@ -309,13 +309,13 @@ CANCEL_Renamed:
 
         For ir = 0 To 60
             For ic = 0 To 60
-                currentSheet.CreateRow(ir).CreateCell(ic)
-                currentSheet.CreateRow(ir).HeightInPoints = 15
+                currentSheet.GetOrCreateRow(ir).CreateCell(ic)
+                currentSheet.GetOrCreateRow(ir).HeightInPoints = 15
             Next
         Next
 
         ' Give some header rows
-        currentSheet.CreateRow(1).HeightInPoints = 18
+        currentSheet.GetOrCreateRow(1).HeightInPoints = 18
 
         currentSheet.SetColumnWidth(0, 512)
 
@@ -325,7 +325,7 @@ CANCEL_Renamed:
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(1).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(1)
         currentCell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, currentCell)
 
@@ -333,19 +333,19 @@ CANCEL_Renamed:
 
         'Material Type ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
-        currentCell = currentSheet.CreateRow(3).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(3).CreateCell(1)
         currentCell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(3).CreateCell(11)
+        currentCell = currentSheet.GetOrCreateRow(3).CreateCell(11)
         currentCell.SetCellValue(":")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(3).CreateCell(12)
+        currentCell = currentSheet.GetOrCreateRow(3).CreateCell(12)
         currentCell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, currentCell)
 
@@ -353,50 +353,50 @@ CANCEL_Renamed:
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(4).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(1)
         currentCell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(4).CreateCell(11)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(11)
         currentCell.SetCellValue("=")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
         NMergeCellsCAlign(currentSheet, 4, 12, 4, 16)
-        currentCell = currentSheet.CreateRow(4).CreateCell(12)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(12)
         currentCell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
         NormalTextFontC(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(4).CreateCell(17)
+        currentCell = currentSheet.GetOrCreateRow(4).CreateCell(17)
         currentCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(5).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(1)
         currentCell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(5).CreateCell(11)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(11)
         currentCell.SetCellValue("=")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
         NMergeCellsCAlign(currentSheet, 5, 12, 5, 16)
-        currentCell = currentSheet.CreateRow(5).CreateCell(12)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(12)
         currentCell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, currentCell)
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(5).CreateCell(17)
+        currentCell = currentSheet.GetOrCreateRow(5).CreateCell(17)
         currentCell.SetCellValue(CStr(dMATUNITWEIGHT(LayerNo - 1)))
         If iUNITS = 1 Then
             currentCell.SetCellValue("kN/m³")
@@ -409,25 +409,25 @@ CANCEL_Renamed:
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(7).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(7).CreateCell(1)
         currentCell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(8).CreateCell(1)
+        currentCell = currentSheet.GetOrCreateRow(8).CreateCell(1)
         currentCell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(9).CreateCell(2)
+        currentCell = currentSheet.GetOrCreateRow(9).CreateCell(2)
         currentCell.SetCellValue("Input level 1")
         NormalTextFontL(wb, currentCell)
 
         If iCANCELBG = 1000 Then GoTo CANCEL_Renamed
 
-        currentCell = currentSheet.CreateRow(11).CreateCell(2)
+        currentCell = currentSheet.GetOrCreateRow(11).CreateCell(2)
         currentCell.SetCellValue("Conventional Bineder Test Data")
         SubHeadingFont(wb, currentCell)
 
@@ -523,7 +523,7 @@ CANCEL_Renamed:
         ' on row 23, A on row 24 and VTS on row 25.
         RowIndex = 23
 
-        currentCell = currentSheet.CreateRow(RowIndex).CreateCell(2)
+        currentCell = currentSheet.GetOrCreateRow(RowIndex).CreateCell(2)
         currentCell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, currentCell)
 
@@ -546,15 +546,15 @@ CANCEL_Renamed:
         OutLineBorder(currentSheet, 0, 0, 46, 32)
 
         NMergeCellsCAlign(currentSheet, 1, 15, 1, 16)
-        currentCell = currentSheet.CreateRow(1).CreateCell(15)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(15)
         currentCell.SetCellValue("")
-        currentCell = currentSheet.CreateRow(1).CreateCell(16)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(16)
         currentCell.SetCellValue("")
 
         NMergeCellsCAlign(currentSheet, 1, 17, 1, 18)
-        currentCell = currentSheet.CreateRow(1).CreateCell(17)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(17)
         currentCell.SetCellValue("")
-        currentCell = currentSheet.CreateRow(1).CreateCell(18)
+        currentCell = currentSheet.GetOrCreateRow(1).CreateCell(18)
         currentCell.SetCellValue("")
 
         Exit Sub

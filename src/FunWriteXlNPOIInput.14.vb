@@ -50,15 +50,15 @@ Partial Public Class FunWriteXlNPOIInput
         For i As Integer = 0 To 60
 
             For j As Integer = 0 To 60
-                sheet(1).CreateRow(i).CreateCell(j)
+                sheet(1).GetOrCreateRow(i).CreateCell(j)
 
-                sheet(1).CreateRow(i).HeightInPoints = 15
+                sheet(1).GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
         ' Must run after the loop, because the loop sets row 1 back to 15 pt. The heading row
         ' needs 18 pt.
-        sheet(1).CreateRow(1).HeightInPoints = 18
+        sheet(1).GetOrCreateRow(1).HeightInPoints = 18
         ' Widths are in 1/256 of a character: 512 is 2 characters for the narrow margin column,
         ' and 717 is about 2.8 characters for columns 1 to 50. All labels and values are placed on
         ' this narrow grid and spread across merged ranges.
@@ -71,28 +71,28 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(1).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(3).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(3).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(3).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -100,7 +100,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(4).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(1)
         cell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -108,7 +108,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(4).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -117,7 +117,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(sheet(1), 4, 12, 4, 16)
-        cell = sheet(1).CreateRow(4).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(12)
         ' Thickness and unit weight are indexed by layer, not by material.
         cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
         NormalTextFontC(wb, cell)
@@ -126,7 +126,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(4).CreateCell(17)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(17)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -134,7 +134,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(5).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(1)
         cell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -142,7 +142,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(5).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -151,7 +151,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(sheet(1), 5, 12, 5, 16)
-        cell = sheet(1).CreateRow(5).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(12)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then
@@ -159,7 +159,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(5).CreateCell(17)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(17)
         ' Only iUNITS = 1 gives SI units; any other value is labelled lb/in³.
         If iUNITS = 1 Then
             cell.SetCellValue("kN/m³")
@@ -171,7 +171,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(7).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then
@@ -179,7 +179,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(8).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(8).CreateCell(1)
         cell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then
@@ -187,7 +187,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(9).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(9).CreateCell(2)
         cell.SetCellValue("Input level 1")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -195,7 +195,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(11).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(11).CreateCell(2)
         cell.SetCellValue("Superpave Binder Grade")
         BoldUnTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -203,7 +203,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(12).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(12).CreateCell(2)
         cell.SetCellValue("Highest Temperature")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -211,7 +211,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(12).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -239,7 +239,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(13).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(13).CreateCell(2)
         cell.SetCellValue("Lowest Temperature")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -247,7 +247,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(13).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(13).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -265,7 +265,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(sheet(1), 13, 17, 13, 18)
-        cell = sheet(1).CreateRow(13).CreateCell(17)
+        cell = sheet(1).GetOrCreateRow(13).CreateCell(17)
         cell.SetCellValue("°C")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -273,7 +273,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(14).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(14).CreateCell(2)
         cell.SetCellValue("Superpave Binder Grade")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -281,7 +281,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(14).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(14).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -304,7 +304,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' row 18. Labels span columns 2 to 6 and values span columns 7 to 11.
         Dim cRows As Integer = 16
 
-        cell = sheet(1).CreateRow(cRows).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(cRows).CreateCell(2)
         cell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, cell)
         cRows = cRows + 1
@@ -336,14 +336,14 @@ Partial Public Class FunWriteXlNPOIInput
         ' Merges row 1, columns 15-16 and 17-18, and sets their cells to empty strings so both
         ' merged ranges show nothing.
         NMergeCellsCAlign(sheet(1), 1, 15, 1, 16)
-        cell = sheet(1).CreateRow(1).CreateCell(15)
+        cell = sheet(1).GetOrCreateRow(1).CreateCell(15)
         cell.SetCellValue("")
-        cell = sheet(1).CreateRow(1).CreateCell(16)
+        cell = sheet(1).GetOrCreateRow(1).CreateCell(16)
         cell.SetCellValue("")
         NMergeCellsCAlign(sheet(1), 1, 17, 1, 18)
-        cell = sheet(1).CreateRow(1).CreateCell(17)
+        cell = sheet(1).GetOrCreateRow(1).CreateCell(17)
         cell.SetCellValue("")
-        cell = sheet(1).CreateRow(1).CreateCell(18)
+        cell = sheet(1).GetOrCreateRow(1).CreateCell(18)
         cell.SetCellValue("")
 
     End Sub
@@ -383,14 +383,14 @@ Partial Public Class FunWriteXlNPOIInput
         For i As Integer = 0 To 60
 
             For j As Integer = 0 To 60
-                sheet(1).CreateRow(i).CreateCell(j)
+                sheet(1).GetOrCreateRow(i).CreateCell(j)
 
-                sheet(1).CreateRow(i).HeightInPoints = 15
+                sheet(1).GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
         ' Must follow the pre-fill loop, which sets every row to 15 pt.
-        sheet(1).CreateRow(1).HeightInPoints = 18
+        sheet(1).GetOrCreateRow(1).HeightInPoints = 18
         sheet(1).SetColumnWidth(0, 512)
         For i As Integer = 1 To 50
             sheet(1).SetColumnWidth(i, 717)
@@ -400,28 +400,28 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(1).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(3).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(3).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(3).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -429,7 +429,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(4).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(1)
         cell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -437,7 +437,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(4).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -446,7 +446,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(sheet(1), 4, 12, 4, 16)
-        cell = sheet(1).CreateRow(4).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(12)
         ' Layer-indexed like unit weight; grade, A and VTS below use MatNo.
         cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
         NormalTextFontC(wb, cell)
@@ -455,7 +455,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(4).CreateCell(17)
+        cell = sheet(1).GetOrCreateRow(4).CreateCell(17)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -463,7 +463,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(5).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(1)
         cell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -471,7 +471,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(5).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -480,7 +480,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(sheet(1), 5, 12, 5, 16)
-        cell = sheet(1).CreateRow(5).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(12)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then
@@ -488,7 +488,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(5).CreateCell(17)
+        cell = sheet(1).GetOrCreateRow(5).CreateCell(17)
         ' Any iUNITS value other than 1 is labelled in imperial units.
         If iUNITS = 1 Then
             cell.SetCellValue("kN/m³")
@@ -500,7 +500,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet(1).CreateRow(7).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then
@@ -508,7 +508,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(8).CreateCell(1)
+        cell = sheet(1).GetOrCreateRow(8).CreateCell(1)
         cell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then
@@ -516,7 +516,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(9).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(9).CreateCell(2)
         cell.SetCellValue("Input level 1")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -524,7 +524,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(11).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(11).CreateCell(2)
         cell.SetCellValue("Conventional AC Grade")
         BoldUnTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -532,7 +532,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(12).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(12).CreateCell(2)
         cell.SetCellValue("Grade")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -540,7 +540,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet(1).CreateRow(12).CreateCell(11)
+        cell = sheet(1).GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then
@@ -549,7 +549,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(sheet(1), 12, 12, 12, 16)
-        cell = sheet(1).CreateRow(12).CreateCell(12)
+        cell = sheet(1).GetOrCreateRow(12).CreateCell(12)
         ' The grade is written as stored in sWMCONVBG, with no unit cell beside it.
         cell.SetCellValue(sWMCONVBG(MatNo - 1))
         NormalTextFontC(wb, cell)
@@ -561,7 +561,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' Rows 13 to 15 stay empty here, so the A/VTS table starts on row 16 in both layouts.
         Dim cRows As Integer = 16
 
-        cell = sheet(1).CreateRow(cRows).CreateCell(2)
+        cell = sheet(1).GetOrCreateRow(cRows).CreateCell(2)
         cell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, cell)
         cRows = cRows + 1

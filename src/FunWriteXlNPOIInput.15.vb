@@ -57,13 +57,13 @@ Partial Public Class FunWriteXlNPOIInput
         ' calls rely on this grid.
         For i = 0 To 60
             For j = 0 To 60
-                sheet1.CreateRow(i).CreateCell(j)
-                sheet1.CreateRow(i).HeightInPoints = 15
+                sheet1.GetOrCreateRow(i).CreateCell(j)
+                sheet1.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
         'set row header height
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
 
 
         ' Column widths are in 1/256 of a character, so column 0 is 256 * 2 = 512, two characters
@@ -83,7 +83,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet1.CreateRow(1).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cell)
 
@@ -91,7 +91,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(3).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cell)
 
@@ -99,7 +99,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(3).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -107,7 +107,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(3).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, cell)
 
@@ -115,7 +115,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(4).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(1)
         cell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cell)
 
@@ -123,7 +123,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(4).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -140,7 +140,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(4).CreateCell(17)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(17)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, cell)
 
@@ -148,7 +148,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(5).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(1)
         cell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cell)
 
@@ -156,7 +156,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(5).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -165,7 +165,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 5, 12, 5, 16)
-        cell = sheet1.CreateRow(5).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(12)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontL(wb, cell)
 
@@ -173,7 +173,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(5).CreateCell(17)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(17)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         ' iUNITS = 1 selects kN/m³ and every other value prints lb/in³; ChrW(179) is the
         ' superscript three.
@@ -188,7 +188,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(7).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, cell)
 
@@ -196,7 +196,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(8).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(8).CreateCell(1)
         cell.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, cell)
 
@@ -204,7 +204,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(9).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(9).CreateCell(2)
         cell.SetCellValue("Input level 1")
         SubSubHeadingFont(wb, cell)
 
@@ -212,7 +212,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(11).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(11).CreateCell(2)
         cell.SetCellValue("Conventional PEN Grade")
         BoldUnTextFontL(wb, cell)
 
@@ -220,7 +220,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(12).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(2)
         cell.SetCellValue("Grade")
         NormalTextFontL(wb, cell)
 
@@ -228,7 +228,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(12).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -237,7 +237,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 12, 12, 12, 16)
-        cell = sheet1.CreateRow(12).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(12)
         ' The grade text comes from the material number, not the layer number.
         cell.SetCellValue(sWMPENG(MatNo - 1))
         NormalTextFontL(wb, cell)
@@ -251,7 +251,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' rows 17 to 18, columns 2 to 11. No cancel check runs from here to the end, so once this
         ' block starts the sheet is finished.
         iRow = 16
-        cell = sheet1.CreateRow(iRow).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(iRow).CreateCell(2)
         cell.SetCellValue("A,VTS")
         BoldUnTextFontL(wb, cell)
 
@@ -314,14 +314,14 @@ Partial Public Class FunWriteXlNPOIInput
         End If
         For i = 0 To 60
             For j = 0 To 60
-                sheet1.CreateRow(i).CreateCell(j)
-                sheet1.CreateRow(i).HeightInPoints = 15
+                sheet1.GetOrCreateRow(i).CreateCell(j)
+                sheet1.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
         ' Row 1 holds the main heading, so it is raised to 18 points after the loop set every row
         ' to 15.
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
 
 
         sheet1.SetColumnWidth(0, 256 * 2)
@@ -335,7 +335,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        cell = sheet1.CreateRow(1).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
         MainHeadingFont(wb, cell)
 
@@ -343,7 +343,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(3).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, cell)
 
@@ -351,7 +351,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(3).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
@@ -359,7 +359,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(3).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("Unbound Material")
         NormalTextFontL(wb, cell)
 
@@ -367,7 +367,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(4).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(1)
         cell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, cell)
 
@@ -375,7 +375,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(4).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -384,7 +384,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 4, 12, 4, 16)
-        cell = sheet1.CreateRow(4).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(12)
         cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
         NormalTextFontC(wb, cell)
 
@@ -392,7 +392,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(4).CreateCell(17)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(17)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, cell)
 
@@ -400,7 +400,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(5).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(1)
         cell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, cell)
 
@@ -408,7 +408,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(5).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -417,7 +417,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 5, 12, 5, 16)
-        cell = sheet1.CreateRow(5).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(12)
         cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, cell)
 
@@ -425,7 +425,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(5).CreateCell(17)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(17)
         ' Same unit rule as the asphalt sheet: only iUNITS = 1 gives kN/m³.
         If (iUNITS = 1) Then
             cell.SetCellValue("kN/m" & ChrW(179))
@@ -438,7 +438,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(7).CreateCell(1)
+        cell = sheet1.GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Linear Elastic Material Properties")
         SubHeadingFont(wb, cell)
 
@@ -446,7 +446,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(8).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(8).CreateCell(2)
         cell.SetCellValue("Standard Material Type")
         NormalTextFontL(wb, cell)
 
@@ -454,7 +454,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(8).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(8).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -463,7 +463,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 8, 12, 8, 16)
-        cell = sheet1.CreateRow(8).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(8).CreateCell(12)
         cell.SetCellValue(sUMATSTTYPE(MatNo - 1))
         NormalTextFontL(wb, cell)
 
@@ -475,7 +475,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' and 2 writes R on row 10 and Young's Modulus on row 11. Any other value writes no
         ' stiffness rows and goes straight to damping on row 12.
         If (iMATEIDENTIFIER(MatNo - 1) = 1) Then
-            cell = sheet1.CreateRow(10).CreateCell(2)
+            cell = sheet1.GetOrCreateRow(10).CreateCell(2)
             cell.SetCellValue("Young's Modulus")
             NormalTextFontL(wb, cell)
 
@@ -483,7 +483,7 @@ Partial Public Class FunWriteXlNPOIInput
                 iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            cell = sheet1.CreateRow(10).CreateCell(11)
+            cell = sheet1.GetOrCreateRow(10).CreateCell(11)
             cell.SetCellValue("=")
             NormalTextFontL(wb, cell)
 
@@ -500,7 +500,7 @@ Partial Public Class FunWriteXlNPOIInput
                 iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            cell = sheet1.CreateRow(10).CreateCell(17)
+            cell = sheet1.GetOrCreateRow(10).CreateCell(17)
             cell.SetCellValue(sSTRESSUNIT)
             NormalTextFontL(wb, cell)
 
@@ -510,7 +510,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
         Else
             If (iMATEIDENTIFIER(MatNo - 1) = 1) Then
-                cell = sheet1.CreateRow(10).CreateCell(2)
+                cell = sheet1.GetOrCreateRow(10).CreateCell(2)
                 cell.SetCellValue("CBR")
                 NormalTextFontL(wb, cell)
 
@@ -518,7 +518,7 @@ Partial Public Class FunWriteXlNPOIInput
                     iCANCELWRITEXLINPUT = 1
                     Exit Sub
                 End If
-                cell = sheet1.CreateRow(10).CreateCell(11)
+                cell = sheet1.GetOrCreateRow(10).CreateCell(11)
                 cell.SetCellValue("=")
                 NormalTextFontL(wb, cell)
 
@@ -527,7 +527,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Exit Sub
                 End If
                 NMergeCellsCAlign(sheet1, 10, 12, 10, 16)
-                cell = sheet1.CreateRow(10).CreateCell(12)
+                cell = sheet1.GetOrCreateRow(10).CreateCell(12)
                 cell.SetCellValue(dUMATCBR(MatNo - 1))
                 NormalTextFontC(wb, cell)
 
@@ -535,7 +535,7 @@ Partial Public Class FunWriteXlNPOIInput
                     iCANCELWRITEXLINPUT = 1
                     Exit Sub
                 End If
-                cell = sheet1.CreateRow(11).CreateCell(2)
+                cell = sheet1.GetOrCreateRow(11).CreateCell(2)
                 cell.SetCellValue("Young's Modulus")
                 NormalTextFontL(wb, cell)
 
@@ -543,7 +543,7 @@ Partial Public Class FunWriteXlNPOIInput
                     iCANCELWRITEXLINPUT = 1
                     Exit Sub
                 End If
-                cell = sheet1.CreateRow(11).CreateCell(11)
+                cell = sheet1.GetOrCreateRow(11).CreateCell(11)
                 cell.SetCellValue("=")
                 NormalTextFontL(wb, cell)
 
@@ -552,7 +552,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Exit Sub
                 End If
                 NMergeCellsCAlign(sheet1, 11, 12, 11, 16)
-                cell = sheet1.CreateRow(11).CreateCell(12)
+                cell = sheet1.GetOrCreateRow(11).CreateCell(12)
                 cell.SetCellValue(dUMATE(MatNo - 1))
                 NormalTextFontL(wb, cell)
 
@@ -560,7 +560,7 @@ Partial Public Class FunWriteXlNPOIInput
                     iCANCELWRITEXLINPUT = 1
                     Exit Sub
                 End If
-                cell = sheet1.CreateRow(11).CreateCell(17)
+                cell = sheet1.GetOrCreateRow(11).CreateCell(17)
                 cell.SetCellValue(sSTRESSUNIT)
                 NormalTextFontL(wb, cell)
 
@@ -570,7 +570,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
             Else
                 If (iMATEIDENTIFIER(MatNo - 1) = 2) Then
-                    cell = sheet1.CreateRow(10).CreateCell(2)
+                    cell = sheet1.GetOrCreateRow(10).CreateCell(2)
                     cell.SetCellValue("R")
                     NormalTextFontL(wb, cell)
 
@@ -578,7 +578,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         Exit Sub
                     End If
-                    cell = sheet1.CreateRow(10).CreateCell(11)
+                    cell = sheet1.GetOrCreateRow(10).CreateCell(11)
                     cell.SetCellValue("=")
                     NormalTextFontL(wb, cell)
 
@@ -587,7 +587,7 @@ Partial Public Class FunWriteXlNPOIInput
                         Exit Sub
                     End If
                     NMergeCellsCAlign(sheet1, 10, 12, 10, 16)
-                    cell = sheet1.CreateRow(10).CreateCell(12)
+                    cell = sheet1.GetOrCreateRow(10).CreateCell(12)
                     ' CStr writes R as text rather than a number, formatted with the current
                     ' culture. The cell therefore shows the user's decimal separator and does not
                     ' take part in Excel arithmetic.
@@ -598,7 +598,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         Exit Sub
                     End If
-                    cell = sheet1.CreateRow(11).CreateCell(2)
+                    cell = sheet1.GetOrCreateRow(11).CreateCell(2)
                     cell.SetCellValue("Young's Modulus")
                     NormalTextFontL(wb, cell)
 
@@ -606,7 +606,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         Exit Sub
                     End If
-                    cell = sheet1.CreateRow(11).CreateCell(11)
+                    cell = sheet1.GetOrCreateRow(11).CreateCell(11)
                     cell.SetCellValue("=")
                     NormalTextFontL(wb, cell)
 
@@ -615,7 +615,7 @@ Partial Public Class FunWriteXlNPOIInput
                         Exit Sub
                     End If
                     NMergeCellsCAlign(sheet1, 11, 12, 11, 16)
-                    cell = sheet1.CreateRow(11).CreateCell(12)
+                    cell = sheet1.GetOrCreateRow(11).CreateCell(12)
                     cell.SetCellValue(CStr(dUMATE(MatNo - 1)))
                     NormalTextFontL(wb, cell)
 
@@ -623,7 +623,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         Exit Sub
                     End If
-                    cell = sheet1.CreateRow(11).CreateCell(17)
+                    cell = sheet1.GetOrCreateRow(11).CreateCell(17)
                     cell.SetCellValue(sSTRESSUNIT)
                     NormalTextFontL(wb, cell)
 
@@ -636,7 +636,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        cell = sheet1.CreateRow(12).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(2)
         cell.SetCellValue("Damping Ratio")
         NormalTextFontL(wb, cell)
 
@@ -644,7 +644,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(12).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -654,7 +654,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 12, 12, 12, 16)
-        cell = sheet1.CreateRow(12).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(12)
         cell.SetCellValue(dUMATDAMP(MatNo - 1))
         NormalTextFontC(wb, cell)
 
@@ -662,7 +662,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(12).CreateCell(17)
+        cell = sheet1.GetOrCreateRow(12).CreateCell(17)
         ' Only the "%" label is added here; dUMATDAMP is printed as stored.
         cell.SetCellValue("%")
         NormalTextFontL(wb, cell)
@@ -672,7 +672,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(13).CreateCell(2)
+        cell = sheet1.GetOrCreateRow(13).CreateCell(2)
         cell.SetCellValue("Constant Poisson's Ratio")
         NormalTextFontL(wb, cell)
 
@@ -680,7 +680,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        cell = sheet1.CreateRow(13).CreateCell(11)
+        cell = sheet1.GetOrCreateRow(13).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -689,7 +689,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(sheet1, 13, 12, 13, 16)
-        cell = sheet1.CreateRow(13).CreateCell(12)
+        cell = sheet1.GetOrCreateRow(13).CreateCell(12)
         ' Poisson's ratio is written as text through CStr, like R, so it follows the current
         ' culture's decimal separator.
         cell.SetCellValue(CStr(dUMATPOISS(MatNo - 1)))

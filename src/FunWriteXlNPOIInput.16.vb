@@ -57,14 +57,14 @@ Partial Public Class FunWriteXlNPOIInput
         Do
             Dim colindex1 As Integer = 0
             Do
-                Dim row1 As HSSFRow = sheet1.CreateRow(rowindex1)
+                Dim row1 As HSSFRow = sheet1.GetOrCreateRow(rowindex1)
                 Dim cell1 As HSSFCell = row1.CreateCell(colindex1)
-                sheet1.CreateRow(rowindex1).HeightInPoints = 15
+                sheet1.GetOrCreateRow(rowindex1).HeightInPoints = 15
                 colindex1 = colindex1 + 1
             Loop Until colindex1 > 60
             rowindex1 = rowindex1 + 1
         Loop Until rowindex1 > 60
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
         ' Widths are in 1/256 of a character. Column 0 is 512, which is 2 characters wide, and
         ' columns 1 to 50 are 717, about 2.8 characters, giving a fine grid that the merged tables
         ' span.
@@ -81,7 +81,7 @@ Partial Public Class FunWriteXlNPOIInput
             Return
         End If
 
-        Dim row011 As HSSFRow = sheet1.CreateRow(1) 'NOTE THAT ONE WORKSHEET IS BROKEN UP INTO SEVERAL PARTS, CANNOT USE HEIGHT VALUE TO INSERT PICTURES. 
+        Dim row011 As HSSFRow = sheet1.GetOrCreateRow(1) 'NOTE THAT ONE WORKSHEET IS BROKEN UP INTO SEVERAL PARTS, CANNOT USE HEIGHT VALUE TO INSERT PICTURES. 
         Dim cell011 As HSSFCell = row011.CreateCell(1)
         cell011.SetCellValue("Individual Response Points - Static")
         MainHeadingFont(wb, cell011)
@@ -223,14 +223,14 @@ Partial Public Class FunWriteXlNPOIInput
         Do
             Dim colindex1 As Integer = 0
             Do
-                Dim row1 As HSSFRow = sheet1.CreateRow(rowindex1)
+                Dim row1 As HSSFRow = sheet1.GetOrCreateRow(rowindex1)
                 Dim cell1 As HSSFCell = row1.CreateCell(colindex1)
-                sheet1.CreateRow(rowindex1).HeightInPoints = 15
+                sheet1.GetOrCreateRow(rowindex1).HeightInPoints = 15
                 colindex1 = colindex1 + 1
             Loop Until colindex1 > 60
             rowindex1 = rowindex1 + 1
         Loop Until rowindex1 > 60
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
         sheet1.SetColumnWidth(0, 512)
 
         Dim ColIndex01 As Integer = 1
@@ -257,7 +257,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' of Array" line and the picture appear at the top of every block, not just once per
             ' sheet.
             If ProcessCountStaticDArray = 0 Then
-                Dim row0011 As HSSFRow = sheet1.CreateRow(1 + RowAddOn01) 'NOTE THAT ONE WORKSHEET IS BROKEN UP INTO SEVERAL PARTS, CANNOT USE HEIGHT VALUE TO INSERT PICTURES. 
+                Dim row0011 As HSSFRow = sheet1.GetOrCreateRow(1 + RowAddOn01) 'NOTE THAT ONE WORKSHEET IS BROKEN UP INTO SEVERAL PARTS, CANNOT USE HEIGHT VALUE TO INSERT PICTURES. 
                 Dim cell0011 As HSSFCell = row0011.CreateCell(1)
                 cell0011.SetCellValue("Data Array Response Points - Static")
                 MainHeadingFont(wb, cell0011)
@@ -266,7 +266,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Return
                 End If
 
-                Dim row012 As HSSFRow = sheet1.CreateRow(3 + RowAddOn01)
+                Dim row012 As HSSFRow = sheet1.GetOrCreateRow(3 + RowAddOn01)
                 Dim cell012 As HSSFCell = row012.CreateCell(1)
                 cell012.SetCellValue("Multiple Points selected using an array format")
                 NormalTextFontL(wb, cell012)
@@ -275,7 +275,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Return
                 End If
 
-                Dim row013 As HSSFRow = sheet1.CreateRow(4 + RowAddOn01)
+                Dim row013 As HSSFRow = sheet1.GetOrCreateRow(4 + RowAddOn01)
                 Dim cell013 As HSSFCell = row013.CreateCell(1)
                 cell013.SetCellValue("No of Array")
                 NormalTextFontL(wb, cell013)
@@ -283,7 +283,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Globvar_frm01.iCANCELWRITEXLINPUT = 1
                     Return
                 End If
-                Dim row014 As HSSFRow = sheet1.CreateRow(4 + RowAddOn01)
+                Dim row014 As HSSFRow = sheet1.GetOrCreateRow(4 + RowAddOn01)
                 Dim cell014 As HSSFCell = row014.CreateCell(6)
                 cell014.SetCellValue("=")
                 NormalTextFontL(wb, cell014)
@@ -296,7 +296,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ' that cell's content is shown. The total number of arrays is repeated at every
                 ' block.
                 NMergeCellsCAlign(sheet1, 4 + RowAddOn01, 7, 4 + RowAddOn01, 9)
-                Dim row015 As HSSFRow = sheet1.CreateRow(4 + RowAddOn01)
+                Dim row015 As HSSFRow = sheet1.GetOrCreateRow(4 + RowAddOn01)
                 Dim cell015 As HSSFCell = row015.CreateCell(7)
                 cell015.SetCellValue(CStr(GlobVar_frm12.iRESSTATICNOOFARRAY))
                 NormalTextFontC(wb, cell015)
@@ -319,7 +319,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            Dim row0101 As HSSFRow = sheet1.CreateRow(6 + RowAddOn01)
+            Dim row0101 As HSSFRow = sheet1.GetOrCreateRow(6 + RowAddOn01)
             Dim cell0101 As HSSFCell = row0101.CreateCell(1)
             cell0101.SetCellValue("Response Data Array No " & CStr(NumStaticDArray + 1))
             SubHeadingFont(wb, cell0101)
@@ -328,7 +328,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0102 As HSSFRow = sheet1.CreateRow(7 + RowAddOn01)
+            Dim row0102 As HSSFRow = sheet1.GetOrCreateRow(7 + RowAddOn01)
             Dim cell0102 As HSSFCell = row0102.CreateCell(1)
             cell0102.SetCellValue(" Location of Data Array")
             SubHeadingFont(wb, cell0102)
@@ -337,7 +337,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0103 As HSSFRow = sheet1.CreateRow(8 + RowAddOn01)
+            Dim row0103 As HSSFRow = sheet1.GetOrCreateRow(8 + RowAddOn01)
             Dim cell0103 As HSSFCell = row0103.CreateCell(2)
             cell0103.SetCellValue("Global Coor of the Local Origin O'")
             SubSubHeadingFont(wb, cell0103)
@@ -346,7 +346,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0104 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01)
+            Dim row0104 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01)
             Dim cell0104 As HSSFCell = row0104.CreateCell(2)
             cell0104.SetCellValue("Ymin")
             NormalTextFontL(wb, cell0104)
@@ -355,7 +355,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0105 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01)
+            Dim row0105 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01)
             Dim cell0105 As HSSFCell = row0105.CreateCell(4)
             cell0105.SetCellValue("=")
             NormalTextFontL(wb, cell0105)
@@ -367,7 +367,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' merged region shows only its top-left cell.
             NMergeCellsCAlign(sheet1, 9 + RowAddOn01 + YIncrement02, 5, 9 + RowAddOn01 + YIncrement02, 7)
 
-            Dim row0106 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01 + YIncrement02)
+            Dim row0106 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0106 As HSSFCell = row0106.CreateCell(5)
             cell0106.SetCellValue(CStr(GlobVar_frm12.dRESSTATICDYMIN(NumStaticDArray)))
             NormalTextFontC(wb, cell0106)
@@ -377,7 +377,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
             NMergeCellsLAlign(sheet1, 9 + RowAddOn01 + YIncrement02, 8, 9 + RowAddOn01 + YIncrement02, 9)
-            Dim row0107 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01 + YIncrement02)
+            Dim row0107 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0107 As HSSFCell = row0107.CreateCell(8)
             cell0107.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, cell0107)
@@ -386,7 +386,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0108 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01 + YIncrement02)
+            Dim row0108 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0108 As HSSFCell = row0108.CreateCell(11)
             cell0108.SetCellValue("Zmin")
             NormalTextFontL(wb, cell0108)
@@ -395,7 +395,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0109 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01 + YIncrement02)
+            Dim row0109 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0109 As HSSFCell = row0109.CreateCell(14)
             cell0109.SetCellValue("=")
             NormalTextFontL(wb, cell0109)
@@ -405,7 +405,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             NMergeCellsLAlign(sheet1, 9 + RowAddOn01 + YIncrement02, 15, 9 + RowAddOn01 + YIncrement02, 17)
 
-            Dim row0110 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01 + YIncrement02)
+            Dim row0110 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0110 As HSSFCell = row0110.CreateCell(15)
             cell0110.SetCellValue(CStr(GlobVar_frm12.dRESSTATICDZMIN(NumStaticDArray)))
             NormalTextFontC(wb, cell0110)
@@ -414,7 +414,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0111 As HSSFRow = sheet1.CreateRow(9 + RowAddOn01 + YIncrement02)
+            Dim row0111 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0111 As HSSFCell = row0111.CreateCell(18)
             cell0111.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, cell0111)
@@ -423,7 +423,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0112 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0112 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0112 As HSSFCell = row0112.CreateCell(2)
             cell0112.SetCellValue("Global Coordinate of the End Point of Response Data Array")
             SubSubHeadingFont(wb, cell0112)
@@ -432,7 +432,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0113 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0113 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0113 As HSSFCell = row0113.CreateCell(2)
             cell0113.SetCellValue("Ymax")
             NormalTextFontL(wb, cell0113)
@@ -441,7 +441,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0114 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0114 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0114 As HSSFCell = row0114.CreateCell(4)
             cell0114.SetCellValue("=")
             NormalTextFontC(wb, cell0114)
@@ -452,7 +452,7 @@ Partial Public Class FunWriteXlNPOIInput
             NMergeCellsLAlign(sheet1, 12 + RowAddOn01 + YIncrement02, 5, 12 + RowAddOn01 + YIncrement02, 7)
 
 
-            Dim row0115 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0115 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0115 As HSSFCell = row0115.CreateCell(5)
             cell0115.SetCellValue(CStr(GlobVar_frm12.dRESSTATICDYMAX(NumStaticDArray)))
             NormalTextFontC(wb, cell0115)
@@ -461,7 +461,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0116 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0116 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0116 As HSSFCell = row0116.CreateCell(8)
             cell0116.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontC(wb, cell0116)
@@ -470,7 +470,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0117 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0117 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0117 As HSSFCell = row0117.CreateCell(12)
             cell0117.SetCellValue("Zmax")
             NormalTextFontL(wb, cell0117)
@@ -479,7 +479,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0118 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0118 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0118 As HSSFCell = row0118.CreateCell(14)
             cell0118.SetCellValue("=")
             NormalTextFontL(wb, cell0118)
@@ -489,7 +489,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             NMergeCellsCAlign(sheet1, 12 + RowAddOn01 + YIncrement02, 15, 12 + RowAddOn01 + YIncrement02, 17)
 
-            Dim row0119 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0119 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0119 As HSSFCell = row0119.CreateCell(15)
             cell0119.SetCellValue(CStr(GlobVar_frm12.dRESSTATICDZMAX(NumStaticDArray)))
             NormalTextFontC(wb, cell0119)
@@ -498,7 +498,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0120 As HSSFRow = sheet1.CreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0120 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
             Dim cell0120 As HSSFCell = row0120.CreateCell(18)
             cell0120.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, cell0120)
@@ -508,7 +508,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            Dim row0121 As HSSFRow = sheet1.CreateRow(14 + RowAddOn01 + YIncrement02)
+            Dim row0121 As HSSFRow = sheet1.GetOrCreateRow(14 + RowAddOn01 + YIncrement02)
             Dim cell0121 As HSSFCell = row0121.CreateCell(2)
             cell0121.SetCellValue(" Offset from Origin  ,      Xoff")
             NormalTextFontL(wb, cell0121)
@@ -518,7 +518,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            Dim row0122 As HSSFRow = sheet1.CreateRow(14 + RowAddOn01 + YIncrement02)
+            Dim row0122 As HSSFRow = sheet1.GetOrCreateRow(14 + RowAddOn01 + YIncrement02)
             Dim cell0122 As HSSFCell = row0122.CreateCell(11)
             cell0122.SetCellValue("=")
             NormalTextFontL(wb, cell0122)
@@ -528,7 +528,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             NMergeCellsCAlign(sheet1, 14 + RowAddOn01 + YIncrement02, 12, 14 + RowAddOn01 + YIncrement02, 14)
 
-            Dim row0123 As HSSFRow = sheet1.CreateRow(14 + RowAddOn01 + YIncrement02)
+            Dim row0123 As HSSFRow = sheet1.GetOrCreateRow(14 + RowAddOn01 + YIncrement02)
             Dim cell0123 As HSSFCell = row0123.CreateCell(12)
             cell0123.SetCellValue(CStr(GlobVar_frm12.dRESSTATICDXOFF(NumStaticDArray)))
             NormalTextFontC(wb, cell0123)
@@ -537,7 +537,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0124 As HSSFRow = sheet1.CreateRow(14 + RowAddOn01 + YIncrement02)
+            Dim row0124 As HSSFRow = sheet1.GetOrCreateRow(14 + RowAddOn01 + YIncrement02)
             Dim cell0124 As HSSFCell = row0124.CreateCell(15)
             cell0124.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, cell0124)
@@ -608,14 +608,14 @@ Partial Public Class FunWriteXlNPOIInput
         Do
             Dim colindex1 As Integer = 0
             Do
-                Dim row1 As HSSFRow = sheet1.CreateRow(rowindex1)
+                Dim row1 As HSSFRow = sheet1.GetOrCreateRow(rowindex1)
                 Dim cell1 As HSSFCell = row1.CreateCell(colindex1)
-                sheet1.CreateRow(rowindex1).HeightInPoints = 15
+                sheet1.GetOrCreateRow(rowindex1).HeightInPoints = 15
                 colindex1 = colindex1 + 1
             Loop Until colindex1 > 60
             rowindex1 = rowindex1 + 1
         Loop Until rowindex1 > 60
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
         sheet1.SetColumnWidth(0, 512)
 
         Dim ColIndex01 As Integer = 1
@@ -629,7 +629,7 @@ Partial Public Class FunWriteXlNPOIInput
             Return
         End If
 
-        Dim row011 As HSSFRow = sheet1.CreateRow(1) 'NOTE THAT ONE WORKSHEET IS BROKEN UP INTO SEVERAL PARTS, CANNOT USE HEIGHT VALUE TO INSERT PICTURES. 
+        Dim row011 As HSSFRow = sheet1.GetOrCreateRow(1) 'NOTE THAT ONE WORKSHEET IS BROKEN UP INTO SEVERAL PARTS, CANNOT USE HEIGHT VALUE TO INSERT PICTURES. 
         Dim cell011 As HSSFCell = row011.CreateCell(1)
         cell011.SetCellValue("Individual Response Points - Dynamic")
         MainHeadingFont(wb, cell011)

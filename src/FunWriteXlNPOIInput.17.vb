@@ -62,12 +62,12 @@ Partial Public Class FunWriteXlNPOIInput
         ' written.
         For r = 0 To 60   'rows
             For c = 0 To 60   ' columns
-                ws.CreateRow(r).CreateCell(c)
-                ws.CreateRow(r).HeightInPoints = 15
+                ws.GetOrCreateRow(r).CreateCell(c)
+                ws.GetOrCreateRow(r).HeightInPoints = 15
             Next
         Next
         ' Row 1 is taller than the rest because it holds the 18 pt main heading.
-        ws.CreateRow(1).HeightInPoints = 18
+        ws.GetOrCreateRow(1).HeightInPoints = 18
         ' Widths are in 1/256 of a character, so 512 is 2 characters and 717 is about 2.8.
         ws.SetColumnWidth(0, 512)
         For c = 1 To 50 'columns
@@ -86,26 +86,26 @@ Partial Public Class FunWriteXlNPOIInput
             ' Only the first array of each block writes the block heading, the array count and the
             ' diagram.
             If panels4_6 = 0 Then
-                cells = ws.CreateRow(1 + panels1_3).CreateCell(1)
+                cells = ws.GetOrCreateRow(1 + panels1_3).CreateCell(1)
                 cells.SetCellValue("Data Array Response Points - Dynamic")
                 MainHeadingFont(wb, cells)
                 If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-                cells = ws.CreateRow(3 + panels1_3).CreateCell(1)
+                cells = ws.GetOrCreateRow(3 + panels1_3).CreateCell(1)
                 cells.SetCellValue("Multiple Points selected using an array format")
                 NormalTextFontL(wb, cells)
                 If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-                cells = ws.CreateRow(4 + panels1_3).CreateCell(1)
+                cells = ws.GetOrCreateRow(4 + panels1_3).CreateCell(1)
                 cells.SetCellValue("No of Array")
                 NormalTextFontL(wb, cells)
                 If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-                cells = ws.CreateRow(4 + panels1_3).CreateCell(6)
+                cells = ws.GetOrCreateRow(4 + panels1_3).CreateCell(6)
                 cells.SetCellValue("=")
                 NormalTextFontL(wb, cells)
                 If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
                 ' Merge first and then write into the region's top-left cell, because a merged
                 ' region shows only that cell's value.
                 NMergeCellsCAlign(ws, 4 + panels1_3, 7, 4 + panels1_3, 9)
-                cells = ws.CreateRow(4 + panels1_3).CreateCell(7)
+                cells = ws.GetOrCreateRow(4 + panels1_3).CreateCell(7)
                 ' The count is written as text, not as a number.
                 cells.SetCellValue(CStr(iNOOFARRAY))
                 NormalTextFontC(wb, cells)
@@ -127,101 +127,101 @@ Partial Public Class FunWriteXlNPOIInput
                 picture.LineStyle = HSSFShape.LINESTYLE_SOLID
             End If
 
-            cells = ws.CreateRow(6 + panels1_3).CreateCell(1)
+            cells = ws.GetOrCreateRow(6 + panels1_3).CreateCell(1)
             cells.SetCellValue("Response Data Array No " & CStr(L + 1))
             SubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(7 + panels1_3).CreateCell(1)
+            cells = ws.GetOrCreateRow(7 + panels1_3).CreateCell(1)
             cells.SetCellValue(" Location of Data Array")
             SubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.CreateRow(8 + panels1_3).CreateCell(2)
+            cells = ws.GetOrCreateRow(8 + panels1_3).CreateCell(2)
             cells.SetCellValue("Global Coor of the Local Origin O'")
             SubSubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.CreateRow(9 + panels1_3).CreateCell(2)
+            cells = ws.GetOrCreateRow(9 + panels1_3).CreateCell(2)
             cells.SetCellValue("Ymin")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(9 + panels1_3).CreateCell(4)
+            cells = ws.GetOrCreateRow(9 + panels1_3).CreateCell(4)
             cells.SetCellValue("=")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
             ' Value rows include TotalSpACol1. For the third array in the first block (panels4_6 =
             ' 2, TotalSpACol1 = 20), Ymin/Zmin go to row 29 and Ymax/Zmax to row 32.
             NMergeCellsCAlign(ws, 9 + panels1_3 + TotalSpACol1, 5, 9 + panels1_3 + TotalSpACol1, 7)
-            cells = ws.CreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(5)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(5)
             ' CStr formats with the current culture, so the decimal separator follows the
             ' machine's settings, and Excel stores the result as text.
             cells.SetCellValue(CStr(dRESDYDYMIN(L)))
             NormalTextFontC(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
             NMergeCellsLAlign(ws, 9 + panels1_3 + TotalSpACol1, 8, 9 + panels1_3 + TotalSpACol1, 9)
-            cells = ws.CreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(8)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(8)
             cells.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.CreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(11)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(11)
             cells.SetCellValue("Zmin")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(14)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(14)
             cells.SetCellValue("=")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
             NMergeCellsLAlign(ws, 9 + panels1_3 + TotalSpACol1, 15, 9 + panels1_3 + TotalSpACol1, 17)
-            cells = ws.CreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(15)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(15)
             cells.SetCellValue(CStr(dRESDYDZMIN(L)))
             NormalTextFontC(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(18)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(18)
             cells.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
             '-----
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(2)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(2)
             cells.SetCellValue("Global Coordinate of the End Point of Response Data Array")
             SubSubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(2)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(2)
             cells.SetCellValue("Ymax")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(4)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(4)
             cells.SetCellValue("=")
             NormalTextFontC(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
             NMergeCellsLAlign(ws, 12 + panels1_3 + TotalSpACol1, 5, 12 + panels1_3 + TotalSpACol1, 7)
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(5)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(5)
             cells.SetCellValue(CStr(dRESDYDYMAX(L)))
             NormalTextFontC(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(8)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(8)
             cells.SetCellValue(sLENGTHUNIT)
             NormalTextFontC(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(12)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(12)
             cells.SetCellValue("Zmax")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(14)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(14)
             cells.SetCellValue("=")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
             NMergeCellsCAlign(ws, 12 + panels1_3 + TotalSpACol1, 15, 12 + panels1_3 + TotalSpACol1, 17)
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(15)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(15)
             cells.SetCellValue(CStr(dRESDYDZMAX(L)))
             NormalTextFontC(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.CreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(18)
+            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(18)
             cells.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
@@ -601,7 +601,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' Alignment is set on the region's top-left cell because that cell is the one displayed. A
         ' caller that later assigns a new style to this cell replaces this alignment.
-        Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
         cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
 
@@ -611,7 +611,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
 
-        Dim cell As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
         cell.CellStyle.Alignment = CellHorizontalAlignment.LEFT
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
 

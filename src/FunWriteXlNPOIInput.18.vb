@@ -18,7 +18,7 @@ Partial Public Class FunWriteXlNPOIInput
         ws.AddMergedRegion(cellAddresses)
         ' Only the top-left cell of a merged region is displayed, so its style governs the whole
         ' block.
-        Dim arngro As HSSFCell = ws.CreateRow(FRow).CreateCell(FCol)
+        Dim arngro As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
         arngro.CellStyle.Alignment = CellHorizontalAlignment.RIGHT
         arngro.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
     End Sub
@@ -148,3 +148,15 @@ Partial Public Class FunWriteXlNPOIInput
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.JUSTIFY
     End Sub
 End Class
+
+''' <summary>
+''' The writers reach a row through GetOrCreateRow, many times for one row: NPOI 2's CreateRow
+''' replaces a row that exists, and the cells written into it before are lost.
+''' </summary>
+Module NPOIRows
+    ''' <summary>The sheet's row n, made when the sheet has none yet.</summary>
+    <System.Runtime.CompilerServices.Extension()>
+    Public Function GetOrCreateRow(ByVal sheet As NPOI.SS.UserModel.ISheet, ByVal n As Integer) As NPOI.SS.UserModel.IRow
+        Return If(sheet.GetRow(n), sheet.CreateRow(n))
+    End Function
+End Module

@@ -51,8 +51,8 @@ Partial Public Class FunWriteXlNPOIInput
 
             For j = 0 To 60
 
-                xlWorkSheet5.CreateRow(i).CreateCell(j)
-                xlWorkSheet5.CreateRow(i).HeightInPoints = 15
+                xlWorkSheet5.GetOrCreateRow(i).CreateCell(j)
+                xlWorkSheet5.GetOrCreateRow(i).HeightInPoints = 15
 
 
             Next
@@ -78,7 +78,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         Dim xlMal As HSSFCell
-        xlMal = xlWorkSheet5.CreateRow(1).CreateCell(1)
+        xlMal = xlWorkSheet5.GetOrCreateRow(1).CreateCell(1)
         xlMal.SetCellValue("Axle Configuration and Contact Pressure Distribution")
         Call MainHeadingFont(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -86,7 +86,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(3).CreateCell(1)
+        xlMal = xlWorkSheet5.GetOrCreateRow(3).CreateCell(1)
         xlMal.SetCellValue("Selected Axle Configuration")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -94,7 +94,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(3).CreateCell(11)
+        xlMal = xlWorkSheet5.GetOrCreateRow(3).CreateCell(11)
         xlMal.SetCellValue(":")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -102,7 +102,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(3).CreateCell(12)
+        xlMal = xlWorkSheet5.GetOrCreateRow(3).CreateCell(12)
         xlMal.SetCellValue("User Selected Pre-Defined Axle/Tire Configuration (Uniform Pressure)")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -110,7 +110,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(5).CreateCell(1)
+        xlMal = xlWorkSheet5.GetOrCreateRow(5).CreateCell(1)
         xlMal.SetCellValue("User Selected Pre-Defined Axle/Tire Configuration (Uniform Pressure)")
         Call SubHeadingFont(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -118,7 +118,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(6).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(6).CreateCell(2)
         xlMal.SetCellValue("Reference Title for Axle")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -126,7 +126,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(6).CreateCell(11)
+        xlMal = xlWorkSheet5.GetOrCreateRow(6).CreateCell(11)
         xlMal.SetCellValue(":")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -134,7 +134,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(6).CreateCell(12)
+        xlMal = xlWorkSheet5.GetOrCreateRow(6).CreateCell(12)
         xlMal.SetCellValue(sAXLEID)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -142,7 +142,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(7).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(7).CreateCell(2)
         xlMal.SetCellValue("Tire Pressure")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -150,7 +150,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(7).CreateCell(11)
+        xlMal = xlWorkSheet5.GetOrCreateRow(7).CreateCell(11)
         xlMal.SetCellValue("=")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -161,7 +161,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' The value goes into column 12 because only the top-left cell of a merged range is
         ' displayed. The unit in column 16 sits just past the merged columns 12 to 15.
         Call NMergeCellsCAlign(xlWorkSheet5, 7, 12, 7, 15)
-        xlMal = xlWorkSheet5.CreateRow(7).CreateCell(12)
+        xlMal = xlWorkSheet5.GetOrCreateRow(7).CreateCell(12)
         ' A Double here makes a numeric cell, unlike the FormatNumber text used for the geometry
         ' dimensions.
         xlMal.SetCellValue(GlobVar_frm07.dTIREPRESSURE)
@@ -171,7 +171,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(7).CreateCell(16)
+        xlMal = xlWorkSheet5.GetOrCreateRow(7).CreateCell(16)
         xlMal.SetCellValue(sSTRESSUNIT)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -179,7 +179,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(8).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(8).CreateCell(2)
         xlMal.SetCellValue("Tire Load")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -187,7 +187,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(8).CreateCell(11)
+        xlMal = xlWorkSheet5.GetOrCreateRow(8).CreateCell(11)
         xlMal.SetCellValue("=")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -196,7 +196,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         Call NMergeCellsCAlign(xlWorkSheet5, 8, 12, 8, 15)
-        xlMal = xlWorkSheet5.CreateRow(8).CreateCell(12)
+        xlMal = xlWorkSheet5.GetOrCreateRow(8).CreateCell(12)
         xlMal.SetCellValue(GlobVar_frm07.dTIRELOAD)
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -204,7 +204,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(8).CreateCell(16)
+        xlMal = xlWorkSheet5.GetOrCreateRow(8).CreateCell(16)
         xlMal.SetCellValue(sFORCEUNIT)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -214,7 +214,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
         '---------------------------------------------------------------
-        xlMal = xlWorkSheet5.CreateRow(10).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(10).CreateCell(2)
         xlMal.SetCellValue("Geometry of Loaded Area")
         Call SubHeadingFont(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -222,7 +222,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(11).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(11).CreateCell(2)
         xlMal.SetCellValue("Geometry")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -230,7 +230,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(11).CreateCell(11)
+        xlMal = xlWorkSheet5.GetOrCreateRow(11).CreateCell(11)
         xlMal.SetCellValue(":")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -238,7 +238,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(11).CreateCell(12)
+        xlMal = xlWorkSheet5.GetOrCreateRow(11).CreateCell(12)
         xlMal.SetCellValue(sSELUSERPRELOADGEO)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -282,14 +282,14 @@ Partial Public Class FunWriteXlNPOIInput
         ' fills only row 18. A rectangle fills rows 14, 16 and 18. Any other geometry writes no
         ' dimensions.
         If sSELUSERPRELOADGEO = "Circle" Then
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(19)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(19)
             xlMal.SetCellValue("R")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(20)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(20)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -298,7 +298,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
             Call NMergeCellsCAlign(xlWorkSheet5, 18, 21, 18, 23)
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(21)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(21)
             ' FormatNumber returns a String, so the radius is stored as text such as "5.000", not
             ' as a number.
             xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dCIRR, 3))
@@ -307,7 +307,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(24)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(24)
             xlMal.SetCellValue(sLENGTHUNIT)
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -316,14 +316,14 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
         ElseIf sSELUSERPRELOADGEO = "Ellipse" Then
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(19)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(19)
             xlMal.SetCellValue("L")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(20)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(20)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -331,7 +331,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
             Call NMergeCellsCAlign(xlWorkSheet5, 18, 21, 18, 23)
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(21)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(21)
             xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dELLL, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -339,7 +339,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(24)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(24)
             xlMal.SetCellValue(sLENGTHUNIT)
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -349,14 +349,14 @@ Partial Public Class FunWriteXlNPOIInput
 
         ElseIf sSELUSERPRELOADGEO = "Rectangle" Then
 
-            xlMal = xlWorkSheet5.CreateRow(14).CreateCell(19)
+            xlMal = xlWorkSheet5.GetOrCreateRow(14).CreateCell(19)
             xlMal.SetCellValue("a")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(14).CreateCell(20)
+            xlMal = xlWorkSheet5.GetOrCreateRow(14).CreateCell(20)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -364,7 +364,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
             Call NMergeCellsCAlign(xlWorkSheet5, 14, 21, 14, 23)
-            xlMal = xlWorkSheet5.CreateRow(14).CreateCell(21)
+            xlMal = xlWorkSheet5.GetOrCreateRow(14).CreateCell(21)
             xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dRECTA, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -372,21 +372,21 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            xlMal = xlWorkSheet5.CreateRow(14).CreateCell(24)
+            xlMal = xlWorkSheet5.GetOrCreateRow(14).CreateCell(24)
             xlMal.SetCellValue(sLENGTHUNIT)
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(16).CreateCell(19)
+            xlMal = xlWorkSheet5.GetOrCreateRow(16).CreateCell(19)
             xlMal.SetCellValue("b")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(16).CreateCell(20)
+            xlMal = xlWorkSheet5.GetOrCreateRow(16).CreateCell(20)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -395,7 +395,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
             Call NMergeCellsCAlign(xlWorkSheet5, 16, 21, 16, 23)
-            xlMal = xlWorkSheet5.CreateRow(16).CreateCell(21)
+            xlMal = xlWorkSheet5.GetOrCreateRow(16).CreateCell(21)
             xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dRECTB, 3))
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -403,7 +403,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            xlMal = xlWorkSheet5.CreateRow(16).CreateCell(24)
+            xlMal = xlWorkSheet5.GetOrCreateRow(16).CreateCell(24)
             xlMal.SetCellValue(sLENGTHUNIT)
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -411,14 +411,14 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(14)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(14)
             xlMal.SetCellValue("Aspect ratio a/b")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
                 Globvar_frm01.iCANCELWRITEXLINPUT = 1
                 Exit Sub
             End If
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(20)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(20)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -427,7 +427,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
             Call NMergeCellsCAlign(xlWorkSheet5, 18, 21, 18, 23)
-            xlMal = xlWorkSheet5.CreateRow(18).CreateCell(21)
+            xlMal = xlWorkSheet5.GetOrCreateRow(18).CreateCell(21)
             ' The aspect ratio uses two decimals, unlike the three used for the sides, and is text
             ' with no unit cell.
             xlMal.SetCellValue(FormatNumber(GlobVar_frm07.dRECTASP, 2))
@@ -439,7 +439,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(24).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(24).CreateCell(2)
         xlMal.SetCellValue("Axle Spacing")
         Call SubHeadingFont(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -471,14 +471,14 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(27).CreateCell(19)
+        xlMal = xlWorkSheet5.GetOrCreateRow(27).CreateCell(19)
         xlMal.SetCellValue("L1")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(27).CreateCell(20)
+        xlMal = xlWorkSheet5.GetOrCreateRow(27).CreateCell(20)
         xlMal.SetCellValue("=")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -487,7 +487,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         Call NMergeCellsCAlign(xlWorkSheet5, 27, 21, 27, 23)
-        xlMal = xlWorkSheet5.CreateRow(27).CreateCell(21)
+        xlMal = xlWorkSheet5.GetOrCreateRow(27).CreateCell(21)
 
         If iUNITS = 0 Then
             ' Rounds through text and back so the cell stays numeric but shows the chosen
@@ -503,21 +503,21 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(27).CreateCell(24)
+        xlMal = xlWorkSheet5.GetOrCreateRow(27).CreateCell(24)
         xlMal.SetCellValue(sLENGTHUNIT)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(28).CreateCell(19)
+        xlMal = xlWorkSheet5.GetOrCreateRow(28).CreateCell(19)
         xlMal.SetCellValue("L2")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(28).CreateCell(20)
+        xlMal = xlWorkSheet5.GetOrCreateRow(28).CreateCell(20)
         xlMal.SetCellValue("=")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -526,7 +526,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         Call NMergeCellsCAlign(xlWorkSheet5, 28, 21, 28, 23)
-        xlMal = xlWorkSheet5.CreateRow(28).CreateCell(21)
+        xlMal = xlWorkSheet5.GetOrCreateRow(28).CreateCell(21)
         If iUNITS = 0 Then
             xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dL2, 1)))
         Else
@@ -537,21 +537,21 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(28).CreateCell(24)
+        xlMal = xlWorkSheet5.GetOrCreateRow(28).CreateCell(24)
         xlMal.SetCellValue(sLENGTHUNIT)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(29).CreateCell(19)
+        xlMal = xlWorkSheet5.GetOrCreateRow(29).CreateCell(19)
         xlMal.SetCellValue("S1")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(29).CreateCell(20)
+        xlMal = xlWorkSheet5.GetOrCreateRow(29).CreateCell(20)
         xlMal.SetCellValue("=")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -561,7 +561,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
         Call NMergeCellsCAlign(xlWorkSheet5, 29, 21, 29, 23)
-        xlMal = xlWorkSheet5.CreateRow(29).CreateCell(21)
+        xlMal = xlWorkSheet5.GetOrCreateRow(29).CreateCell(21)
         If iUNITS = 0 Then
             xlMal.SetCellValue(CDbl(FormatNumber(GlobVar_frm07.dS1, 1)))
         Else
@@ -574,7 +574,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(29).CreateCell(24)
+        xlMal = xlWorkSheet5.GetOrCreateRow(29).CreateCell(24)
         xlMal.SetCellValue(sLENGTHUNIT)
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -583,7 +583,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         '-------------------------------------------------
-        xlMal = xlWorkSheet5.CreateRow(34).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(34).CreateCell(2)
         xlMal.SetCellValue("Friction")
         Call SubHeadingFont(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -591,7 +591,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(35).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(35).CreateCell(2)
         xlMal.SetCellValue("Friction Type")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -599,7 +599,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(35).CreateCell(11)
+        xlMal = xlWorkSheet5.GetOrCreateRow(35).CreateCell(11)
         xlMal.SetCellValue(":")
         Call NormalTextFontC(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -611,7 +611,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' The cell is merged and created before the friction type is known. If none of the
         ' branches below match, it stays blank.
         Call NMergeCellsCAlign(xlWorkSheet5, 35, 12, 35, 23)
-        xlMal = xlWorkSheet5.CreateRow(35).CreateCell(12)
+        xlMal = xlWorkSheet5.GetOrCreateRow(35).CreateCell(12)
         ' A cancel at this point leaves the friction type cell empty.
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
@@ -633,7 +633,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' The friction value row 36 is written only for rolling or braking friction. With no
             ' friction, row 36 stays empty.
-            xlMal = xlWorkSheet5.CreateRow(36).CreateCell(2)
+            xlMal = xlWorkSheet5.GetOrCreateRow(36).CreateCell(2)
             xlMal.SetCellValue("Friction")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -641,7 +641,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            xlMal = xlWorkSheet5.CreateRow(36).CreateCell(11)
+            xlMal = xlWorkSheet5.GetOrCreateRow(36).CreateCell(11)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -651,7 +651,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
             Call NMergeCellsCAlign(xlWorkSheet5, 36, 12, 36, 15)
-            xlMal = xlWorkSheet5.CreateRow(36).CreateCell(12)
+            xlMal = xlWorkSheet5.GetOrCreateRow(36).CreateCell(12)
             ' Stored as text with two decimals.
             xlMal.SetCellValue(FormatNumber(dFRICTION, 2))
             Call NormalTextFontC(wb, xlMal)
@@ -665,7 +665,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            xlMal = xlWorkSheet5.CreateRow(36).CreateCell(2)
+            xlMal = xlWorkSheet5.GetOrCreateRow(36).CreateCell(2)
             xlMal.SetCellValue("Friction")
             Call NormalTextFontL(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -674,7 +674,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            xlMal = xlWorkSheet5.CreateRow(36).CreateCell(11)
+            xlMal = xlWorkSheet5.GetOrCreateRow(36).CreateCell(11)
             xlMal.SetCellValue("=")
             Call NormalTextFontC(wb, xlMal)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -683,7 +683,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
             Call NMergeCellsCAlign(xlWorkSheet5, 36, 12, 36, 15)
-            xlMal = xlWorkSheet5.CreateRow(36).CreateCell(12)
+            xlMal = xlWorkSheet5.GetOrCreateRow(36).CreateCell(12)
             xlMal.SetCellValue(FormatNumber(dFRICTION, 2))
             Call NormalTextFontC(wb, xlMal)
 
@@ -692,7 +692,7 @@ Partial Public Class FunWriteXlNPOIInput
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(38).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(38).CreateCell(2)
         xlMal.SetCellValue("Note")
         Call SubSubHeadingFont(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -700,7 +700,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         ' The notes are fixed text and do not depend on the user's values.
-        xlMal = xlWorkSheet5.CreateRow(39).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(39).CreateCell(2)
         xlMal.SetCellValue("1. As many as , six Single Loaded Areas can be specified")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -708,21 +708,21 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        xlMal = xlWorkSheet5.CreateRow(40).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(40).CreateCell(2)
         xlMal.SetCellValue("2. A Single Tire can be represented by using S1 = L1 = L2 = 0")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(41).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(41).CreateCell(2)
         xlMal.SetCellValue("3. A Single Axle Dual Tire can be represented by L1 = L2 = 0 and S1  > 0")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        xlMal = xlWorkSheet5.CreateRow(42).CreateCell(2)
+        xlMal = xlWorkSheet5.GetOrCreateRow(42).CreateCell(2)
         xlMal.SetCellValue("4. A Tandem Axle Dual Tire can be represented by L2 = 0 and S1 >  0 , L1  >  0")
         Call NormalTextFontL(wb, xlMal)
         If Globvar_frm01.iCANCELBG = 1000 Then

@@ -37,13 +37,13 @@ Partial Public Class FunWriteXlNPOIInput
 
         For i As Integer = 0 To 60
             For j As Integer = 0 To 60
-                Worksheetsheet.CreateRow(i).CreateCell(j)
-                Worksheetsheet.CreateRow(i).HeightInPoints = 15
+                Worksheetsheet.GetOrCreateRow(i).CreateCell(j)
+                Worksheetsheet.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
 
         ' Row 1 holds the main heading and is taller than the 15-point body rows.
-        Worksheetsheet.CreateRow(1).HeightInPoints = 18
+        Worksheetsheet.GetOrCreateRow(1).HeightInPoints = 18
 
         ' Widths are in 1/256 of a character: 512 is 2 characters and 717 is about 2.8. The narrow
         ' grid lets merged ranges place labels and values.
@@ -59,7 +59,7 @@ Partial Public Class FunWriteXlNPOIInput
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
         'Heading
-        cell = Worksheetsheet.CreateRow(1).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Axle Configuration and Contact Pressure Distribution")
         MainHeadingFont(wb, cell)
 
@@ -67,69 +67,69 @@ Partial Public Class FunWriteXlNPOIInput
 
         '----------------------------------------------------------------------------------------
         'Result from 4. Vehicle Configuration
-        cell = Worksheetsheet.CreateRow(3).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(3).CreateCell(1)
         cell.SetCellValue("Selected Axle Configuration")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(3).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(3).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(3).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(3).CreateCell(12)
         cell.SetCellValue("User-Selected Tire Configuration and Contact Pressure ")
         NormalTextFontL(wb, cell)
 
         ' The long value is continued on row 4 in the same column.
-        cell = Worksheetsheet.CreateRow(4).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(4).CreateCell(12)
         cell.SetCellValue("Distribution from Database")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = Worksheetsheet.CreateRow(6).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(6).CreateCell(1)
         cell.SetCellValue("User-Selected Tire Configuration and Contact Pressure Distribution from Database")
         SubHeadingFont(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = Worksheetsheet.CreateRow(7).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(7).CreateCell(1)
         cell.SetCellValue("Tire Type")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(7).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(7).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(7).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(7).CreateCell(12)
         cell.SetCellValue(GlobVar_frm07_1.sTIRETYPE)
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(8).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(8).CreateCell(1)
         cell.SetCellValue("Measurement Device")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(8).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(8).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(8).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(8).CreateCell(12)
         cell.SetCellValue(GlobVar_frm07_1.sMEASDEVICE)
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(9).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(9).CreateCell(1)
         cell.SetCellValue("Tire Pressure")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(9).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(9).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -137,7 +137,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' Row 9, columns 12 to 15 are merged and centered so the value sits between the "=" in
         ' column 11 and the unit in column 16. The same layout repeats for rows 10 to 13.
         NMergeCellsCAlign(Worksheetsheet, 9, 12, 9, 15)
-        cell = Worksheetsheet.CreateRow(9).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(9).CreateCell(12)
         sTEXT = GlobVar_frm07_1.sTIREPRESSURE
         ' Strips the letters of "psi", "k" and "N" so the pressure is stored as a number, e.g.
         ' "100 psi" becomes "100 " and CDbl gives 100. CDbl throws if any other character is left.
@@ -150,18 +150,18 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(9).CreateCell(16)
+        cell = Worksheetsheet.GetOrCreateRow(9).CreateCell(16)
         cell.SetCellValue(sSTRESSUNIT)
         NormalTextFontL(wb, cell)
 
         '----------------------------------
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(10).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(10).CreateCell(1)
         cell.SetCellValue("Speed")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(10).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(10).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -181,24 +181,24 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(10).CreateCell(16)
+        cell = Worksheetsheet.GetOrCreateRow(10).CreateCell(16)
         cell.SetCellValue(sSPEEDUNIT)
         NormalTextFontL(wb, cell)
 
         'Result from 5A.4.2. Tire Interaction Forces
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(11).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(11).CreateCell(1)
         cell.SetCellValue("Tire Load")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(11).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(11).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         NMergeCellsCAlign(Worksheetsheet, 11, 12, 11, 15)
-        cell = Worksheetsheet.CreateRow(11).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(11).CreateCell(12)
         ' With iLOADTYPE = 0 the load comes from the sTIRELOAD text with kN/lb letters removed;
         ' otherwise it comes from dTIREINTERLOAD. FormatNumber returns a string, so this cell
         ' holds text, unlike pressure and speed.
@@ -218,25 +218,25 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(11).CreateCell(16)
+        cell = Worksheetsheet.GetOrCreateRow(11).CreateCell(16)
         cell.SetCellValue(sFORCEUNIT)
         NormalTextFontL(wb, cell)
 
         '--------------------------
         'Result from 5A.4.5.Tire Friction Coefficient
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(12).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(12).CreateCell(1)
         cell.SetCellValue("Friction Type")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(12).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(12).CreateCell(11)
         cell.SetCellValue(":")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         NMergeCellsCAlign(Worksheetsheet, 12, 12, 12, 15)
-        cell = Worksheetsheet.CreateRow(12).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(12).CreateCell(12)
         ' Only values 0 to 3 write a label; any other iTYPREFRIC leaves the styled cell empty.
         If iTYPREFRIC = 0 Then
             cell.SetCellValue("No Friction")
@@ -250,18 +250,18 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(13).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(13).CreateCell(1)
         cell.SetCellValue("Friction")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(13).CreateCell(11)
+        cell = Worksheetsheet.GetOrCreateRow(13).CreateCell(11)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         NMergeCellsCAlign(Worksheetsheet, 13, 12, 13, 15)
-        cell = Worksheetsheet.CreateRow(13).CreateCell(12)
+        cell = Worksheetsheet.GetOrCreateRow(13).CreateCell(12)
         ' No friction writes a blank and Default repeats the word. Rolling and braking show
         ' dFRICCOEFF to two decimals, e.g. 0.456 shows as 0.46.
         If iTYPREFRIC = 0 Then
@@ -277,19 +277,19 @@ Partial Public Class FunWriteXlNPOIInput
 
         'Result from 5A.2. Axle Configuration
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(18).CreateCell(1)
+        cell = Worksheetsheet.GetOrCreateRow(18).CreateCell(1)
         cell.SetCellValue("Axle Configuration")
         SubHeadingFont(wb, cell)
 
         'left
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = Worksheetsheet.CreateRow(20).CreateCell(16)
+        cell = Worksheetsheet.GetOrCreateRow(20).CreateCell(16)
         cell.SetCellValue("L1")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(20).CreateCell(18)
+        cell = Worksheetsheet.GetOrCreateRow(20).CreateCell(18)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
@@ -297,7 +297,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' The axle lengths use label column 16, "=" in 18, merged value columns 19 to 22 and unit
         ' column 23.
         NMergeCellsCAlign(Worksheetsheet, 20, 19, 20, 22)
-        cell = Worksheetsheet.CreateRow(20).CreateCell(19)
+        cell = Worksheetsheet.GetOrCreateRow(20).CreateCell(19)
         ' iUNITS = 0 shows one decimal, any other value shows three, e.g. 1.2346 shows as 1.2 or
         ' 1.235.
         If iUNITS = 0 Then
@@ -308,25 +308,25 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(20).CreateCell(23)
+        cell = Worksheetsheet.GetOrCreateRow(20).CreateCell(23)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
         '-------------------------------------------------------
-        cell = Worksheetsheet.CreateRow(21).CreateCell(16)
+        cell = Worksheetsheet.GetOrCreateRow(21).CreateCell(16)
         cell.SetCellValue("L2")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(21).CreateCell(18)
+        cell = Worksheetsheet.GetOrCreateRow(21).CreateCell(18)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         NMergeCellsCAlign(Worksheetsheet, 21, 19, 21, 22)
-        cell = Worksheetsheet.CreateRow(21).CreateCell(19)
+        cell = Worksheetsheet.GetOrCreateRow(21).CreateCell(19)
         If iUNITS = 0 Then
             cell.SetCellValue(FormatNumber(dUL2, 1))
         Else
@@ -335,7 +335,7 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(21).CreateCell(23)
+        cell = Worksheetsheet.GetOrCreateRow(21).CreateCell(23)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontC(wb, cell)
 
@@ -343,18 +343,18 @@ Partial Public Class FunWriteXlNPOIInput
         '--------------------------------------------------------
         'Right
 
-        cell = Worksheetsheet.CreateRow(22).CreateCell(16)
+        cell = Worksheetsheet.GetOrCreateRow(22).CreateCell(16)
         cell.SetCellValue("S1")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(22).CreateCell(18)
+        cell = Worksheetsheet.GetOrCreateRow(22).CreateCell(18)
         cell.SetCellValue("=")
         NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         NMergeCellsCAlign(Worksheetsheet, 22, 19, 22, 22)
-        cell = Worksheetsheet.CreateRow(22).CreateCell(19)
+        cell = Worksheetsheet.GetOrCreateRow(22).CreateCell(19)
         If iUNITS = 0 Then
             cell.SetCellValue(FormatNumber(dUS1, 1))
         Else
@@ -363,7 +363,7 @@ Partial Public Class FunWriteXlNPOIInput
         NormalTextFontC(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-        cell = Worksheetsheet.CreateRow(22).CreateCell(23)
+        cell = Worksheetsheet.GetOrCreateRow(22).CreateCell(23)
         cell.SetCellValue(sLENGTHUNIT)
         NormalTextFontC(wb, cell)
 

@@ -88,11 +88,11 @@ Partial Public Class FunWriteXlNPOIInput
         ' loop; doing it first would reset it to 15.
         For n = 0 To 60
             For m = 0 To 60
-                m_objBooksheet.CreateRow(n).CreateCell(m)
-                m_objBooksheet.CreateRow(n).HeightInPoints = 15
+                m_objBooksheet.GetOrCreateRow(n).CreateCell(m)
+                m_objBooksheet.GetOrCreateRow(n).HeightInPoints = 15
             Next m
         Next n
-        m_objBooksheet.CreateRow(1).HeightInPoints = 18
+        m_objBooksheet.GetOrCreateRow(1).HeightInPoints = 18
 
         ' Widths are in 1/256 of a character. 512 makes column 0 two characters wide, and 717
         ' makes columns 1 to 50 about 2.8 characters each. This narrow grid is why every label and
@@ -106,7 +106,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(1).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(1).CreateCell(1)
         oCELL.SetCellValue("Axle Configuration and Contact Pressure Distribution")
         MainHeadingFont(wb, oCELL)
 
@@ -114,7 +114,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(3).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(3).CreateCell(1)
         oCELL.SetCellValue("Selected Axle Configuration")
         NormalTextFontL(wb, oCELL)
 
@@ -122,7 +122,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(3).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(3).CreateCell(11)
         oCELL.SetCellValue(":")
         NormalTextFontL(wb, oCELL)
 
@@ -130,7 +130,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(3).CreateCell(13)
+        oCELL = m_objBooksheet.GetOrCreateRow(3).CreateCell(13)
         oCELL.SetCellValue("Semi-Trailor Truck Including Vehicle Dynamics")   
         NormalTextFontL(wb, oCELL)
 
@@ -139,7 +139,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        oCELL = m_objBooksheet.CreateRow(4).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(4).CreateCell(1)
         oCELL.SetCellValue("Semi-Trailor Truck Including Vehicle Dynamics")
         SubHeadingFont(wb, oCELL)
 
@@ -188,7 +188,7 @@ Partial Public Class FunWriteXlNPOIInput
                 GoTo ExitSub2
             End If
         Next m
-        oCELL = m_objBooksheet.CreateRow(16).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(16).CreateCell(1)
         oCELL.SetCellValue("AL1")
         NormalTextFontC(wb, oCELL)
 
@@ -196,7 +196,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(1)
         oCELL.SetCellValue("h1")
         NormalTextFontC(wb, oCELL)
 
@@ -204,7 +204,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(1)
         oCELL.SetCellValue("h2")
         NormalTextFontC(wb, oCELL)
 
@@ -212,7 +212,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(19).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(19).CreateCell(1)
         oCELL.SetCellValue("h3")
         NormalTextFontC(wb, oCELL)
 
@@ -221,7 +221,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         For m = 0 To 3
-            oCELL = m_objBooksheet.CreateRow(16 + m).CreateCell(4)
+            oCELL = m_objBooksheet.GetOrCreateRow(16 + m).CreateCell(4)
             oCELL.SetCellValue("=")
             NormalTextFontC(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -231,7 +231,7 @@ Partial Public Class FunWriteXlNPOIInput
         Next m
 
         For m = 0 To 3
-            oCELL = m_objBooksheet.CreateRow(16 + m).CreateCell(8)
+            oCELL = m_objBooksheet.GetOrCreateRow(16 + m).CreateCell(8)
             ' All four left-block values are lengths, so each row gets the same sLENGTHUNIT.
             oCELL.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, oCELL)
@@ -240,7 +240,7 @@ Partial Public Class FunWriteXlNPOIInput
                 GoTo ExitSub2
             End If
         Next m
-        oCELL = m_objBooksheet.CreateRow(16).CreateCell(5)
+        oCELL = m_objBooksheet.GetOrCreateRow(16).CreateCell(5)
         oCELL.SetCellValue(dAL1)
         NormalTextFontC(wb, oCELL)
 
@@ -248,7 +248,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(5)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(5)
         oCELL.SetCellValue(dH1)
         NormalTextFontC(wb, oCELL)
 
@@ -256,7 +256,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(5)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(5)
         oCELL.SetCellValue(dH2)
         NormalTextFontC(wb, oCELL)
 
@@ -264,7 +264,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(19).CreateCell(5)
+        oCELL = m_objBooksheet.GetOrCreateRow(19).CreateCell(5)
         oCELL.SetCellValue(dH3)
         NormalTextFontC(wb, oCELL)
 
@@ -289,7 +289,7 @@ Partial Public Class FunWriteXlNPOIInput
                 GoTo ExitSub2
             End If
         Next m
-        oCELL = m_objBooksheet.CreateRow(16).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(16).CreateCell(11)
         oCELL.SetCellValue("AL2")
         NormalTextFontC(wb, oCELL)
 
@@ -297,7 +297,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(11)
         oCELL.SetCellValue("d1")
         NormalTextFontC(wb, oCELL)
 
@@ -305,7 +305,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(11)
         oCELL.SetCellValue("d2")
         NormalTextFontC(wb, oCELL)
 
@@ -313,7 +313,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(19).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(19).CreateCell(11)
         oCELL.SetCellValue("d3")
         NormalTextFontC(wb, oCELL)
         If iCANCELBG = 1000 Then
@@ -322,7 +322,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         For m = 0 To 3
-            oCELL = m_objBooksheet.CreateRow(16 + m).CreateCell(14)
+            oCELL = m_objBooksheet.GetOrCreateRow(16 + m).CreateCell(14)
             oCELL.SetCellValue("=")
             NormalTextFontC(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -332,7 +332,7 @@ Partial Public Class FunWriteXlNPOIInput
         Next m
 
         For m = 0 To 3
-            oCELL = m_objBooksheet.CreateRow(16 + m).CreateCell(18)
+            oCELL = m_objBooksheet.GetOrCreateRow(16 + m).CreateCell(18)
             oCELL.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -340,7 +340,7 @@ Partial Public Class FunWriteXlNPOIInput
                 GoTo ExitSub2
             End If
         Next m
-        oCELL = m_objBooksheet.CreateRow(16).CreateCell(15)
+        oCELL = m_objBooksheet.GetOrCreateRow(16).CreateCell(15)
         oCELL.SetCellValue(dAL2)
         NormalTextFontC(wb, oCELL)
 
@@ -348,7 +348,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(15)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(15)
         oCELL.SetCellValue(dD1)
         NormalTextFontC(wb, oCELL)
 
@@ -356,7 +356,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(15)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(15)
         oCELL.SetCellValue(dD2)
         NormalTextFontC(wb, oCELL)
 
@@ -364,7 +364,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(19).CreateCell(15)
+        oCELL = m_objBooksheet.GetOrCreateRow(19).CreateCell(15)
         oCELL.SetCellValue(dD3)
         NormalTextFontC(wb, oCELL)
 
@@ -375,7 +375,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' Braking inputs go beside the dimension blocks on rows 16 to 18. Columns 20 to 25 hold
         ' the label, 26 the "=", 27 to 29 the value and 30 onward the unit.
-        oCELL = m_objBooksheet.CreateRow(16).CreateCell(20)
+        oCELL = m_objBooksheet.GetOrCreateRow(16).CreateCell(20)
         oCELL.SetCellValue("Speed at Brake")
         NormalTextFontL(wb, oCELL)
 
@@ -383,7 +383,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(16).CreateCell(26)
+        oCELL = m_objBooksheet.GetOrCreateRow(16).CreateCell(26)
         oCELL.SetCellValue("=")
         NormalTextFontL(wb, oCELL)
 
@@ -411,7 +411,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(20)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(20)
         oCELL.SetCellValue("Stopping Distance")
         NormalTextFontL(wb, oCELL)
 
@@ -419,7 +419,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(26)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(26)
         oCELL.SetCellValue("=")
         NormalTextFontL(wb, oCELL)
 
@@ -436,7 +436,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(17).CreateCell(30)
+        oCELL = m_objBooksheet.GetOrCreateRow(17).CreateCell(30)
         oCELL.SetCellValue(sLENGTHUNIT)
         NormalTextFontC(wb, oCELL)
 
@@ -444,7 +444,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(20)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(20)
         oCELL.SetCellValue("Pavement Slope")
         NormalTextFontL(wb, oCELL)
 
@@ -452,7 +452,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(26)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(26)
         oCELL.SetCellValue("=")
         NormalTextFontL(wb, oCELL)
 
@@ -461,7 +461,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(m_objBooksheet, 18, 27, 18, 29)
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(27)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(27)
         oCELL.SetCellValue(dSLOPE)
         NormalTextFontC(wb, oCELL)
 
@@ -469,7 +469,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(18).CreateCell(30)
+        oCELL = m_objBooksheet.GetOrCreateRow(18).CreateCell(30)
         ' The slope unit is fixed as degrees and does not follow the unit system chosen.
         oCELL.SetCellValue("Deg")
         NormalTextFontL(wb, oCELL)
@@ -479,7 +479,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        oCELL = m_objBooksheet.CreateRow(21).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(21).CreateCell(1)
         ' The weights W1 and W2 are forces, so they use sFORCEUNIT and not a mass unit.
         oCELL.SetCellValue("Tractor Total Weight ,W1")
         NormalTextFontL(wb, oCELL)
@@ -488,7 +488,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(21).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(21).CreateCell(11)
         oCELL.SetCellValue("=")
         NormalTextFontL(wb, oCELL)
 
@@ -497,7 +497,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(m_objBooksheet, 21, 12, 21, 14)
-        oCELL = m_objBooksheet.CreateRow(21).CreateCell(12)
+        oCELL = m_objBooksheet.GetOrCreateRow(21).CreateCell(12)
         oCELL.SetCellValue(dW1)
         NormalTextFontC(wb, oCELL)
 
@@ -505,7 +505,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(21).CreateCell(15)
+        oCELL = m_objBooksheet.GetOrCreateRow(21).CreateCell(15)
         oCELL.SetCellValue(sFORCEUNIT)
         NormalTextFontL(wb, oCELL)
 
@@ -513,7 +513,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(1)
         oCELL.SetCellValue("Semi Trailor Total Weight ,W2")
         NormalTextFontL(wb, oCELL)
 
@@ -521,7 +521,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(11)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(11)
         oCELL.SetCellValue("=")
         NormalTextFontL(wb, oCELL)
 
@@ -530,7 +530,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(m_objBooksheet, 22, 12, 22, 14)
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(12)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(12)
         oCELL.SetCellValue(dW2)
         NormalTextFontC(wb, oCELL)
 
@@ -538,7 +538,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(15)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(15)
         oCELL.SetCellValue(sFORCEUNIT)
         NormalTextFontL(wb, oCELL)
 
@@ -546,7 +546,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(18)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(18)
         oCELL.SetCellValue("Loaded Radius")
         NormalTextFontL(wb, oCELL)
 
@@ -554,7 +554,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(23)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(23)
         oCELL.SetCellValue("=")
         NormalTextFontL(wb, oCELL)
 
@@ -563,7 +563,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
         NMergeCellsCAlign(m_objBooksheet, 22, 24, 22, 26)
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(24)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(24)
         oCELL.SetCellValue(dLOADEDRADIUS)
         NormalTextFontC(wb, oCELL)
 
@@ -571,7 +571,7 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        oCELL = m_objBooksheet.CreateRow(22).CreateCell(27)
+        oCELL = m_objBooksheet.GetOrCreateRow(22).CreateCell(27)
         oCELL.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, oCELL)
 
@@ -580,15 +580,15 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        oCELL = m_objBooksheet.CreateRow(24).CreateCell(1)
+        oCELL = m_objBooksheet.GetOrCreateRow(24).CreateCell(1)
         oCELL.SetCellValue("Braking Type")
         NormalTextFontL(wb, oCELL)
 
-        oCELL = m_objBooksheet.CreateRow(24).CreateCell(8)
+        oCELL = m_objBooksheet.GetOrCreateRow(24).CreateCell(8)
         oCELL.SetCellValue(":")
         NormalTextFontL(wb, oCELL)
 
-        oCELL = m_objBooksheet.CreateRow(24).CreateCell(9)
+        oCELL = m_objBooksheet.GetOrCreateRow(24).CreateCell(9)
         ' Only 0 is shown as "Non-Braking"; every other value is shown as "Braking". The torque
         ' and push-pressure columns below, however, appear only when the value is exactly 1.
         If iBRAKINGCONDTION = 0 Then
@@ -805,7 +805,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
             ' Rows 31 and 32 give the driving and trailer axle spacings. Columns 7 to 12 hold the
             ' L values and columns 16 to 21 the S values.
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(1)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(1)
             oCELL.SetCellValue("Driving Axle")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -813,7 +813,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(7)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(7)
             oCELL.SetCellValue("L1")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -821,7 +821,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(8)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(8)
             oCELL.SetCellValue("=")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -838,7 +838,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(12)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(12)
             oCELL.SetCellValue(sLENGTHUNIT)
             NormalTextFontC(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -846,7 +846,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(16)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(16)
             oCELL.SetCellValue("S1")
             NormalTextFontC(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -854,7 +854,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(17)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(17)
             oCELL.SetCellValue("=")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -871,7 +871,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(31).CreateCell(21)
+            oCELL = m_objBooksheet.GetOrCreateRow(31).CreateCell(21)
             oCELL.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -879,7 +879,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(1)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(1)
             oCELL.SetCellValue("Trailer Axle")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -887,7 +887,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(7)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(7)
             oCELL.SetCellValue("L1'")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -895,7 +895,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(8)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(8)
             oCELL.SetCellValue("=")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -912,7 +912,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(12)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(12)
             oCELL.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -921,7 +921,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(16)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(16)
             oCELL.SetCellValue("S1'")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -929,7 +929,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(17)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(17)
             oCELL.SetCellValue("=")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -946,7 +946,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(32).CreateCell(21)
+            oCELL = m_objBooksheet.GetOrCreateRow(32).CreateCell(21)
             oCELL.SetCellValue(sLENGTHUNIT)
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -957,7 +957,7 @@ Partial Public Class FunWriteXlNPOIInput
             '********************'********************
             'selected axle details
             '********************'********************
-            oCELL = m_objBooksheet.CreateRow(34).CreateCell(1)
+            oCELL = m_objBooksheet.GetOrCreateRow(34).CreateCell(1)
             oCELL.SetCellValue("Selected Axle")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -966,7 +966,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCELL = m_objBooksheet.CreateRow(34).CreateCell(7)
+            oCELL = m_objBooksheet.GetOrCreateRow(34).CreateCell(7)
             oCELL.SetCellValue(":")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -984,7 +984,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(34).CreateCell(20)
+            oCELL = m_objBooksheet.GetOrCreateRow(34).CreateCell(20)
             oCELL.SetCellValue("Calculated Load")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -992,7 +992,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(34).CreateCell(27)
+            oCELL = m_objBooksheet.GetOrCreateRow(34).CreateCell(27)
             oCELL.SetCellValue("=")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -1012,7 +1012,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(34).CreateCell(31)
+            oCELL = m_objBooksheet.GetOrCreateRow(34).CreateCell(31)
             oCELL.SetCellValue(sFORCEUNIT)
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -1023,11 +1023,11 @@ Partial Public Class FunWriteXlNPOIInput
             ' Only 0 and 1 write a friction label here. Any other value leaves row 35, column 20
             ' empty.
             If iBRAKINGCONDTION = 0 Then
-                oCELL = m_objBooksheet.CreateRow(35).CreateCell(20)
+                oCELL = m_objBooksheet.GetOrCreateRow(35).CreateCell(20)
                 oCELL.SetCellValue("Rolling Friction")
                 NormalTextFontL(wb, oCELL)
             ElseIf iBRAKINGCONDTION = 1 Then
-                oCELL = m_objBooksheet.CreateRow(35).CreateCell(20)
+                oCELL = m_objBooksheet.GetOrCreateRow(35).CreateCell(20)
                 oCELL.SetCellValue("Braking Friction")
                 NormalTextFontL(wb, oCELL)
             End If
@@ -1036,7 +1036,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCELL = m_objBooksheet.CreateRow(35).CreateCell(27)
+            oCELL = m_objBooksheet.GetOrCreateRow(35).CreateCell(27)
             oCELL.SetCellValue("=")
             NormalTextFontL(wb, oCELL)
             If iCANCELBG = 1000 Then
@@ -1045,7 +1045,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
             NMergeCellsCAlign(m_objBooksheet, 35, 28, 35, 31)
-            oCELL = m_objBooksheet.CreateRow(35).CreateCell(28)
+            oCELL = m_objBooksheet.GetOrCreateRow(35).CreateCell(28)
             ' When not braking, the friction shown depends on iROLLFRICTYPE. Type 0 gives "No
             ' Friction", type 1 gives "Default" and type 2 gives dFC. Any other type leaves the
             ' value cell blank. When braking, dFC is always shown; for example, 0.456 is shown as
@@ -1071,7 +1071,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' iSELLOADTYPE 0 writes the uniform-pressure block. Any other value writes the
             ' database block instead, and both blocks use rows 37 to 42.
             If iSELLOADTYPE = 0 Then
-                oCELL = m_objBooksheet.CreateRow(37).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(37).CreateCell(1)
                 oCELL.SetCellValue("Unifrom Contact Pressure Distribution")
                 SubHeadingFont(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1079,7 +1079,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(38).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(38).CreateCell(1)
                 oCELL.SetCellValue("Geometry of Loaded Area ")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1087,7 +1087,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(38).CreateCell(10)
+                oCELL = m_objBooksheet.GetOrCreateRow(38).CreateCell(10)
                 oCELL.SetCellValue(":")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1095,7 +1095,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(38).CreateCell(11)
+                oCELL = m_objBooksheet.GetOrCreateRow(38).CreateCell(11)
                 oCELL.SetCellValue(sSELLOADGEO)
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1111,7 +1111,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(39).CreateCell(10)
+                oCELL = m_objBooksheet.GetOrCreateRow(39).CreateCell(10)
                 oCELL.SetCellValue("=")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1126,7 +1126,7 @@ Partial Public Class FunWriteXlNPOIInput
                     iCANCELWRITEXLINPUT = 1
                     GoTo ExitSub2
                 End If
-                oCELL = m_objBooksheet.CreateRow(39).CreateCell(14)
+                oCELL = m_objBooksheet.GetOrCreateRow(39).CreateCell(14)
                 oCELL.SetCellValue(sSTRESSUNIT)
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1138,14 +1138,14 @@ Partial Public Class FunWriteXlNPOIInput
                 ' Any other value writes no dimension rows and no picture.
                 If iSELLOADGEO = 0 Then
                     NMergeCellsCAlign(m_objBooksheet, 40, 1, 40, 9)
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(1)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(1)
                     oCELL.SetCellValue("Radius of Circle ,R")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(10)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(10)
                     oCELL.SetCellValue("=")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1167,7 +1167,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(15)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(15)
                     oCELL.SetCellValue(sLENGTHUNIT)
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1189,14 +1189,14 @@ Partial Public Class FunWriteXlNPOIInput
 
                 ElseIf iSELLOADGEO = 1 Then
                     NMergeCellsCAlign(m_objBooksheet, 40, 1, 40, 9)
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(1)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(1)
                     oCELL.SetCellValue("Length of Ellipse, L")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(10)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(10)
                     oCELL.SetCellValue("=")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1215,7 +1215,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(15)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(15)
                     oCELL.SetCellValue(sLENGTHUNIT)
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1241,7 +1241,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(10)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(10)
                     oCELL.SetCellValue("=")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1260,7 +1260,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(40).CreateCell(15)
+                    oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(15)
                     oCELL.SetCellValue(sLENGTHUNIT)
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1276,7 +1276,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(41).CreateCell(10)
+                    oCELL = m_objBooksheet.GetOrCreateRow(41).CreateCell(10)
                     oCELL.SetCellValue("=")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1295,7 +1295,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(41).CreateCell(15)
+                    oCELL = m_objBooksheet.GetOrCreateRow(41).CreateCell(15)
                     oCELL.SetCellValue(sLENGTHUNIT)
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1311,7 +1311,7 @@ Partial Public Class FunWriteXlNPOIInput
                         iCANCELWRITEXLINPUT = 1
                         GoTo ExitSub2
                     End If
-                    oCELL = m_objBooksheet.CreateRow(42).CreateCell(10)
+                    oCELL = m_objBooksheet.GetOrCreateRow(42).CreateCell(10)
                     oCELL.SetCellValue("=")
                     NormalTextFontL(wb, oCELL)
                     If iCANCELBG = 1000 Then
@@ -1338,7 +1338,7 @@ Partial Public Class FunWriteXlNPOIInput
                     picture1.LineStyle = HSSFPicture.LINESTYLE_SOLID
                 End If
             Else
-                oCELL = m_objBooksheet.CreateRow(37).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(37).CreateCell(1)
                 oCELL.SetCellValue("Contact Pressure Distribution from Database")
                 SubHeadingFont(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1346,14 +1346,14 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(38).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(38).CreateCell(1)
                 oCELL.SetCellValue("Tire Type")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
                     iCANCELWRITEXLINPUT = 1
                     GoTo ExitSub2
                 End If
-                oCELL = m_objBooksheet.CreateRow(38).CreateCell(11)
+                oCELL = m_objBooksheet.GetOrCreateRow(38).CreateCell(11)
                 oCELL.SetCellValue(":")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1371,7 +1371,7 @@ Partial Public Class FunWriteXlNPOIInput
                     iCANCELWRITEXLINPUT = 1
                     GoTo ExitSub2
                 End If
-                oCELL = m_objBooksheet.CreateRow(39).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(39).CreateCell(1)
                 oCELL.SetCellValue("Measurement Device")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1379,7 +1379,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(39).CreateCell(11)
+                oCELL = m_objBooksheet.GetOrCreateRow(39).CreateCell(11)
                 oCELL.SetCellValue(":")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1396,7 +1396,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
  
-                oCELL = m_objBooksheet.CreateRow(40).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(1)
                 oCELL.SetCellValue("Tire Pressure")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1404,7 +1404,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(40).CreateCell(11)
+                oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(11)
                 oCELL.SetCellValue("=")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1421,7 +1421,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(40).CreateCell(16)
+                oCELL = m_objBooksheet.GetOrCreateRow(40).CreateCell(16)
                 oCELL.SetCellValue(sSTRESSUNIT)
                 NormalTextFontC(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1429,7 +1429,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(41).CreateCell(1)
+                oCELL = m_objBooksheet.GetOrCreateRow(41).CreateCell(1)
                 oCELL.SetCellValue("Speed")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1437,7 +1437,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(41).CreateCell(11)
+                oCELL = m_objBooksheet.GetOrCreateRow(41).CreateCell(11)
                 oCELL.SetCellValue("=")
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then
@@ -1466,7 +1466,7 @@ Partial Public Class FunWriteXlNPOIInput
                     GoTo ExitSub2
                 End If
 
-                oCELL = m_objBooksheet.CreateRow(41).CreateCell(16)
+                oCELL = m_objBooksheet.GetOrCreateRow(41).CreateCell(16)
                 oCELL.SetCellValue(sSPEEDUNIT)
                 NormalTextFontL(wb, oCELL)
                 If iCANCELBG = 1000 Then

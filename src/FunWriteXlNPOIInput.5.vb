@@ -93,13 +93,8 @@ Partial Public Class FunWriteXlNPOIInput
             For c = 0 To 60
 
 
-                ' Every write in this method reaches its cell through CreateRow on a row index
-                ' that already exists, often several times per row. A label, its separator, its
-                ' value and its unit each go through their own CreateRow call. The sheet layout
-                ' depends on the cells written earlier in that row still being present when the
-                ' workbook is saved.
-                oSheet.CreateRow(b).CreateCell(c)
-                oSheet.CreateRow(b).HeightInPoints = 15
+                oSheet.GetOrCreateRow(b).CreateCell(c)
+                oSheet.GetOrCreateRow(b).HeightInPoints = 15
 
 
             Next
@@ -111,7 +106,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' Row 1 holds the main heading written with MainHeadingFont, so it is set to 18 points
         ' instead of the 15 given to the rest of the grid.
-        oSheet.CreateRow(1).HeightInPoints = 18
+        oSheet.GetOrCreateRow(1).HeightInPoints = 18
 
 
         ' Column widths are in 1/256 of a character. The value 512 makes column 0 a two-character
@@ -140,7 +135,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
 
-        oCell = oSheet.CreateRow(1).CreateCell(1)
+        oCell = oSheet.GetOrCreateRow(1).CreateCell(1)
         ' Column plan used throughout the sheet. Headings start in column 1 and labels in column
         ' 2. The ":" or "=" separator sits in column 11, the value in column 12 and the unit in
         ' column 16. The dimension block on rows 12–14 is narrower: "=" in column 3, the value
@@ -153,7 +148,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        oCell = oSheet.CreateRow(3).CreateCell(1)
+        oCell = oSheet.GetOrCreateRow(3).CreateCell(1)
         oCell.SetCellValue("Selected Axle Configuration")
         NormalTextFontL(wb, oCell)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -161,7 +156,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        oCell = oSheet.CreateRow(3).CreateCell(11)
+        oCell = oSheet.GetOrCreateRow(3).CreateCell(11)
         oCell.SetCellValue(":")
         NormalTextFontL(wb, oCell)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -169,7 +164,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        oCell = oSheet.CreateRow(3).CreateCell(12)
+        oCell = oSheet.GetOrCreateRow(3).CreateCell(12)
         oCell.SetCellValue("Special Non-Highway Vehicles")
         NormalTextFontL(wb, oCell)
         If Globvar_frm01.iCANCELBG = 1000 Then
@@ -189,7 +184,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' Vehicle type index 0 is the end dump truck, and index 1, handled by the ElseIf
             ' further down, is the forklift. Any other index skips both blocks, leaving only the
             ' heading rows 1 and 3 and the outline border.
-            oCell = oSheet.CreateRow(5).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(5).CreateCell(2)
             oCell.SetCellValue("Vehicle Type")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -198,7 +193,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(5).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(5).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -207,7 +202,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(5).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(5).CreateCell(12)
             oCell.SetCellValue("End Dump Truck")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -215,7 +210,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(6).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(6).CreateCell(2)
             oCell.SetCellValue("Manufacturer ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -224,7 +219,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(6).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(6).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -232,7 +227,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(6).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(6).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sVEHICLEMANU)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -535,19 +530,19 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' Both picture captions are written without cancel checks. They appear even when no
             ' picture matched the manufacturer or axle selection.
-            oCell = oSheet.CreateRow(24).CreateCell(23)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(23)
             oCell.SetCellValue("Axle Configuration")
             NormalTextFontL(wb, oCell)
 
 
             '#######################################################################################################################################
 
-            oCell = oSheet.CreateRow(35).CreateCell(23)
+            oCell = oSheet.GetOrCreateRow(35).CreateCell(23)
             oCell.SetCellValue("Selected Wheel to Analysis")
             NormalTextFontL(wb, oCell)
 
 
-            oCell = oSheet.CreateRow(8).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(8).CreateCell(2)
             oCell.SetCellValue("Axle Configuartion ")
             SubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -556,7 +551,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(9).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(9).CreateCell(2)
             oCell.SetCellValue("Front axle ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -564,7 +559,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(9).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(9).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -573,7 +568,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(9).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(9).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sFRONTAXLECONFIG)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -582,7 +577,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(10).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(10).CreateCell(2)
             oCell.SetCellValue("Rear axle ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -591,7 +586,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(10).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(10).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -599,7 +594,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(10).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(10).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sREARAXLECONFIG)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -607,7 +602,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(12).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(2)
             oCell.SetCellValue("L1")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -616,7 +611,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(12).CreateCell(3)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(3)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -629,7 +624,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' 6 would be hidden.
             NMergeCellsCAlign(oSheet, 12, 4, 12, 6)
 
-            oCell = oSheet.CreateRow(12).CreateCell(4)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(4)
             oCell.SetCellValue(GlobVar_frm07_05.dL1)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -638,7 +633,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(12).CreateCell(7)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(7)
             oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -650,7 +645,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' The "=" and unit on row 13 are written for every end dump truck before the
             ' manufacturer decides the label and value. An unmatched manufacturer index therefore
             ' leaves this row with only these two cells.
-            oCell = oSheet.CreateRow(13).CreateCell(3)
+            oCell = oSheet.GetOrCreateRow(13).CreateCell(3)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -659,7 +654,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(13).CreateCell(7)
+            oCell = oSheet.GetOrCreateRow(13).CreateCell(7)
             oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -674,7 +669,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' unit.
             If GlobVar_frm07_05.iVEHICLEMANUINDEX = 0 Then
 
-                oCell = oSheet.CreateRow(13).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(13).CreateCell(2)
                 oCell.SetCellValue("S1")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -685,7 +680,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 13, 4, 13, 6)
 
-                oCell = oSheet.CreateRow(13).CreateCell(4)
+                oCell = oSheet.GetOrCreateRow(13).CreateCell(4)
                 oCell.SetCellValue(GlobVar_frm07_05.dS1)
                 NormalTextFontC(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -695,7 +690,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ElseIf GlobVar_frm07_05.iVEHICLEMANUINDEX = 1 Then
 
-                oCell = oSheet.CreateRow(13).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(13).CreateCell(2)
                 oCell.SetCellValue("L2")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -706,7 +701,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 13, 4, 13, 6)
 
-                oCell = oSheet.CreateRow(13).CreateCell(4)
+                oCell = oSheet.GetOrCreateRow(13).CreateCell(4)
                 oCell.SetCellValue(GlobVar_frm07_05.dL2)
                 NormalTextFontC(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -723,7 +718,7 @@ Partial Public Class FunWriteXlNPOIInput
                 If GlobVar_frm07_05.iVEHICLEPIDINDEX <= 7 Then
 
 
-                    oCell = oSheet.CreateRow(13).CreateCell(2)
+                    oCell = oSheet.GetOrCreateRow(13).CreateCell(2)
                     oCell.SetCellValue("S1")
                     NormalTextFontL(wb, oCell)
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -734,7 +729,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                     NMergeCellsCAlign(oSheet, 13, 4, 13, 6)
 
-                    oCell = oSheet.CreateRow(13).CreateCell(4)
+                    oCell = oSheet.GetOrCreateRow(13).CreateCell(4)
                     oCell.SetCellValue(GlobVar_frm07_05.dS1)
                     NormalTextFontC(wb, oCell)
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -746,7 +741,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ElseIf GlobVar_frm07_05.iVEHICLEPIDINDEX > 7 Then
 
 
-                    oCell = oSheet.CreateRow(13).CreateCell(2)
+                    oCell = oSheet.GetOrCreateRow(13).CreateCell(2)
                     oCell.SetCellValue("L2")
                     NormalTextFontC(wb, oCell)
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -757,7 +752,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                     NMergeCellsCAlign(oSheet, 13, 4, 13, 6)
 
-                    oCell = oSheet.CreateRow(13).CreateCell(4)
+                    oCell = oSheet.GetOrCreateRow(13).CreateCell(4)
                     oCell.SetCellValue(GlobVar_frm07_05.dL2)
                     NormalTextFontC(wb, oCell)
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -770,7 +765,7 @@ Partial Public Class FunWriteXlNPOIInput
             ElseIf GlobVar_frm07_05.iVEHICLEMANUINDEX = 3 Then
 
 
-                oCell = oSheet.CreateRow(13).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(13).CreateCell(2)
                 oCell.SetCellValue("L2")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -781,7 +776,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 13, 4, 13, 6)
 
-                oCell = oSheet.CreateRow(13).CreateCell(4)
+                oCell = oSheet.GetOrCreateRow(13).CreateCell(4)
                 oCell.SetCellValue(GlobVar_frm07_05.dL2)
                 NormalTextFontC(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -792,7 +787,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(16).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(16).CreateCell(2)
             oCell.SetCellValue("Tire Type")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -801,7 +796,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(16).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(16).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -810,7 +805,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(16).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(16).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sTIRETYPE)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -819,7 +814,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(17).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(2)
             oCell.SetCellValue("Loaded Area")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -828,7 +823,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(17).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -841,7 +836,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' unit comes from iUNITS rather than sLENGTHUNIT: 0 gives "sq.in" and any other value
             ' gives "sq.m". Keep the two unit systems in step if either changes.
             NMergeCellsCAlign(oSheet, 17, 12, 17, 15)
-            oCell = oSheet.CreateRow(17).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dLOADEDAREA)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -850,7 +845,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(17).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(16)
 
             If GlobVar_frm02.iUNITS = 0 Then
 
@@ -878,7 +873,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             Next
 
-            oCell = oSheet.CreateRow(19).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(19).CreateCell(2)
             oCell.SetCellValue("Load Distribution When Empty")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -887,7 +882,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(2)
             oCell.SetCellValue("Front Tire Empty Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -896,7 +891,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -905,7 +900,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dFRONTEMPTYLOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -914,7 +909,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -923,7 +918,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(21).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(2)
             oCell.SetCellValue("Rear Tire Empty Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -932,7 +927,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(21).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -941,7 +936,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(21).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dREAREMPTYLOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -949,7 +944,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(21).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -957,7 +952,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(22).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(2)
             oCell.SetCellValue("Pay Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -966,7 +961,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(22).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -975,7 +970,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(22).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dPAYLOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -984,7 +979,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(22).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -996,7 +991,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' The percentages on rows 24–25 take the unit "%" directly, not a value from
             ' GlobVar_frm02. Row 24 also carries the axle-diagram caption in column 23, to the
             ' right of these cells.
-            oCell = oSheet.CreateRow(23).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(23).CreateCell(2)
             oCell.SetCellValue("% Load Distribution")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1005,7 +1000,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(24).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(2)
             oCell.SetCellValue("Front Axle")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1014,7 +1009,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(24).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1023,7 +1018,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(24).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dFRONTAXLELOADP)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1032,7 +1027,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(24).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(16)
             oCell.SetCellValue("%")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1041,7 +1036,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(2)
             oCell.SetCellValue("Rear Axle")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1050,7 +1045,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1059,7 +1054,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dREARAXLELOADP)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1068,7 +1063,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(16)
             oCell.SetCellValue("%")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1077,7 +1072,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(26).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(26).CreateCell(2)
             oCell.SetCellValue("Load Distribution When Loaded")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1086,7 +1081,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(2)
             oCell.SetCellValue("Front Tire")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1095,7 +1090,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1104,7 +1099,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(12)
             ' FormatNumber returns text, so the front tire load becomes a string cell rounded to
             ' one decimal. For example, 12345.67 is stored as "12,345.7" under US regional
             ' settings. Excel then treats it as text rather than a number, unlike the neighbouring
@@ -1117,7 +1112,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1126,7 +1121,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(28).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(2)
             oCell.SetCellValue("Rear Tire")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1135,7 +1130,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(28).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1144,7 +1139,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(28).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(12)
             ' Same text rounding as the front tire: one decimal, stored as a string cell.
             oCell.SetCellValue(FormatNumber(GlobVar_frm07_05.dREARTIRELOAD, 1))
             NormalTextFontC(wb, oCell)
@@ -1153,7 +1148,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(28).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1162,7 +1157,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(30).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(30).CreateCell(2)
             oCell.SetCellValue("Axle to be Analyzed")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1171,7 +1166,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(30).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(30).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1179,7 +1174,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(30).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(30).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.sSELAXLE)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1188,7 +1183,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(2)
             oCell.SetCellValue("Tire Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1197,7 +1192,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1206,7 +1201,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.dTIRELOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1215,7 +1210,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1224,7 +1219,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(2)
             oCell.SetCellValue("Tire Pressure")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1233,7 +1228,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1242,7 +1237,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.dTIREPRESSURE)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1251,7 +1246,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(16)
 
             oCell.SetCellValue(GlobVar_frm02.sSTRESSUNIT)
 
@@ -1265,7 +1260,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' The row-34 label cell is created before the type test. When iFRICTYPE is zero or
             ' negative, it stays empty and nothing else is written on that row.
-            oCell = oSheet.CreateRow(34).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(34).CreateCell(2)
 
             ' Row 34 appears only for positive friction types. Type 1 is labelled "Rolling
             ' Friction" and type 2 "Braking Friction". Any other positive value leaves the label
@@ -1287,7 +1282,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(34).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(34).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1296,7 +1291,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(34).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(34).CreateCell(12)
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontC(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1309,7 +1304,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' The uniform contact pressure section begins on row 37. Row 38 names the shape, and
             ' rows 39–41 hold its dimensions. Only the rectangle uses rows 40 and 41.
-            oCell = oSheet.CreateRow(37).CreateCell(1)
+            oCell = oSheet.GetOrCreateRow(37).CreateCell(1)
             oCell.SetCellValue("Unifrom Contact Pressure Distribution")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1318,7 +1313,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(38).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(38).CreateCell(2)
             oCell.SetCellValue("Geometry of Loaded Area ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1327,7 +1322,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(38).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(38).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1336,7 +1331,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(38).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(38).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.sLOADSHAPE)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1360,7 +1355,7 @@ Partial Public Class FunWriteXlNPOIInput
             If GlobVar_frm07_06.iLOADSHAPE = 0 Then
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(1)
                 oCell.SetCellValue("Radius of Circle ,R")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1369,7 +1364,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1381,7 +1376,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ' band above, so the length unit goes in column 15 rather than 16.
                 NMergeCellsCAlign(oSheet, 39, 12, 39, 14)
 
-                oCell = oSheet.CreateRow(39).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(12)
 
                 ' Unit system 0 shows two decimals and any other shows four. For example, a radius
                 ' of 6.123456 shows as "6.12" in unit system 0, and 0.155531 shows as "0.1555"
@@ -1403,7 +1398,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1425,7 +1420,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ElseIf GlobVar_frm07_06.iLOADSHAPE = 1 Then
 
-                oCell = oSheet.CreateRow(39).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(1)
                 oCell.SetCellValue("Length of Ellipse, L")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1434,7 +1429,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1445,7 +1440,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 39, 12, 39, 14)
 
-                oCell = oSheet.CreateRow(39).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(12)
 
                 If GlobVar_frm02.iUNITS = 0 Then
 
@@ -1464,7 +1459,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1488,7 +1483,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ' For the rectangle, the one-letter labels a and b are right-aligned across
                 ' columns 1–9 so they sit next to the "=" in column 11.
                 NMergeCellsRAlign(oSheet, 39, 1, 39, 9)
-                oCell = oSheet.CreateRow(39).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(1)
                 oCell.SetCellValue("a")
                 NormalTextFontR(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1497,7 +1492,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1507,7 +1502,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 39, 12, 39, 14)
 
-                oCell = oSheet.CreateRow(39).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(12)
 
                 If GlobVar_frm02.iUNITS = 0 Then
 
@@ -1525,7 +1520,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1535,7 +1530,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
                 NMergeCellsRAlign(oSheet, 40, 1, 40, 9)
-                oCell = oSheet.CreateRow(40).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(1)
                 oCell.SetCellValue("b")
                 NormalTextFontR(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1544,7 +1539,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(40).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1554,7 +1549,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsRAlign(oSheet, 40, 12, 40, 14)
 
-                oCell = oSheet.CreateRow(40).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(12)
 
                 If GlobVar_frm02.iUNITS = 0 Then
 
@@ -1573,7 +1568,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(40).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1586,7 +1581,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ' passed, without the unit-dependent rounding used for a and b, and with no unit
                 ' cell.
                 NMergeCellsCAlign(oSheet, 41, 1, 41, 9)
-                oCell = oSheet.CreateRow(41).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(41).CreateCell(1)
                 oCell.SetCellValue("Aspect Ratio a/b")
                 NormalTextFontC(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1595,7 +1590,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(41).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(41).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1605,7 +1600,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 41, 12, 41, 14)
 
-                oCell = oSheet.CreateRow(41).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(41).CreateCell(12)
 
                 oCell.SetCellValue(GlobVar_frm07_06.dRECTASP)
 
@@ -1635,62 +1630,62 @@ Partial Public Class FunWriteXlNPOIInput
             ' cancel requested from here on is not reported by this method.
             If GlobVar_frm07_06.iFRICTYPE = -1 Then
 
-                oCell = oSheet.CreateRow(43).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
                 SubSubHeadingFont(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(2)
                 oCell.SetCellValue("Friction Coefficient")
                 NormalTextFontL(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
 
                 NMergeCellsCAlign(oSheet, 44, 12, 44, 14)
-                oCell = oSheet.CreateRow(44).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(12)
                 ' Passed as a string, so the cell holds the text "0" and not the number 0.
                 oCell.SetCellValue("0")
                 NormalTextFontC(wb, oCell)
 
             ElseIf GlobVar_frm07_06.iFRICTYPE = 0 Then
 
-                oCell = oSheet.CreateRow(43).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
                 SubSubHeadingFont(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(2)
                 oCell.SetCellValue("Rollling Friction Coefficient")
                 NormalTextFontL(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
 
                 NMergeCellsCAlign(oSheet, 44, 12, 44, 14)
 
-                oCell = oSheet.CreateRow(44).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(12)
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontC(wb, oCell)
 
             ElseIf GlobVar_frm07_06.iFRICTYPE = 1 Then
 
-                oCell = oSheet.CreateRow(43).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
                 SubSubHeadingFont(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(2)
                 oCell.SetCellValue("Braking Friction Coefficient")
                 NormalTextFontL(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
 
 
                 NMergeCellsCAlign(oSheet, 44, 12, 44, 14)
 
-                oCell = oSheet.CreateRow(44).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(12)
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontL(wb, oCell)
             End If
@@ -1701,7 +1696,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' always shown on row 13. Row 14 adds LC from dEDGETOLC. Row 24 shows the load centre
             ' in length units where the end dump truck shows the front axle percentage. No "% Load
             ' Distribution" heading is written on row 23.
-            oCell = oSheet.CreateRow(5).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(5).CreateCell(2)
             oCell.SetCellValue("Vehicle Type")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1709,7 +1704,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(5).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(5).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1717,7 +1712,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(5).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(5).CreateCell(12)
             oCell.SetCellValue("Fork Lift")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1725,7 +1720,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(6).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(6).CreateCell(2)
             oCell.SetCellValue("Manufacturer ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1734,7 +1729,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(6).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(6).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1742,7 +1737,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(6).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(6).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sVEHICLEMANU)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1825,19 +1820,19 @@ Partial Public Class FunWriteXlNPOIInput
             '#######################################################################################################################################
 
 
-            oCell = oSheet.CreateRow(24).CreateCell(23)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(23)
             oCell.SetCellValue("Axle Configuration")
             NormalTextFontL(wb, oCell)
 
 
             '#######################################################################################################################################
 
-            oCell = oSheet.CreateRow(35).CreateCell(23)
+            oCell = oSheet.GetOrCreateRow(35).CreateCell(23)
             oCell.SetCellValue("Selected Wheel to Analysis")
             NormalTextFontL(wb, oCell)
 
 
-            oCell = oSheet.CreateRow(8).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(8).CreateCell(2)
             oCell.SetCellValue("Axle Configuartion ")
             SubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1845,7 +1840,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(9).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(9).CreateCell(2)
             oCell.SetCellValue("Front axle ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1853,7 +1848,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(9).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(9).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1862,7 +1857,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(9).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(9).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sFRONTAXLECONFIG)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1871,7 +1866,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(10).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(10).CreateCell(2)
             oCell.SetCellValue("Rear axle ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1880,7 +1875,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(10).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(10).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1888,7 +1883,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(10).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(10).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sREARAXLECONFIG)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1896,7 +1891,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(12).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(2)
             oCell.SetCellValue("L1")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1905,7 +1900,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(12).CreateCell(3)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(3)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1915,7 +1910,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsCAlign(oSheet, 12, 4, 12, 6)
 
-            oCell = oSheet.CreateRow(12).CreateCell(4)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(4)
             oCell.SetCellValue(GlobVar_frm07_05.dL1)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1924,7 +1919,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(12).CreateCell(7)
+            oCell = oSheet.GetOrCreateRow(12).CreateCell(7)
             oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1935,7 +1930,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' Unlike the end dump truck block, row 13 is S1 for every forklift manufacturer and
             ' does not depend on the picture chosen above.
-            oCell = oSheet.CreateRow(13).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(13).CreateCell(2)
             oCell.SetCellValue("S1")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1944,7 +1939,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(13).CreateCell(3)
+            oCell = oSheet.GetOrCreateRow(13).CreateCell(3)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1955,7 +1950,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsCAlign(oSheet, 13, 4, 13, 6)
 
-            oCell = oSheet.CreateRow(13).CreateCell(4)
+            oCell = oSheet.GetOrCreateRow(13).CreateCell(4)
             oCell.SetCellValue(GlobVar_frm07_05.dS1)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1963,7 +1958,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(13).CreateCell(7)
+            oCell = oSheet.GetOrCreateRow(13).CreateCell(7)
             oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1974,7 +1969,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' The LC row extends the dimension block to row 14, with the same "=" column, the same
             ' 4–6 merge and the same column-7 unit.
-            oCell = oSheet.CreateRow(14).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(14).CreateCell(2)
             oCell.SetCellValue("LC")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1983,7 +1978,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(14).CreateCell(3)
+            oCell = oSheet.GetOrCreateRow(14).CreateCell(3)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1994,7 +1989,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsCAlign(oSheet, 14, 4, 14, 6)
 
-            oCell = oSheet.CreateRow(14).CreateCell(4)
+            oCell = oSheet.GetOrCreateRow(14).CreateCell(4)
             oCell.SetCellValue(GlobVar_frm07_05.dEDGETOLC)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2003,7 +1998,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(14).CreateCell(7)
+            oCell = oSheet.GetOrCreateRow(14).CreateCell(7)
             oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2012,7 +2007,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(16).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(16).CreateCell(2)
             oCell.SetCellValue("Tire Type")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2021,7 +2016,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(16).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(16).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2030,7 +2025,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(16).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(16).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.sTIRETYPE)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2039,7 +2034,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(17).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(2)
             oCell.SetCellValue("Loaded Area")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2048,7 +2043,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(17).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2058,7 +2053,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
             NMergeCellsCAlign(oSheet, 17, 12, 17, 15)
-            oCell = oSheet.CreateRow(17).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dLOADEDAREA)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2067,7 +2062,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(17).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(17).CreateCell(16)
 
             If GlobVar_frm02.iUNITS = 0 Then
 
@@ -2093,7 +2088,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             Next
 
-            oCell = oSheet.CreateRow(19).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(19).CreateCell(2)
             oCell.SetCellValue("Load Distribution When Empty")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2102,7 +2097,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(2)
             oCell.SetCellValue("Front Tire Empty Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2111,7 +2106,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2120,7 +2115,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dFRONTEMPTYLOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2129,7 +2124,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(20).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(20).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2138,7 +2133,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(21).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(2)
             oCell.SetCellValue("Rear Tire Empty Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2147,7 +2142,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(21).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2156,7 +2151,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(21).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dREAREMPTYLOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2164,7 +2159,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(21).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(21).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2172,7 +2167,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(22).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(2)
             oCell.SetCellValue("Pay Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2181,7 +2176,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(22).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2190,7 +2185,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(22).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dPAYLOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2199,7 +2194,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(22).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(22).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2209,7 +2204,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ' Row 24 holds the load centre in length units, not a percentage. It shares the row
             ' with the axle-diagram caption in column 23.
-            oCell = oSheet.CreateRow(24).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(2)
             oCell.SetCellValue("Load Center")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2218,7 +2213,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(24).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2226,7 +2221,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(24).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dLOADCENTER)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2234,7 +2229,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(24).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(24).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2243,7 +2238,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(2)
             oCell.SetCellValue("Rear Axle")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2252,7 +2247,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2261,7 +2256,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_05.dREARAXLELOADP)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2270,7 +2265,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(25).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(25).CreateCell(16)
             oCell.SetCellValue("%")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2279,7 +2274,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(26).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(26).CreateCell(2)
             oCell.SetCellValue("Load Distribution When Loaded")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2288,7 +2283,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(2)
             oCell.SetCellValue("Front Tire")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2297,7 +2292,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2306,7 +2301,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(12)
             ' FormatNumber turns the tire load into text rounded to one decimal, as in the end
             ' dump truck block.
             oCell.SetCellValue(FormatNumber(GlobVar_frm07_05.dFRONTTIRELOAD, 1))
@@ -2317,7 +2312,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(27).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(27).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2326,7 +2321,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(28).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(2)
             oCell.SetCellValue("Rear Tire")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2335,7 +2330,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(28).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2344,7 +2339,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(28).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(12)
             oCell.SetCellValue(FormatNumber(GlobVar_frm07_05.dREARTIRELOAD, 1))
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2352,7 +2347,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(28).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(28).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2361,7 +2356,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(30).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(30).CreateCell(2)
             oCell.SetCellValue("Axle to be Analyzed")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2370,7 +2365,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(30).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(30).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2378,7 +2373,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(30).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(30).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.sSELAXLE)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2387,7 +2382,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(2)
             oCell.SetCellValue("Tire Load")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2396,7 +2391,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2404,7 +2399,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            oCell = oSheet.CreateRow(31).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.dTIRELOAD)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2413,7 +2408,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(31).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(31).CreateCell(16)
             oCell.SetCellValue(GlobVar_frm02.sFORCEUNIT)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2422,7 +2417,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(2)
             oCell.SetCellValue("Tire Pressure")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2431,7 +2426,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(11)
             oCell.SetCellValue("=")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2440,7 +2435,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.dTIREPRESSURE)
             NormalTextFontC(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2449,7 +2444,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(32).CreateCell(16)
+            oCell = oSheet.GetOrCreateRow(32).CreateCell(16)
 
             oCell.SetCellValue(GlobVar_frm02.sSTRESSUNIT)
 
@@ -2461,7 +2456,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(34).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(34).CreateCell(2)
 
             ' Same rule as the end dump truck block. Only positive types write row 34, and a
             ' positive type other than 1 or 2 leaves the label blank.
@@ -2482,7 +2477,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(34).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(34).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2491,7 +2486,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(34).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(34).CreateCell(12)
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontC(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2502,7 +2497,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(37).CreateCell(1)
+            oCell = oSheet.GetOrCreateRow(37).CreateCell(1)
             oCell.SetCellValue("Unifrom Contact Pressure Distribution")
             SubSubHeadingFont(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2511,7 +2506,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(38).CreateCell(2)
+            oCell = oSheet.GetOrCreateRow(38).CreateCell(2)
             oCell.SetCellValue("Geometry of Loaded Area ")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2520,7 +2515,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(38).CreateCell(11)
+            oCell = oSheet.GetOrCreateRow(38).CreateCell(11)
             oCell.SetCellValue(":")
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2529,7 +2524,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            oCell = oSheet.CreateRow(38).CreateCell(12)
+            oCell = oSheet.GetOrCreateRow(38).CreateCell(12)
             oCell.SetCellValue(GlobVar_frm07_06.sLOADSHAPE)
             NormalTextFontL(wb, oCell)
             If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2549,7 +2544,7 @@ Partial Public Class FunWriteXlNPOIInput
             ' writes no dimensions and no picture.
             If GlobVar_frm07_06.iLOADSHAPE = 0 Then
 
-                oCell = oSheet.CreateRow(39).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(1)
                 oCell.SetCellValue("Radius of Circle ,R")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2558,7 +2553,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2569,7 +2564,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 39, 12, 39, 14)
 
-                oCell = oSheet.CreateRow(39).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(12)
 
                 ' Two decimals for unit system 0 and four otherwise, stored as text.
                 If GlobVar_frm02.iUNITS = 0 Then
@@ -2589,7 +2584,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2611,7 +2606,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ElseIf GlobVar_frm07_06.iLOADSHAPE = 1 Then
 
-                oCell = oSheet.CreateRow(39).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(1)
                 oCell.SetCellValue("Length of Ellipse, L")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2620,7 +2615,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2631,7 +2626,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 39, 12, 39, 14)
 
-                oCell = oSheet.CreateRow(39).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(12)
 
                 If GlobVar_frm02.iUNITS = 0 Then
 
@@ -2650,7 +2645,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2673,7 +2668,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
                 NMergeCellsRAlign(oSheet, 39, 1, 39, 9)
-                oCell = oSheet.CreateRow(39).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(1)
                 oCell.SetCellValue("a")
                 NormalTextFontR(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2682,7 +2677,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2692,7 +2687,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 39, 12, 39, 14)
 
-                oCell = oSheet.CreateRow(39).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(12)
 
                 If GlobVar_frm02.iUNITS = 0 Then
 
@@ -2710,7 +2705,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(39).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(39).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2720,7 +2715,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
                 NMergeCellsRAlign(oSheet, 40, 1, 40, 9)
-                oCell = oSheet.CreateRow(40).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(1)
                 oCell.SetCellValue("b")
                 NormalTextFontR(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2729,7 +2724,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(40).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2739,7 +2734,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsRAlign(oSheet, 40, 12, 40, 14)
 
-                oCell = oSheet.CreateRow(40).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(12)
 
                 If GlobVar_frm02.iUNITS = 0 Then
 
@@ -2758,7 +2753,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(40).CreateCell(15)
+                oCell = oSheet.GetOrCreateRow(40).CreateCell(15)
                 oCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2768,7 +2763,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
                 NMergeCellsCAlign(oSheet, 41, 1, 41, 9)
-                oCell = oSheet.CreateRow(41).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(41).CreateCell(1)
                 oCell.SetCellValue("Aspect Ratio a/b")
 
                 NormalTextFontC(wb, oCell)
@@ -2778,7 +2773,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                oCell = oSheet.CreateRow(41).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(41).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -2788,7 +2783,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                 NMergeCellsCAlign(oSheet, 41, 12, 41, 14)
 
-                oCell = oSheet.CreateRow(41).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(41).CreateCell(12)
 
                 oCell.SetCellValue(GlobVar_frm07_06.dRECTASP)
 
@@ -2816,61 +2811,61 @@ Partial Public Class FunWriteXlNPOIInput
             ' types 0 and 1 show dFRIC. None of these cells are followed by a cancel check.
             If GlobVar_frm07_06.iFRICTYPE = -1 Then
 
-                oCell = oSheet.CreateRow(43).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
                 SubSubHeadingFont(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(2)
                 oCell.SetCellValue("Friction Coefficient")
                 NormalTextFontL(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
 
                 NMergeCellsCAlign(oSheet, 44, 12, 44, 14)
-                oCell = oSheet.CreateRow(44).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(12)
                 oCell.SetCellValue("0")
                 NormalTextFontC(wb, oCell)
 
             ElseIf GlobVar_frm07_06.iFRICTYPE = 0 Then
 
-                oCell = oSheet.CreateRow(43).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
                 SubSubHeadingFont(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(2)
                 oCell.SetCellValue("Rollling Friction Coefficient")
                 NormalTextFontL(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
 
                 NMergeCellsCAlign(oSheet, 44, 12, 44, 14)
 
-                oCell = oSheet.CreateRow(44).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(12)
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontC(wb, oCell)
 
             ElseIf GlobVar_frm07_06.iFRICTYPE = 1 Then
 
-                oCell = oSheet.CreateRow(43).CreateCell(1)
+                oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
                 SubSubHeadingFont(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(2)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(2)
                 oCell.SetCellValue("Braking Friction Coefficient")
                 NormalTextFontL(wb, oCell)
 
-                oCell = oSheet.CreateRow(44).CreateCell(11)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(11)
                 oCell.SetCellValue("=")
                 NormalTextFontL(wb, oCell)
 
 
                 NMergeCellsCAlign(oSheet, 44, 12, 44, 14)
 
-                oCell = oSheet.CreateRow(44).CreateCell(12)
+                oCell = oSheet.GetOrCreateRow(44).CreateCell(12)
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontL(wb, oCell)
             End If

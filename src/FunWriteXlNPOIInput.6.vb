@@ -36,8 +36,8 @@ Partial Public Class FunWriteXlNPOIInput
             ' Every row and cell from 0 to 60 is created first at 15 points high, so later
             ' GetRow/GetCell calls inside this area find an existing cell instead of Nothing.
             For iCC1 = 0 To 60
-                OSheet.CreateRow(iRR).CreateCell(iCC1)
-                OSheet.CreateRow(iRR).HeightInPoints = 15
+                OSheet.GetOrCreateRow(iRR).CreateCell(iCC1)
+                OSheet.GetOrCreateRow(iRR).HeightInPoints = 15
             Next
         Next
         'HEIGHT
@@ -53,16 +53,16 @@ Partial Public Class FunWriteXlNPOIInput
         Globvar_frm01.sXLPAVLAYERSHEET = "Layer Info"
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
         'MainTitle
-        OCell = OSheet.CreateRow(1).CreateCell(1)
+        OCell = OSheet.GetOrCreateRow(1).CreateCell(1)
         OCell.SetCellValue("Vechile Speed ,Road Rougness and Vehicle Suspension")
         MainHeadingFont(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
         'Vehicle Speed
-        OCell = OSheet.CreateRow(3).CreateCell(2)
+        OCell = OSheet.GetOrCreateRow(3).CreateCell(2)
         OCell.SetCellValue("Vehicle Speed")
         NormalTextFontL(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-        OCell = OSheet.CreateRow(3).CreateCell(10)
+        OCell = OSheet.GetOrCreateRow(3).CreateCell(10)
         OCell.SetCellValue("=")
         NormalTextFontL(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
@@ -74,12 +74,12 @@ Partial Public Class FunWriteXlNPOIInput
         OCell.SetCellValue(GlobVar_frm04_1.dVSPEED)
         NormalTextFontC(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-        OCell = OSheet.CreateRow(3).CreateCell(14)
+        OCell = OSheet.GetOrCreateRow(3).CreateCell(14)
         OCell.SetCellValue(GlobVar_frm02.sSPEEDUNIT)
         NormalTextFontL(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
         'Suspension and Road Rougness
-        OCell = OSheet.CreateRow(5).CreateCell(1)
+        OCell = OSheet.GetOrCreateRow(5).CreateCell(1)
         OCell.SetCellValue("Vehicle Suspension and Road Rougness")
         SubHeadingFont(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
@@ -88,107 +88,107 @@ Partial Public Class FunWriteXlNPOIInput
         ' cell at column 15.
         If GlobVar_frm08.iDLCTYPE = 0 Then
             'Database
-            OCell = OSheet.CreateRow(6).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(6).CreateCell(2)
             OCell.SetCellValue("Source Data")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(6).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(6).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 6, 11, 6, 29)
-            OCell = OSheet.CreateRow(6).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(6).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.sDATABASE)
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             'Suspension
-            OCell = OSheet.CreateRow(7).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(7).CreateCell(2)
             OCell.SetCellValue("Vehicle Suspension")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(7).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(7).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 7, 11, 7, 29)
-            OCell = OSheet.CreateRow(7).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(7).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.sVSUSPENSION)
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             'Road Rougness
-            OCell = OSheet.CreateRow(8).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(2)
             OCell.SetCellValue("Roaad Roughness")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(8).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsLAlign(OSheet, 8, 11, 8, 29)
-            OCell = OSheet.CreateRow(8).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.sROADROUGH)
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             'DLC
-            OCell = OSheet.CreateRow(9).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(9).CreateCell(2)
             OCell.SetCellValue("DLC")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(9).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(9).CreateCell(10)
             OCell.SetCellValue("=")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 9, 11, 9, 13)
-            OCell = OSheet.CreateRow(9).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(9).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.dDLC)
             NormalTextFontC(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
         Else
             ' Axle Type
-            OCell = OSheet.CreateRow(6).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(6).CreateCell(2)
             OCell.SetCellValue("Axle Type")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(6).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(6).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 6, 11, 6, 29)
-            OCell = OSheet.CreateRow(6).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(6).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.sAXLETYPE)
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             'Suspension
-            OCell = OSheet.CreateRow(7).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(7).CreateCell(2)
             OCell.SetCellValue("Vehicle Suspension")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(7).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(7).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 7, 11, 7, 29)
-            OCell = OSheet.CreateRow(7).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(7).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.sVSUSPENSION)
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             'Road Roughness
-            OCell = OSheet.CreateRow(8).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(2)
             OCell.SetCellValue("Road Roughness")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(8).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 8, 11, 8, 14)
-            OCell = OSheet.CreateRow(8).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(11)
             ' CStr stores the roughness as text formatted with the current culture, not as a
             ' numeric cell.
             OCell.SetCellValue(CStr(GlobVar_frm08.dROADROUGH))
             NormalTextFontC(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(8).CreateCell(15)
+            OCell = OSheet.GetOrCreateRow(8).CreateCell(15)
             ' iUNITS = 0 selects the per-mile label and any other value the per-km label.
             If GlobVar_frm02.iUNITS = 0 Then
                 OCell.SetCellValue("Counts/mile")
@@ -198,22 +198,22 @@ Partial Public Class FunWriteXlNPOIInput
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             'DLC
-            OCell = OSheet.CreateRow(9).CreateCell(2)
+            OCell = OSheet.GetOrCreateRow(9).CreateCell(2)
             OCell.SetCellValue("DLC")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
-            OCell = OSheet.CreateRow(9).CreateCell(10)
+            OCell = OSheet.GetOrCreateRow(9).CreateCell(10)
             OCell.SetCellValue(":")
             NormalTextFontL(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
             NMergeCellsCAlign(OSheet, 9, 11, 9, 14)
-            OCell = OSheet.CreateRow(9).CreateCell(11)
+            OCell = OSheet.GetOrCreateRow(9).CreateCell(11)
             OCell.SetCellValue(GlobVar_frm08.dDLC)
             NormalTextFontC(wb, OCell)
             If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub
         End If
         'Pavement Structure
-        OCell = OSheet.CreateRow(12).CreateCell(1)
+        OCell = OSheet.GetOrCreateRow(12).CreateCell(1)
         OCell.SetCellValue(" Pavement Structure")
         MainHeadingFont(wb, OCell)
         If Globvar_frm01.iCANCELBG = 1000 Then Globvar_frm01.iCANCELWRITEXLINPUT = 1 : Exit Sub

@@ -65,13 +65,13 @@ Partial Public Class FunWriteXlNPOIInput
         ' area has the same height.
         For k = 0 To 60
             For j = 0 To 60
-                NewSheet1.CreateRow(k).CreateCell(j)
-                NewSheet1.CreateRow(k).HeightInPoints = 15
+                NewSheet1.GetOrCreateRow(k).CreateCell(j)
+                NewSheet1.GetOrCreateRow(k).HeightInPoints = 15
             Next j
         Next k
 
         ' Row 1 holds the main heading and is set taller, at 18 pt.
-        NewSheet1.CreateRow(1).HeightInPoints = 18
+        NewSheet1.GetOrCreateRow(1).HeightInPoints = 18
 
         ' Set Column Width
         NewSheet1.SetColumnWidth(0, 512)
@@ -91,7 +91,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         ' Write "Pavement Layer Properties - Layer n" in the excel sheet
-        NewCell = NewSheet1.CreateRow(1).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(1).CreateCell(1)
         NewCell.SetCellValue("Pavement Layer Properties - Layer " & CStr(LayerNo))
         MainHeadingFont(wb, NewCell)
 
@@ -100,7 +100,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(3).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(3).CreateCell(1)
         NewCell.SetCellValue("Type of Material ")
         NormalTextFontL(wb, NewCell)
 
@@ -109,7 +109,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(3).CreateCell(11)
+        NewCell = NewSheet1.GetOrCreateRow(3).CreateCell(11)
         NewCell.SetCellValue(":")
         NormalTextFontL(wb, NewCell)
 
@@ -118,7 +118,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(3).CreateCell(12)
+        NewCell = NewSheet1.GetOrCreateRow(3).CreateCell(12)
         NewCell.SetCellValue("Linear Elastic Material")
         NormalTextFontL(wb, NewCell)
 
@@ -127,7 +127,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(4).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(4).CreateCell(1)
         NewCell.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, NewCell)
 
@@ -136,7 +136,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(4).CreateCell(11)
+        NewCell = NewSheet1.GetOrCreateRow(4).CreateCell(11)
         NewCell.SetCellValue("=")
         NormalTextFontL(wb, NewCell)
 
@@ -149,7 +149,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' Excel shows across the merge.
         NMergeCellsCAlign(NewSheet1, 4, 12, 4, 16)
 
-        NewCell = NewSheet1.CreateRow(4).CreateCell(12)
+        NewCell = NewSheet1.GetOrCreateRow(4).CreateCell(12)
         ' CStr stores the number as text, so the cell is a string and its decimal separator
         ' follows the current culture.
         NewCell.SetCellValue(CStr(GlobVar_frm09.dLAYERTHICKNESS(LayerNo - 1)))
@@ -160,7 +160,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(4).CreateCell(17)
+        NewCell = NewSheet1.GetOrCreateRow(4).CreateCell(17)
         NewCell.SetCellValue(GlobVar_frm02.sLENGTHUNIT)
         NormalTextFontL(wb, NewCell)
 
@@ -169,7 +169,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(5).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(5).CreateCell(1)
         NewCell.SetCellValue("Unit Weight")
         NormalTextFontL(wb, NewCell)
 
@@ -178,7 +178,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(5).CreateCell(11)
+        NewCell = NewSheet1.GetOrCreateRow(5).CreateCell(11)
         NewCell.SetCellValue("=")
         NormalTextFontL(wb, NewCell)
 
@@ -189,7 +189,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         NMergeCellsCAlign(NewSheet1, 5, 12, 5, 16)
 
-        NewCell = NewSheet1.CreateRow(5).CreateCell(12)
+        NewCell = NewSheet1.GetOrCreateRow(5).CreateCell(12)
         NewCell.SetCellValue(CStr(GlobVar_frm09.dMATUNITWEIGHT(LayerNo - 1)))
         NormalTextFontC(wb, NewCell)
 
@@ -198,7 +198,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(5).CreateCell(17)
+        NewCell = NewSheet1.GetOrCreateRow(5).CreateCell(17)
         NewCell.SetCellValue(CStr(GlobVar_frm09.dMATUNITWEIGHT(LayerNo - 1)))
 
         ' iUNITS = 1 gives the SI label; any other value gives the US label. Unlike the thickness
@@ -217,7 +217,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(7).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(7).CreateCell(1)
         NewCell.SetCellValue("Linear Elastic Material Properties")
         SubHeadingFont(wb, NewCell)
 
@@ -228,7 +228,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(8).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(8).CreateCell(1)
         NewCell.SetCellValue("Young Modulus (E) and Damping Ratio")
         SubSubHeadingFont(wb, NewCell)
 
@@ -237,7 +237,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(9).CreateCell(2)
+        NewCell = NewSheet1.GetOrCreateRow(9).CreateCell(2)
         NewCell.SetCellValue("Young Modulus (E)")
         NormalTextFontL(wb, NewCell)
 
@@ -246,7 +246,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(9).CreateCell(11)
+        NewCell = NewSheet1.GetOrCreateRow(9).CreateCell(11)
         NewCell.SetCellValue("=")
         NormalTextFontL(wb, NewCell)
 
@@ -257,7 +257,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         NMergeCellsCAlign(NewSheet1, 9, 12, 9, 16)
 
-        NewCell = NewSheet1.CreateRow(9).CreateCell(12)
+        NewCell = NewSheet1.GetOrCreateRow(9).CreateCell(12)
         ' Modulus, damping and Poisson values are indexed by material, not by layer, so MatNo must
         ' be the material assigned to this layer.
         NewCell.SetCellValue(CStr(GlobVar_frm10.dASPLMATE(MatNo - 1)))
@@ -268,7 +268,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(9).CreateCell(17)
+        NewCell = NewSheet1.GetOrCreateRow(9).CreateCell(17)
         NewCell.SetCellValue(GlobVar_frm02.sSTRESSUNIT)
         NormalTextFontL(wb, NewCell)
 
@@ -277,7 +277,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(10).CreateCell(2)
+        NewCell = NewSheet1.GetOrCreateRow(10).CreateCell(2)
         NewCell.SetCellValue("Damping Ratio")
         NormalTextFontL(wb, NewCell)
 
@@ -286,7 +286,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(10).CreateCell(11)
+        NewCell = NewSheet1.GetOrCreateRow(10).CreateCell(11)
         NewCell.SetCellValue("=")
         NormalTextFontL(wb, NewCell)
 
@@ -297,7 +297,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         NMergeCellsLAlign(NewSheet1, 10, 12, 10, 16)
 
-        NewCell = NewSheet1.CreateRow(10).CreateCell(12)
+        NewCell = NewSheet1.GetOrCreateRow(10).CreateCell(12)
         ' The stored value is written as it is, under a "%" unit, with no scaling.
         NewCell.SetCellValue(CStr(GlobVar_frm10.dASPLMATDAMP(MatNo - 1)))
         NormalTextFontC(wb, NewCell)
@@ -307,7 +307,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(10).CreateCell(17)
+        NewCell = NewSheet1.GetOrCreateRow(10).CreateCell(17)
         NewCell.SetCellValue("%")
         NormalTextFontL(wb, NewCell)
 
@@ -316,7 +316,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        NewCell = NewSheet1.CreateRow(12).CreateCell(1)
+        NewCell = NewSheet1.GetOrCreateRow(12).CreateCell(1)
         NewCell.SetCellValue("Poisson's Ratio")
         SubSubHeadingFont(wb, NewCell)
 
@@ -329,7 +329,7 @@ Partial Public Class FunWriteXlNPOIInput
         ' a and b and the resulting ratio on rows 13 to 15.
         If GlobVar_frm10.iASPLMATPOISSTYPE(MatNo - 1) = 0 Then
 
-            NewCell = NewSheet1.CreateRow(13).CreateCell(2)
+            NewCell = NewSheet1.GetOrCreateRow(13).CreateCell(2)
             NewCell.SetCellValue("Constant Poisson's Ratio")
             NormalTextFontL(wb, NewCell)
 
@@ -338,7 +338,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            NewCell = NewSheet1.CreateRow(13).CreateCell(11)
+            NewCell = NewSheet1.GetOrCreateRow(13).CreateCell(11)
             NewCell.SetCellValue("=")
             NormalTextFontL(wb, NewCell)
 
@@ -349,7 +349,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsLAlign(NewSheet1, 13, 12, 13, 16)
 
-            NewCell = NewSheet1.CreateRow(13).CreateCell(12)
+            NewCell = NewSheet1.GetOrCreateRow(13).CreateCell(12)
             NewCell.SetCellValue(CStr(GlobVar_frm10.dASPLMATCONSTPOISS(MatNo - 1)))
             NormalTextFontC(wb, NewCell)
 
@@ -360,7 +360,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         Else
 
-            NewCell = NewSheet1.CreateRow(13).CreateCell(2)
+            NewCell = NewSheet1.GetOrCreateRow(13).CreateCell(2)
             NewCell.SetCellValue("a")
             NormalTextFontR(wb, NewCell)
 
@@ -369,7 +369,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            NewCell = NewSheet1.CreateRow(13).CreateCell(11)
+            NewCell = NewSheet1.GetOrCreateRow(13).CreateCell(11)
             NewCell.SetCellValue("=")
             NormalTextFontL(wb, NewCell)
 
@@ -380,7 +380,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsLAlign(NewSheet1, 13, 12, 13, 16)
 
-            NewCell = NewSheet1.CreateRow(13).CreateCell(12)
+            NewCell = NewSheet1.GetOrCreateRow(13).CreateCell(12)
             NewCell.SetCellValue(CStr(GlobVar_frm10.dASPLMATMODELPOISSEQNa(MatNo - 1)))
             NormalTextFontC(wb, NewCell)
 
@@ -389,7 +389,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            NewCell = NewSheet1.CreateRow(14).CreateCell(2)
+            NewCell = NewSheet1.GetOrCreateRow(14).CreateCell(2)
             NewCell.SetCellValue("b")
             NormalTextFontL(wb, NewCell)
 
@@ -398,7 +398,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            NewCell = NewSheet1.CreateRow(14).CreateCell(11)
+            NewCell = NewSheet1.GetOrCreateRow(14).CreateCell(11)
             NewCell.SetCellValue("=")
             NormalTextFontL(wb, NewCell)
 
@@ -409,7 +409,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsLAlign(NewSheet1, 14, 12, 14, 16)
 
-            NewCell = NewSheet1.CreateRow(14).CreateCell(12)
+            NewCell = NewSheet1.GetOrCreateRow(14).CreateCell(12)
             NewCell.SetCellValue(CStr(GlobVar_frm10.dASPLMATMODELPOISSEQNb(MatNo - 1)))
             NormalTextFontC(wb, NewCell)
 
@@ -418,7 +418,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            NewCell = NewSheet1.CreateRow(15).CreateCell(2)
+            NewCell = NewSheet1.GetOrCreateRow(15).CreateCell(2)
             NewCell.SetCellValue("Poisson's Ratio")
             NormalTextFontL(wb, NewCell)
 
@@ -427,7 +427,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
 
-            NewCell = NewSheet1.CreateRow(15).CreateCell(11)
+            NewCell = NewSheet1.GetOrCreateRow(15).CreateCell(11)
             NewCell.SetCellValue("=")
             NormalTextFontL(wb, NewCell)
 
@@ -438,7 +438,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             NMergeCellsLAlign(NewSheet1, 15, 12, 15, 16)
 
-            NewCell = NewSheet1.CreateRow(15).CreateCell(12)
+            NewCell = NewSheet1.GetOrCreateRow(15).CreateCell(12)
             NewCell.SetCellValue(CStr(GlobVar_frm10.dASPLMATMODELPOISS(MatNo - 1)))
             NormalTextFontC(wb, NewCell)
 

@@ -83,12 +83,12 @@ Partial Public Class FunWriteXlNPOIInput
 
 
             For c = 0 To 60
-                newsheet.CreateRow(r).CreateCell(c)
-                newsheet.CreateRow(r).HeightInPoints = 15
+                newsheet.GetOrCreateRow(r).CreateCell(c)
+                newsheet.GetOrCreateRow(r).HeightInPoints = 15
 
             Next
         Next
-        newsheet.CreateRow(1).HeightInPoints = 18
+        newsheet.GetOrCreateRow(1).HeightInPoints = 18
 
 
         ' Widths are in 1/256 of a character. 512 makes the left column two characters wide. 717
@@ -110,7 +110,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(1).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(1).CreateCell(1)
         CellIN.SetCellValue("Pavement Layer Properties - Layer " + CStr(LayerNo))
         MainHeadingFont(wb, CellIN)
 
@@ -120,7 +120,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(3).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(3).CreateCell(1)
         CellIN.SetCellValue("Type of Material ")
         NormalTextFontL(wb, CellIN)
 
@@ -130,7 +130,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(3).CreateCell(11)
+        CellIN = newsheet.GetOrCreateRow(3).CreateCell(11)
         CellIN.SetCellValue(":")
         NormalTextFontL(wb, CellIN)
 
@@ -140,7 +140,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(3).CreateCell(12)
+        CellIN = newsheet.GetOrCreateRow(3).CreateCell(12)
         CellIN.SetCellValue("Viscoelastic Material - Dynamic Modulus")
         NormalTextFontL(wb, CellIN)
 
@@ -150,7 +150,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(4).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(4).CreateCell(1)
         CellIN.SetCellValue("Layer Thickness")
         NormalTextFontL(wb, CellIN)
 
@@ -159,7 +159,7 @@ Partial Public Class FunWriteXlNPOIInput
             Exit Sub
         End If
 
-        CellIN = newsheet.CreateRow(4).CreateCell(11)
+        CellIN = newsheet.GetOrCreateRow(4).CreateCell(11)
         CellIN.SetCellValue("=")
         NormalTextFontL(wb, CellIN)
 
@@ -169,7 +169,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(newsheet, 4, 12, 4, 16)
-        CellIN = newsheet.CreateRow(4).CreateCell(12)
+        CellIN = newsheet.GetOrCreateRow(4).CreateCell(12)
         ' Thickness and unit weight are indexed by layer, not by material.
         CellIN.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
         NormalTextFontC(wb, CellIN)
@@ -180,7 +180,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(4).CreateCell(17)
+        CellIN = newsheet.GetOrCreateRow(4).CreateCell(17)
         CellIN.SetCellValue(sLENGTHUNIT)
         NormalTextFontL(wb, CellIN)
 
@@ -190,7 +190,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(5).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(5).CreateCell(1)
         CellIN.SetCellValue("Unit Weight")
         NormalTextFontL(wb, CellIN)
 
@@ -200,7 +200,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(5).CreateCell(11)
+        CellIN = newsheet.GetOrCreateRow(5).CreateCell(11)
         CellIN.SetCellValue("=")
         NormalTextFontL(wb, CellIN)
 
@@ -210,7 +210,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
         NMergeCellsCAlign(newsheet, 5, 12, 5, 16)
-        CellIN = newsheet.CreateRow(5).CreateCell(12)
+        CellIN = newsheet.GetOrCreateRow(5).CreateCell(12)
         CellIN.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
         NormalTextFontC(wb, CellIN)
 
@@ -220,7 +220,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(5).CreateCell(17)
+        CellIN = newsheet.GetOrCreateRow(5).CreateCell(17)
         ' iUNITS = 1 selects the kN/m³ label. Any other value gives lb/in³.
         If (iUNITS = 1) Then
             CellIN.SetCellValue("kN/m³")
@@ -235,7 +235,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(7).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(7).CreateCell(1)
         CellIN.SetCellValue("Viscoelastic Material Properties")
         SubHeadingFont(wb, CellIN)
 
@@ -246,7 +246,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(8).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(8).CreateCell(1)
         CellIN.SetCellValue("Asphalt Mix Properties")
         SubSubHeadingFont(wb, CellIN)
 
@@ -257,7 +257,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(9).CreateCell(2)
+        CellIN = newsheet.GetOrCreateRow(9).CreateCell(2)
         CellIN.SetCellValue("Reference Temperature")
         NormalTextFontL(wb, CellIN)
 
@@ -267,7 +267,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(9).CreateCell(11)
+        CellIN = newsheet.GetOrCreateRow(9).CreateCell(11)
         CellIN.SetCellValue("=")
         NormalTextFontL(wb, CellIN)
 
@@ -287,7 +287,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(9).CreateCell(17)
+        CellIN = newsheet.GetOrCreateRow(9).CreateCell(17)
         CellIN.SetCellValue(sTEMPUNIT)
         NormalTextFontL(wb, CellIN)
 
@@ -297,7 +297,7 @@ Partial Public Class FunWriteXlNPOIInput
         End If
 
 
-        CellIN = newsheet.CreateRow(11).CreateCell(1)
+        CellIN = newsheet.GetOrCreateRow(11).CreateCell(1)
         CellIN.SetCellValue("Dynamic Modulus")
         BoldUnTextFontL(wb, CellIN)
 
@@ -372,7 +372,7 @@ Partial Public Class FunWriteXlNPOIInput
         If (iASPDTDAMPTYPE(MatNo - 1) = 0) Then
             ' The constant-damping heading goes one row above NoRowsEStar, directly after the
             ' blank row below the E* table.
-            CellIN = newsheet.CreateRow(NoRowsEStar - 1).CreateCell(1)
+            CellIN = newsheet.GetOrCreateRow(NoRowsEStar - 1).CreateCell(1)
             CellIN.SetCellValue("Damping Ratio")
             BoldUnTextFontL(wb, CellIN)
 
@@ -382,7 +382,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            CellIN = newsheet.CreateRow(NoRowsEStar).CreateCell(2)
+            CellIN = newsheet.GetOrCreateRow(NoRowsEStar).CreateCell(2)
             CellIN.SetCellValue("Constant Damping Ratio")
             NormalTextFontL(wb, CellIN)
 
@@ -392,7 +392,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            CellIN = newsheet.CreateRow(NoRowsEStar).CreateCell(11)
+            CellIN = newsheet.GetOrCreateRow(NoRowsEStar).CreateCell(11)
             CellIN.SetCellValue("=")
             NormalTextFontL(wb, CellIN)
 
@@ -412,7 +412,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            CellIN = newsheet.CreateRow(NoRowsEStar).CreateCell(17)
+            CellIN = newsheet.GetOrCreateRow(NoRowsEStar).CreateCell(17)
             CellIN.SetCellValue("%")
             NormalTextFontL(wb, CellIN)
 
@@ -427,7 +427,7 @@ Partial Public Class FunWriteXlNPOIInput
                 ' Poisson type 0 is a constant. Type 1 shows the model coefficients a and b with
                 ' the resulting ratio. Type 2 lists ratios per frequency. Any other value writes
                 ' no Poisson section.
-                CellIN = newsheet.CreateRow(NoRowsEStar + 2).CreateCell(1)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 2).CreateCell(1)
                 CellIN.SetCellValue("Poisson's Ratio")
                 BoldUnTextFontL(wb, CellIN)
 
@@ -437,7 +437,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(2)
                 CellIN.SetCellValue("Constant Poisson's Ratio")
                 NormalTextFontL(wb, CellIN)
 
@@ -448,7 +448,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -469,7 +469,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
             ElseIf iASPDTPOISSTYPE(MatNo - 1) = 1 Then
-                CellIN = newsheet.CreateRow(NoRowsEStar + 2).CreateCell(1)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 2).CreateCell(1)
                 CellIN.SetCellValue("Poisson's Ratio from Model")
                 BoldUnTextFontL(wb, CellIN)
 
@@ -479,7 +479,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Exit Sub
                 End If
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(2)
                 CellIN.SetCellValue("a")
                 NormalTextFontR(wb, CellIN)
 
@@ -489,7 +489,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -509,7 +509,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 4).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 4).CreateCell(2)
                 CellIN.SetCellValue("b")
                 NormalTextFontL(wb, CellIN)
 
@@ -520,7 +520,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 4).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 4).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -530,7 +530,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
                 NMergeCellsLAlign(newsheet, NoRowsEStar + 4, 12, NoRowsEStar + 4, 16)
-                CellIN = newsheet.CreateRow(NoRowsEStar + 4).CreateCell(12)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 4).CreateCell(12)
                 CellIN.SetCellValue(dASPDTEMODELPOISSb(MatNo - 1))
                 NormalTextFontC(wb, CellIN)
 
@@ -541,7 +541,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 5).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 5).CreateCell(2)
                 CellIN.SetCellValue("Poisson's Ratio")
                 NormalTextFontL(wb, CellIN)
 
@@ -551,7 +551,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 5).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 5).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -572,7 +572,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             ElseIf iASPDTPOISSTYPE(MatNo - 1) = 2 Then
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 2).CreateCell(1)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 2).CreateCell(1)
                 CellIN.SetCellValue("Poisson's Ratio Vs frequency")
                 SubHeadingFont(wb, CellIN)
 
@@ -645,7 +645,7 @@ Partial Public Class FunWriteXlNPOIInput
             CellIN = newsheet.GetRow(0).GetCell(15)
             CellIN.SetCellValue("")
 
-            CellIN = newsheet.CreateRow(NoRowsEStar).CreateCell(1)
+            CellIN = newsheet.GetOrCreateRow(NoRowsEStar).CreateCell(1)
             CellIN.SetCellValue("Phase Angle")
             BoldUnTextFontL(wb, CellIN)
 
@@ -700,7 +700,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             'Poisson's ratio
             If iASPDTPOISSTYPE(MatNo - 1) = 0 Then
-                CellIN = newsheet.CreateRow(NoRowsEStar + 2).CreateCell(1)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 2).CreateCell(1)
                 CellIN.SetCellValue("Poisson's Ratio")
                 BoldUnTextFontL(wb, CellIN)
 
@@ -711,7 +711,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(2)
                 CellIN.SetCellValue("Constant Poisson's Ratio")
                 NormalTextFontL(wb, CellIN)
 
@@ -721,7 +721,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -742,7 +742,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
             ElseIf iASPDTPOISSTYPE(MatNo - 1) = 1 Then
-                CellIN = newsheet.CreateRow(NoRowsEStar + 2).CreateCell(1)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 2).CreateCell(1)
                 CellIN.SetCellValue("Poisson's Ratio from Model")
                 BoldUnTextFontL(wb, CellIN)
 
@@ -752,7 +752,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Exit Sub
                 End If
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(2)
                 CellIN.SetCellValue("a")
                 NormalTextFontR(wb, CellIN)
 
@@ -762,7 +762,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 3).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 3).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -782,7 +782,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 4).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 4).CreateCell(2)
                 CellIN.SetCellValue("b")
                 NormalTextFontL(wb, CellIN)
 
@@ -793,7 +793,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 4).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 4).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -814,7 +814,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 5).CreateCell(2)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 5).CreateCell(2)
                 CellIN.SetCellValue("Poisson's Ratio")
                 NormalTextFontL(wb, CellIN)
 
@@ -824,7 +824,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
 
-                CellIN = newsheet.CreateRow(NoRowsEStar + 5).CreateCell(11)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 5).CreateCell(11)
                 CellIN.SetCellValue("=")
                 NormalTextFontL(wb, CellIN)
 
@@ -844,7 +844,7 @@ Partial Public Class FunWriteXlNPOIInput
                 End If
 
             ElseIf iASPDTPOISSTYPE(MatNo - 1) = 2 Then
-                CellIN = newsheet.CreateRow(NoRowsEStar + 2).CreateCell(1)
+                CellIN = newsheet.GetOrCreateRow(NoRowsEStar + 2).CreateCell(1)
                 CellIN.SetCellValue("Poisson's Ratio Vs frequency")
                 SubHeadingFont(wb, CellIN)
 
@@ -908,11 +908,11 @@ Partial Public Class FunWriteXlNPOIInput
         ' Row 0, columns 15–16 and 17–18, are merged and left empty. The same cells were given
         ' border styles earlier in this method.
         NMergeCellsCAlign(newsheet, 0, 15, 0, 16)
-        CellIN = newsheet.CreateRow(0).CreateCell(15)
+        CellIN = newsheet.GetOrCreateRow(0).CreateCell(15)
         CellIN.SetCellValue("")
 
         NMergeCellsCAlign(newsheet, 0, 17, 0, 18)
-        CellIN = newsheet.CreateRow(0).CreateCell(17)
+        CellIN = newsheet.GetOrCreateRow(0).CreateCell(17)
         CellIN.SetCellValue("")
 
         ' The frame is fixed at rows 0 to 46 and columns 0 to 32 and does not follow the computed

@@ -42,13 +42,13 @@ Partial Public Class FunWriteXlNPOIInput
     ' column 60 is pre-created, and the Superpave table passes row 60 once it has 48 temperatures.
     For rowIndex = 0 To 60
       For cellindex = 0 To 60
-        sh.CreateRow(rowIndex).CreateCell(cellindex)
-        sh.CreateRow(rowIndex).HeightInPoints = 15
+        sh.GetOrCreateRow(rowIndex).CreateCell(cellindex)
+        sh.GetOrCreateRow(rowIndex).HeightInPoints = 15
       Next
     Next
 
     ' Row 1 holds the main heading and is taller than the 15 pt rows set above.
-    sh.CreateRow(1).HeightInPoints = 18
+    sh.GetOrCreateRow(1).HeightInPoints = 18
 
     ' Widths are in 1/256 of a character. 512 is 2 characters and 717 is about 2.8, which gives a
     ' narrow grid that titles and values span by merging.
@@ -65,7 +65,7 @@ Partial Public Class FunWriteXlNPOIInput
 
     Dim cell As HSSFCell
     Dim R As Integer
-    cell = sh.CreateRow(1).CreateCell(1)
+    cell = sh.GetOrCreateRow(1).CreateCell(1)
     cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
     MainHeadingFont(wb, cell)
 
@@ -73,7 +73,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(3).CreateCell(1)
+    cell = sh.GetOrCreateRow(3).CreateCell(1)
     cell.SetCellValue("Type of Material ")
     NormalTextFontL(wb, cell)
 
@@ -81,7 +81,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(3).CreateCell(11)
+    cell = sh.GetOrCreateRow(3).CreateCell(11)
     cell.SetCellValue(":")
     NormalTextFontL(wb, cell)
 
@@ -89,7 +89,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(3).CreateCell(12)
+    cell = sh.GetOrCreateRow(3).CreateCell(12)
     cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
     NormalTextFontL(wb, cell)
 
@@ -97,7 +97,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(4).CreateCell(1)
+    cell = sh.GetOrCreateRow(4).CreateCell(1)
     cell.SetCellValue("Layer Thickness")
     NormalTextFontL(wb, cell)
 
@@ -105,7 +105,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(4).CreateCell(11)
+    cell = sh.GetOrCreateRow(4).CreateCell(11)
     cell.SetCellValue("=")
     NormalTextFontL(wb, cell)
 
@@ -116,7 +116,7 @@ Partial Public Class FunWriteXlNPOIInput
     ' The value goes in column 12, the top-left cell of the 12 to 16 merge, which is the cell
     ' Excel displays for a merged range.
     NMergeCellsCAlign(sh, 4, 12, 4, 16)
-    cell = sh.CreateRow(4).CreateCell(12)
+    cell = sh.GetOrCreateRow(4).CreateCell(12)
     cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
     NormalTextFontC(wb, cell)
 
@@ -124,7 +124,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(4).CreateCell(17)
+    cell = sh.GetOrCreateRow(4).CreateCell(17)
     cell.SetCellValue(sLENGTHUNIT)
     NormalTextFontL(wb, cell)
 
@@ -132,7 +132,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(5).CreateCell(1)
+    cell = sh.GetOrCreateRow(5).CreateCell(1)
     cell.SetCellValue("Unit Weight")
     NormalTextFontL(wb, cell)
 
@@ -140,7 +140,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(5).CreateCell(11)
+    cell = sh.GetOrCreateRow(5).CreateCell(11)
     cell.SetCellValue("=")
     NormalTextFontL(wb, cell)
 
@@ -149,7 +149,7 @@ Partial Public Class FunWriteXlNPOIInput
       Exit Sub
     End If
     NMergeCellsCAlign(sh, 5, 12, 5, 16)
-    cell = sh.CreateRow(5).CreateCell(12)
+    cell = sh.GetOrCreateRow(5).CreateCell(12)
     cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
     NormalTextFontC(wb, cell)
 
@@ -157,7 +157,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(5).CreateCell(17)
+    cell = sh.GetOrCreateRow(5).CreateCell(17)
 
     ' iUNITS = 1 selects SI units, and any other value gives US units.
     If iUNITS = 1 Then
@@ -171,7 +171,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(7).CreateCell(1)
+    cell = sh.GetOrCreateRow(7).CreateCell(1)
     cell.SetCellValue("Viscoelastic Material Properties")
     SubHeadingFont(wb, cell)
 
@@ -179,7 +179,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(8).CreateCell(1)
+    cell = sh.GetOrCreateRow(8).CreateCell(1)
     cell.SetCellValue("Asphalt Mix Properties")
     SubSubHeadingFont(wb, cell)
 
@@ -187,7 +187,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(9).CreateCell(2)
+    cell = sh.GetOrCreateRow(9).CreateCell(2)
     cell.SetCellValue("Input level 1")
     NormalTextFontL(wb, cell)
 
@@ -195,7 +195,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(11).CreateCell(2)
+    cell = sh.GetOrCreateRow(11).CreateCell(2)
     cell.SetCellValue("Superpave Binder Test Data")
     BoldUnTextFontL(wb, cell)
 
@@ -242,7 +242,7 @@ Partial Public Class FunWriteXlNPOIInput
     ' The label row sits three rows below the last temperature row. With 3 temperatures the data
     ' ends at row 16, so the label goes to row 19, A to row 20 and VTS to row 21.
     tmp = 13 + iASPDTSUPERTNOTEMP(MatNo - 1) + 3
-    cell = sh.CreateRow(tmp).CreateCell(2)
+    cell = sh.GetOrCreateRow(tmp).CreateCell(2)
     cell.SetCellValue("A,VTS")
     BoldUnTextFontL(wb, cell)
 
@@ -267,14 +267,14 @@ Partial Public Class FunWriteXlNPOIInput
     OutLineBorder(sh, 0, 0, 46, 32)
 
     NMergeCellsCAlign(sh, 1, 15, 1, 16)
-    cell = sh.CreateRow(1).CreateCell(15)
+    cell = sh.GetOrCreateRow(1).CreateCell(15)
     cell.SetCellValue("")
-    cell = sh.CreateRow(1).CreateCell(16)
+    cell = sh.GetOrCreateRow(1).CreateCell(16)
     cell.SetCellValue("")
     NMergeCellsCAlign(sh, 1, 17, 1, 18)
-    cell = sh.CreateRow(1).CreateCell(17)
+    cell = sh.GetOrCreateRow(1).CreateCell(17)
     cell.SetCellValue("")
-    cell = sh.CreateRow(1).CreateCell(18)
+    cell = sh.GetOrCreateRow(1).CreateCell(18)
     cell.SetCellValue("")
   End Sub
 
@@ -312,12 +312,12 @@ Partial Public Class FunWriteXlNPOIInput
 
     For rowIndex = 0 To 60
       For cellindex = 0 To 60
-        sh.CreateRow(rowIndex).CreateCell(cellindex)
-        sh.CreateRow(rowIndex).HeightInPoints = 15
+        sh.GetOrCreateRow(rowIndex).CreateCell(cellindex)
+        sh.GetOrCreateRow(rowIndex).HeightInPoints = 15
       Next
     Next
 
-    sh.CreateRow(1).HeightInPoints = 18
+    sh.GetOrCreateRow(1).HeightInPoints = 18
 
     sh.SetColumnWidth(0, 512)
     For J = 1 To 50
@@ -331,7 +331,7 @@ Partial Public Class FunWriteXlNPOIInput
     End If
 
     Dim cell As HSSFCell
-    cell = sh.CreateRow(1).CreateCell(1)
+    cell = sh.GetOrCreateRow(1).CreateCell(1)
     cell.SetCellValue("Pavement Layer Properties - Layer " & LayerNo)
     MainHeadingFont(wb, cell)
 
@@ -339,7 +339,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(3).CreateCell(1)
+    cell = sh.GetOrCreateRow(3).CreateCell(1)
     cell.SetCellValue("Type of Material ")
     NormalTextFontL(wb, cell)
 
@@ -347,7 +347,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(3).CreateCell(11)
+    cell = sh.GetOrCreateRow(3).CreateCell(11)
     cell.SetCellValue(":")
     NormalTextFontL(wb, cell)
 
@@ -355,7 +355,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(3).CreateCell(12)
+    cell = sh.GetOrCreateRow(3).CreateCell(12)
     cell.SetCellValue("Viscoelastic Material - Dynamic Modulus")
     NormalTextFontL(wb, cell)
 
@@ -363,7 +363,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(4).CreateCell(1)
+    cell = sh.GetOrCreateRow(4).CreateCell(1)
     cell.SetCellValue("Layer Thickness")
     NormalTextFontL(wb, cell)
 
@@ -371,7 +371,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(4).CreateCell(11)
+    cell = sh.GetOrCreateRow(4).CreateCell(11)
     cell.SetCellValue("=")
     NormalTextFontL(wb, cell)
 
@@ -380,7 +380,7 @@ Partial Public Class FunWriteXlNPOIInput
       Exit Sub
     End If
     NMergeCellsCAlign(sh, 4, 12, 4, 16)
-    cell = sh.CreateRow(4).CreateCell(12)
+    cell = sh.GetOrCreateRow(4).CreateCell(12)
     cell.SetCellValue(dLAYERTHICKNESS(LayerNo - 1))
     NormalTextFontC(wb, cell)
 
@@ -388,7 +388,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(4).CreateCell(17)
+    cell = sh.GetOrCreateRow(4).CreateCell(17)
     cell.SetCellValue(sLENGTHUNIT)
     NormalTextFontL(wb, cell)
 
@@ -396,7 +396,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(5).CreateCell(1)
+    cell = sh.GetOrCreateRow(5).CreateCell(1)
     cell.SetCellValue("Unit Weight")
     NormalTextFontL(wb, cell)
 
@@ -404,7 +404,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(5).CreateCell(11)
+    cell = sh.GetOrCreateRow(5).CreateCell(11)
     cell.SetCellValue("=")
     NormalTextFontL(wb, cell)
 
@@ -413,7 +413,7 @@ Partial Public Class FunWriteXlNPOIInput
       Exit Sub
     End If
     NMergeCellsCAlign(sh, 5, 12, 5, 16)
-    cell = sh.CreateRow(5).CreateCell(12)
+    cell = sh.GetOrCreateRow(5).CreateCell(12)
     cell.SetCellValue(dMATUNITWEIGHT(LayerNo - 1))
     NormalTextFontC(wb, cell)
 
@@ -421,7 +421,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(5).CreateCell(17)
+    cell = sh.GetOrCreateRow(5).CreateCell(17)
     cell.SetCellValue(CStr(dMATUNITWEIGHT(LayerNo - 1)))
 
     If iUNITS = 1 Then
@@ -435,7 +435,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(7).CreateCell(1)
+    cell = sh.GetOrCreateRow(7).CreateCell(1)
     cell.SetCellValue("Viscoelastic Material Properties")
     SubHeadingFont(wb, cell)
 
@@ -443,7 +443,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(8).CreateCell(1)
+    cell = sh.GetOrCreateRow(8).CreateCell(1)
     cell.SetCellValue("Asphalt Mix Properties")
     SubSubHeadingFont(wb, cell)
 
@@ -451,7 +451,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(9).CreateCell(2)
+    cell = sh.GetOrCreateRow(9).CreateCell(2)
     cell.SetCellValue("Input level 1")
     NormalTextFontL(wb, cell)
 
@@ -459,7 +459,7 @@ Partial Public Class FunWriteXlNPOIInput
       iCANCELWRITEXLINPUT = 1
       Exit Sub
     End If
-    cell = sh.CreateRow(11).CreateCell(2)
+    cell = sh.GetOrCreateRow(11).CreateCell(2)
     cell.SetCellValue("Conventional Bineder Test Data")
     SubHeadingFont(wb, cell)
 
@@ -553,7 +553,7 @@ Partial Public Class FunWriteXlNPOIInput
     ' The conventional table always has 7 rows (15 to 21), so the A,VTS block starts at row 23,
     ' with A at row 24 and VTS at row 25.
     R1 = 23
-    cell = sh.CreateRow(R1).CreateCell(2)
+    cell = sh.GetOrCreateRow(R1).CreateCell(2)
     cell.SetCellValue("A,VTS")
     BoldUnTextFontL(wb, cell)
 

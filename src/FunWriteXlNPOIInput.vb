@@ -72,131 +72,131 @@ Partial Public Class FunWriteXlNPOIInput
         'Create a Columns  
         For i As Integer = 0 To 60
             For j As Integer = 0 To 60
-                sheet1.CreateRow(i).CreateCell(j)
-                sheet1.CreateRow(i).HeightInPoints = 15
+                sheet1.GetOrCreateRow(i).CreateCell(j)
+                sheet1.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
         ' Row 1 holds the main heading, so it is set taller than the 15-point rows.
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
         ' Widths are in 1/256 of a character. 512 makes column 0 two characters wide, and 717
         ' makes columns 1 to 50 about 2.8 characters each, a fine grid for placing labels.
         sheet1.SetColumnWidth(0, 512) : For i As Integer = 1 To 50 : sheet1.SetColumnWidth(i, 717) : Next
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        Dim cell As HSSFCell = sheet1.CreateRow(1).CreateCell(1)
+        Dim cell As HSSFCell = sheet1.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Project") : MainHeadingFont(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(3).CreateCell(1) : cell.SetCellValue("General Information") : SubHeadingFont(wb, cell)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(1) : cell.SetCellValue("General Information") : SubHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(4).CreateCell(2) : cell.SetCellValue("Projet Name") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(2) : cell.SetCellValue("Projet Name") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(4).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(4).CreateCell(11) : cell.SetCellValue(sPRONAME) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(11) : cell.SetCellValue(sPRONAME) : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(5).CreateCell(2) : cell.SetCellValue("Unit System") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(2) : cell.SetCellValue("Unit System") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(5).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(5).CreateCell(11) : cell.SetCellValue(sSYSUNITS) : NormalTextFontL(wb, cell)
-
-        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-
-        cell = sheet1.CreateRow(7).CreateCell(1) : cell.SetCellValue("Site/Project Identification") : SubHeadingFont(wb, cell)
+        cell = sheet1.GetOrCreateRow(5).CreateCell(11) : cell.SetCellValue(sSYSUNITS) : NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-
-        cell = sheet1.CreateRow(8).CreateCell(2) : cell.SetCellValue("Location") : NormalTextFontL(wb, cell)
-        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-
-        cell = sheet1.CreateRow(8).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
-        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-
-        cell = sheet1.CreateRow(8).CreateCell(11) : cell.SetCellValue(sPROLOCATION) : NormalTextFontL(wb, cell)
-        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-
-        cell = sheet1.CreateRow(9).CreateCell(2) : cell.SetCellValue("Project ID") : NormalTextFontL(wb, cell)
-        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-
-        cell = sheet1.CreateRow(9).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
-        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
-
-        cell = sheet1.CreateRow(9).CreateCell(11) : cell.SetCellValue(sPROID) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(7).CreateCell(1) : cell.SetCellValue("Site/Project Identification") : SubHeadingFont(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(10).CreateCell(2) : cell.SetCellValue("Section ID") : NormalTextFontL(wb, cell)
+
+        cell = sheet1.GetOrCreateRow(8).CreateCell(2) : cell.SetCellValue("Location") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(10).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(8).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(10).CreateCell(11) : cell.SetCellValue(sSECID) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(8).CreateCell(11) : cell.SetCellValue(sPROLOCATION) : NormalTextFontL(wb, cell)
+        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
+
+        cell = sheet1.GetOrCreateRow(9).CreateCell(2) : cell.SetCellValue("Project ID") : NormalTextFontL(wb, cell)
+        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
+
+        cell = sheet1.GetOrCreateRow(9).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
+
+        cell = sheet1.GetOrCreateRow(9).CreateCell(11) : cell.SetCellValue(sPROID) : NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(11).CreateCell(2) : cell.SetCellValue("Date") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(10).CreateCell(2) : cell.SetCellValue("Section ID") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(11).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(10).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
+
+        cell = sheet1.GetOrCreateRow(10).CreateCell(11) : cell.SetCellValue(sSECID) : NormalTextFontL(wb, cell)
+
+        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
+
+        cell = sheet1.GetOrCreateRow(11).CreateCell(2) : cell.SetCellValue("Date") : NormalTextFontL(wb, cell)
+        If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
+
+        cell = sheet1.GetOrCreateRow(11).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
         ' CStr writes the date as text in the current culture's format, not as an Excel date
         ' value.
-        cell = sheet1.CreateRow(11).CreateCell(11) : cell.SetCellValue(CStr(daPRODATE)) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(11).CreateCell(11) : cell.SetCellValue(CStr(daPRODATE)) : NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(13).CreateCell(1) : cell.SetCellValue("Station Information") : SubHeadingFont(wb, cell)
+        cell = sheet1.GetOrCreateRow(13).CreateCell(1) : cell.SetCellValue("Station Information") : SubHeadingFont(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(14).CreateCell(2) : cell.SetCellValue("Station/Milepost Format") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(14).CreateCell(2) : cell.SetCellValue("Station/Milepost Format") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(14).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(14).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(14).CreateCell(11) : cell.SetCellValue(sSTMPFORMAT) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(14).CreateCell(11) : cell.SetCellValue(sSTMPFORMAT) : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(15).CreateCell(2) : cell.SetCellValue("Station/Milepost Begin") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(15).CreateCell(2) : cell.SetCellValue("Station/Milepost Begin") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(15).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(15).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(15).CreateCell(11) : cell.SetCellValue(sSTMPBEGIN) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(15).CreateCell(11) : cell.SetCellValue(sSTMPBEGIN) : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(16).CreateCell(2) : cell.SetCellValue("Station/Milepost End") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(16).CreateCell(2) : cell.SetCellValue("Station/Milepost End") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(16).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(16).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(16).CreateCell(11) : cell.SetCellValue(sSTMPEND) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(16).CreateCell(11) : cell.SetCellValue(sSTMPEND) : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(17).CreateCell(2) : cell.SetCellValue("Traffic Direction") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(17).CreateCell(2) : cell.SetCellValue("Traffic Direction") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(17).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(17).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(17).CreateCell(11) : cell.SetCellValue(sTRAFFICDIR) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(17).CreateCell(11) : cell.SetCellValue(sTRAFFICDIR) : NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(19).CreateCell(1) : cell.SetCellValue("Project Description") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(19).CreateCell(1) : cell.SetCellValue("Project Description") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
@@ -247,37 +247,37 @@ Partial Public Class FunWriteXlNPOIInput
         'Create a Columns
         For i As Integer = 0 To 60
             For j As Integer = 0 To 60
-                sheet1.CreateRow(i).CreateCell(j)
-                sheet1.CreateRow(i).HeightInPoints = 15
+                sheet1.GetOrCreateRow(i).CreateCell(j)
+                sheet1.GetOrCreateRow(i).HeightInPoints = 15
             Next
         Next
-        sheet1.CreateRow(1).HeightInPoints = 18
+        sheet1.GetOrCreateRow(1).HeightInPoints = 18
         sheet1.SetColumnWidth(0, 512) : For i As Integer = 1 To 50 : sheet1.SetColumnWidth(i, 717) : Next
         ' This holds the load sheet name and must match the name passed to CreateSheet above.
         sXLLOADSHEET = "PreLoadCaseInfo"
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        Dim cell As HSSFCell = sheet1.CreateRow(1).CreateCell(1)
+        Dim cell As HSSFCell = sheet1.GetOrCreateRow(1).CreateCell(1)
         cell.SetCellValue("Axle Configuration and Contact Pressure Distribution") : MainHeadingFont(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(3).CreateCell(1) : cell.SetCellValue("Selected Axle Configuration") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(1) : cell.SetCellValue("Selected Axle Configuration") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(3).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(3).CreateCell(12) : cell.SetCellValue("Pre-Defined Load Case") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(3).CreateCell(12) : cell.SetCellValue("Pre-Defined Load Case") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(4).CreateCell(1) : cell.SetCellValue("Selected Load Case") : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(1) : cell.SetCellValue("Selected Load Case") : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(4).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(10) : cell.SetCellValue(":") : NormalTextFontC(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
-        cell = sheet1.CreateRow(4).CreateCell(12) : cell.SetCellValue("Load Case" & iPRELOADCASE) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(4).CreateCell(12) : cell.SetCellValue("Load Case" & iPRELOADCASE) : NormalTextFontL(wb, cell)
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
 
         Dim sImagefilename As String
@@ -303,7 +303,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         ' The caption sits in row 15, the last row of the picture anchor.
-        cell = sheet1.CreateRow(15).CreateCell(2) : cell.SetCellValue("Fig. 01: Load Case " & iPRELOADCASE) : NormalTextFontL(wb, cell)
+        cell = sheet1.GetOrCreateRow(15).CreateCell(2) : cell.SetCellValue("Fig. 01: Load Case " & iPRELOADCASE) : NormalTextFontL(wb, cell)
 
         If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub
         Call OutLineBorder(sheet1, 0, 0, 46, 32)
