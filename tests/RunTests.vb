@@ -114,8 +114,21 @@ Public Class RunTests
                    Assert.Equal(2, StaticResponseVar.Noofpoints)
                    Assert.InRange(CDbl(StaticResponseVar.sdz(0)), CDbl(StaticResponseVar.sdz(1)) * 1.01, 1)
                    Assert.True(CDbl(StaticResponseVar.sSzz(0)) < 0)
+                   ' The summary's layer sheet: the modulus the project gave in the row of its label and unit.
                    Dim summary As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(pro, "InputFiles/RunS_InputSummary.xls")))
-                   Assert.True(summary.NumberOfSheets >= 4)
+                   Assert.Equal({"Young Modulus (E)", "=", "500000", "psi"}, summary.GetSheet("Layer1-Linear Mat").GetRow(9).Cells.Select(Function(c) c.ToString()).Where(Function(t) t <> ""))
+                   ' The output workbook (SpreadsheetML): on each of its five sheets, each point's row holds its number and the engine's three values.
+                   Dim ss As Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+                   Dim sheets = Xml.Linq.XDocument.Load(Path.Combine(pro, "OutputFiles/RunS_Output.xls")).Descendants(ss + "Worksheet").ToArray()
+                   Dim want()() As String = {StaticResponseVar.sSxx, StaticResponseVar.sSyy, StaticResponseVar.sSzz, StaticResponseVar.sTxy, StaticResponseVar.sTxz, StaticResponseVar.sTyz,
+                                             StaticResponseVar.sexx, StaticResponseVar.seyy, StaticResponseVar.sezz, StaticResponseVar.sgxy, StaticResponseVar.sgxz, StaticResponseVar.sgyz,
+                                             StaticResponseVar.sdx, StaticResponseVar.sdy, StaticResponseVar.sdz}
+                   For p As Integer = 0 To 1
+                       For s As Integer = 0 To 4
+                           Dim v = sheets(s).Descendants(ss + "Row").ElementAt(4 + p).Descendants(ss + "Data").Select(Function(d) CDbl(d.Value)).ToArray()
+                           Assert.Equal({p + 1, CDbl(want(3 * s)(p)), CDbl(want(3 * s + 1)(p)), CDbl(want(3 * s + 2)(p))}, {v(0), v(4), v(5), v(6)})
+                       Next
+                   Next
                End Sub)
     End Sub
 
