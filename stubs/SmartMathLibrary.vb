@@ -1,7 +1,6 @@
 ' Stand-in for SmartMathLibrary (vectors, matrices, a derivative-free minimiser), with only the
-' members the E* master-curve fit calls. The work is handed on to MathNet.Numerics.
+' members the E* master-curve fit calls. Matrices and eigenvectors come from MathNet.Numerics.
 Imports MathNet.Numerics.LinearAlgebra
-Imports MathNet.Numerics.Optimization
 
 Namespace SmartMathLibrary
     Public Class GeneralVector
@@ -86,44 +85,130 @@ End Namespace
 
 Namespace SmartMathLibrary.Optimization
     ''' <summary>
-    ''' Derivative-free minimisation (a Nelder-Mead simplex from MathNet.Numerics). FindMinimum ends
-    ''' by evaluating the function at the best point found, so a function that keeps its last
-    ''' argument holds the answer.
+    ''' Derivative-free minimisation by Powell's direction-set method: line minimisations along
+    ''' each direction in turn, the direction of largest decrease then replaced by the net move of
+    ''' the sweep. Where a sweep gains nothing, one more sweep along the principal axes of the
+    ''' curvature there tells a minimum from a saddle or a flat start. FindMinimum ends by
+    ''' evaluating the function at the best point, so a function that keeps its last argument
+    ''' holds the answer.
     ''' </summary>
     Public Class PrincipalAxisMultidimensionalOptimizer
         Private ReadOnly f As HardMultivariateRealFunction
-        Private Const MaximumIterations As Integer = 20000
+        Private Const MaximumIterations As Integer = 1000
+        ' The longest move of one line minimisation: a few units, the scale of the fitted
+        ' parameters, so that no single step runs out onto a plateau far from the start.
+        Private Const MaximumStep As Double = 8
+        Private tolerance, machineEpsilon As Double
 
         Public Sub New(ByVal f As HardMultivariateRealFunction)
             Me.f = f
         End Sub
 
         ''' <param name="tolerance">relative tolerance of the function value at the minimum</param>
-        ''' <param name="machineEpsilon">the machine precision (the simplex needs none)</param>
+        ''' <param name="machineEpsilon">the machine precision (an absolute floor of that tolerance)</param>
         ''' <param name="start">the starting point</param>
         Public Function FindMinimum(ByVal tolerance As Double, ByVal machineEpsilon As Double, ByVal start As GeneralVector) As GeneralVector
-            Dim best As Double() = CType(start.VectorData.Clone(), Double())
-            Dim bestValue As Double = Double.MaxValue
-            Dim objective = ObjectiveFunction.Value(
-                Function(x As Vector(Of Double)) As Double
-                    Dim value As Double = f.SolveAt(New GeneralVector(x.ToArray()))
-                    If Double.IsNaN(value) OrElse Double.IsInfinity(value) Then value = Double.MaxValue
-                    If value < bestValue Then
-                        bestValue = value
-                        best = x.ToArray()
+            Me.tolerance = tolerance
+            Me.machineEpsilon = machineEpsilon
+            Dim n As Integer = start.VectorData.Length
+            Dim x = Vector(Of Double).Build.DenseOfArray(start.VectorData)
+            Dim fx As Double = Value(x)
+            Dim directions = Matrix(Of Double).Build.DenseIdentity(n)
+            Dim turned As Boolean = False
+            For iteration As Integer = 1 To MaximumIterations
+                Dim x0 = x.Clone()
+                Dim f0 As Double = fx
+                Dim largest As Double = 0
+                Dim iLargest As Integer = 0
+                For i As Integer = 0 To n - 1
+                    Dim before As Double = fx
+                    fx = LineMinimum(x, fx, directions.Column(i))
+                    If before - fx > largest Then
+                        largest = before - fx
+                        iLargest = i
                     End If
-                    Return value
-                End Function)
-            Dim x0 = Vector(Of Double).Build.DenseOfArray(start.VectorData)
-            Dim steps = x0.Map(Function(v) Math.Max(0.1 * Math.Abs(v), 1.0))
-            Try
-                NelderMeadSimplex.Minimum(objective, x0, steps, tolerance, MaximumIterations)
-            Catch ex As MaximumIterationsException
-                ' The best point found so far is kept.
-            End Try
-            Dim result As New GeneralVector(best)
-            f.SolveAt(New GeneralVector(best))
-            Return result
+                Next
+                If 2 * (f0 - fx) <= tolerance * (Math.Abs(f0) + Math.Abs(fx)) + machineEpsilon Then
+                    If turned Then Exit For
+                    directions = PrincipalAxes(x, fx)
+                    turned = True
+                Else
+                    turned = False
+                    Dim moved = x - x0
+                    directions.SetColumn(iLargest, moved / moved.L2Norm())
+                    fx = LineMinimum(x, fx, directions.Column(iLargest))
+                End If
+            Next
+            f.SolveAt(New GeneralVector(x.ToArray()))
+            Return New GeneralVector(x.ToArray())
+        End Function
+
+        Private Function Value(ByVal x As Vector(Of Double)) As Double
+            Dim v As Double = f.SolveAt(New GeneralVector(x.ToArray()))
+            If Double.IsNaN(v) OrElse Double.IsInfinity(v) Then Return Double.MaxValue
+            Return v
+        End Function
+
+        ''' <summary>The principal axes of the function's curvature at x (the eigenvectors of a
+        ''' difference Hessian): at a saddle one of them points downhill.</summary>
+        Private Function PrincipalAxes(ByVal x As Vector(Of Double), ByVal fx As Double) As Matrix(Of Double)
+            Dim n As Integer = x.Count
+            Dim h As Double = 0.001
+            Dim steps = Matrix(Of Double).Build.DenseIdentity(n) * h
+            Dim hessian = Matrix(Of Double).Build.Dense(n, n)
+            For i As Integer = 0 To n - 1
+                Dim ui = steps.Column(i)
+                hessian(i, i) = (Value(x + ui) - 2 * fx + Value(x - ui)) / (h * h)
+                For j As Integer = 0 To i - 1
+                    Dim uj = steps.Column(j)
+                    hessian(i, j) = (Value(x + ui + uj) - Value(x + ui - uj) - Value(x - ui + uj) + Value(x - ui - uj)) / (4 * h * h)
+                    hessian(j, i) = hessian(i, j)
+                Next
+            Next
+            Return hessian.Evd(Symmetricity.Symmetric).EigenVectors
+        End Function
+
+        ''' <summary>Moves x to the minimum along the unit direction d (bracketed downhill, then a
+        ''' golden section) and returns the value there; a gain within the tolerance leaves x where
+        ''' it is.</summary>
+        Private Function LineMinimum(ByVal x As Vector(Of Double), ByVal fx As Double, ByVal d As Vector(Of Double)) As Double
+            Dim x0 = x.Clone()
+            Dim g = Function(s As Double) Value(x0 + s * d)
+            ' t is the lowest point found, inside [lower, upper].
+            Dim t As Double = 0, ft As Double = fx
+            Dim lower As Double = -1, upper As Double = 1
+            Dim s1 As Double = 1, f1 As Double = g(1)
+            If f1 > fx Then
+                s1 = -1
+                f1 = g(-1)
+            End If
+            If f1 <= fx Then
+                ' Downhill, each step 1.618 times the last and the whole move at most MaximumStep,
+                ' until the value rises.
+                Do
+                    Dim s2 As Double = Math.Max(-MaximumStep, Math.Min(MaximumStep, s1 + 1.618 * (s1 - t)))
+                    Dim f2 As Double = If(s2 = s1, f1, g(s2))
+                    lower = Math.Min(t, s2) : upper = Math.Max(t, s2)
+                    t = s1 : ft = f1
+                    If f2 >= f1 Then Exit Do
+                    s1 = s2 : f1 = f2
+                Loop
+            End If
+            While upper - lower > 0.00000003 * (Math.Abs(t) + 1)
+                Dim u As Double = If(t - lower > upper - t, t - 0.381966 * (t - lower), t + 0.381966 * (upper - t))
+                Dim fu As Double = g(u)
+                If fu < ft Then
+                    If u < t Then upper = t Else lower = t
+                    t = u : ft = fu
+                ElseIf u < t Then
+                    lower = u
+                Else
+                    upper = u
+                End If
+            End While
+            If 2 * (fx - ft) <= tolerance * (Math.Abs(fx) + Math.Abs(ft)) + machineEpsilon Then Return fx
+            x.SetValues((x0 + t * d).ToArray())
+            Return ft
         End Function
     End Class
 End Namespace

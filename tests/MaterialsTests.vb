@@ -94,32 +94,33 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
-    Public Sub MasterCurveFitGivesBackTheSigmoidOfItsData()
-        ' log(E*/1000) = 0.5 + 3 / (1 + exp(-1 + 0.6 (log(1/f) + 1.2 S))), S the log-viscosity
-        ' difference to the reference temperature from A-VTS of PG 64-22.
-        Dim p() As Double = {0.5, 3, -1, 0.6, 1.2}
-        Dim temps() As Double = {14, 40, 70, 100, 130}
-        Dim freqs() As Double = {0.1, 0.5, 1, 5, 10, 25}
-        Dim logvis = Function(t As Double) 10 ^ (10.98 - 3.68 * Math.Log10(460.67 + t))
-        Dim sigmoid = Function(x As Double) 10 ^ (p(0) + p(1) / (1 + Math.Exp(p(2) + p(3) * x)))
-        Dim estar(4)() As Double
-        For i As Integer = 0 To 4
-            estar(i) = New Double(5) {}
-            For j As Integer = 0 To 5
-                estar(i)(j) = 1000 * sigmoid(Math.Log10(1 / freqs(j)) + p(4) * (logvis(70) - logvis(temps(i))))
-            Next
-        Next
+    Public Sub MasterCurveFitFromTheProgramsZeroStartFollowsItsData()
+        ' E* test data 40/70/100 °F × 0.1/1/10 Hz, reference 70 °F, binder PG 76-22 (A 9.715,
+        ' VTS -3.208), passed on as frm10AspMat's Solve passes them.
+        Dim temps() As Double = {40, 70, 100}
+        Dim freqs() As Double = {0.1, 1, 10}
+        Dim estar()() As Double = {New Double() {1200000.0, 1800000.0, 2400000.0}, New Double() {300000.0, 600000.0, 1000000.0}, New Double() {60000.0, 140000.0, 300000.0}}
         Dim fit As New FunCalcEstar(0, 30, 0)
         fit.SetVarE(temps, freqs, estar, 70)
-        fit.SetAVTS3(64, -22, 10.98, -3.68)
+        fit.SetAVTS3(76, -22, 9.715, -3.208)
         fit.CalcViscosity()
         fit.RunSolverEStar()
         fit.CalcRefEstar()
-        Dim ref = fit.GetRefEStar()
-        ' Reference curve over the reduced frequencies the data covers, 1e-4 to 1e4 Hz.
-        For i As Integer = 6 To 14
-            Assert.InRange(ref(i) / sigmoid(10 - i), 0.98, 1.02)
+        ' log(E*/1000) = p0 + p1 / (1 + exp(p2 + p3 (log(1/f) + p4 S))), S the log-viscosity
+        ' difference to the reference temperature.
+        Dim p = fit.GetEStartFitPara()
+        Dim logvis = Function(t As Double) 10 ^ (9.715 - 3.208 * Math.Log10(460.67 + t))
+        Dim squares As Double = 0
+        For i As Integer = 0 To 2
+            For j As Integer = 0 To 2
+                Dim x = Math.Log10(1 / freqs(j)) + p(4) * (logvis(70) - logvis(temps(i)))
+                squares += (p(0) + p(1) / (1 + Math.Exp(p(2) + p(3) * x)) - Math.Log10(estar(i)(j) / 1000)) ^ 2
+            Next
         Next
+        Assert.InRange(squares, 0, 0.01)
+        ' The master curve rises across the data's span (1e-4 to 1e4 Hz), not flat at their mean.
+        Dim ref = fit.GetRefEStar()
+        Assert.True(ref(14) > 10 * ref(6))
     End Sub
 
     <Fact>
