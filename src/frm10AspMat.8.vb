@@ -187,8 +187,8 @@ Partial Public Class frm10AspMat
                 Me.gbVMatDTUW.Location = New Point(12, 309)
 
                 If (Me.i_dtevdnofreq > 0 And Me.i_dtevdnotemp > 0) Then
-                    cbbVMatDTEvDNoFreq.SelectedItem = Me.i_dtevdnofreq
-                    cbbVMatDTEvDNoTemp.SelectedItem = Me.i_dtevdnotemp
+                    cbbVMatDTEvDNoFreq.SelectedItem = CStr(Me.i_dtevdnofreq)
+                    cbbVMatDTEvDNoTemp.SelectedItem = CStr(Me.i_dtevdnotemp)
 
                     ' Grid layout: row 0 is the header, row 1 holds frequencies in columns 1..F,
                     ' and rows 2..T+1 hold temperatures in column 0. Cell (col, row) maps to

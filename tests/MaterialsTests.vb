@@ -123,6 +123,26 @@ Public Class MaterialsTests
         Assert.True(ref(14) > 10 * ref(6))
     End Sub
 
+    ''' <summary>Phase-angle damping lays its grid out on the E* table's frequencies and temperatures.</summary>
+    <Fact>
+    Public Sub PhaseAngleDampingKeepsTheTestDataCounts()
+        Ui.Run(Sub()
+                   NewStructure()
+                   jLNOINDICATOR = 0
+                   iASPMATINDEX = 0
+                   Dim a = Forms.frm10AspMat
+                   a.Show()
+                   a.rbVMat.Checked = True
+                   a.rbVMatDTest.Checked = True
+                   a.cbbVMatDTEvDNoFreq.SelectedItem = "4"
+                   a.cbbVMatDTEvDNoTemp.SelectedItem = "3"
+                   a.rbVMatDTPhaseDamp.Checked = True
+                   Assert.Equal("4", a.cbbVMatDTEvDNoFreq.SelectedItem)
+                   Assert.Equal("3", a.cbbVMatDTEvDNoTemp.SelectedItem)
+                   a.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub AsphaltLinearElasticOkStoresAndReopenShowsIt()
         Ui.Run(Sub()
