@@ -128,7 +128,7 @@ Namespace SmartMathLibrary.Optimization
                         iLargest = i
                     End If
                 Next
-                If 2 * (f0 - fx) <= tolerance * (Math.Abs(f0) + Math.Abs(fx)) + machineEpsilon Then
+                If Negligible(f0, fx) Then
                     If turned Then Exit For
                     directions = PrincipalAxes(x, fx)
                     turned = True
@@ -141,6 +141,11 @@ Namespace SmartMathLibrary.Optimization
             Next
             f.SolveAt(New GeneralVector(x.ToArray()))
             Return New GeneralVector(x.ToArray())
+        End Function
+
+        ''' <summary>A fall from before to after within the relative tolerance.</summary>
+        Private Function Negligible(ByVal before As Double, ByVal after As Double) As Boolean
+            Return 2 * (before - after) <= tolerance * (Math.Abs(before) + Math.Abs(after)) + machineEpsilon
         End Function
 
         Private Function Value(ByVal x As Vector(Of Double)) As Double
@@ -206,7 +211,7 @@ Namespace SmartMathLibrary.Optimization
                     upper = u
                 End If
             End While
-            If 2 * (fx - ft) <= tolerance * (Math.Abs(fx) + Math.Abs(ft)) + machineEpsilon Then Return fx
+            If Negligible(fx, ft) Then Return fx
             x.SetValues((x0 + t * d).ToArray())
             Return ft
         End Function
