@@ -421,8 +421,8 @@ VMAMixMat:
 
             ElseIf i_vmatampt_estarnotemp - itemp + 2 < 0 Then
                 For i = 1 To itemp - i_vmatampt_estarnotemp - 2
-                    dgVMatAMPTEStar.Rows.RemoveAt(itemp - i - 1)
-                    dgVMatAMPTPhaseDamp.Rows.RemoveAt(itemp - i - 1)
+                    dgVMatAMPTEStar.Rows.RemoveAt(itemp - i)
+                    dgVMatAMPTPhaseDamp.Rows.RemoveAt(itemp - i)
                 Next
             End If
 
