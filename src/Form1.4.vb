@@ -31,8 +31,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
         e.Graphics.FillRectangle(Brushes.White, rectHeaderView1)
         Dim STR1_ = "Temperature ( " & GlobVar_frm02.sTEMPUNIT & " )"
         Dim sizeF1 = e.Graphics.MeasureString(STR1_, dgVMatAMPTEStar.Font)
-        ' Centres text in the rectangle; for a width of 120 and text 80 wide, X = 20.
-        X11 = CInt(rectHeaderView1.Width / 2 - sizeF1.Width / 2)
+        ' Centres text in the rectangle; for a width of 120 and text 80 wide, X is 20 past the rectangle's left edge.
+        X11 = CInt(rectHeaderView1.X + rectHeaderView1.Width / 2 - sizeF1.Width / 2)
         X12 = CInt(rectHeaderView1.Top + ((rectHeaderView1.Height / 2) - (sizeF1.Height / 2)))
         e.Graphics.DrawString("Temperature" & " (" & GlobVar_frm02.sTEMPUNIT & ")", tbmatampteStarFont, Brushes.Black, X11, X12)
 
@@ -53,6 +53,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
         X21 = CInt(rectHeaderView2.X + (rectHeaderView2.Width / 2) - sizeF2.Width / 2)
         X22 = CInt(rectHeaderView2.Top + ((rectHeaderView2.Height / 2) - (sizeF2.Height / 2)))
         e.Graphics.DrawString("Dynamic Modulus |E*|, ( " & GlobVar_frm02.sSTRESSUNIT & " )", tbmatampteStarFont, Brushes.Black, X21, X22)
+        tbmatampteStarFont.Dispose()
 
         Dim i As Integer
         ' Runs on every repaint and keeps the phase grid's header row and corner cell read-only.
@@ -85,6 +86,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
         If Me.dgVMatAMPTEStar.CurrentCell IsNot Nothing Then
             ' Sends each keystroke in the editing control to the validation below.
+            RemoveHandler e.Control.TextChanged, AddressOf dgVMatAMPTEstarCell_TextChanged
             AddHandler e.Control.TextChanged, AddressOf dgVMatAMPTEstarCell_TextChanged
         End If
 
@@ -149,9 +151,9 @@ ValidateInput:
                 ElseIf i_vmatampt_estarcindex > 0 And i_vmatampt_estarrindex = 1 Then
 
                     sinputs = tb.Text
-                    ' Keeps only digits, '.', '+', ',' and the double quote, so a cell already
+                    ' Keeps only digits, '.', '+', '-', ',', 'e', 'E' and the double quote, so a cell already
                     ' showing "10 Hz" parses again as "10" when it is edited a second time.
-                    sinputs = Regex.Replace(sinputs, "[^0-9.+,+""]", "")
+                    sinputs = Regex.Replace(sinputs, "[^0-9.+,+""eE-]", "")
 
                     If IsNumeric(sinputs) Then
                         If CDbl(sinputs) > 0 Then
