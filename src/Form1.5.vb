@@ -69,7 +69,7 @@ Partial Public Class Form1
                     Me.dgVMatAMPTPhaseDamp(0, i_vmatampt_estarrindex).Value = CStr(d_vmatampt_estartemp(i_vmatampt_estarrindex - 2))
                 ElseIf i_vmatampt_estarcindex > 0 And i_vmatampt_estarrindex = 1 Then
                     Me.dgVMatAMPTEStar(i_vmatampt_estarcindex, 1).Value = CStr(d_vmatampt_estarfreq(i_vmatampt_estarcindex - 1))
-                    Me.dgVMatAMPTPhaseDamp(0, i_vmatampt_estarrindex).Value = CStr(d_vmatampt_estarfreq(i_vmatampt_estarcindex - 1))
+                    Me.dgVMatAMPTPhaseDamp(i_vmatampt_estarcindex, 1).Value = CStr(d_vmatampt_estarfreq(i_vmatampt_estarcindex - 1))
                 ElseIf i_vmatampt_estarcindex > 0 And i_vmatampt_estarrindex > 1 Then
                     Me.dgVMatAMPTEStar(i_vmatampt_estarcindex, i_vmatampt_estarrindex).Value = CStr(d_vmatampt_estar(i_vmatampt_estarrindex - 2)(i_vmatampt_estarcindex - 1))
                 End If
@@ -133,7 +133,7 @@ Partial Public Class Form1
             End If
 
         ElseIf e.ColumnIndex > 0 And e.RowIndex = 1 Then
-            s1 = Me.dgVMatAMPTEStar(e.ColumnIndex, e.RowIndex).Value
+            s1 = Convert.ToString(Me.dgVMatAMPTEStar(e.ColumnIndex, e.RowIndex).Value)
             ' Every character except digits, '.', '+', ',' and '"' is removed. This lets the value
             ' shown with the suffix below parse again, e.g. "10 Hz" becomes "10".
             s1 = System.Text.RegularExpressions.Regex.Replace(s1, "[^0-9.+,+""]", "")
