@@ -131,7 +131,7 @@ a1:
                                 End If
                             ElseIf c > 1 And r > 0 Then
                                 If i_vmatampt_damptype = 1 Then
-                                    d_vmatampt_phasedamp(c - 2)(r - 1) = d_vmatampt_phasedamp(c - 2)(r - 1)
+                                    dgVMatAMPTPhaseDamp(r, c).Value = d_vmatampt_phasedamp(c - 2)(r - 1)
                                 End If
 
                             End If
@@ -162,7 +162,7 @@ a1:
                 ' both branches, so no second prompt appears and nothing is stored. It is set back
                 ' to 1 afterwards.
                 i_frmloadindicator = -1
-
+                rbVMatAMPTConstDamp.Checked = True
                 i_frmloadindicator = 1
                 Exit Sub
             End If
@@ -325,11 +325,12 @@ a1:
 
         e.Graphics.FillRectangle(Brushes.White, r1)
 
-        Dim sizeOfString1 As SizeF = e.Graphics.MeasureString("Phase Angle(deg)", dgVMatAMPTPhaseDamp.Font)
+        Dim sizeOfString1 As SizeF = e.Graphics.MeasureString("Phase Angle ( deg )", font)
 
         Dim stringX1 As Single = r1.X + r1.Width / 2 - sizeOfString1.Width / 2
         Dim stringY1 As Single = r1.Top + (r1.Height / 2 - sizeOfString1.Height / 2)
         e.Graphics.DrawString("Phase Angle ( deg )", font, Brushes.Black, stringX1, stringY1)
+        font.Dispose()
     End Sub
 
 
