@@ -116,7 +116,7 @@ Partial Public Class Form1
                 ReDim Preserve d_vmatampt_freqpoiss(i_vmatampt_freqnoofcol - 2)
                 ReDim Preserve i_mon_vmatampt_freqfreq(i_vmatampt_freqnoofcol - 2)
                 ReDim Preserve i_mon_vmatampt_freqpoiss(i_vmatampt_freqnoofcol - 2)
-                For i = 4 To i_vmatampt_freqnoofcol - 1
+                For i = dgVMatAMPTFreqPoiss.Columns.Count To i_vmatampt_freqnoofcol - 1
                     dgVMatAMPTFreqPoiss.Columns.Add("Col" & i + 1, "Col" & i + 1)
                     dgVMatAMPTFreqPoiss.Columns(i).Width = 50
                 Next i
