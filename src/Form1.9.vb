@@ -68,9 +68,9 @@ Partial Public Class Form1
             .YAxis.Scale.MajorStep = 1
             .YAxis.Scale.MinorStep = 2
             .YAxis.MinorTic.IsAllTics = False
-            .XAxis.Scale.FontSpec.Size = 16
-            .XAxis.Scale.FontSpec.Family = "Times New Roman"
-            .XAxis.Scale.FontSpec.IsBold = False
+            .YAxis.Scale.FontSpec.Size = 16
+            .YAxis.Scale.FontSpec.Family = "Times New Roman"
+            .YAxis.Scale.FontSpec.IsBold = False
 
             ' The loop bound is fixed when the loop starts, so removing index 0 that many times
             ' empties the list. The reference curve then becomes the only curve, at index 0.
@@ -356,7 +356,7 @@ Partial Public Class Form1
         poissren = 0
         If interfreq < freq(0) Then
             poissren = poiss(0)
-        ElseIf interfreq > freq(freq.GetUpperBound(0)) Then
+        ElseIf interfreq >= freq(freq.GetUpperBound(0)) Then
             poissren = poiss(poiss.GetUpperBound(0))
         Else
             For i As Integer = 0 To freq.GetUpperBound(0)
