@@ -276,7 +276,7 @@ Public Class FunCalcEstar
                 fMinEFunction = fMinEFunction + (dLogEstar - Math.Log10(dEstar(i, j) / 1000)) * (dLogEstar - Math.Log10(dEstar(i, j) / 1000))
             Next
         Next
-        ' The solver reads these after FindMinimum returns, so they hold the point evaluated last.
+        ' The solver reads these after evaluating FindMinimum's result, so they hold the fitted point.
         For i = 0 To 4
             dEFitPara(i) = param(i)
         Next
@@ -339,7 +339,8 @@ Public Class FunCalcEstar
             Dim minim As New SmartMathLibrary.Optimization.PrincipalAxisMultidimensionalOptimizer( _
                             New SmartMathLibrary.HardMultivariateRealFunction(AddressOf FunctionToOptimizeEstar))
             vMinEFitPara = New SmartMathLibrary.GeneralVector(dMinEFitPara)
-            minim.FindMinimum(0.00001, 0.000000000000001, vMinEFitPara)
+            vMinEFitPara = minim.FindMinimum(0.00001, 0.000000000000001, vMinEFitPara)
+            FunctionToOptimizeEstar(vMinEFitPara)
             If fMinEFunction <= 0.0001 Then Exit Do
             For i As Integer = 0 To 4
                 dMinEFitPara(i) = dEFitPara(i)
