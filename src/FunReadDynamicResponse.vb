@@ -528,7 +528,7 @@ Public Class FunReadDynamicResponse
 
             ' Once every requested point is filled the sub returns, and further blocks are
             ' ignored. If the file has fewer blocks, the remaining entries stay Nothing.
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(AccFileLineText(j1), 4)
                 s_Ax(Pointno, NoofTime) = TempString(1)
@@ -564,7 +564,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(VelFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
@@ -600,7 +600,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(NStressFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
@@ -636,7 +636,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(SStressFileLineText(j1), 4)
                 s_Txy(Pointno, NoofTime) = TempString(1)
@@ -671,7 +671,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(NStrainFileLineText(j1), 4)
                 s_exx(Pointno, NoofTime) = TempString(1)
@@ -706,7 +706,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(SStrainFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
@@ -743,7 +743,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 Then
+            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(DispFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
