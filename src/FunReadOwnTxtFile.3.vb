@@ -54,7 +54,7 @@ Partial Public Class FunReadOwnTxtFile
                 GlobVar_frm12.dimageYE = CDbl(TextSubLine(Lineno)(35))
 
                 GlobVar_frm04.dLOADAREAWIDTH = CDbl(TextSubLine(Lineno)(36))
-                GlobVar_frm04.dLOADINGAREACENTER = CInt(TextSubLine(Lineno)(37))
+                GlobVar_frm04.dLOADINGAREACENTER = CDbl(TextSubLine(Lineno)(37))
                 GlobVar_frm04.iFRMLOADFINISH = CInt(TextSubLine(Lineno)(38))
 
                 ' This must stay after the assignment above, because it copies the loading-area
