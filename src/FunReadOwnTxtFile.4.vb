@@ -328,7 +328,7 @@ Partial Public Class FunReadOwnTxtFile
 
 
         '---------------------- Change text color for frm06 (offload)
-        If GlobVar_frm07_4.iFRM07_4DONE = 1 Then
+        If GlobVar_frm07_06.iFRM07_06DONE = 1 Then
             frm01NEW.tvInput.Nodes(0).Nodes(0).SelectedImageIndex = 1
             frm01NEW.tvInput.Nodes(0).Nodes(0).ImageIndex = 1
             frm01NEW.tvInput.SelectedNode = Nothing
