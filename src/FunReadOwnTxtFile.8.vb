@@ -396,7 +396,10 @@ Partial Public Class FunReadOwnTxtFile
         For c = 0 To GlobVar_frm09.iNLAYERS - 1
             If frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(c).ImageIndex = 1 Then count = count + 1
         Next
-        If count = GlobVar_frm09.iNLAYERS Then frm01NEW.tvInput.Nodes(0).Nodes(3).SelectedImageIndex = 1
+        If count = GlobVar_frm09.iNLAYERS Then
+            frm01NEW.tvInput.Nodes(0).Nodes(3).SelectedImageIndex = 1
+            frm01NEW.tvInput.Nodes(0).Nodes(3).ImageIndex = 1
+        End If
         frm01NEW.tvInput.SelectedNode = Nothing
     End Sub
 #End Region
