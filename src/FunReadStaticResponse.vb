@@ -227,13 +227,14 @@ Public Class FunReadStaticResponse
             I3 = CDbl(Sxx(j)) * (CDbl(Syy(j)) * CDbl(Szz(j)) - CDbl(Tyz(j)) * CDbl(Tyz(j)))
             I3 = I3 - CDbl(Txy(j)) * (CDbl(Txy(j)) * CDbl(Szz(j)) - CDbl(Txz(j)) * CDbl(Tyz(j)))
             I3 = I3 + CDbl(Txz(j)) * (CDbl(Txy(j)) * CDbl(Tyz(j)) - CDbl(Syy(j)) * CDbl(Txz(j)))
-            p = (3 * I2 - I1 * I1) / 9
+            p = Math.Min((3 * I2 - I1 * I1) / 9, 0)
             s = (p * p * p + t * t) ^ 0.5
             q = (t + s) ^ (1 / 3)
             ' The cos and acos results below use this value of t.
             t = (-9 * I1 * I2 + 27 * I3 + 2 * I1 * I1 * I1) / 54
             r = (t - s) ^ (1 / 3)
-            acosval = Math.Acos(t / (-p * p * p) ^ 0.5)
+            acosval = 0
+            If p < 0 Then acosval = Math.Acos(Math.Max(-1.0, Math.Min(1.0, t / (-p * p * p) ^ 0.5)))
             y1 = acosval / 3
             y2 = y1 + 2 * Math.PI / 3
             y3 = y1 + 4 * Math.PI / 3
@@ -242,11 +243,10 @@ Public Class FunReadStaticResponse
             costheta1 = Math.Cos(y1)
             costheta2 = Math.Cos(y2)
             costheta3 = Math.Cos(y3)
-            ' Results are written only when p³ + t² < 0, the case of three distinct real roots.
+            ' Results are written when p <= 0, which covers distinct and repeated real roots.
             ' For Sxx=2, Syy=1, all else 0: I1=3, I2=2, I3=0, p=-1/3, t=0, sum=-1/27, giving P1=2,
-            ' P2=0, P3=1, so the three are not sorted. Otherwise P1 to P3 keep their earlier
-            ' values.
-            If p * p * p + t * t < 0 Then
+            ' P2=0, P3=1, so the three are not sorted.
+            If p <= 0 Then
                 P1(j) = CStr(costheta * costheta1 + I1 / 3)
                 P2(j) = CStr(costheta * costheta2 + I1 / 3)
                 P3(j) = CStr(costheta * costheta3 + I1 / 3)
