@@ -12,7 +12,7 @@ Public Class FunWrite3DmovetxtFile
         Dim sLINE As String
         Dim iFL As Integer
         ' This overwrites any existing file at this path.
-        Dim sw As New System.IO.StreamWriter(sPRO3DTEXTFILENAMEPATH)
+        Using sw As New System.IO.StreamWriter(sPRO3DTEXTFILENAMEPATH)
         sw.WriteLine(sPRONAME)
         sw.WriteLine()
         sw.WriteLine("!- SYSTEM DATA LINE")
@@ -158,6 +158,7 @@ Public Class FunWrite3DmovetxtFile
             Next r
         End If
         sw.Close()
+        End Using
     End Sub
     ''' <summary>
     ''' Writes the chosen analysis option to a .ANA file named after the project.
