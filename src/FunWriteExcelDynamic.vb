@@ -388,6 +388,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim AccFileLineText(temp.GetUpperBound(0))
@@ -416,6 +417,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim VelFileLineText(temp.GetUpperBound(0))
@@ -442,6 +444,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim NStressFileLineText(temp.GetUpperBound(0))
@@ -469,6 +472,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim SStressFileLineText(temp.GetUpperBound(0))
@@ -495,6 +499,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim SStrainFileLineText(temp.GetUpperBound(0))
@@ -521,6 +526,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim NStrainFileLineText(temp.GetUpperBound(0))
@@ -547,6 +553,7 @@ Public Class FunWriteExcelDynamic
                 ReDim Preserve temp(cnt)
                 temp(cnt) = sr.ReadLine()
             Loop
+            sr.Close()
         End If
 
         ReDim DispFileLineText(temp.GetUpperBound(0))
@@ -1020,9 +1027,18 @@ Public Class FunWriteExcelDynamic
 
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
-        Dim xlWorkBook As Workbook = xlApp.Workbooks.Open(ExcelOutAccVelFilename)
+        Dim xlWorkBook As Workbook = Nothing
+        Try
+            xlWorkBook = xlApp.Workbooks.Open(ExcelOutAccVelFilename)
 
-        xlSheet = xlWorkBook.Worksheets(ExcelAccVelSheetname)
+            xlSheet = xlWorkBook.Worksheets(ExcelAccVelSheetname)
+        Catch
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            xlApp.Quit()
+            FinalReleaseComObject(xlApp)
+            WaitAnyEvents2(0).Set()
+            Exit Sub
+        End Try
         xlSheet.Activate()
 
         For point_num As Integer = 0 To Noofpoints - 1
@@ -1039,8 +1055,8 @@ Public Class FunWriteExcelDynamic
             xlSheet.Cells(i + 3, 4) = "Point Y" & LengthUnit
             xlSheet.Cells(i + 3, 5) = "Point Z" & LengthUnit
 
-            xlSheet.Cells(i + 4, 1) = LayerNo(point_num)
-            xlSheet.Cells(i + 4, 2) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 1) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 2) = LayerNo(point_num)
             xlSheet.Cells(i + 4, 3) = x(point_num)
             xlSheet.Cells(i + 4, 4) = y(point_num)
             xlSheet.Cells(i + 4, 5) = z(point_num)
@@ -1100,11 +1116,11 @@ Public Class FunWriteExcelDynamic
                     xlrange.Value = SubSheet1
                     DrawThinBorders(xlrange)
 
-                    ' A continuation page gets copies of rows 3 and 4 and rows 6 and 7 of the
-                    ' first page, placed 5 rows and 2 rows above its data start.
+                    ' A continuation page gets copies of the point's own heading rows and rows 6
+                    ' and 7 of the first page, placed 5 rows and 2 rows above its data start.
                     If row_num > 1 Then
                         'Copy layer and point no in row 1
-                        xlrange = xlSheet.Range("A" & 3).Resize(2, 5)
+                        xlrange = xlSheet.Range("A" & i).Resize(2, 5)
                         xlrange.Select()
                         xlrange.Copy()
                         xlSheet.Range("A" & (rowno - 5)).Select()
@@ -1195,8 +1211,8 @@ Public Class FunWriteExcelDynamic
             xlSheet.Cells(i + 3, 4) = "Point Y" & LengthUnit
             xlSheet.Cells(i + 3, 5) = "Point Z" & LengthUnit
 
-            xlSheet.Cells(i + 4, 1) = LayerNo(point_num)
-            xlSheet.Cells(i + 4, 2) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 1) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 2) = LayerNo(point_num)
             xlSheet.Cells(i + 4, 3) = x(point_num)
             xlSheet.Cells(i + 4, 4) = y(point_num)
             xlSheet.Cells(i + 4, 5) = z(point_num)
@@ -1246,7 +1262,7 @@ Public Class FunWriteExcelDynamic
 
                     If row_num > 1 Then
                         'Copy layer and point no in row 1
-                        xlrange = xlSheet.Range("A" & 3).Resize(2, 5)
+                        xlrange = xlSheet.Range("A" & i).Resize(2, 5)
                         xlrange.Select()
                         xlrange.Copy()
                         xlSheet.Range("A" & (rowno - 5)).Select()
@@ -1333,8 +1349,8 @@ Public Class FunWriteExcelDynamic
             xlSheet.Cells(i + 3, 4) = "Point Y" & LengthUnit
             xlSheet.Cells(i + 3, 5) = "Point Z" & LengthUnit
 
-            xlSheet.Cells(i + 4, 1) = LayerNo(point_num)
-            xlSheet.Cells(i + 4, 2) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 1) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 2) = LayerNo(point_num)
             xlSheet.Cells(i + 4, 3) = x(point_num)
             xlSheet.Cells(i + 4, 4) = y(point_num)
             xlSheet.Cells(i + 4, 5) = z(point_num)
@@ -1384,7 +1400,7 @@ Public Class FunWriteExcelDynamic
 
                     If row_num > 1 Then
                         'Copy layer and point no in row 1
-                        xlrange = xlSheet.Range("A" & 3).Resize(2, 5)
+                        xlrange = xlSheet.Range("A" & i).Resize(2, 5)
                         xlrange.Select()
                         xlrange.Copy()
                         xlSheet.Range("A" & (rowno - 5)).Select()
@@ -1473,8 +1489,8 @@ Public Class FunWriteExcelDynamic
             xlSheet.Cells(i + 3, 4) = "Point Y" & LengthUnit
             xlSheet.Cells(i + 3, 5) = "Point Z" & LengthUnit
 
-            xlSheet.Cells(i + 4, 1) = LayerNo(point_num)
-            xlSheet.Cells(i + 4, 2) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 1) = PointNo(point_num)
+            xlSheet.Cells(i + 4, 2) = LayerNo(point_num)
             xlSheet.Cells(i + 4, 3) = x(point_num)
             xlSheet.Cells(i + 4, 4) = y(point_num)
             xlSheet.Cells(i + 4, 5) = z(point_num)
@@ -1519,7 +1535,7 @@ Public Class FunWriteExcelDynamic
 
                     If row_num > 1 Then
                         'Copy layer and point no in row 1
-                        xlrange = xlSheet.Range("A" & 3).Resize(2, 5)
+                        xlrange = xlSheet.Range("A" & i).Resize(2, 5)
                         xlrange.Select()
                         xlrange.Copy()
                         xlSheet.Range("A" & (rowno - 5)).Select()
