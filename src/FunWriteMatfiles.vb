@@ -22,8 +22,8 @@ Public Class FunWriteMatfiles
 		sMatFilePath = sPROJECTFOLDER + "\UserMat" & MatNo & ".3DUM"
 		swMatFile = New StreamWriter(sUMFilepath)
 		' iCANCELBG = 1000 means the user cancelled, so iCANCELLOADMAT is set to 1. The writer is
-		' already open here, so a cancel before the header still leaves an empty file, and that
-		' file is copied.
+		' already open here, so a cancel before the header still leaves an empty file, but that
+		' file is not copied.
 		If iCANCELBG = 1000 Then
 			iCANCELLOADMAT = 1
 		ElseIf iCANCELBG = 1000 Then
@@ -58,10 +58,10 @@ Public Class FunWriteMatfiles
 		swMatFile.Close()
 		' File.Copy without overwrite throws if the target exists, so the old project copy is
 		' deleted first.
-		If File.Exists(sMatFilePath) Then
+		If iCANCELBG <> 1000 AndAlso File.Exists(sMatFilePath) Then
 			File.Delete(sMatFilePath)
 		End If
-		If File.Exists(sUMFilepath) Then
+		If iCANCELBG <> 1000 AndAlso File.Exists(sUMFilepath) Then
 			File.Copy(sUMFilepath, sMatFilePath)
 		End If
 	End Sub
@@ -219,11 +219,13 @@ ByVal iTLUnit As Integer, ByVal iTFUnit As Integer)
 			Dim dAnaTemp As Double = 0.0
 			' Poisson's ratio is taken once, from the modulus at 10 Hz, and reused for every row.
 			Dim td As Double = 10.0
+			Dim dPoiss As Double = d_Poiss
 			dEstar = CalcWitzackEStar(i_Units, d_p200, d_p4, d_p34, d_p38, d_Vbeff, d_Va, td, d_A, d_VTS, d_AnaTemp)
 			If i_poisstype = 1 Then
 				' The result lies between 0.15 and 0.5. For example, if d_aa + d_bb * dEstar is 0,
 				' the ratio is 0.15 + 0.35 / 2 = 0.325.
-				sPoiss = CStr(0.15 + (0.35 / (1.0 + Math.Exp(d_aa + d_bb * dEstar))))
+				dPoiss = 0.15 + (0.35 / (1.0 + Math.Exp(d_aa + d_bb * dEstar)))
+				sPoiss = CStr(dPoiss)
 			Else
 				sPoiss = CStr(d_Poiss)
 			End If
@@ -233,7 +235,7 @@ ByVal iTLUnit As Integer, ByVal iTFUnit As Integer)
 				dF = Math.Pow(10.0, -10 + ii)
 				dEstar = CalcWitzackEStar(i_Units, d_p200, d_p4, d_p34, d_p38, d_Vbeff, d_Va, dF, d_A, d_VTS, d_AnaTemp)
 				' Scaled by E / (2(1 + ν)). For example, 1000 * 1000 / 2 / 1.25 = 400000.
-				sEstar = CStr(dEstar * dFac / 2.0 / (1.0 + d_Poiss))
+				sEstar = CStr(dEstar * dFac / 2.0 / (1.0 + dPoiss))
 				sMatLine = CStr(dF) + vbTab + sEstar + vbTab + sPoiss + vbTab + sdamp
 				.WriteLine(sMatLine)
 			Next ii
@@ -259,10 +261,10 @@ ByVal iTLUnit As Integer, ByVal iTFUnit As Integer)
 		Dim d_Units As Double = 1.0
 
 		If i_Units = 0 Then '/ English
-			d_temp = d_AnaTemp + 460.67
+			d_temp = d_AnaTemp + 459.67
 			d_Units = 1.0
 		ElseIf i_Units = 1 Then '/ metric
-			d_temp = d_AnaTemp * 1.8 + 460.67 + 32
+			d_temp = d_AnaTemp * 1.8 + 459.67 + 32
 			d_Units = 6.894757
 		End If
 
