@@ -71,8 +71,8 @@ Partial Public Class FunWriteOwnFile
 
             End If
         End If
-        ' This block depends only on iFRM07_2DONE and the load case, not on iFRM07_1DONE.
-        If GlobVar_frm07_2.iFRM07_2DONE = 1 Then
+        ' This block depends on iFRM07_1DONE, iFRM07_2DONE and the load case, so it only follows the first block.
+        If GlobVar_frm07_1.iFRM07_1DONE = 1 AndAlso GlobVar_frm07_2.iFRM07_2DONE = 1 Then
             If GlobVar_frm04.iLCASENO = 3 Then
                 ROinputfiles.WriteLine(GlobVar_frm07_2.sAXLENAME)
                 ROinputfiles.WriteLine(CStr(GlobVar_frm07_2.dUL1))
