@@ -26,24 +26,24 @@ Public Class FunWriteStress
         ' characteristic cubic for the trigonometric root formula.
         Dim p As Double = sxx + syy + szz
         Dim q As Double = sxx * syy - txy * txy + (syy * szz - tyz * tyz) + (szz * sxx - txz * txz)
-        Dim s As Double = sxx * (syy * szz - txy * txy) - txy * (txy * szz - txy * tyz) + txz * (txy * tyz - syy * txz)
+        Dim s As Double = sxx * (syy * szz - tyz * tyz) - txy * (txy * szz - tyz * txz) + txz * (txy * tyz - syy * txz)
         Dim u As Double = (3.0 * q - p * p) / 9.0
         Dim v As Double = (-9.0 * p * q + 27.0 * s + 2.0 * p * p * p) / 54.0
         Dim r As Double = System.Math.Pow((v + System.Math.Sqrt((u * u * u + v * v))), 1.0 / 3.0)
         Dim w As Double = System.Math.Pow((v - System.Math.Sqrt((u * u * u + v * v))), 1.0 / 3.0)
         Dim h As Double = System.Math.Sqrt(-1 * u) * 2.0
         D = u * u * u + v * v
-        ' When D is zero or negative nothing is assigned, so S11, S22 and S33 keep the values
+        ' When D is positive nothing is assigned, so S11, S22 and S33 keep the values
         ' from the previous call.
-        If D > 0.0 Then
+        If D <= 0.0 Then
             ' Math.Acos returns NaN when arg falls outside -1 to 1, and that NaN then reaches
             ' all three results.
             arg = v / System.Math.Sqrt(-(u * u * u))
             Dim k As Double = System.Math.Acos(arg) / 3.0
             ' The constants are 2π/3 and 4π/3, which space the three cosine roots a third of a
             ' turn apart.
-            Dim f As Double = 2.0943951023931953# + k / 3.0
-            Dim i As Double = 4.1887902047863905# + k / 3.0
+            Dim f As Double = 2.0943951023931953# + k
+            Dim i As Double = 4.1887902047863905# + k
             S11 = System.Math.Cos(k) * h + p / 3.0
             S22 = System.Math.Cos(f) * h + p / 3.0
             S33 = System.Math.Cos(i) * h + p / 3.0
@@ -81,18 +81,18 @@ Public Class FunWriteStress
 
         Dim p As Double = exx + eyy + ezz
         Dim q As Double = exx * eyy - 0.25 * gxy * gxy + (eyy * ezz - 0.25 * gyz * gyz) + (ezz * exx - 0.25 * gxz * gxz)
-        Dim s As Double = exx * (eyy * ezz - 0.25 * gxy * gxy) - 0.5 * gxy * (0.5 * gxy * ezz - 0.25 * gxy * gyz) + 0.5 * gxz * (0.25 * gxy * gyz - 0.5 * eyy * gxz)
+        Dim s As Double = exx * (eyy * ezz - 0.25 * gyz * gyz) - 0.5 * gxy * (0.5 * gxy * ezz - 0.25 * gyz * gxz) + 0.5 * gxz * (0.25 * gxy * gyz - 0.5 * eyy * gxz)
         Dim u As Double = (3.0 * q - p * p) / 9.0
         Dim v As Double = (-9.0 * p * q + 27.0 * s + 2.0 * p * p * p) / 54.0
         Dim r As Double = System.Math.Pow((v + System.Math.Sqrt((u * u * u + v * v))), 1.0 / 3.0)
         Dim w As Double = System.Math.Pow((v - System.Math.Sqrt((u * u * u + v * v))), 1.0 / 3.0)
         Dim h As Double = System.Math.Sqrt(-1 * u) * 2.0
         D = u * u * u + v * v
-        If D > 0.0 Then
+        If D <= 0.0 Then
             arg = v / System.Math.Sqrt(-(u * u * u))
             Dim k As Double = System.Math.Acos(arg) / 3.0
-            Dim f As Double = 2.0943951023931953# + k / 3.0
-            Dim i As Double = 4.1887902047863905# + k / 3.0
+            Dim f As Double = 2.0943951023931953# + k
+            Dim i As Double = 4.1887902047863905# + k
             S11 = System.Math.Cos(k) * h + p / 3.0
             S22 = System.Math.Cos(f) * h + p / 3.0
             S33 = System.Math.Cos(i) * h + p / 3.0
