@@ -855,7 +855,7 @@ Public Class FunWriteXMLDynamicOutput
                 ' At a point's last time step the block is filled with 46 - idx blank rows. The
                 ' counters then restart for the next point. Example: idx = 29 adds 17 blank rows.
                 If i_NoofTimeDummyIdx = i_Nooftime - 1 Then
-                    If idx < 46 Then
+                    If idx > 0 And idx < 46 Then
                         For ii = 0 To 46 - idx - 1
                             Dim row100 As WorksheetRow = sheet.Table.Rows.Add()
                             row100.AutoFitHeight = False
@@ -1037,7 +1037,7 @@ Public Class FunWriteXMLDynamicOutput
                 End If
 
                 If i_NoofTimeDummyIdx = i_Nooftime - 1 Then
-                    If idx < 46 Then
+                    If idx > 0 And idx < 46 Then
                         For ii = 0 To 46 - idx - 1
                             Dim row100 As WorksheetRow = sheet.Table.Rows.Add()
                             row100.AutoFitHeight = False
@@ -1214,7 +1214,7 @@ Public Class FunWriteXMLDynamicOutput
                 End If
 
                 If i_NoofTimeDummyIdx = i_Nooftime - 1 Then
-                    If idx < 46 Then
+                    If idx > 0 And idx < 46 Then
                         For ii = 0 To 46 - idx - 1
                             Dim row100 As WorksheetRow = sheet.Table.Rows.Add()
                             row100.AutoFitHeight = False
@@ -1378,7 +1378,7 @@ Public Class FunWriteXMLDynamicOutput
                 End If
 
                 If i_NoofTimeDummyIdx = i_Nooftime - 1 Then
-                    If idx < 46 Then
+                    If idx > 0 And idx < 46 Then
                         For ii = 0 To 46 - idx - 1
                             Dim row100 As WorksheetRow = sheet.Table.Rows.Add()
                             row100.AutoFitHeight = False
