@@ -52,12 +52,16 @@ Public Class FunrunProcess
 
 
         sinrun3dmove = Globvar_frm01.p3DMOVERUNPROCESS.StandardInput
-        ' AutoFlush pushes the input path to the engine at once, before this thread blocks in
-        ' WaitForExit.
+        ' AutoFlush pushes the input path to the engine at once, before this thread waits for the
+        ' engine to finish.
         sinrun3dmove.AutoFlush = True
         ' The engine receives the input file path as one line on its standard input.
         sinrun3dmove.Write(file & System.Environment.NewLine)
 
+        Dim errThread As New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf DrainReader))
+        errThread.Start(Globvar_frm01.p3DMOVERUNPROCESS.StandardError)
+        Globvar_frm01.p3DMOVERUNPROCESS.StandardOutput.ReadToEnd()
+        errThread.Join()
         Globvar_frm01.p3DMOVERUNPROCESS.WaitForExit()
         sinrun3dmove.Close()
 
@@ -100,17 +104,26 @@ Public Class FunrunProcess
         sin.Write(file & System.Environment.NewLine)
 
 
+        Dim errThread As New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf DrainReader))
+        errThread.Start(p.StandardError)
+        p.StandardOutput.ReadToEnd()
+        errThread.Join()
         p.WaitForExit()
         sin.Close()
         p.Close()
 
     End Sub
 
+    Private Shared Sub DrainReader(ByVal reader As Object)
+        CType(reader, StreamReader).ReadToEnd()
+    End Sub
+
     Public Shared Sub OpenExcelFile(ByVal xlfile As String, ByVal xlsheet As String)
 
+        Dim XLApp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim XLBook As Microsoft.Office.Interop.Excel.Workbook = Nothing
+
         Try
-            Dim XLApp As Microsoft.Office.Interop.Excel.Application
-            Dim XLBook As Microsoft.Office.Interop.Excel.Workbook
 
             XLApp = New Microsoft.Office.Interop.Excel.Application()
             XLApp.Visible = False
@@ -131,6 +144,8 @@ Public Class FunrunProcess
 
             If intSheetCounter > XLBook.Worksheets.Count Then
                 MsgBox("Selected Excel Sheet does not exist")
+                XLBook.Close(False)
+                XLApp.Quit()
             End If
 
             GC.Collect()
@@ -141,6 +156,7 @@ Public Class FunrunProcess
             XLApp = Nothing
 
         Catch ex As Exception
+            If XLApp IsNot Nothing Then XLApp.Quit()
             MsgBox("Unable to open excel file (" & xlfile & ").", MsgBoxStyle.Exclamation, "3D-Move Analysis Warning")
         End Try
 
