@@ -226,7 +226,7 @@ Partial Public Class frm01NEW
                 GoTo 5000
             End If
 
-            i_ExcelOutprogress = 35
+            i_ExcelOutprogress = 17
             bgwWriteDyxlsStress.ReportProgress(i_ExcelOutprogress)
             If iCANCELBG = 1000 Then
                 iCANCELOUTPUT = 1
