@@ -407,8 +407,9 @@ Partial Public Class frm01NEW
                 Next
             End If
 
-            ' Disabling the input tree also disables both run panels.
+            ' Disabling the input tree also disables both run panels and the run button.
             tvRunAnalysis.Enabled = False
+            btnRunAnalysis.Enabled = False
             tvAnalysis.Enabled = False
 
         End If
