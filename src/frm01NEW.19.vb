@@ -208,6 +208,8 @@ Partial Public Class frm01NEW
                         If a(4) = "0" Then
                             If a(5) = "0" Then
                                 s_lblopenstatus = "Reading Loading Information"
+                                FunReadOwnTxtFile.ReadTruckLoadBreaking(j + 1)
+                                Threading.Thread.Sleep(1000)
                                 FunReadOwnTxtFile.ReadTruckLoadUniformC(j + 2)
                                 bgwOpen.ReportProgress(17)
                                 Thread.Sleep(1000)
