@@ -372,7 +372,7 @@ Partial Public Class frm01NEW
             mnuClose.Enabled = True
             mnuExit.Enabled = True
             mnuOption.Enabled = True
-            mnuUnits.Enabled = False
+            mnuUnits.Enabled = True
         End If
     End Sub
 
