@@ -100,7 +100,7 @@ Partial Public Class frm01NEW
 
 
             'Read 3wdp and fill grid
-            If s_fileExtension = "3dwp" Then
+            If String.Equals(s_fileExtension, "3dwp", System.StringComparison.OrdinalIgnoreCase) Then
                 ' If this returns False, the old project's globals, trees and title stay as they
                 ' were, but the streams closed above remain closed.
                 b_Ok = Me.read3dwpfile(s_openfilename)
