@@ -50,7 +50,7 @@ Partial Public Class frm01NEW
 
         ' A value of 1000 means a cancel was requested. Setting all seven stage flags to 1 makes
         ' their sum 7, which sends control into the cancel block below.
-        If Globvar_frm01.iCANCELBG = 1000 Then
+        If Globvar_frm01.iCANCELBG = 1000 OrElse e.Error IsNot Nothing Then
             Globvar_frm01.iCANCELCHECK = 1
             Globvar_frm01.iCANCELLOADMAT = 1
             Globvar_frm01.iCANCELWRITE3DWIN = 1
