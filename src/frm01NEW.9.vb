@@ -52,6 +52,25 @@ Partial Public Class frm01NEW
             Globvar_frm01.iCANCELWRITE3DWIN = 1
             Globvar_frm01.iCANCELCHECK = 1
             Globvar_frm01.iCANCELLOADMAT = 1
+        ElseIf e.Error IsNot Nothing Then
+            ' The worker failed, so this stage is not marked done and the controls are given back.
+            MessageBox.Show(e.Error.Message, "Run Analysis", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Globvar_frm01.iANALYSIS = 0
+            Me.btnRunAnalysis.Visible = True
+            Me.btnRunAnalysis.Enabled = True
+            Me.btnRunAnalysis.Text = "     Run Analysis"
+            Me.btnCancelAnalysis.Enabled = False
+            Me.btnCancelAnalysis.Visible = False
+            Me.tvProject.Enabled = True
+            Me.tvInput.Enabled = True
+            Me.mnuNew.Enabled = True
+            Me.mnuOpen.Enabled = True
+            Me.mnuSave.Enabled = True
+            Me.mnuSaveas.Enabled = True
+            Me.mnuClose.Enabled = True
+            Me.mnuExit.Enabled = True
+            Me.mnuOption.Enabled = True
+            Me.mnuUnits.Enabled = True
         Else
             ' This completion sets its own flag before the test below, so it counts as one of the
             ' six.
