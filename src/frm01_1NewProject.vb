@@ -19,7 +19,7 @@ Public Class frm01_1NewProject
     End Sub
     Private Sub frm01_1NewProject_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' OK is enabled only by txtProName_TextChanged once the name box has text. Clearing the
-        ' box afterwards leaves it enabled.
+        ' box afterwards disables it again.
         btnOK.Enabled = False
         ' The main form stays disabled until OK or Cancel enables it again, so both exit paths
         ' must re-enable it.
@@ -82,6 +82,16 @@ Public Class frm01_1NewProject
         bnamegood = checkfilename(txtProName.Text)
 
         If bnamegood = True Then
+            Dim Myresult As Integer = 0
+            If System.IO.Directory.Exists(s_profolder + "\" + s_proname) Then
+                ' The style values add up as OkCancel 1 + AbortRetryIgnore 2 = 3, which is the
+                ' YesNoCancel button set, and Critical 16 + Question 32 = 48, which is the
+                ' exclamation icon. The results are therefore Yes = 6, No = 7 and Cancel = 2.
+                Myresult = MsgBox("directory " & s_profolder & "\" & s_proname & " already exists." & vbCrLf & "Click Yes To delete all files in folder , No to overwrite the filse,Cancel to select different location", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "3D-Move Analysis Warning")
+                If Myresult = 2 Then
+                    Exit Sub
+                End If
+            End If
             frm01NEW.mnuOpen.Enabled = True         ' Enable file menu options after project is created
             frm01NEW.mnuSave.Enabled = True
             frm01NEW.mnuSaveas.Enabled = True
@@ -305,12 +315,7 @@ Public Class frm01_1NewProject
             ' gives "C:\Docs\Road_1\InputFiles\Road_1.3dtd".
             GlobVar_frm01_1.sPROOWNFILENAMEPATH = GlobVar_frm01_1.sPRORUNFOLDER + "\" + GlobVar_frm01_1.sPROFILENAME
             GlobVar_frm01_1.sPRO3DTEXTFILENAMEPATH = GlobVar_frm01_1.sPRORUNINPUTFOLDER + "\" + GlobVar_frm01_1.sPRO3DTEXTFILENAME
-            Dim Myresult As Integer
             If System.IO.Directory.Exists(GlobVar_frm01_1.sPRORUNFOLDER) Then
-                ' The style values add up as OkCancel 1 + AbortRetryIgnore 2 = 3, which is the
-                ' YesNoCancel button set, and Critical 16 + Question 32 = 48, which is the
-                ' exclamation icon. The results are therefore Yes = 6, No = 7 and Cancel = 2.
-                Myresult = MsgBox("directory " & s_prorunfolder & " already exists." & vbCrLf & "Click Yes To delete all files in folder , No to overwrite the filse,Cancel to select different location", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "3D-Move Analysis Warning")
                 If Myresult = 6 Then
                     System.IO.Directory.Delete(GlobVar_frm01_1.sPRORUNFOLDER, True)
                     ' CreateDirectory deletes a folder that already exists before recreating it.
@@ -332,7 +337,7 @@ Public Class frm01_1NewProject
             frm01NEW.dgProInfo(1, 0).Value = GlobVar_frm01_1.sPRONAME
             Globvar_frm01.iANALYSIS = 0
             Globvar_frm01.iDATAINFORM = 1
-            Dim mFontCollection As New System.Drawing.Text.PrivateFontCollection
+            Dim mFontCollection As System.Drawing.Text.PrivateFontCollection
             mFontCollection = CGetFonts.FntFC
             ' Runs only after the folders exist and every path global above is set.
             FunWriteOwnFile.Write3DMoveWinFile()
@@ -367,6 +372,8 @@ Public Class frm01_1NewProject
         If txtProName.Text <> "" Then
             s_proname = txtProName.Text
             btnOK.Enabled = True
+        Else
+            btnOK.Enabled = False
         End If
         frm01NEW.tvProject.SelectedNode = Nothing
     End Sub
@@ -484,6 +491,12 @@ Public Class frm01_1NewProject
         Dim newstring As String = ""
         Dim mylength As Integer = 0
         mylength = proname.Length
+        If proname.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0 Then
+            Return False
+        End If
+        If mylength > 0 AndAlso proname.Trim(" "c, "."c).Length = 0 Then
+            Return False
+        End If
         newstring = proname.Replace("<", "")
         newstring = newstring.Replace(">", "")       'replace command will extract unwanted character
         newstring = newstring.Replace(">", "")
