@@ -104,7 +104,7 @@ Public Class frm05PreLoadCase
 
     ''' <summary>
     ''' Opens on top of the main form and disables the main form and its trees until OK, Cancel or
-    ''' Previous. Geometry is not restored here, only the visual selection.
+    ''' Previous. A stored case is restored by its case button's click.
     ''' </summary>
     Private Sub frm05PreLoadCase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.BringToFront()
@@ -227,8 +227,8 @@ Public Class frm05PreLoadCase
         ElseIf GlobVar_frm05.iFRM05NOOFLOAD > 0 Then
 
             ' After an earlier OK, the stored case is shown again: its tab is opened, its button
-            ' is focused and raised. The d_ fields are not refilled here; only a click on a case
-            ' button sets them.
+            ' is focused and raised. The d_ fields are refilled by running that case button's
+            ' click handler.
             i_selpreloadcase = GlobVar_frm05.iPRELOADCASE
             ' A stored value outside 1 to 9 matches no case. No button is raised and the tab stays
             ' as designed, but the label below still shows the number.
@@ -238,6 +238,7 @@ Public Class frm05PreLoadCase
                     ' branch must open the tab that holds its button.
                     tcPreLoadCase.SelectedIndex = 0
                     btnPreLoadCase1.Select()
+                    btnPreLoadCase1_Click(btnPreLoadCase1, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -263,6 +264,7 @@ Public Class frm05PreLoadCase
                 Case Is = 2
                     tcPreLoadCase.SelectedIndex = 0
                     btnPreLoadCase2.Select()
+                    btnPreLoadCase2_Click(btnPreLoadCase2, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -288,6 +290,7 @@ Public Class frm05PreLoadCase
                 Case Is = 3
                     tcPreLoadCase.SelectedIndex = 0
                     btnPreLoadCase3.Select()
+                    btnPreLoadCase3_Click(btnPreLoadCase3, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -313,6 +316,7 @@ Public Class frm05PreLoadCase
                 Case Is = 4
                     tcPreLoadCase.SelectedIndex = 0
                     btnPreLoadCase4.Select()
+                    btnPreLoadCase4_Click(btnPreLoadCase4, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -338,6 +342,7 @@ Public Class frm05PreLoadCase
                 Case Is = 5
                     tcPreLoadCase.SelectedIndex = 1
                     btnPreLoadCase5.Select()
+                    btnPreLoadCase5_Click(btnPreLoadCase5, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -363,6 +368,7 @@ Public Class frm05PreLoadCase
                 Case Is = 6
                     tcPreLoadCase.SelectedIndex = 1
                     btnPreLoadCase6.Select()
+                    btnPreLoadCase6_Click(btnPreLoadCase6, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -388,6 +394,7 @@ Public Class frm05PreLoadCase
                 Case Is = 7
                     tcPreLoadCase.SelectedIndex = 1
                     btnPreLoadCase7.Select()
+                    btnPreLoadCase7_Click(btnPreLoadCase7, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -413,6 +420,7 @@ Public Class frm05PreLoadCase
                 Case Is = 8
                     tcPreLoadCase.SelectedIndex = 1
                     btnPreLoadCase8.Select()
+                    btnPreLoadCase8_Click(btnPreLoadCase8, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     btnNext.Enabled = True
                     btnOK.Enabled = True
@@ -438,6 +446,7 @@ Public Class frm05PreLoadCase
                 Case Is = 9
                     tcPreLoadCase.SelectedIndex = 2
                     btnPreLoadCase9.Select()
+                    btnPreLoadCase9_Click(btnPreLoadCase9, EventArgs.Empty)
                     btnPrevious.Enabled = True
                     ' Tab 2 is the last page, so Next is off. This matches what
                     ' tcPreLoadCase_SelectedIndexChanged does for that tab.
@@ -1023,10 +1032,11 @@ Public Class frm05PreLoadCase
         End If
 
 
-        ' Re-enables the main form and the trees that Load disabled, except tvProInfo.
+        ' Re-enables the main form and the trees that Load disabled.
         frm01NEW.Enabled = True
         frm01NEW.tvProject.Enabled = True
         frm01NEW.tvInput.Enabled = True
+        frm01NEW.tvProInfo.Enabled = True
         frm01NEW.tvResults.Enabled = True
         frm01NEW.tvInput.SelectedNode = Nothing
 
