@@ -421,7 +421,7 @@ Partial Class frm06UserLoadCase
         'fdlg
         '
         Me.fdlg.DefaultExt = "txt"
-        Me.fdlg.Filter = "Text files (*.txt)|*.*|All files (*.*)|*.*"
+        Me.fdlg.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
         Me.fdlg.FilterIndex = 2
         Me.fdlg.InitialDirectory = "C:"
         Me.fdlg.RestoreDirectory = True
