@@ -49,8 +49,8 @@ Public Class frm07UserPreLoadCase
         pbGeometry.Size = New System.Drawing.Size(127, 127)
         ' sIMAGESFOLDER is joined directly to the file name, so it must end with a path separator.
         ' New Bitmap throws ArgumentException if the file is missing.
-        pbGeometry.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "circle.jpg")
-        pbAxleConfig.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "LOAD AXLECIR.jpg")
+        SetPictureImage(pbGeometry, "circle.jpg")
+        SetPictureImage(pbAxleConfig, "LOAD AXLECIR.jpg")
         pbGeometry.Location = New System.Drawing.Point(114, 13)
 
         pbCircleEqn.Visible = True
@@ -129,8 +129,8 @@ Public Class frm07UserPreLoadCase
 
 
         pbGeometry.Size = New System.Drawing.Size(200, 120)
-        pbGeometry.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "ellipse.jpg")
-        pbAxleConfig.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "LOAD AXLEELLIPSE.jpg")
+        SetPictureImage(pbGeometry, "ellipse.jpg")
+        SetPictureImage(pbAxleConfig, "LOAD AXLEELLIPSE.jpg")
         pbGeometry.Location = New System.Drawing.Point(114, 13)
 
         pbCircleEqn.Visible = False
@@ -199,8 +199,8 @@ Public Class frm07UserPreLoadCase
 
 
         pbGeometry.Size = New System.Drawing.Size(200, 127)
-        pbGeometry.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "rectangle.jpg")
-        pbAxleConfig.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "LOAD AXLERECT.jpg")
+        SetPictureImage(pbGeometry, "rectangle.jpg")
+        SetPictureImage(pbAxleConfig, "LOAD AXLERECT.jpg")
         pbGeometry.Location = New System.Drawing.Point(114, 13)
 
         pbCircleEqn.Visible = False
@@ -626,12 +626,6 @@ Public Class frm07UserPreLoadCase
             If Val(txtL1.Text.ToString) < 0 Then
                 error_message(3) = "L1 should be a positive number"
                 error_index(3) = 1
-                If txtL2.Text.ToString <> "0" Then
-                    If Val(txtL2.Text.ToString) > 0 Then
-                        error_message(4) = "L2 cannot be greater than zero since L1=0."
-                        error_index(4) = 1
-                    End If
-                End If
             ElseIf Val(txtL1.Text.ToString) > 0 Then
                 If txtL2.Text.ToString <> "0" Then
                     If Val(txtL2.Text.ToString) < 0 Then
@@ -640,6 +634,14 @@ Public Class frm07UserPreLoadCase
                     End If
                 End If
 
+            End If
+        End If
+        If Val(txtL1.Text.ToString) = 0 Then
+            If txtL2.Text.ToString <> "0" Then
+                If Val(txtL2.Text.ToString) > 0 Then
+                    error_message(4) = "L2 cannot be greater than zero since L1=0."
+                    error_index(4) = 1
+                End If
             End If
         End If
         If txtS1.Text.ToString <> "0" Then
@@ -792,7 +794,7 @@ Public Class frm07UserPreLoadCase
             iLOADNOOFDIVX = i_LoadNoofDiv
             iLOADNOOFDIVY = i_LoadNoofDiv
 
-            dLOADINGAREACENTER = (d_LoadLength + d_l1 + d_l2 + d_rectb) * 0.5
+            dLOADINGAREACENTER = (d_LoadLength + d_l1 + d_l2 + d_recta) * 0.5
         End If
         ' dRESDYX takes the same centre value.
         dRESDYX = dLOADINGAREACENTER
@@ -866,6 +868,12 @@ Public Class frm07UserPreLoadCase
         System.Runtime.InteropServices.Marshal.FinalReleaseComObject(rcwCache)
     End Sub
 
+    Private Sub SetPictureImage(ByVal pb As System.Windows.Forms.PictureBox, ByVal fileName As String)
+        Dim oldImage As System.Drawing.Image = pb.Image
+        pb.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & fileName)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+    End Sub
+
     Private Sub txtRectAspRatio_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtRectAspRatio.MouseUp
 
     End Sub
@@ -918,7 +926,7 @@ Public Class frm07UserPreLoadCase
             s_axlename = txtAXLENAME.Text
         Else
         End If
-        If i_monitor(0) + i_monitor(1) + i_monitor(2) + i_monitor(3) + i_monitor(4) + i_monitor(5) + i_monitor(6) + i_monitor(7) + i_monitor(8) = 9 Then
+        If i_monitor(0) + i_monitor(1) + i_monitor(2) + i_monitor(3) + i_monitor(4) + i_monitor(5) + i_monitor(6) + i_monitor(7) + i_monitor(8) = 9 And iANALYSIS = 0 Then
             btnOK.Enabled = True
         Else
             btnOK.Enabled = False
@@ -1199,6 +1207,7 @@ Public Class frm07UserPreLoadCase
 
         frm01NEW.tvProject.Enabled = True
         frm01NEW.tvInput.Enabled = True
+        frm01NEW.tvProInfo.Enabled = True
         frm01NEW.tvResults.Enabled = True
         frm01NEW.tvInput.SelectedNode = Nothing
         GC.Collect()
