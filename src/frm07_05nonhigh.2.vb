@@ -37,6 +37,7 @@ Partial Public Class frm07_05nonhigh
                 txtLoadCenter.Text = ""
                 txtFrontAxleLoadPer.Text = ""
                 txtRearAxleLoadPer.Text = ""
+                Dim oldVehicleImage As System.Drawing.Image = pbVehicelImage.Image
                 Select Case i_listManufact
                     Case 0
                         lbManufact.Items.Clear()
@@ -158,6 +159,7 @@ Partial Public Class frm07_05nonhigh
                         lbManufact.Items.Add("Volvo")
                         pbVehicelImage.Image = New Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "Reachstacker.jpg")
                 End Select
+                If oldVehicleImage IsNot Nothing AndAlso pbVehicelImage.Image IsNot oldVehicleImage Then oldVehicleImage.Dispose()
             End If
         End If
     End Sub
@@ -214,6 +216,7 @@ Partial Public Class frm07_05nonhigh
                 ' Each Case value is a key from the line above. 0 to 4 are type row 0, 10 and 11
                 ' are type row 1, and 20 and 21 are type row 2. A key with no Case here leaves the
                 ' model list, pictures and field visibility as they were.
+                Dim oldAxleImage As System.Drawing.Image = pbAxle.Image
                 Select Case i_listProductID
                     Case 0 ' Belaz
                         lbProductID.Items.Clear()
@@ -428,6 +431,7 @@ Partial Public Class frm07_05nonhigh
                         pbAxle.Image = New Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "AxleDia3.bmp")
 
                 End Select
+                If oldAxleImage IsNot Nothing AndAlso pbAxle.Image IsNot oldAxleImage Then oldAxleImage.Dispose()
             End If
         End If
     End Sub
