@@ -142,8 +142,8 @@ Partial Public Class frm07_05nonhigh
                     'Copy from the good code from mid mto alone
                     Select Case iVehManuPIDTT
 
-                        ' Each entry is a base area times d_afactor. A key with no matching Case
-                        ' leaves d_TireLoadedArea at its earlier value, and so does "Other".
+                        ' Each entry is a base area times d_afactor. A key with no matching Case,
+                        ' including "Other", sets d_TireLoadedArea to 0 and h to 0.
                         Case 1111 : d_TireLoadedArea = 965 * d_afactor '11.0/32.0-16 14PR, 5.16, Bridgestone, R291A
                         Case 1112 : d_TireLoadedArea = 1014 * d_afactor '11R22.5, 5.50, Bridgestone, R192 GBI
                         Case 1113 : d_TireLoadedArea = 1014 * d_afactor '11R22.5, 5.50, Bridgestone, R192 GBAI
@@ -283,6 +283,10 @@ Partial Public Class frm07_05nonhigh
 
                         Case 2192 'PM 2MT4 DND & 2MS, SVS-20 & SVS-25 : 6.5/80-14 14PR, 5.51, Bridgestone, RD6 GCS
                             d_TireLoadedArea = 165 * d_afactor
+
+                        Case Else
+                            d_TireLoadedArea = 0
+                            h = 0
 
                     End Select
 
