@@ -55,10 +55,10 @@ Partial Public Class frm07_05nonhigh
                         d_FrontALoadP / 100
             d_RearALoad = (d_FrontTELoad * i_NoofFTire + d_RearTELoad * i_NoofRTire + d_PayLoad) * _
                         d_RearALoadP / 100
-            ' FormatNumber adds thousands separators (12345.67 becomes "12,345.7"), so they are
-            ' stripped to keep the box text plain.
-            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+            ' FormatNumber adds thousands separators (12345.67 becomes "12,345.7"), so grouping
+            ' is turned off to keep the box text plain.
+            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
             btnNext.Enabled = True
         Else
             txtFrontAxleLoad.Text = ""
@@ -69,7 +69,7 @@ Partial Public Class frm07_05nonhigh
 
         'Tables from 33 to 53
         If (i_listProductID = 10) Then
-            If (a + b + c + g + h = 5) Then
+            If (a + b + c + g + h = 5) And d_L1 <> 0 Then
                 d_FrontTELoad = CDbl(txtFrontTireELoad.Text)
                 d_RearTELoad = CDbl(txtRearTireELoad.Text)
                 d_PayLoad = CDbl(txtPayLoad.Text)
@@ -83,8 +83,8 @@ Partial Public Class frm07_05nonhigh
                 ' is 10000, so the rear gets 1000. A payload far enough forward makes this
                 ' negative.
                 d_RearALoad = d_FrontTELoad * i_NoofFTire + d_PayLoad + d_RearTELoad * i_NoofRTire - d_FrontALoad
-                txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-                txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+                txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+                txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
                 btnNext.Enabled = True
             Else
                 txtFrontAxleLoad.Text = ""
@@ -125,8 +125,8 @@ Partial Public Class frm07_05nonhigh
                         d_FrontALoadP / 100
             d_RearALoad = (d_FrontTELoad * i_NoofFTire + d_RearTELoad * i_NoofRTire + d_PayLoad) * _
                         d_RearALoadP / 100
-            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
             btnNext.Enabled = True
         Else
             txtFrontAxleLoad.Text = ""
@@ -136,14 +136,14 @@ Partial Public Class frm07_05nonhigh
 
         'Tables from 33 to 53
         If (i_listProductID = 10) Then
-            If a + b + c + g + h = 5 Then
+            If a + b + c + g + h = 5 And d_L1 <> 0 Then
                 d_FrontTELoad = CDbl(txtFrontTireELoad.Text)
                 d_RearTELoad = CDbl(txtRearTireELoad.Text)
                 d_PayLoad = CDbl(txtPayLoad.Text)
                 d_FrontALoad = (d_FrontTELoad * i_NoofFTire * d_L1 + d_PayLoad * (d_L1 + d_LoadCenter + d_edgetoflface)) / d_L1
                 d_RearALoad = d_FrontTELoad * i_NoofFTire + d_PayLoad + d_RearTELoad * i_NoofRTire - d_FrontALoad
-                txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-                txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+                txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+                txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
                 btnNext.Enabled = True
             Else
                 txtFrontAxleLoad.Text = ""
@@ -224,7 +224,7 @@ Partial Public Class frm07_05nonhigh
         'Tables from 33 to 53
 
         If (i_listProductID = 10) Then
-            If (a + b + c + g + h = 5) Then
+            If (a + b + c + g + h = 5) And d_L1 <> 0 Then
                 d_FrontTELoad = CDbl(txtFrontTireELoad.Text)
                 d_RearTELoad = CDbl(txtRearTireELoad.Text)
                 d_PayLoad = CDbl(txtPayLoad.Text)
@@ -280,8 +280,8 @@ Partial Public Class frm07_05nonhigh
                         d_FrontALoadP / 100
             d_RearALoad = (d_FrontTELoad * i_NoofFTire + d_RearTELoad * i_NoofRTire + d_PayLoad) * _
                         d_RearALoadP / 100
-            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
             btnNext.Enabled = True
         Else
             txtFrontAxleLoad.Text = ""
@@ -321,8 +321,8 @@ Partial Public Class frm07_05nonhigh
                         d_FrontALoadP / 100
             d_RearALoad = (d_FrontTELoad * i_NoofFTire + d_RearTELoad * i_NoofRTire + d_PayLoad) * _
                         d_RearALoadP / 100
-            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
             btnNext.Enabled = True
         Else
             txtFrontAxleLoad.Text = ""
@@ -340,8 +340,8 @@ Partial Public Class frm07_05nonhigh
 
         If (IsNumeric(txtLoadCenter.Text)) Then
             If CDbl(txtLoadCenter.Text) > 0 Then
-                ' g depends only on the value being positive. The range checks below set the
-                ' label, the colour and the forklift payload cap.
+                ' g is set for a positive value and cleared again above the maximum. The range
+                ' checks below also set the label, the colour and the forklift payload cap.
                 g = 1
 
                 d_LoadCenter = CDbl(txtLoadCenter.Text)
@@ -361,9 +361,10 @@ Partial Public Class frm07_05nonhigh
                         lblMaxPayLoad.Text = "(Max Pay Load is " & FormatNumber(d_FliftMaxPayLoadatLC, 0) & " " & sFORCEUNIT & " at " & d_RatedLoadCenter & " " & sLENGTHUNIT & " Rated Load Center.)"
                         txtLoadCenter.ForeColor = Color.Black
                     Else
-                        ' Above the maximum, the cap keeps its previous value and only the label
-                        ' and colour change.
+                        ' Above the maximum, the cap keeps its previous value; g is cleared and
+                        ' the label and colour change.
                         If d_LoadCenter > d_MaxLoadCenter Then
+                            g = 0
                             lblMaxPayLoad.Text = "(Max Load center is " & FormatNumber(d_MaxLoadCenter, 0) & " .)"
                             txtLoadCenter.ForeColor = Color.Red
                             MsgBox("Loadcenter cannot be greater than Maximum Load Center.", MsgBoxStyle.OkOnly, "Warning")
@@ -384,23 +385,27 @@ Partial Public Class frm07_05nonhigh
             txtLoadCenter.ForeColor = Color.Red
         End If
 
+        ' The forklift payload cap follows the load centre, so the payload is checked again.
+        If lbTypeVehicle.SelectedIndex = 1 Then
+            txtPayLoad_TextChanged(txtPayLoad, EventArgs.Empty)
+        End If
 
         'Tables from 33 to 53
         If (i_listProductID = 10) Then
-            ' This check omits h and leaves btnNext unchanged, unlike the tire and payload
+            ' This check omits h and only disables btnNext, unlike the tire and payload
             ' handlers.
-            If (a + b + c + g = 4) Then
+            If (a + b + c + g = 4) And d_L1 <> 0 Then
                 d_FrontTELoad = CDbl(txtFrontTireELoad.Text)
                 d_RearTELoad = CDbl(txtRearTireELoad.Text)
                 d_PayLoad = CDbl(txtPayLoad.Text)
                 d_FrontALoad = (d_FrontTELoad * i_NoofFTire * d_L1 + d_PayLoad * (d_L1 + d_LoadCenter + d_edgetoflface)) / d_L1
                 d_RearALoad = d_FrontTELoad * i_NoofFTire + d_PayLoad + d_RearTELoad * i_NoofRTire - d_FrontALoad
-                txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-                txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+                txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+                txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
             Else
                 txtFrontAxleLoad.Text = ""
                 txtRearAxleLoad.Text = ""
-
+                btnNext.Enabled = False
             End If
         End If
 
@@ -426,6 +431,9 @@ Partial Public Class frm07_05nonhigh
             d_edgetoflface = 0
             txtEdgeFtoLC.ForeColor = Color.Red
         End If
+        If i_listProductID = 10 Then
+            txtFrontTireELoad_TextChanged(txtFrontTireELoad, EventArgs.Empty)
+        End If
 
     End Sub
 #End Region
@@ -433,11 +441,14 @@ Partial Public Class frm07_05nonhigh
 #Region "L1 and L2"
     Private Sub txtL1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtL1.TextChanged
         If IsNumeric(txtL1.Text) Then
-            ' L1, L2 and S1 have no validity flags. Non-numeric text becomes 0, and L1 = 0 makes
-            ' the product-10 front axle load non-finite.
+            ' L1, L2 and S1 have no validity flags. Non-numeric text becomes 0, and L1 = 0 blocks
+            ' the product-10 axle loads.
             d_L1 = CDbl(txtL1.Text)
         Else
             d_L1 = 0
+        End If
+        If i_listProductID = 10 Then
+            txtFrontTireELoad_TextChanged(txtFrontTireELoad, EventArgs.Empty)
         End If
 
 
@@ -470,7 +481,9 @@ Partial Public Class frm07_05nonhigh
         Dim ADOBE As Microsoft.Win32.RegistryKey
         ' OpenSubKey returns Nothing when the key is absent, which the next check handles. The
         ' lookup is under HKEY_LOCAL_MACHINE\SOFTWARE.
-        ADOBE = Registry.LocalMachine.OpenSubKey("SOFTWARE").OpenSubKey("ADOBE")
+        Dim SoftwareKey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE")
+        ADOBE = SoftwareKey.OpenSubKey("ADOBE")
+        SoftwareKey.Close()
 
         If ADOBE Is Nothing Then
             MsgBox("Adobe Reader is required to view this table", MsgBoxStyle.Critical, "3D-Move Analysis Warning")
@@ -478,10 +491,12 @@ Partial Public Class frm07_05nonhigh
         End If
         ' The check requires an "Acrobat Reader" subkey under the ADOBE key. Other subkeys there
         ' do not count.
-        If Array.IndexOf(ADOBE.GetSubKeyNames(), "Acrobat Reader") <> -1 Then
-            ' The path is built from the current working directory, not the executable folder. The
-            ' PDF must sit at Resources\Pdf\1.pdf under whatever directory is current.
-            System.Diagnostics.Process.Start(Directory.GetCurrentDirectory() & "\Resources\Pdf" & "\1.pdf")
+        Dim ADOBESubKeys As String() = ADOBE.GetSubKeyNames()
+        ADOBE.Close()
+        If Array.IndexOf(ADOBESubKeys, "Acrobat Reader") <> -1 Then
+            ' The path is built from the executable folder. The
+            ' PDF must sit at Resources\Pdf\1.pdf under that folder.
+            System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\Resources\Pdf" & "\1.pdf")
         Else
             MsgBox("Adobe Reader is required to view this table", MsgBoxStyle.Critical, "3D-Move Analysis Warning")
             Exit Sub
