@@ -255,6 +255,7 @@ Public Class frm07_06
     Private Sub rbCircle_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbCircle.CheckedChanged
         If rbCircle.Checked = True Then
             pbGeometry.Size = New System.Drawing.Size(127, 127)
+            If pbGeometry.Image IsNot Nothing Then pbGeometry.Image.Dispose()
             pbGeometry.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "circle.jpg")
             pbGeometry.Location = New System.Drawing.Point(114, 13)
             pbCircleEqn.Visible = True
@@ -289,9 +290,9 @@ Public Class frm07_06
             If IsNumeric(txtTireLoad.Text) = True And IsNumeric(txtTirePressure.Text) = True Then
                 If CDbl(txtTireLoad.Text) > 0 And CDbl(txtTirePressure.Text) > 0 Then
                     d_cirr = Math.Sqrt(d_tireload / (CDbl(Math.PI) * d_tirepressure))
-                    ' This uses the displayed load and pressure, which FormatNumber rounded to
-                    ' whole units, not d_tireload and d_tirepressure.
-                    d_cirr = Math.Sqrt((CDbl(txtTireLoad.Text)) / (Math.PI * CDbl(txtTirePressure.Text)))
+                    ' This uses d_tireload and d_tirepressure, not the displayed load and
+                    ' pressure, which FormatNumber rounded to whole units.
+                    d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
                     ' US values show 1 decimal place, others show 3.
                     If iUNITS = 0 Then
                         txtCircleCalR.Text = FormatNumber(d_cirr, 1)
@@ -317,6 +318,7 @@ Public Class frm07_06
     Private Sub rbELLIPSE_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbEllipse.CheckedChanged
         If rbEllipse.Checked = True Then
             pbGeometry.Size = New System.Drawing.Size(200, 120)
+            If pbGeometry.Image IsNot Nothing Then pbGeometry.Image.Dispose()
             pbGeometry.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "ellipse.jpg")
             pbGeometry.Location = New System.Drawing.Point(114, 13)
             pbCircleEqn.Visible = False
@@ -372,6 +374,7 @@ Public Class frm07_06
     Private Sub rbRECTANGLE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbRectangle.CheckedChanged
         If rbRectangle.Checked = True Then
             pbGeometry.Size = New System.Drawing.Size(200, 127)
+            If pbGeometry.Image IsNot Nothing Then pbGeometry.Image.Dispose()
             pbGeometry.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "rectangle.jpg")
             pbGeometry.Location = New System.Drawing.Point(114, 13)
             pbCircleEqn.Visible = False
@@ -674,14 +677,17 @@ Public Class frm07_06
             If i_finalwheelimage = 1 Then
                 d_xl1 = 0
                 d_xs1 = 0
+                If pbSelAxle.Image IsNot Nothing Then pbSelAxle.Image.Dispose()
                 pbSelAxle.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "WL 1.jpg")
             ElseIf i_finalwheelimage = 3 Then
                 d_xl1 = 0
                 d_xs1 = 0
+                If pbSelAxle.Image IsNot Nothing Then pbSelAxle.Image.Dispose()
                 pbSelAxle.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "WL 3.jpg")
             ElseIf i_finalwheelimage = 5 Then
                 d_xl1 = 0
                 d_xs1 = dS1c
+                If pbSelAxle.Image IsNot Nothing Then pbSelAxle.Image.Dispose()
                 pbSelAxle.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "FL 1.jpg")
             End If
         ElseIf cbbAxleAnalysis.SelectedIndex = 1 Then
@@ -695,14 +701,17 @@ Public Class frm07_06
             If i_finalwheelimage = 2 Then
                 d_xl1 = 0
                 d_xs1 = dS1c
+                If pbSelAxle.Image IsNot Nothing Then pbSelAxle.Image.Dispose()
                 pbSelAxle.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "WL 2.jpg")
             ElseIf i_finalwheelimage = 4 Then
                 d_xl1 = dL2c
                 d_xs1 = 0
+                If pbSelAxle.Image IsNot Nothing Then pbSelAxle.Image.Dispose()
                 pbSelAxle.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "WL 4.jpg")
             ElseIf i_finalwheelimage = 6 Then
                 d_xl1 = 0
                 d_xs1 = 0
+                If pbSelAxle.Image IsNot Nothing Then pbSelAxle.Image.Dispose()
                 pbSelAxle.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & "FL 2.jpg")
             End If
         End If
@@ -710,7 +719,7 @@ Public Class frm07_06
             If IsNumeric(txtTireLoad.Text) = True And IsNumeric(txtTirePressure.Text) = True Then
                 If CDbl(txtTireLoad.Text) > 0 And CDbl(txtTirePressure.Text) > 0 Then
                     d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
-                    d_cirr = Math.Sqrt((CDbl(txtTireLoad.Text)) / (Math.PI * CDbl(txtTirePressure.Text)))
+                    d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
                     If iUNITS = 0 Then
                         txtCircleCalR.Text = FormatNumber(d_cirr, 1)
                     Else
