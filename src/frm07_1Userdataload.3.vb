@@ -208,6 +208,7 @@ Partial Public Class frm07_1Userdataload
                         lbTirePressure.Items.Add(FormatNumber(820 * d_pressurefactor, i_pressuredigit) & s_pressureunit)
                         lbTirePressure.Items.Add(FormatNumber(830 * d_pressurefactor, i_pressuredigit) & s_pressureunit)
                         lbTirePressure.Items.Add(FormatNumber(920 * d_pressurefactor, i_pressuredigit) & s_pressureunit)
+                        loadunit = 1
 
 
                     Case 10
