@@ -14,7 +14,11 @@ Partial Public Class frm07_1Userdataload
             ' The two indices are joined as text, then parsed. For example, type 4 with config 1
             ' gives "41" = 41, and type 0 with config 1 gives "01" = 1. A -1 index gives a
             ' negative key that no Case matches.
-            selectedspeed = CInt(tireindex & tireconfig)
+            If tireconfig < 0 Then
+                selectedspeed = -1
+            Else
+                selectedspeed = CInt(tireindex & tireconfig)
+            End If
             ' The load and friction inputs from the previous pressure are cleared, so they cannot
             ' carry over to the new combination.
             chbInterLoad.Checked = False
