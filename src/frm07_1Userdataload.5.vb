@@ -54,14 +54,13 @@ Partial Public Class frm07_1Userdataload
                 ElseIf (IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) < dMIN) Or CDbl(txtInterLoad.Text) > dMAX Then
                     adLuckQuotes = {"Enter a value for Tire Load between ", dMIN, " ", sFORCEUNIT, " and ", dMAX, " ", sFORCEUNIT, "."}
                     MsgBox(String.Concat(adLuckQuotes), vbCritical)
-                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) > dMIN And CDbl(txtInterLoad.Text) < dMAX Then
+                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) >= dMIN And CDbl(txtInterLoad.Text) <= dMAX Then
                     sXMIN = ""
                     sXMAX = ""
-                    ' Finds the first pair of neighbouring entries that strictly brackets
-                    ' intertireload. For example, entries "20 kN", "30 kN", "40 kN" and a load of
-                    ' 25 give 20 and 30. If no pair brackets it (a value equal to a listed load,
-                    ' or a one-entry list), the four interpolation fields keep whatever they held
-                    ' before.
+                    ' Finds the first pair of neighbouring entries that brackets intertireload,
+                    ' ends included. For example, entries "20 kN", "30 kN", "40 kN" and a load of
+                    ' 25 give 20 and 30. If no pair brackets it (a one-entry list), the four
+                    ' interpolation fields keep whatever they held before.
                     For iXIN = 1 To lbTireLoad.Items.Count - 1
                         sXMIN = lbTireLoad.Items(iXIN - 1).ToString()
                         ' Removing k, N, l, b and spaces turns "20 kN" into "20" and "500 lb" into
@@ -71,7 +70,7 @@ Partial Public Class frm07_1Userdataload
                         sXMAX = lbTireLoad.Items(iXIN).ToString()
                         sXMAX = sXMAX.Replace("k", "").Replace(("N"), String.Empty).Replace((" "), String.Empty)
                         sXMAX = sXMAX.Replace("l", "").Replace(("b"), String.Empty).Replace((" "), String.Empty)
-                        If CDbl(sXMIN) < intertireload And CDbl(sXMAX) > intertireload Then
+                        If CDbl(sXMIN) <= intertireload And CDbl(sXMAX) >= intertireload Then
 
                             dTIREINTERMINLOADc = CDbl(sXMIN)
                             dTIREINTERMAXLOADc = CDbl(sXMAX)
@@ -130,7 +129,7 @@ Partial Public Class frm07_1Userdataload
                 ElseIf (IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) < dMIN) Or CDbl(txtInterLoad.Text) > dMAX Then
                     adLuckQuotes = {"Enter a value for Tire Load between ", dMIN, " ", sFORCEUNIT, " and ", dMAX, " ", sFORCEUNIT, "."}
                     MsgBox(String.Concat(adLuckQuotes), vbCritical)
-                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) > dMIN And CDbl(txtInterLoad.Text) < dMAX Then
+                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) >= dMIN And CDbl(txtInterLoad.Text) <= dMAX Then
                     ' The load is valid here, but neither rolling sub-option is chosen, so only
                     ' the message appears and nothing is stored.
                     MsgBox("check the selecton for rolling friction", vbCritical)
@@ -145,7 +144,7 @@ Partial Public Class frm07_1Userdataload
                 ElseIf (IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) < dMIN) Or CDbl(txtInterLoad.Text) > dMAX Then
                     adLuckQuotes = {"Enter a value for Tire Load between ", dMIN, " ", sFORCEUNIT, " and ", dMAX, " ", sFORCEUNIT, "."}
                     MsgBox(String.Concat(adLuckQuotes))
-                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) > dMIN And CDbl(txtInterLoad.Text) < dMAX Then
+                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) >= dMIN And CDbl(txtInterLoad.Text) <= dMAX Then
                     sMin = ""
                     sMax = ""
                     For iINTERYIN = 1 To lbTireLoad.Items.Count - 1
@@ -155,7 +154,7 @@ Partial Public Class frm07_1Userdataload
                         sMax = lbTireLoad.Items(iINTERYIN).ToString()
                         sMax = sMax.Replace("k", "").Replace(("N"), String.Empty).Replace((" "), String.Empty)
                         sMax = sMax.Replace("l", "").Replace(("b"), String.Empty).Replace((" "), String.Empty)
-                        If CDbl(sMin) < intertireload And CDbl(sMax) > intertireload Then
+                        If CDbl(sMin) <= intertireload And CDbl(sMax) >= intertireload Then
 
                             dTIREINTERMINLOADc = CDbl(sMin)
                             dTIREINTERMAXLOADc = CDbl(sMax)
@@ -203,7 +202,7 @@ Partial Public Class frm07_1Userdataload
                 ElseIf (IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) < dMIN) Or CDbl(txtInterLoad.Text) > dMAX Then
                     adLuckQuotes = {"Enter a value for Tire Load between ", dMIN, " ", sFORCEUNIT, " and ", dMAX, " ", sFORCEUNIT, "."}
                     MsgBox(String.Concat(adLuckQuotes))
-                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) > dMIN And CDbl(txtInterLoad.Text) < dMAX Then
+                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) >= dMIN And CDbl(txtInterLoad.Text) <= dMAX Then
                     ' The coefficient is checked only after the load passes, so a rejected load
                     ' hides any problem with the coefficient.
                     If Not IsNumeric(txtRollFri.Text) Then
@@ -226,7 +225,7 @@ Partial Public Class frm07_1Userdataload
                             sDXMIN1 = sDXMIN1.Replace("k", "").Replace(("N"), String.Empty).Replace((" "), String.Empty)
                             sDXMIN1 = sDXMIN1.Replace("l", "").Replace(("b"), String.Empty).Replace((" "), String.Empty)
 
-                            If CDbl(iXIN11) < intertireload And CDbl(sDXMIN1) > intertireload Then
+                            If CDbl(iXIN11) <= intertireload And CDbl(sDXMIN1) >= intertireload Then
 
                                 dTIREINTERMINLOADc = CDbl(iXIN11)
                                 dTIREINTERMAXLOADc = CDbl(sDXMIN1)
@@ -278,7 +277,7 @@ Partial Public Class frm07_1Userdataload
 
                     adLuckQuotes = {"Enter a value for Tire Load between ", dMIN, " ", sFORCEUNIT, " and ", dMAX, " ", sFORCEUNIT, "."}
                     MsgBox(String.Concat(adLuckQuotes))
-                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) > dMIN And CDbl(txtInterLoad.Text) < dMAX Then
+                ElseIf IsNumeric(txtInterLoad.Text) And CDbl(txtInterLoad.Text) >= dMIN And CDbl(txtInterLoad.Text) <= dMAX Then
                     If Not IsNumeric(txtBrakeFri.Text) Then
                         MsgBox("Enter a numeric value for Bracking friction coefficient")
                     ElseIf IsNumeric(txtBrakeFri.Text) And CDbl(txtBrakeFri.Text) < 0 Then
@@ -301,7 +300,7 @@ Partial Public Class frm07_1Userdataload
                             sDXMIN21 = sDXMIN21.Replace("k", "").Replace(("N"), String.Empty).Replace((" "), String.Empty)
                             sDXMIN21 = sDXMIN21.Replace("l", "").Replace(("b"), String.Empty).Replace((" "), String.Empty)
 
-                            If CDbl(iXIN12) < intertireload And CDbl(sDXMIN21) > intertireload Then
+                            If CDbl(iXIN12) <= intertireload And CDbl(sDXMIN21) >= intertireload Then
 
                                 dTIREINTERMINLOADc = CDbl(iXIN12)
                                 dTIREINTERMAXLOADc = CDbl(sDXMIN21)
