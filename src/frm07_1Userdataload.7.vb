@@ -266,7 +266,7 @@ Partial Public Class frm07_1Userdataload
                         lbTireLoad.Items.Add(s_ & FormatNumber((41 * d_loadfactor), 0, , , ).Replace(",", "") & s_loadunit)
                         lbTireLoad.Items.Add(FormatNumber((46 * d_loadfactor), 0, , , ).Replace(",", "") & s_loadunit)
                         minload = FormatNumber((26 * d_loadfactor), 0, , , )
-                        maxload = FormatNumber((56 * d_loadfactor), 0, , , )
+                        maxload = FormatNumber((46 * d_loadfactor), 0, , , )
                         chbInterLoad.Enabled = True
                     Case 200
                         lbTireLoad.Items.Clear()
@@ -294,7 +294,7 @@ Partial Public Class frm07_1Userdataload
                         lbTireLoad.Items.Add(s_ & FormatNumber((43 * d_loadfactor), 0, , , ).Replace(",", "") & s_loadunit)
                         lbTireLoad.Items.Add(FormatNumber((46 * d_loadfactor), 0, , , ).Replace(",", "") & s_loadunit)
                         lbTireLoad.Items.Add(FormatNumber((56 * d_loadfactor), 0, , , ).Replace(",", "") & s_loadunit)
-                        minload = FormatNumber((26 * d_loadfactor), 0, , , )
+                        minload = FormatNumber((36 * d_loadfactor), 0, , , )
                         maxload = FormatNumber((56 * d_loadfactor), 0, , , )
                         chbInterLoad.Enabled = True
                     Case 302
