@@ -40,7 +40,7 @@ Partial Public Class frm07_1Userdataload
             loadtype = 0
             i_signal1 = 1
         End If
-        If chbRollFri.Checked = False Or chbBrackFri.Checked = False Then
+        If chbRollFri.Checked = False And chbBrackFri.Checked = False Then
             i_signal2 = 1
         End If
         If (i_signal1 + i_signal2) = 2 Then
@@ -90,7 +90,7 @@ Partial Public Class frm07_1Userdataload
                 i_signal1 = 0
             End If
         End If
-        If chbRollFri.Checked = False Or chbBrackFri.Checked = False Then
+        If chbRollFri.Checked = False And chbBrackFri.Checked = False Then
             i_signal2 = 1
         End If
         If (i_signal1 + i_signal2) = 2 Then
