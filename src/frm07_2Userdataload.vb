@@ -463,6 +463,8 @@ End Sub
             If CDbl(txtL1.Text) = 0.0 And CDbl(txtL2.Text) > 0.0 Then
                 txtL2.ForeColor = Color.Red
                 a(2) = 0
+            ElseIf CDbl(txtL1.Text) >= 0.0 Then
+                a(1) = 1
             End If
         End If
 
