@@ -95,12 +95,12 @@ Partial Public Class frm07_3UserLoadVech
 
         '' Load Brake Config Table Units 
 
-        If iUNITS = 1 Then
+        If iUNITS = 0 Then
             ' Only the grid column headers change with iUNITS here; cell values are filled
             ' separately below.
             dgBrake.Columns(2).HeaderText = "Torque Gain (in-lb/psi)"
             dgBrake.Columns(3).HeaderText = "Pushout Pressure (psi)"
-        ElseIf iUNITS = 0 Then
+        ElseIf iUNITS = 1 Then
             dgBrake.Columns(2).HeaderText = "Torque Gain (m-kN/kPa)"
             dgBrake.Columns(3).HeaderText = "Pushout Pressure (kPa)"
         End If
