@@ -340,7 +340,7 @@ Partial Public Class frm07_3UserLoadVech
             Else
                 d_loadradius = 0.521
             End If
-            i_monitor(17) = 1
+            i_monitor(23) = 1
         End If
         If i_monitor(0) + i_monitor(1) + i_monitor(2) + i_monitor(3) + i_monitor(4) + i_monitor(5) + i_monitor(6) + i_monitor(7) + i_monitor(8) + i_monitor(9) + i_monitor(10) + i_monitor(11) + i_monitor(12) + i_monitor(13) + i_monitor(14) + i_monitor(15) + i_monitor(16) + i_monitor(17) + i_monitor(18) + i_monitor(19) + i_monitor(20) + i_monitor(21) + i_monitor(22) + i_monitor(23) = 24 Then
             btnNext.Enabled = True
