@@ -147,8 +147,8 @@ Partial Public Class frm07_4UserLoadVech
                 chbRollFriULoad.Checked = False
             End If
 
-            ' Unlike the shape handlers, this check does not test iANALYSIS.
-            If i_monitoru(0) + i_monitoru(1) + i_monitoru(2) = 3 Then
+            ' Like the shape handlers, this check also requires iANALYSIS to be 0.
+            If i_monitoru(0) + i_monitoru(1) + i_monitoru(2) = 3 And iANALYSIS = 0 Then
                 btnOK.Enabled = True
             Else
                 btnOK.Enabled = False
@@ -159,6 +159,7 @@ Partial Public Class frm07_4UserLoadVech
     Private Sub rbCircle_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbCircle.CheckedChanged
         If rbCircle.Checked = True Then
             pbGeometry.Size = New System.Drawing.Size(127, 127)
+            If pbGeometry.Image IsNot Nothing Then pbGeometry.Image.Dispose()
             pbGeometry.Image = New Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "circle.jpg")
             pbGeometry.Location = New Point(114, 13)
             pbCircleEqn.Visible = True
@@ -214,6 +215,7 @@ Partial Public Class frm07_4UserLoadVech
         If rbEllipse.Checked = True Then
             'Equations and picture are resized and placed using the option<1>
             pbGeometry.Size = New System.Drawing.Size(200, 120)
+            If pbGeometry.Image IsNot Nothing Then pbGeometry.Image.Dispose()
             pbGeometry.Image = New Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "ellipse.jpg")
             pbGeometry.Location = New Point(114, 13)
             pbCircleEqn.Visible = False
@@ -266,6 +268,7 @@ Partial Public Class frm07_4UserLoadVech
             'Equations and picture are resized and placed using the option<1>
 
             pbGeometry.Size = New System.Drawing.Size(200, 127)
+            If pbGeometry.Image IsNot Nothing Then pbGeometry.Image.Dispose()
             pbGeometry.Image = New Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "rectangle.jpg")
 
             pbGeometry.Location = New Point(114, 13)
@@ -417,9 +420,11 @@ Partial Public Class frm07_4UserLoadVech
         ' disabled.
         i_monitoru(0) = 0
 
-        ' Runs before any check, so txtTireLoad1 must already hold text convertible to Double
-        ' whenever the pressure text changes.
-        d_tireload = txtTireLoad1.Text
+        ' Runs before the pressure checks; load text that is not numeric leaves the stored load
+        ' as it was.
+        If IsNumeric(txtTireLoad1.Text) Then
+            d_tireload = txtTireLoad1.Text
+        End If
         If Not IsNumeric(txtTirePressure.Text) Then
             txtTirePressure.ForeColor = Color.Red
 
