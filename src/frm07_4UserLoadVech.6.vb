@@ -99,8 +99,8 @@ Partial Public Class frm07_4UserLoadVech
                         d_tireloadlist(2) = FormatNumber(36 * d_loadfactor, 0)
                         d_tireloadlist(3) = FormatNumber(41 * d_loadfactor, 0)
                         d_tireloadlist(4) = FormatNumber(46 * d_loadfactor, 0)
-                        d_minload = 26 * d_loadfactor
-                        d_maxload = 46 * d_loadfactor
+                        d_minload = FormatNumber(26 * d_loadfactor, 0)
+                        d_maxload = FormatNumber(46 * d_loadfactor, 0)
                     ElseIf s_pressuresplit = "06" Then
                         ReDim d_tireloadlist(6)
                         d_tireloadlist(0) = FormatNumber(26 * d_loadfactor, 0)
