@@ -215,19 +215,19 @@ Partial Public Class frm07_4UserLoadVech
 
         ' A placeholder line is added and every list is disabled, so no tire can be chosen for
         ' this load.
+        If lbTireType.Items.Count < 1 Then
+            rbTireData.Enabled = False
+            rbPreDefinedTire.Checked = True
+        Else
+            rbTireData.Enabled = True
+        End If
+
         If lbTireType.Items.Count = 0 Then
             lbTireType.Items.Add("No tires avaliable for selected Loads")
             lbTireType.Enabled = False
             lbTireConfig.Enabled = False
             lbTirePressure.Enabled = False
             lbSpeed.Enabled = False
-        End If
-
-        If lbTireType.Items.Count < 1 Then
-            rbTireData.Enabled = False
-            rbPreDefinedTire.Checked = True
-        Else
-            rbTireData.Enabled = True
         End If
         txtTirePressure.Focus()
 
@@ -339,7 +339,7 @@ Partial Public Class frm07_4UserLoadVech
                 End If
 
             End If
-            btnOK.Enabled = True
+            If i_friccondition <> 0 Then btnOK.Enabled = True
         End If
     End Sub
 #End Region
