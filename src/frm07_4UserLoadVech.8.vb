@@ -144,12 +144,12 @@ Partial Public Class frm07_4UserLoadVech
                 End If
             Else
                 i_fricdtype = 0
-                i_monitord(0) = 1
-                i_monitord(1) = 1
                 chbRollFricDLoadD.Enabled = False
                 chbRollFricDLoadD.Checked = False
                 chbRollFricDLoadV.Enabled = False
                 chbRollFricDLoadV.Checked = False
+                i_monitord(0) = 1
+                i_monitord(1) = 1
             End If
 
         End If
