@@ -1714,11 +1714,11 @@ Public Class frm08VSpeed
         Dim v_speed, roughness As Double
 
         If IsNumeric(Me.txtRoadRough.Text) Then
-            If CInt(Me.txtRoadRough.Text) > 0 Then
+            If System.Math.Round(CDbl(Me.txtRoadRough.Text)) > 0 Then
 
-                ' CInt rounds to the nearest whole number, so a fractional entry such as 12.6 is
-                ' used as 13.
-                d_roughr = CInt(Me.txtRoadRough.Text)
+                ' The entry is rounded to the nearest whole number, so a fractional entry such as
+                ' 12.6 is used as 13.
+                d_roughr = System.Math.Round(CDbl(Me.txtRoadRough.Text))
                 Me.txtRoadRough.ForeColor = Color.Black
                 Me.btnOK.Enabled = True
 
@@ -1737,7 +1737,9 @@ Public Class frm08VSpeed
 
                         d_dlcr = 0.356 - 0.0595 * v_speed_sqrt - 0.00118 * roughness + 0.0000505 * v_speed_sq + 0.0000753 * roughness * v_speed - 0.000342 * v_speed * roughness_sqrt - 0.00000000181 * roughness_sq * v_speed_sq + 0.00000000736 * roughness_sq * v_speed
 
+                        Dim oldImage As System.Drawing.Image = pbSuspension.Image
                         pbSuspension.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "rt340.bmp")
+                        If oldImage IsNot Nothing Then oldImage.Dispose()
 
                     ElseIf cbbVSuspensionr.SelectedIndex = 1 Then
 
