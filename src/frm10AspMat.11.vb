@@ -91,9 +91,9 @@ Partial Public Class frm10AspMat
                         ElseIf e.RowIndex = 3 Then
                             d_vmatdtviscbt(e.RowIndex) = dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value
                             ' Row 3 gets its double log from a closed form in log10 of the entered
-                            ' value, not from a scaled eta. Log10(v*v) equals 2*Log10(v). Example:
+                            ' value, not from a scaled eta. The last term uses the square of that log. Example:
                             ' 100 gives 3.9965 inside the outer log, which gives 0.6017.
-                            d_vmatdtllogetacbt(3) = Math.Log10(10.5012 - 2.26011 * Math.Log10(d_vmatdtviscbt(3)) + 0.00389 * Math.Log10(d_vmatdtviscbt(3) * d_vmatdtviscbt(3)) - 2)
+                            d_vmatdtllogetacbt(3) = Math.Log10(10.5012 - 2.26011 * Math.Log10(d_vmatdtviscbt(3)) + 0.00389 * Math.Log10(d_vmatdtviscbt(3)) * Math.Log10(d_vmatdtviscbt(3)) - 2)
                         ElseIf e.RowIndex = 4 Then
                             d_vmatdtviscbt(e.RowIndex) = dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value
                             d_vmatdtetacbt(e.RowIndex) = d_vmatdtviscbt(e.RowIndex) * 100 'eta
@@ -420,7 +420,7 @@ Partial Public Class frm10AspMat
         txtVMatDTAsBPVTS.Text = "-3.89"
         d_vmatdtaca = 11.5167
         d_vmatdtacvts = -3.89
-        d_vmatdtacno = 2.0
+        d_vmatdtacno = 2.5
         s_vmatdtacno = "AC 2.5"
     End Sub
 
