@@ -525,7 +525,10 @@ ShowPenGrade:
     Private Sub bgwVMatdtSolver_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwVMatdtSolver.RunWorkerCompleted
         ' A monitor of 1 means a complete fit, so results are shown and the OK button is
         ' rechecked. A monitor of 0 only restores the controls.
-        If i_SolverMonitor = 1 Then
+        If e.Error IsNot Nothing Then
+            MsgBox("The master curve fitting could not be completed. " & e.Error.Message, MsgBoxStyle.Exclamation, "3D-Move Analysis Warning")
+        End If
+        If e.Error Is Nothing AndAlso i_SolverMonitor = 1 Then
             '--------------------------------------------------------------------------------
             ' Display E* Fit Parameters in Data Grid
             '--------------------------------------------------------------------------------
@@ -570,8 +573,8 @@ ShowPenGrade:
             zchtVMatDtL11.Enabled = True
             lblVMatDTAsBPNote.Enabled = True
             rtxtVMatDTNote.Enabled = True
-        ElseIf i_SolverMonitor = 0 Then
-            ' The same restore without showing results, used when the fit did not run.
+        ElseIf e.Error IsNot Nothing OrElse i_SolverMonitor = 0 Then
+            ' The same restore without showing results, used when the fit did not run or did not finish.
             paVMatDtSolver.Visible = False
             paVMatDtSolver.Enabled = False
             btnSolve.Enabled = True
