@@ -85,7 +85,7 @@ Partial Public Class frm10AspMat
             ' 2) directly. For v = 1 that is log10(8.5012), about 0.929.
             valueCheck = IsNumeric(dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value)
             If valueCheck = True Then
-                logCheck = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value > 0.0
+                logCheck = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value > 0.0 And Not ((e.RowIndex = 0 Or e.RowIndex = 1 Or e.RowIndex = 4) And dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value <= 0.01)
                 ' A positive viscosity is not enough for a finite double log, which needs eta
                 ' above 1. For rows 0, 1 and 4 that means a viscosity above 0.01.
                 If logCheck = True Then
