@@ -70,11 +70,11 @@ Partial Public Class frm10AspMat
                 txtVMatWMDamp.ForeColor = Color.Black
                 i_mon_vmatwmpdamp = 1
             Else
-                i_mon_vmatwmpdamp = 1
+                i_mon_vmatwmpdamp = 0
                 txtVMatWMDamp.ForeColor = Color.Red
             End If
         Else
-            i_mon_vmatwmpdamp = 1
+            i_mon_vmatwmpdamp = 0
             txtVMatWMDamp.ForeColor = Color.Red
         End If
         If i_mon_vmatwmag34 + i_mon_vmatwmag38 + i_mon_vmatwmag4 + i_mon_vmatwmag200 + i_mon_vmatwmvbeff + i_mon_vmatwmva + i_mon_vmatwmsbtt + i_mon_vmatwmcbtt + i_mon_vmatwmanatemp = 7 + i_vmatwmsbtnooftemp * 3 + 6 Then
@@ -196,6 +196,7 @@ Partial Public Class frm10AspMat
         ReDim Preserve d_vmatwmfreqpoiss(dgWMFreqPoiss.Columns.Count - 2)
         ReDim Preserve i_mon_vmatwmfreqfreq(dgWMFreqPoiss.Columns.Count - 2)
         ReDim Preserve i_mon_vmatwmfreqpoiss(dgWMFreqPoiss.Columns.Count - 2)
+        i_vmatwmfreqnoofcol = dgWMFreqPoiss.Columns.Count
 
         ' Deleting is offered only above 4 columns, so at least 3 data columns always remain.
         If dgWMFreqPoiss.Columns.Count > 4 Then
