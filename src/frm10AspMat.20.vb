@@ -32,12 +32,22 @@ Partial Public Class frm10AspMat
 
             ElseIf GlobVar_frm10.iFRM10NOOFLOAD(GlobVar_frm10.iASPMATINDEX) > 0 And GlobVar_frm10.i_UMlevelmeter = 1 Then
                 If GlobVar_frm10.iASPUMNO(GlobVar_frm10.iASPMATINDEX) > 0 Then
-                    ' Saved rows are added to the grid only once, so checking the radio button
+                    ' Only missing saved rows are added to the grid, so checking the radio button
                     ' again does not duplicate them. Cell values are rewritten every time.
-                    If nnn = 0 Then
+                    Dim iSavedRows As Integer = GlobVar_frm10.iASPUMNO(GlobVar_frm10.iASPMATINDEX)
+                    If dgVMatUser.Rows.Count < iSavedRows Then
                         ' Filling the cells below raises CellValueChanged, which validates each
                         ' value and stores it in the parallel arrays.
-                        dgVMatUser.Rows.Add(GlobVar_frm10.iASPUMNO(GlobVar_frm10.iASPMATINDEX))
+                        ReDim Preserve d_vmatuserfreq(iSavedRows - 1)
+                        ReDim Preserve d_vmatuserestar(iSavedRows - 1)
+                        ReDim Preserve d_vmatuserpoiss(iSavedRows - 1)
+                        ReDim Preserve d_vmatuserdamp(iSavedRows - 1)
+                        ReDim Preserve i_mon_vmatusertable(iSavedRows - 1)
+                        For r As Integer = 0 To iSavedRows - 1
+                            ReDim Preserve i_mon_vmatusertable(r)(3)
+                        Next
+                        dgVMatUser.Rows.Add(iSavedRows - dgVMatUser.Rows.Count)
+                        i_vmatusernoofrows = dgVMatUser.Rows.Count()
                         nnn = nnn + 1
                     End If
                     For i = 0 To GlobVar_frm10.iASPUMNO(GlobVar_frm10.iASPMATINDEX) - 1
@@ -163,6 +173,18 @@ Partial Public Class frm10AspMat
                 ' With no rows left, Delete is disabled. Add re-enables it.
                 If dgVMatUser.Rows.Count = 0 Then
                     btnVMatUserDelete.Enabled = False
+                End If
+
+                i_mon_vmatusertotal = 0
+                For r As Integer = 0 To dgVMatUser.Rows.Count - 1
+                    For c As Integer = 0 To 3
+                        i_mon_vmatusertotal = i_mon_vmatusertotal + i_mon_vmatusertable(r)(c)
+                    Next c
+                Next r
+                If i_mon_vmatusertotal + h + i_mon_vmatuseruw = dgVMatUser.Rows.Count * 4 + 1 + 1 And Globvar_frm01.iANALYSIS = 0 Then
+                    btnOK.Enabled = True
+                Else
+                    btnOK.Enabled = False
                 End If
             End If
         End If
