@@ -114,14 +114,14 @@ Partial Public Class frm10AspMat
                 ' regression.
                 lneeta(i) = Log10(Log10(eeta))
                 ' The offset is added to form the absolute temperature for the x axis. For
-                ' example, Temp = 25 gives 492.67 + 45 = 537.67, whose log10 is about 2.7305.
-                ltr(i) = Log10(492.67 + Temp(i) * 1.8)
+                ' example, Temp = 25 gives 491.67 + 45 = 536.67, whose log10 is about 2.7297.
+                ltr(i) = Log10(491.67 + Temp(i) * 1.8)
             ElseIf iUNITS = 0 Then
                 ' 6.89475728 is the kPa-per-psi factor, so G is brought to the same base as in the
                 ' other unit branch.
                 eeta = zT * G(i) * 6.89475728 * 1000 * 1000 / 10
                 lneeta(i) = Log10(Log10(eeta))
-                ltr(i) = Log10(460.67 + Temp(i))
+                ltr(i) = Log10(459.67 + Temp(i))
             End If
         Next
         ln = Regression(ltr, lneeta)
