@@ -349,15 +349,15 @@ Partial Public Class frm10AspMat
     ''' dim0 and dim1 are upper bounds, not lengths, so the result has dim0 + 1 rows of dim1 + 1
     ''' columns.
     ''' </summary>
-    Public Sub redim2ddoublearray(ByVal a As Double()(), ByVal dim0 As Integer, ByVal dim1 As Integer) 'dim1 array length = column numbers ie y-data, dim0 array length = row numbers ie x-data
+    Public Sub redim2ddoublearray(ByRef a As Double()(), ByVal dim0 As Integer, ByVal dim1 As Integer) 'dim1 array length = column numbers ie y-data, dim0 array length = row numbers ie x-data
 
 
-        Dim tempArray As Double()() = New Double(a(0).GetUpperBound(0))() {} 'temporary array to hold data input
+        Dim tempArray As Double()() = New Double(a.GetUpperBound(0))() {} 'temporary array to hold data input
         Dim redimArray As Double()() = New Double(dim0)() {} ' array for redim with elements=dim
 
         Dim i As Integer, j As Integer
-        For i = 0 To a(0).GetUpperBound(0)
-            tempArray(i) = New Double(a(1).GetUpperBound(0)) {}
+        For i = 0 To a.GetUpperBound(0)
+            tempArray(i) = New Double(a(i).GetUpperBound(0)) {}
         Next i
 
         tempArray = a 'set temp array to original array
@@ -368,16 +368,16 @@ Partial Public Class frm10AspMat
 
         For i = 0 To dim0
             For j = 0 To dim1
-                If i <= tempArray(0).GetUpperBound(0) Then 'row boundary
-                    If j <= tempArray(1).GetUpperBound(0) Then 'column boundary
+                If i <= tempArray.GetUpperBound(0) Then 'row boundary
+                    If j <= tempArray(i).GetUpperBound(0) Then 'column boundary
                         redimArray(i)(j) = tempArray(i)(j)
                     Else
                         ' Columns beyond the existing data are filled with zeros.
                         redimArray(i)(j) = 0 'pad array with additional elements as zeros
                     End If
                 Else
-                    If j <= tempArray(1).GetUpperBound(0) Then 'column boundary
-                        redimArray(i)(j) = tempArray(i)(j)
+                    If j <= dim1 Then 'column boundary
+                        redimArray(i)(j) = 0 'pad array with additional elements as zeros
                     Else
                         redimArray(i)(j) = 0 'pad array with additional elements as zeros
                     End If
