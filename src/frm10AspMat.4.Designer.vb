@@ -14,7 +14,7 @@ Partial Public Class frm10AspMat
         txtUserMatUW.Name = "txtUserMatUW"
         txtUserMatUW.Size = New System.Drawing.Size(114, 23)
         txtUserMatUW.TabIndex = 1
-        btVMatUserAdd.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        btVMatUserAdd.DialogResult = System.Windows.Forms.DialogResult.None
         btVMatUserAdd.Image = CType(resources.GetObject("btVMatUserAdd.Image"), System.Drawing.Image)
         btVMatUserAdd.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         btVMatUserAdd.Location = New System.Drawing.Point(3, 409)
