@@ -122,6 +122,12 @@ Partial Public Class frm10AspMat
 
             End If
             Me.txtLMatE.Focus()
+
+            If n_lmatE + n_lmatdamp + n_lmatpoiss + n_lmatpoissa + n_lmatpoissb + n_lmatcalpoiss + n_layerthick + n_lmatuw = 8 And GlobVar_frm01.iANALYSIS = 0 Then
+                Me.btnOK.Enabled = True
+            Else
+                Me.btnOK.Enabled = False
+            End If
         End If
 
     End Sub
@@ -303,6 +309,8 @@ Partial Public Class frm10AspMat
         ' A new modulus changes the computed ratio, so in model mode it is recalculated here as
         ' well as when a or b changes.
         If Me.rbLMatModelPoiss.Checked = True Then
+            n_lmatpoissa = If(IsNumeric(Me.txtLMatModelPoissEqna.Text), 1, 0)
+            n_lmatpoissb = If(IsNumeric(Me.txtLMatModelPoissEqnb.Text), 1, 0)
             If n_lmatE + n_lmatpoissa + n_lmatpoissb = 3 Then
                 If GlobVar_frm02.iUNITS = 0 Then
                     d_lmatcalpoiss = 0.15 + (0.35 / (1.0 + Math.Exp(d_lmatpoissa + (d_lmatpoissb * d_lmate))))
@@ -434,6 +442,10 @@ Partial Public Class frm10AspMat
 
         End If
 
+        If Me.rbLMatModelPoiss.Checked = True Then
+            n_lmatpoissb = If(IsNumeric(Me.txtLMatModelPoissEqnb.Text), 1, 0)
+        End If
+
         ' Same calculation and range check as in the option handler, rerun whenever a changes.
         If n_lmatE + n_lmatpoissa + n_lmatpoissb = 3 Then
 
@@ -482,6 +494,10 @@ Partial Public Class frm10AspMat
             Me.txtLMatModelPoissEqnb.ForeColor = Color.Red
             n_lmatpoissb = 0
 
+        End If
+
+        If Me.rbLMatModelPoiss.Checked = True Then
+            n_lmatpoissa = If(IsNumeric(Me.txtLMatModelPoissEqna.Text), 1, 0)
         End If
 
         If n_lmatE + n_lmatpoissa + n_lmatpoissb = 3 Then
