@@ -152,6 +152,7 @@ Partial Public Class frm10AspMat
         Dim ix1 As Integer = CType(rectEStar.X + rectEStar.Width / 2 - sz1.Width / 2, Integer)
         Dim iy1 As Integer = CType(rectEStar.Top + (rectEStar.Height / 2 - sz1.Height / 2), Integer)
         e.Graphics.DrawString("Dynamic Modulus |E*|, ( " & GlobVar_frm02.sSTRESSUNIT & " )", fntHeader, Brushes.Black, ix1, iy1)
+        fntHeader.Dispose()
 
 
         ' Runs to i_dtevdnofreq inclusive so that column 0 and every frequency column of the phase
@@ -174,6 +175,7 @@ Partial Public Class frm10AspMat
 
     Private Sub dgVMatDTEStar_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgVMatDTEStar.EditingControlShowing
         If (dgVMatDTEStar.CurrentCell IsNot Nothing) Then
+            RemoveHandler e.Control.TextChanged, AddressOf dgVMatEstarCell_TextChanged
             AddHandler e.Control.TextChanged, AddressOf dgVMatEstarCell_TextChanged
         End If
     End Sub
@@ -216,9 +218,9 @@ Partial Public Class frm10AspMat
             ElseIf (i_vmatestarcindex > 0 And i_vmatestarrindex = 1) Then
                 Dim strLine As String
                 strLine = textboxks.Text
-                ' Strips everything except digits, '.', '+', ',' and '"', so a frequency that
+                ' Strips everything except digits, '.', '+', '-', 'e', 'E', ',' and '"', so a frequency that
                 ' already shows " Hz" parses again. The suffix is added back after a valid value.
-                strLine = Regex.Replace(strLine, "[^0-9.+,+""]", "")
+                strLine = Regex.Replace(strLine, "[^0-9.+,+""eE-]", "")
                 If IsNumeric(strLine) = True Then
                     If CDbl(strLine) > 0 Then
                         dgVMatDTEStar(i_vmatestarcindex, i_vmatestarrindex).Value = strLine & " Hz"
