@@ -184,7 +184,7 @@ Partial Public Class frm10AspMat
                     dgVMatDTPhaseDamp.Item(0, i_vmatestarrindex).Value = CStr(d_dtevdtemp(i_vmatestarrindex - 2))
                 ElseIf i_vmatestarcindex > 0 And i_vmatestarrindex = 1 Then
                     dgVMatDTEStar.Item(i_vmatestarcindex, 1).Value = CStr(d_dtevdfreq(i_vmatestarcindex - 1))
-                    dgVMatDTPhaseDamp.Item(0, i_vmatestarrindex).Value = CStr(d_dtevdfreq(i_vmatestarcindex - 1))
+                    dgVMatDTPhaseDamp.Item(i_vmatestarcindex, 1).Value = CStr(d_dtevdfreq(i_vmatestarcindex - 1))
                 ElseIf i_vmatestarcindex > 0 And i_vmatestarrindex > 1 Then
                     dgVMatDTEStar.Item(i_vmatestarcindex, i_vmatestarrindex).Value = CStr(d_vmatdtestar(i_vmatestarrindex - 2)(i_vmatestarcindex - 1))
                 End If
