@@ -267,6 +267,8 @@ Partial Public Class frm10AspMat
 
             ElseIf retval = vbNo Then
                 i_frmloadindicator = -1
+                'Set back the value of selected butten
+                rbVMatDTCostDamp.Checked = True
                 i_frmloadindicator = 1
 
             End If
@@ -498,7 +500,7 @@ Partial Public Class frm10AspMat
         ' Displaying the header text to each rectangle. 
         Dim SZMsg As SizeF = e.Graphics.MeasureString("Temperature ( " + GlobVar_frm02.sTEMPUNIT + " )", Me.dgVMatDTPhaseDamp.Font)
 
-        Dim myX As Single = CSng((Rect.Width / 2) - (SZMsg.Width / 2))
+        Dim myX As Single = CSng((Rect.X + (Rect.Width / 2)) - (SZMsg.Width / 2))
         Dim myY As Single = CSng(Rect.Top + ((Rect.Height / 2) - (SZMsg.Height / 2)))
 
         e.Graphics.DrawString("Temperature ( " + GlobVar_frm02.sTEMPUNIT + " )", Font, _
@@ -531,7 +533,7 @@ Partial Public Class frm10AspMat
 
         e.Graphics.FillRectangle(Brushes.White, Rect1)
 
-        Dim SZMsg3 As SizeF = e.Graphics.MeasureString("Phase Angle(deg)", Me.dgVMatDTPhaseDamp.Font)
+        Dim SZMsg3 As SizeF = e.Graphics.MeasureString("Phase Angle ( deg )", Font)
 
 
         Dim myX3 As Single = CSng((Rect1.X + (Rect1.Width / 2)) - (SZMsg3.Width / 2))
@@ -539,6 +541,7 @@ Partial Public Class frm10AspMat
 
         e.Graphics.DrawString("Phase Angle ( deg )", Font, _
         Brushes.Black, myX3, myY3)
+        Font.Dispose()
     End Sub
 
 End Class
