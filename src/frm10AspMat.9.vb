@@ -144,7 +144,7 @@ CheckSolver:
                             dgVMatDTAsBPSuperBTD.Item(2, i).Value = CStr(d_vmatdt_supertest_pangle(i))
                         End If
                     Next
-                    If d_vmatdt_supertest_a <> 0 And d_vmatdt_supertest_vts <> 0 And d_vmatdt_supertest_a <> Double.NaN And d_vmatdt_supertest_vts <> Double.NaN Then
+                    If d_vmatdt_supertest_a <> 0 And d_vmatdt_supertest_vts <> 0 And Not Double.IsNaN(d_vmatdt_supertest_a) And Not Double.IsNaN(d_vmatdt_supertest_vts) Then
                         ' A NaN result is shown as an empty box rather than the text NaN.
                         If FormatNumber(d_vmatdt_supertest_a, 3) = "NaN" Then
                             Me.txtVMatDTAsBPA.Text = ""
