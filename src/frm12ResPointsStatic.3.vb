@@ -93,7 +93,7 @@ Partial Public Class frm12ResPointsStatic
         lblResStaticDArrayOriginYminU.Text = sLENGTHUNIT
         lblResStaticDArrayOriginYmaxU.Text = sLENGTHUNIT
         lblResStaticDArrayOriginZminU.Text = sLENGTHUNIT
-        lblResStaticDArrayOriginYmaxU.Text = sLENGTHUNIT
+        lblResStaticDArrayOriginZmaxU.Text = sLENGTHUNIT
         lblResStaticDArrayOffsetU.Text = sLENGTHUNIT
         dgResStaticIndi.Columns(1).HeaderText = "X-Coordinate (" & sLENGTHUNIT & ")"
         dgResStaticIndi.Columns(2).HeaderText = "Y-Coordinate (" & sLENGTHUNIT & ")"
