@@ -128,7 +128,7 @@ Partial Public Class frm12ResPointsStatic
 
         ' When both counts match, OK stays enabled. When only one count differs, OK is disabled
         ' and the tab for that input is selected. When both differ, OK is disabled and no tab is
-        ' selected. The code below runs in every case.
+        ' selected. When any count differs, the handler returns without storing anything.
         If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
             btnOK.Enabled = True
         ElseIf i_okenabled <> i_noofarray And totalcountblackcell <> i_noofcell Then
@@ -140,6 +140,7 @@ Partial Public Class frm12ResPointsStatic
             btnOK.Enabled = False
             tcResponseStatic.TabPages(1).Select()
         End If
+        If Not btnOK.Enabled Then Exit Sub
 
         i_countart = 0
         ' i_noofarray is compared in the check above before it is overwritten here with the
