@@ -60,6 +60,8 @@ Partial Public Class frm12ResPointsStatic
                             d_resst_zmax(i_selectedArray) = txtResStaticDArrayOriginZmax.Text
                             txtResStaticDArrayOriginZmax.ForeColor = Color.Black
                             i_d(i_selectedArray) = 1
+                            txtResStaticDArrayGeoN.ReadOnly = True
+                            txtResStaticDArrayGeoN.ReadOnly = False
                         ElseIf CDbl(txtResStaticDArrayOriginZmax.Text) = CDbl(txtResStaticDArrayOriginZmin.Text) Then
                             d_resst_zmin(i_selectedArray) = txtResStaticDArrayOriginZmin.Text
                             txtResStaticDArrayOriginZmin.ForeColor = Color.Black
@@ -372,6 +374,8 @@ Partial Public Class frm12ResPointsStatic
                         d_resst_zmin(i_selectedArray) = txtResStaticDArrayOriginZmin.Text
                         txtResStaticDArrayOriginZmin.ForeColor = Color.Black
                         i_b(i_selectedArray) = 1
+                        txtResStaticDArrayGeoN.ReadOnly = True
+                        txtResStaticDArrayGeoN.ReadOnly = False
                     ElseIf CDbl(txtResStaticDArrayOriginZmax.Text) = CDbl(txtResStaticDArrayOriginZmin.Text) Then
                         d_resst_zmax(i_selectedArray) = txtResStaticDArrayOriginZmax.Text
                         txtResStaticDArrayOriginZmax.ForeColor = Color.Black
