@@ -432,7 +432,7 @@ Partial Class frm12ResPointsStatic
         '
         'btnResStaDelete
         '
-        Me.btnResStaDelete.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnResStaDelete.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnResStaDelete.Image = CType(resources.GetObject("btnResStaDelete.Image"), System.Drawing.Image)
         Me.btnResStaDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnResStaDelete.Location = New System.Drawing.Point(184, 359)
@@ -454,7 +454,7 @@ Partial Class frm12ResPointsStatic
         '
         'btnResStaAdd
         '
-        Me.btnResStaAdd.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnResStaAdd.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnResStaAdd.Image = CType(resources.GetObject("btnResStaAdd.Image"), System.Drawing.Image)
         Me.btnResStaAdd.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnResStaAdd.Location = New System.Drawing.Point(25, 359)
