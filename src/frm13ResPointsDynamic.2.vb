@@ -14,10 +14,10 @@ Partial Public Class frm13ResPointsDynamic
             btnOK.Enabled = False
         ElseIf i_okenabled <> i_noofarray And totalcountblackcell = i_noofcell Then
             btnOK.Enabled = False
-            tcResponseDynamic.TabPages(0).Select()
+            tcResponseDynamic.SelectedTab = tcResponseDynamic.TabPages(1)
         ElseIf i_okenabled = i_noofarray And totalcountblackcell <> i_noofcell Then
             btnOK.Enabled = False
-            tcResponseDynamic.TabPages(1).Select()
+            tcResponseDynamic.SelectedTab = tcResponseDynamic.TabPages(0)
         End If
     End Sub
 #End Region
