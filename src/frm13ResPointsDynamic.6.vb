@@ -202,7 +202,9 @@ Partial Public Class frm13ResPointsDynamic
     Private Sub TabPage1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage1.Click
 
         If iANALYSIS = 0 Then
-            If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
+            If i_noofarray = 0 And i_noofcell = 0 Then
+                btnOK.Enabled = False
+            ElseIf i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
                 btnOK.Enabled = True
             ElseIf Not i_okenabled = i_noofarray And Not totalcountblackcell = i_noofcell Then
                 btnOK.Enabled = False
