@@ -436,7 +436,7 @@ Partial Class frm13ResPointsDynamic
         '
         'btnResDyAdd
         '
-        Me.btnResDyAdd.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnResDyAdd.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnResDyAdd.Image = CType(resources.GetObject("btnResDyAdd.Image"), System.Drawing.Image)
         Me.btnResDyAdd.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnResDyAdd.Location = New System.Drawing.Point(8, 408)
@@ -448,7 +448,7 @@ Partial Class frm13ResPointsDynamic
         '
         'btnResDyDelete
         '
-        Me.btnResDyDelete.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnResDyDelete.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnResDyDelete.Image = CType(resources.GetObject("btnResDyDelete.Image"), System.Drawing.Image)
         Me.btnResDyDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnResDyDelete.Location = New System.Drawing.Point(100, 408)
