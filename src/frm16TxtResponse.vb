@@ -148,6 +148,7 @@ Public Class frm16TxtResponse
                 ' with .txt opens it.
                 p.StartInfo.FileName = txtresfilenamepath
                 p.Start()
+                p.Dispose()
             End If
         End If
     End Sub
@@ -164,6 +165,7 @@ Public Class frm16TxtResponse
             Else
                 p.StartInfo.FileName = txtresfilenamepath
                 p.Start()
+                p.Dispose()
             End If
 
         End If
