@@ -7,7 +7,7 @@ Public Class frmAddRows
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' OrElse keeps CInt from running on non-numeric text. Empty, non-numeric or below-one
         ' input leaves the dialog open with no message.
-        If Not IsNumeric(txtAddRows.Text) OrElse CInt(txtAddRows.Text) < 1 Then
+        If Not IsNumeric(txtAddRows.Text) OrElse Math.Abs(CDbl(txtAddRows.Text)) > Integer.MaxValue OrElse CInt(txtAddRows.Text) < 1 Then
             Exit Sub
         End If
         ' AddRows runs only after the new rows already exist in the grid.
