@@ -8,7 +8,19 @@ Public Class frmAddRowsSta
         ' CInt throws on empty or non-numeric text and rounds halves to even, so "2.5" adds 2
         ' rows. Rows.Add throws unless the count is at least 1. The rows are in the grid before
         ' AddRows runs.
-        CType(My.Forms.frm12ResPointsStatic.dgResStaticIndi, System.Windows.Forms.DataGridView).Rows.Add(CInt(txtAddRows.Text))
+        Dim intRows As Integer
+        Try
+            intRows = CInt(txtAddRows.Text)
+        Catch ex As InvalidCastException
+            intRows = 0
+        Catch ex As OverflowException
+            intRows = 0
+        End Try
+        If intRows < 1 Then
+            MessageBox.Show("Enter a whole number of rows greater than zero.")
+            Return
+        End If
+        CType(My.Forms.frm12ResPointsStatic.dgResStaticIndi, System.Windows.Forms.DataGridView).Rows.Add(intRows)
         My.Forms.frm12ResPointsStatic.AddRows()
         Me.Close()
     End Sub
