@@ -25,7 +25,7 @@ Public Class frmUConvertLength
         Me.dgUNITLENGTH.Item(3, 0).Value = "3.281"
         Me.dgUNITLENGTH.Item(1, 1).Value = "0.025"
         Me.dgUNITLENGTH.Item(2, 1).Value = "1.000"
-        Me.dgUNITLENGTH.Item(3, 1).Value = "0.0830"
+        Me.dgUNITLENGTH.Item(3, 1).Value = "0.0833"
         Me.dgUNITLENGTH.Item(1, 2).Value = "0.305"
         Me.dgUNITLENGTH.Item(2, 2).Value = "12.000"
         Me.dgUNITLENGTH.Item(3, 2).Value = "1.000"
