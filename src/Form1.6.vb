@@ -308,9 +308,9 @@ a1:
         Dim r As New Rectangle(dgVMatAMPTPhaseDamp.GetCellDisplayRectangle(0, 0, True).X, dgVMatAMPTPhaseDamp.GetCellDisplayRectangle(0, 0, True).Y, dgVMatAMPTPhaseDamp.GetColumnDisplayRectangle(1, True).Width - 1, dgVMatAMPTPhaseDamp.GetRowDisplayRectangle(1, True).Height + dgVMatAMPTPhaseDamp.GetRowDisplayRectangle(1, True).Height - 2)
         e.Graphics.FillRectangle(Brushes.White, r)
 
-        Dim sizeOfString As SizeF = e.Graphics.MeasureString("Temperature ( " & GlobVar_frm02.sTEMPUNIT & " )", dgVMatAMPTPhaseDamp.Font)
+        Dim sizeOfString As SizeF = e.Graphics.MeasureString("Temperature ( " & GlobVar_frm02.sTEMPUNIT & " )", font)
 
-        Dim stringX As Single = r.Width / 2 - sizeOfString.Width / 2
+        Dim stringX As Single = r.X + r.Width / 2 - sizeOfString.Width / 2
         Dim stringY As Single = r.Top + (r.Height / 2 - sizeOfString.Height / 2)
         e.Graphics.DrawString("Temperature ( " & GlobVar_frm02.sTEMPUNIT & " )", font, Brushes.Black, stringX, stringY)
 
