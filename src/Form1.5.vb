@@ -134,9 +134,9 @@ Partial Public Class Form1
 
         ElseIf e.ColumnIndex > 0 And e.RowIndex = 1 Then
             s1 = Convert.ToString(Me.dgVMatAMPTEStar(e.ColumnIndex, e.RowIndex).Value)
-            ' Every character except digits, '.', '+', ',' and '"' is removed. This lets the value
+            ' Every character except digits, '.', '+', '-', ',', 'e', 'E' and '"' is removed. This lets the value
             ' shown with the suffix below parse again, e.g. "10 Hz" becomes "10".
-            s1 = System.Text.RegularExpressions.Regex.Replace(s1, "[^0-9.+,+""]", "")
+            s1 = System.Text.RegularExpressions.Regex.Replace(s1, "[^0-9.+,+""eE-]", "")
 
             If IsNumeric(s1) = True Then
                 If CDbl(s1) > 0 Then
