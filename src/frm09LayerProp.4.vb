@@ -205,8 +205,8 @@ Partial Public Class frm09LayerProp
             dgPavement.Item(2, rowindex).Value = "Linear Elastic\Viscoelastic"
             If iFRM09NOOFLOAD > 0 Then
                 ' The last-layer records and the node icon are reset only when loads exist and the
-                ' cell value differs from the recorded type.
-                If CStr(dgPavement.Item(0, rowindex).Value) <> s_layertype(rowindex) Then
+                ' chosen type differs from the recorded type.
+                If CStr(dgComboBox.SelectedItem) <> s_layertype(rowindex) Then
                     i_LastLayerIndex = IArrayModify(rowindex, i_LastLayerIndex)
                     s_LastLayerIndex = SArrayModify(rowindex, s_LastLayerIndex)
                     ' Grid row n maps to child n of the fourth node under the tree root, so the
@@ -231,7 +231,7 @@ Partial Public Class frm09LayerProp
             End If
 
             If iFRM09NOOFLOAD > 0 Then
-                If CStr(dgPavement.Item(0, rowindex).Value) <> s_layertype(rowindex) Then
+                If CStr(dgComboBox.SelectedItem) <> s_layertype(rowindex) Then
                     i_LastLayerIndex = IArrayModify(rowindex, i_LastLayerIndex)
                     s_LastLayerIndex = SArrayModify(rowindex, s_LastLayerIndex)
                     frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(rowindex).SelectedImageIndex = 0
@@ -245,7 +245,7 @@ Partial Public Class frm09LayerProp
         Else
             dgPavement.Item(2, rowindex).Value = "Linear Elastic"
             If iFRM09NOOFLOAD > 0 Then
-                If CStr(dgPavement.Item(0, rowindex).Value) <> s_layertype(rowindex) Then
+                If CStr(dgComboBox.SelectedItem) <> s_layertype(rowindex) Then
                     i_LastLayerIndex = IArrayModify(rowindex, i_LastLayerIndex)
                     s_LastLayerIndex = SArrayModify(rowindex, s_LastLayerIndex)
                     frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(rowindex).SelectedImageIndex = 0
