@@ -357,7 +357,8 @@ Public Class FunCalcEstar
             Dim minim As New SmartMathLibrary.Optimization.PrincipalAxisMultidimensionalOptimizer( _
                             New SmartMathLibrary.HardMultivariateRealFunction(AddressOf FunctionToOptimizeEEstar))
             vMinEEFitPara = New SmartMathLibrary.GeneralVector(dMinEEFitPara)
-            minim.FindMinimum(0.00001, 0.000000000000001, vMinEEFitPara)
+            vMinEEFitPara = minim.FindMinimum(0.00001, 0.000000000000001, vMinEEFitPara)
+            FunctionToOptimizeEEstar(vMinEEFitPara)
             If fMinEEFunction <= 0.0001 Then Exit Do
             For i As Integer = 0 To 4
                 dMinEEFitPara(i) = dEEFitPara(i)
@@ -374,7 +375,8 @@ Public Class FunCalcEstar
             Dim minim As New SmartMathLibrary.Optimization.PrincipalAxisMultidimensionalOptimizer( _
                             New SmartMathLibrary.HardMultivariateRealFunction(AddressOf FunctionToOptimizeVEstar))
             vMinVEFitPara = New SmartMathLibrary.GeneralVector(dMinVEFitPara)
-            minim.FindMinimum(0.00001, 0.000000000000001, vMinVEFitPara)
+            vMinVEFitPara = minim.FindMinimum(0.00001, 0.000000000000001, vMinVEFitPara)
+            FunctionToOptimizeVEstar(vMinVEFitPara)
             If fMinVEFunction <= 0.0001 Then Exit Do
             For i As Integer = 0 To 4
                 dMinVEFitPara(i) = dVEFitPara(i)
