@@ -227,26 +227,26 @@ Public Class FunCalcEstar
         Dim dLog10R As Double = 0
         If iUnit = 1 Then    'if unit is SI
             For i = 0 To iNT   'loop for calculating viscosity for all temps
-                ' Adding 460.67 turns °F into Rankine. Example: 70°F gives log10(530.67) = 2.7248.
-                ' With A = 10.98 and VTS = -3.68 this gives 0.953, so the log viscosity is
-                ' 10^0.953 = 8.97.
-                dLog10t(i) = Math.Log10(460.67 + dTemp(i))
+                ' Adding 459.67 turns °F into Rankine. Example: 70°F gives log10(529.67) = 2.7240.
+                ' With A = 10.98 and VTS = -3.68 this gives 0.956, so the log viscosity is
+                ' 10^0.956 = 9.03.
+                dLog10t(i) = Math.Log10(459.67 + dTemp(i))
                 dLog10visit(i) = dA + dVTS * dLog10t(i)
                 dLogViscosityt(i) = Math.Pow(10.0, dLog10visit(i))
             Next
-            dLog10R = Math.Log10(460.67 + dRefTemp)
+            dLog10R = Math.Log10(459.67 + dRefTemp)
             dLogLogVisR = dA + dVTS * dLog10R
             dLogViscosityr = Math.Pow(10.0, dLogLogVisR)
         Else 'if unit is US
             For i = 0 To iNT   'loop for calculating viscosity for all temps
-                dLog10t(i) = Math.Log10(460.67 + dTemp(i))
+                dLog10t(i) = Math.Log10(459.67 + dTemp(i))
                 dLog10visit(i) = dA + dVTS * dLog10t(i)
                 dLogViscosityt(i) = Math.Pow(10.0, dLog10visit(i))
                 If dRefTemp = dTemp(i) Then
                     dLogViscosityr = dLogViscosityt(i)
                 End If
             Next
-            dLog10R = Math.Log10(460.67 + dRefTemp)
+            dLog10R = Math.Log10(459.67 + dRefTemp)
             dLogLogVisR = dA + dVTS * dLog10R
             dLogViscosityr = Math.Pow(10.0, dLogLogVisR)
         End If
