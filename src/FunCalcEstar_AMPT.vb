@@ -284,7 +284,8 @@ Public Class FunCalcEstar_AMPT
             ' default zeros.
             v_MinEFitPara = New GeneralVector(d_MinEFitPara)
 
-            Call of1.FindMinimum(0.0001, 0.0001, v_MinEFitPara)
+            v_MinEFitPara = of1.FindMinimum(0.0001, 0.0001, v_MinEFitPara)
+            Me.FunctionToOptimizeEstar(v_MinEFitPara)
             ' Check the convergence
             If f_MinEFunction > 1.0 Then
                 For j As Integer = 0 To 3
@@ -313,7 +314,8 @@ Public Class FunCalcEstar_AMPT
             Dim of1 As New Optimization.PrincipalAxisMultidimensionalOptimizer(New HardMultivariateRealFunction(AddressOf Me.FunctionToOptimizeEEstar))
             v_MinEEFitPara = New GeneralVector(d_MinEEFitPara)
 
-            Call of1.FindMinimum(0.00001, 0.000000000000001, v_MinEEFitPara)
+            v_MinEEFitPara = of1.FindMinimum(0.00001, 0.000000000000001, v_MinEEFitPara)
+            Me.FunctionToOptimizeEEstar(v_MinEEFitPara)
             ' Check the convergence
             If f_MinEEFunction > 0.0001 Then
                 For j As Integer = 0 To 3
@@ -341,7 +343,8 @@ Public Class FunCalcEstar_AMPT
             Dim of1 As New Optimization.PrincipalAxisMultidimensionalOptimizer(New HardMultivariateRealFunction(AddressOf Me.FunctionToOptimizeVEstar))
             v_MinVEFitPara = New GeneralVector(d_MinVEFitPara)
 
-            Call of1.FindMinimum(0.00001, 0.000000000000001, v_MinVEFitPara)
+            v_MinVEFitPara = of1.FindMinimum(0.00001, 0.000000000000001, v_MinVEFitPara)
+            Me.FunctionToOptimizeVEstar(v_MinVEFitPara)
             ' Check the convergence
             If f_MinVEFunction > 0.0001 Then
                 For j As Integer = 0 To 3
