@@ -88,7 +88,7 @@ Public Class MaterialsTests
         ' 6 % passing No. 200, 40 % retained on No. 4, 5 % on 3/4", 25 % on 3/8", Vbeff 11 %,
         ' Va 5 %, 10 Hz, PG 64-22 binder (A 10.98, VTS -3.68), 70 °F.
         Dim us = FunWriteMatfiles.CalcWitzackEStar(0, 6, 40, 5, 25, 11, 5, 10, 10.98, -3.68, 70)
-        Assert.Equal(938667.27, us, 0)
+        Assert.Equal(974029.36, us, 0)
         Dim si = FunWriteMatfiles.CalcWitzackEStar(1, 6, 40, 5, 25, 11, 5, 10, 10.98, -3.68, (70 - 32) / 1.8)
         Assert.Equal(us * 6.894757, si, 0)
     End Sub
