@@ -109,7 +109,7 @@ Public Class MaterialsTests
         ' log(E*/1000) = p0 + p1 / (1 + exp(p2 + p3 (log(1/f) + p4 S))), S the log-viscosity
         ' difference to the reference temperature.
         Dim p = fit.GetEStartFitPara()
-        Dim logvis = Function(t As Double) 10 ^ (9.715 - 3.208 * Math.Log10(460.67 + t))
+        Dim logvis = Function(t As Double) 10 ^ (9.715 - 3.208 * Math.Log10(459.67 + t))
         Dim squares As Double = 0
         For i As Integer = 0 To 2
             For j As Integer = 0 To 2
