@@ -63,10 +63,10 @@ Partial Public Class frm10AspMat
             ElseIf e.ColumnIndex > 0 And e.RowIndex = 1 Then
                 'Frequencies Edit
                 astr1 = dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Value
-                ' This keeps only digits and the characters . + , and the double quote. It strips
+                ' This keeps only digits, the characters . + - , and the double quote, and e or E. It strips
                 ' the " Hz" suffix added below, so a cell that is already formatted can be parsed
                 ' again when it is edited or re-fired.
-                astr1 = Regex.Replace(astr1, "[^0-9.+,+""]", "")
+                astr1 = Regex.Replace(astr1, "[^0-9.+,+""eE-]", "")
                 If IsNumeric(astr1) Then
                     If CDbl(astr1) > 0 Then
                         ' Writing the cell raises CellValueChanged again. The regex above lets
