@@ -195,6 +195,7 @@ Partial Public Class frm10AspMat
     ''' </summary>
     Private Sub dgVMatDTAsBPCTestD_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgVMatDTAsBPCTestD.EditingControlShowing
         If dgVMatDTAsBPCTestD.CurrentCell IsNot Nothing Then
+            RemoveHandler e.Control.TextChanged, AddressOf dgVMatDTAsBPCTestDCell_TextChanged
             AddHandler e.Control.TextChanged, AddressOf dgVMatDTAsBPCTestDCell_TextChanged
         End If
     End Sub
