@@ -95,6 +95,7 @@ Partial Public Class frm10AspMat
 
         If dgVMatWMAsBPSuperBTD.CurrentCell IsNot Nothing Then
 
+            RemoveHandler e.Control.TextChanged, AddressOf dgVMatwmAsBPSuperBTDCell_TextChanged
             AddHandler e.Control.TextChanged, AddressOf dgVMatwmAsBPSuperBTDCell_TextChanged
         End If
 
