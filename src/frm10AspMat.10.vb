@@ -216,10 +216,10 @@ Partial Public Class frm10AspMat
                         If i_vmatL12rindex <= 4 Then
                             d_vmatdttempcbt(i_vmatL12rindex) = CDbl(tb.Text)
                             ' Both unit branches give the same figure for equal temperatures: 60
-                            ' with iUNITS = 1 gives 492.67 + 108 = 600.67, and 140 otherwise gives
-                            ' 460.67 + 140 = 600.67. Log10(600.67) is about 2.7786.
-                            If iUNITS = 1 Then : d_vmatdttrcbt(i_vmatL12rindex) = 492.67 + d_vmatdttempcbt(i_vmatL12rindex) * 1.8
-                            Else : d_vmatdttrcbt(i_vmatL12rindex) = 460.67 + d_vmatdttempcbt(i_vmatL12rindex)
+                            ' with iUNITS = 1 gives 491.67 + 108 = 599.67, and 140 otherwise gives
+                            ' 459.67 + 140 = 599.67. Log10(599.67) is about 2.7779.
+                            If iUNITS = 1 Then : d_vmatdttrcbt(i_vmatL12rindex) = 491.67 + d_vmatdttempcbt(i_vmatL12rindex) * 1.8
+                            Else : d_vmatdttrcbt(i_vmatL12rindex) = 459.67 + d_vmatdttempcbt(i_vmatL12rindex)
                             End If
                             d_vmatdtlogtrcbt(i_vmatL12rindex) = Log10(d_vmatdttrcbt(i_vmatL12rindex))
                             dtb.Item(i_vmatL12cindex, i_vmatL12rindex).Style.ForeColor = Color.Black
