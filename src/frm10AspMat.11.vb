@@ -22,12 +22,12 @@ Partial Public Class frm10AspMat
                             d_vmatdttempcbt(e.RowIndex) = dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value
                             If GlobVar_frm02.iUNITS = 1 Then
                                 ' The temperature is shifted to an absolute scale before the log.
-                                ' With iUNITS = 1 it is scaled by 1.8 and offset by 492.67;
-                                ' otherwise it is only offset by 460.67. Example: 25 with iUNITS =
-                                ' 1 gives 537.67 and a log10 of 2.7305.
-                                d_vmatdttrcbt(e.RowIndex) = 492.67 + d_vmatdttempcbt(e.RowIndex) * 1.8
+                                ' With iUNITS = 1 it is scaled by 1.8 and offset by 491.67;
+                                ' otherwise it is only offset by 459.67. Example: 25 with iUNITS =
+                                ' 1 gives 536.67 and a log10 of 2.7297.
+                                d_vmatdttrcbt(e.RowIndex) = 491.67 + d_vmatdttempcbt(e.RowIndex) * 1.8
                             Else
-                                d_vmatdttrcbt(e.RowIndex) = 460.67 + d_vmatdttempcbt(e.RowIndex)
+                                d_vmatdttrcbt(e.RowIndex) = 459.67 + d_vmatdttempcbt(e.RowIndex)
                             End If
                             d_vmatdtlogtrcbt(e.RowIndex) = Math.Log10(d_vmatdttrcbt(e.RowIndex))
                             dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Black
