@@ -27,17 +27,17 @@ Partial Public Class frm10AspMat
                 logCheck = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value > 0.0
                 checkA = e.RowIndex <= 4
                 If logCheck = True Then
-                    ' Each temperature becomes Rankine (492.67 + 1.8*T in SI, 460.67 + T in US) and
-                    ' is then logged. For example, 25 °C gives 537.67, whose log10 is about 2.7305. These logs are the x values of
+                    ' Each temperature becomes Rankine (491.67 + 1.8*T in SI, 459.67 + T in US) and
+                    ' is then logged. For example, 25 °C gives 536.67, whose log10 is about 2.7297. These logs are the x values of
                     ' the viscosity fit.
                     If checkA = True Then
                         'Store temperature 
                         d_tempwmcbt(e.RowIndex) = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value
                         'convert to rankine in array d_trwmcbt
                         If iUNITS = 1 Then
-                            d_trwmcbt(e.RowIndex) = 492.67 + d_tempwmcbt(e.RowIndex) * 1.8
+                            d_trwmcbt(e.RowIndex) = 491.67 + d_tempwmcbt(e.RowIndex) * 1.8
                         Else
-                            d_trwmcbt(e.RowIndex) = 460.67 + d_tempwmcbt(e.RowIndex)
+                            d_trwmcbt(e.RowIndex) = 459.67 + d_tempwmcbt(e.RowIndex)
                         End If
                         'convert to Log in array d_logtrwmcbt
                         d_logtrwmcbt(e.RowIndex) = Math.Log10(d_trwmcbt(e.RowIndex))
