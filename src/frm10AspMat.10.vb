@@ -279,9 +279,9 @@ Partial Public Class frm10AspMat
                         ElseIf i_vmatL12rindex = 3 Then
                             d_vmatdtviscbt(i_vmatL12rindex) = CDbl(tb.Text)
                             ' Row 3 writes its log-log value directly and leaves d_vmatdtetacbt(3)
-                            ' unchanged. Example: 60 gives 10.5012 - 4.0189 + 0.0138 - 2 = 4.4961,
-                            ' and Log10 of that is 0.6528.
-                            d_vmatdtllogetacbt(3) = Log10(10.5012 - 2.26011 * Log10(d_vmatdtviscbt(3)) + 0.00389 * Log10((d_vmatdtviscbt(3) * d_vmatdtviscbt(3))) - 2)
+                            ' unchanged. Example: 60 gives 10.5012 - 4.0188 + 0.0123 - 2 = 4.4947,
+                            ' and Log10 of that is 0.6527.
+                            d_vmatdtllogetacbt(3) = Log10(10.5012 - 2.26011 * Log10(d_vmatdtviscbt(3)) + 0.00389 * Log10(d_vmatdtviscbt(3)) * Log10(d_vmatdtviscbt(3)) - 2)
                         ElseIf i_vmatL12rindex = 4 Then
                             d_vmatdtviscbt(i_vmatL12rindex) = CDbl(tb.Text)
                             d_vmatdtetacbt(i_vmatL12rindex) = d_vmatdtviscbt(i_vmatL12rindex) * 100.0
