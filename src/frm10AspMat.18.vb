@@ -81,7 +81,7 @@ Partial Public Class frm10AspMat
                 If e.RowIndex = 0 Then i_mon_vmatwmcbt(0) = 0
             End If
         ElseIf e.ColumnIndex = 2 And e.RowIndex >= 0 Then
-            ' Row 3 skips eta and stores log10(10.5012 - 2.26011*log10(v) + 0.00389*log10(v*v) -
+            ' Row 3 skips eta and stores log10(10.5012 - 2.26011*log10(v) + 0.00389*log10(v)^2 -
             ' 2) directly. For v = 1 that is log10(8.5012), about 0.929.
             valueCheck = IsNumeric(dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value)
             If valueCheck = True Then
@@ -120,7 +120,7 @@ Partial Public Class frm10AspMat
                         'making it viscosity (pa.s) in array d_viswmcbt
                         d_viswmcbt(e.RowIndex) = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value
                         'convert to Log (Log(centipoise)) in array d_llogetawmcbt
-                        d_llogetawmcbt(3) = (Math.Log10((10.5012 - 2.26011 * Math.Log10(d_viswmcbt(3)) + 0.00389 * Math.Log10(d_viswmcbt(3) * d_viswmcbt(3))) - 2))
+                        d_llogetawmcbt(3) = (Math.Log10((10.5012 - 2.26011 * Math.Log10(d_viswmcbt(3)) + 0.00389 * Math.Log10(d_viswmcbt(3)) * Math.Log10(d_viswmcbt(3))) - 2))
                     ElseIf e.RowIndex = 4 Then
                         'making it viscosity (pa.s) in array d_viswmcbt
                         d_viswmcbt(e.RowIndex) = dgVMatWMAsBPCTestD.Item(e.ColumnIndex, e.RowIndex).Value
