@@ -255,15 +255,15 @@ Partial Public Class frm10AspMat
                 End If
             ElseIf i_vmatL12cindex = 2 And i_vmatL12rindex >= 0 Then
                 If IsNumeric(tb.Text) Then
-                    If CDbl(tb.Text) > 0 Then
+                    If CDbl(tb.Text) > 0 And Not ((i_vmatL12rindex = 0 Or i_vmatL12rindex = 1 Or i_vmatL12rindex = 4) And CDbl(tb.Text) <= 0.01) Then
                         If i_vmatL12rindex > 0 Then : i_mon_vmatdtcbt(i_vmatL12rindex) = 1
                         End If
                         dtb.Item(i_vmatL12cindex, i_vmatL12rindex).Style.ForeColor = Color.Black
                         If i_vmatL12rindex = 0 Then
                             d_vmatdtviscbt(i_vmatL12rindex) = CDbl(tb.Text)
                             ' Example: 13000 P gives 1,300,000, Log10 gives 6.1139 and Log10 again
-                            ' gives 0.7863. Values of 1 or less make the inner log zero or
-                            ' negative, so the outer Log10 yields -Infinity or NaN.
+                            ' gives 0.7863. Rows 0, 1 and 4 take only values above 0.01, so the
+                            ' inner log stays positive.
                             d_vmatdtetacbt(i_vmatL12rindex) = d_vmatdtviscbt(i_vmatL12rindex) * 100.0
                             d_vmatdtllogetacbt(i_vmatL12rindex) = Log10(Log10(d_vmatdtetacbt(i_vmatL12rindex)))
                         ElseIf i_vmatL12rindex = 1 Then
