@@ -66,7 +66,7 @@ Partial Public Class frm10AspMat
                 End If
             ElseIf e.ColumnIndex = 2 And e.RowIndex >= 0 Then
                 If (IsNumeric(dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value)) Then
-                    If CDbl(dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value) > 0 Then
+                    If CDbl(dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value) > 0 And Not ((e.RowIndex = 0 Or e.RowIndex = 1 Or e.RowIndex = 4) And CDbl(dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value) <= 0.01) Then
                         If e.RowIndex > 0 Then
                             i_mon_vmatdtcbt(e.RowIndex) = 1
                         End If
@@ -74,8 +74,8 @@ Partial Public Class frm10AspMat
                         If e.RowIndex = 0 Then
                             d_vmatdtviscbt(e.RowIndex) = dgVMatDTAsBPCTestD(e.ColumnIndex, e.RowIndex).Value
                             d_vmatdtetacbt(e.RowIndex) = d_vmatdtviscbt(e.RowIndex) * 100 'eta
-                            ' The double log needs eta above 1. Values at or below 0.01 make eta
-                            ' at most 1, which gives a NaN or -Infinity double log. Example: 2
+                            ' The double log needs eta above 1, so rows 0, 1 and 4 take only
+                            ' values above 0.01. Example: 2
                             ' gives eta 200, log10 2.301, double log 0.362.
                             d_vmatdtllogetacbt(e.RowIndex) = Math.Log10(Math.Log10(d_vmatdtetacbt(e.RowIndex)))
                         ElseIf e.RowIndex = 1 Then
