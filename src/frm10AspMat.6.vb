@@ -137,8 +137,8 @@ Partial Public Class frm10AspMat
         ' The height is twice the height of row 1, which covers both header rows.
         Dim rectNTemp As New Rectangle(dgVMatDTEStar.GetCellDisplayRectangle(0, 0, True).X, dgVMatDTEStar.GetCellDisplayRectangle(0, 0, True).Y, dgVMatDTEStar.GetColumnDisplayRectangle(1, True).Width - 1, dgVMatDTEStar.GetRowDisplayRectangle(1, True).Height + dgVMatDTEStar.GetRowDisplayRectangle(1, True).Height - 2)
         e.Graphics.FillRectangle(Brushes.White, rectNTemp)
-        Dim sz As SizeF = e.Graphics.MeasureString("Temperature ( " & GlobVar_frm02.sTEMPUNIT & " )", dgVMatDTEStar.Font)
-        Dim ix As Integer = CType(rectNTemp.Width / 2 - sz.Width / 2, Integer)
+        Dim sz As SizeF = e.Graphics.MeasureString("Temperature (" & GlobVar_frm02.sTEMPUNIT & ")", fntHeader)
+        Dim ix As Integer = CType(rectNTemp.X + rectNTemp.Width / 2 - sz.Width / 2, Integer)
         Dim iy As Integer = CType(rectNTemp.Top + (rectNTemp.Height / 2 - sz.Height / 2), Integer)
         e.Graphics.DrawString("Temperature (" & GlobVar_frm02.sTEMPUNIT & ")", fntHeader, Brushes.Black, ix, iy)
 
@@ -148,7 +148,7 @@ Partial Public Class frm10AspMat
         Next
         Dim rectEStar As New Rectangle(dgVMatDTEStar.GetCellDisplayRectangle(1, 0, True).X, dgVMatDTEStar.GetCellDisplayRectangle(1, 0, True).Y, iw - 1, dgVMatDTEStar.GetRowDisplayRectangle(0, True).Height - 1)
         e.Graphics.FillRectangle(Brushes.White, rectEStar)
-        Dim sz1 As SizeF = e.Graphics.MeasureString("Dynamic Modulus |E*|, ( " & GlobVar_frm02.sSTRESSUNIT & " )", dgVMatDTEStar.Font)
+        Dim sz1 As SizeF = e.Graphics.MeasureString("Dynamic Modulus |E*|, ( " & GlobVar_frm02.sSTRESSUNIT & " )", fntHeader)
         Dim ix1 As Integer = CType(rectEStar.X + rectEStar.Width / 2 - sz1.Width / 2, Integer)
         Dim iy1 As Integer = CType(rectEStar.Top + (rectEStar.Height / 2 - sz1.Height / 2), Integer)
         e.Graphics.DrawString("Dynamic Modulus |E*|, ( " & GlobVar_frm02.sSTRESSUNIT & " )", fntHeader, Brushes.Black, ix1, iy1)
