@@ -498,7 +498,7 @@ Partial Public Class frm10AspMat
         e.Graphics.FillRectangle(Brushes.White, Rect)
 
         ' Displaying the header text to each rectangle. 
-        Dim SZMsg As SizeF = e.Graphics.MeasureString("Temperature ( " + GlobVar_frm02.sTEMPUNIT + " )", Me.dgVMatDTPhaseDamp.Font)
+        Dim SZMsg As SizeF = e.Graphics.MeasureString("Temperature ( " + GlobVar_frm02.sTEMPUNIT + " )", Font)
 
         Dim myX As Single = CSng((Rect.X + (Rect.Width / 2)) - (SZMsg.Width / 2))
         Dim myY As Single = CSng(Rect.Top + ((Rect.Height / 2) - (SZMsg.Height / 2)))
