@@ -156,6 +156,10 @@ Public Class MaterialsTests
                    a.txtLMatDamp.Text = "5"
                    a.txtLMatConstPoiss.Text = "0.35"
                    Assert.True(a.btnOK.Enabled)
+                   ' Viscoelastic and back: the restored linear values still allow OK.
+                   a.rbVMat.Checked = True
+                   a.rbLMat.Checked = True
+                   Assert.True(a.btnOK.Enabled)
                    a.btnOK.PerformClick()
                    Assert.Equal(500000.0, dASPLMATE(0))
                    Assert.Equal(1, iFRM10NOOFLOAD(0))
