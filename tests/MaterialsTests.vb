@@ -173,6 +173,37 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
+    Public Sub AsphaltUserTableReopenedKeepsItsRowsAfterADeleteAndReselect()
+        Ui.Run(Sub()
+                   NewStructure()
+                   jLNOINDICATOR = 0
+                   iASPMATINDEX = 0
+                   Dim a = Forms.frm10AspMat
+                   a.Show()
+                   a.rbVMat.Checked = True
+                   a.rbVMatUser.Checked = True
+                   For i As Integer = 0 To 1
+                       a.btVMatUserAdd.PerformClick()
+                       a.dgVMatUser.Item(0, i).Value = CStr(10 ^ i)
+                       a.dgVMatUser.Item(1, i).Value = "500000"
+                       a.dgVMatUser.Item(2, i).Value = "0.35"
+                       a.dgVMatUser.Item(3, i).Value = "5"
+                   Next
+                   a.btnOK.PerformClick()
+                   ' Reopened, a saved row is deleted, then another option and the user table again.
+                   a = Forms.frm10AspMat
+                   a.Show()
+                   a.dgVMatUser.CurrentCell = a.dgVMatUser.Item(0, 1)
+                   a.btnVMatUserDelete.PerformClick()
+                   a.rbVMatDTest.Checked = True
+                   a.rbVMatUser.Checked = True
+                   Assert.Equal(2, a.dgVMatUser.Rows.Count)
+                   Assert.Equal("10", a.dgVMatUser.Item(0, 1).Value)
+                   a.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PccLayerOkStoresItsValuesAndReopenShowsThem()
         Ui.Run(Sub()
                    NewStructure("PCC")
