@@ -139,6 +139,10 @@ Public Class MaterialsTests
                    a.rbVMatDTPhaseDamp.Checked = True
                    Assert.Equal("4", a.cbbVMatDTEvDNoFreq.SelectedItem)
                    Assert.Equal("3", a.cbbVMatDTEvDNoTemp.SelectedItem)
+                   ' A negative frequency stays as typed and is marked invalid.
+                   a.dgVMatDTEStar.Item(1, 1).Value = "-5"
+                   Assert.Equal("-5", a.dgVMatDTEStar.Item(1, 1).Value)
+                   Assert.Equal(Drawing.Color.Red, a.dgVMatDTEStar.Item(1, 1).Style.ForeColor)
                    a.cbtCANCEL.PerformClick()
                End Sub)
     End Sub
