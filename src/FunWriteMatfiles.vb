@@ -102,10 +102,10 @@ Public Class FunWriteMatfiles
 			End With
 		End If
 		swMatFile.Close()
-		If File.Exists(sMatFilePath) Then
+		If iCANCELBG <> 1000 AndAlso File.Exists(sMatFilePath) Then
 			File.Delete(sMatFilePath)
 		End If
-		If File.Exists(sUMFilepath) Then
+		If iCANCELBG <> 1000 AndAlso File.Exists(sUMFilepath) Then
 			File.Copy(sUMFilepath, sMatFilePath)
 		End If
 	End Sub
@@ -176,10 +176,10 @@ Public Class FunWriteMatfiles
 			End If
 		End If
 		swMatFile.Close()
-		If File.Exists(sMatFilePath) Then
+		If iCANCELBG <> 1000 AndAlso File.Exists(sMatFilePath) Then
 			File.Delete(sMatFilePath)
 		End If
-		If File.Exists(sUMFilepath) Then
+		If iCANCELBG <> 1000 AndAlso File.Exists(sUMFilepath) Then
 			File.Copy(sUMFilepath, sMatFilePath)
 		End If
 	End Sub
