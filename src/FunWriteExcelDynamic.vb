@@ -1193,9 +1193,18 @@ Public Class FunWriteExcelDynamic
 
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
-        Dim xlWorkBook As Workbook = xlApp.Workbooks.Open(ExcelOutStressFilename)
+        Dim xlWorkBook As Workbook = Nothing
+        Try
+            xlWorkBook = xlApp.Workbooks.Open(ExcelOutStressFilename)
 
-        xlSheet = xlWorkBook.Worksheets(ExcelStressSheetname)
+            xlSheet = xlWorkBook.Worksheets(ExcelStressSheetname)
+        Catch
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            xlApp.Quit()
+            FinalReleaseComObject(xlApp)
+            WaitAnyEvents2(1).Set()
+            Exit Sub
+        End Try
         xlSheet.Activate()
 
         For point_num As Integer = 0 To Noofpoints - 1
@@ -1331,9 +1340,18 @@ Public Class FunWriteExcelDynamic
 
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
-        Dim xlWorkBook As Workbook = xlApp.Workbooks.Open(ExcelOutStrainFilename)
+        Dim xlWorkBook As Workbook = Nothing
+        Try
+            xlWorkBook = xlApp.Workbooks.Open(ExcelOutStrainFilename)
 
-        xlSheet = xlWorkBook.Worksheets(ExcelStrainSheetname)
+            xlSheet = xlWorkBook.Worksheets(ExcelStrainSheetname)
+        Catch
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            xlApp.Quit()
+            FinalReleaseComObject(xlApp)
+            WaitAnyEvents2(2).Set()
+            Exit Sub
+        End Try
         xlSheet.Activate()
 
         For point_num As Integer = 0 To Noofpoints - 1
@@ -1470,9 +1488,18 @@ Public Class FunWriteExcelDynamic
 
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
-        Dim xlWorkBook As Workbook = xlApp.Workbooks.Open(ExcelOutDispFilename)
+        Dim xlWorkBook As Workbook = Nothing
+        Try
+            xlWorkBook = xlApp.Workbooks.Open(ExcelOutDispFilename)
 
-        xlSheet = xlWorkBook.Worksheets(ExcelDispSheetname)
+            xlSheet = xlWorkBook.Worksheets(ExcelDispSheetname)
+        Catch
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            xlApp.Quit()
+            FinalReleaseComObject(xlApp)
+            WaitAnyEvents2(3).Set()
+            Exit Sub
+        End Try
         xlSheet.Activate()
         iadd = 0
 
