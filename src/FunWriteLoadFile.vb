@@ -999,6 +999,7 @@ Public Class FunWriteLoadFile
                     readtxt = readtextLine.ReadLine()
                     ReadLoadFile(txtTextLine, readtxt)
                 Loop
+                readtextLine.Close()
             End If
 
             ' With the example above, dxcorddis = 2 × 0.1349 + 1.2 = 1.4698 m. That gives 3.2 ×
@@ -1031,6 +1032,7 @@ Public Class FunWriteLoadFile
                     readtxt = readtextLine.ReadLine()
                     ReadLoadFile(txtTextLine, readtxt)
                 Loop
+                readtextLine.Close()
             End If
 
 
@@ -1064,6 +1066,7 @@ Public Class FunWriteLoadFile
                     readtxt = readtextLine.ReadLine()
                     ReadLoadFile(txtTextLine, readtxt)
                 Loop
+                readtextLine.Close()
             End If
 
             dycorddis = (_dYDir) + _dS1
@@ -1836,6 +1839,7 @@ Public Class FunWriteLoadFile
                     End If
                 End If
             Loop
+            objReader.Close()
         End If
 
         Return line
@@ -1861,6 +1865,7 @@ Public Class FunWriteLoadFile
                     Exit Do
                 End If
             Loop
+            objReader.Close()
         End If
 
         Return textTitle
@@ -1891,6 +1896,7 @@ Public Class FunWriteLoadFile
                     Exit Do
                 End If
             Loop
+            objReader.Close()
         End If
 
         divcheck = text
@@ -1919,6 +1925,7 @@ Public Class FunWriteLoadFile
                     Exit Do
                 End If
             Loop
+            objReader.Close()
         End If
         Return myString
 
