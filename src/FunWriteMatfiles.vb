@@ -21,6 +21,7 @@ Public Class FunWriteMatfiles
 		sUMFilepath = sPRORUNINPUTFOLDER + "\" + sPRONAME + "_UserMat" + CStr(MatNo) + ".3DUM"
 		sMatFilePath = sPROJECTFOLDER + "\UserMat" & MatNo & ".3DUM"
 		swMatFile = New StreamWriter(sUMFilepath)
+		Using swMatFile
 		' iCANCELBG = 1000 means the user cancelled, so iCANCELLOADMAT is set to 1. The writer is
 		' already open here, so a cancel before the header still leaves an empty file, but that
 		' file is not copied.
@@ -56,6 +57,7 @@ Public Class FunWriteMatfiles
 			End With
 		End If
 		swMatFile.Close()
+		End Using
 		' File.Copy without overwrite throws if the target exists, so the old project copy is
 		' deleted first.
 		If iCANCELBG <> 1000 AndAlso File.Exists(sMatFilePath) Then
@@ -73,6 +75,7 @@ Public Class FunWriteMatfiles
 		Dim sMatFilePath As String
 		sUMFilepath = sPRORUNINPUTFOLDER + "\" + sPRONAME + "_UserMat" + CStr(MatNo) + ".3DUM"
 		swMatFile = New StreamWriter(sUMFilepath)
+		Using swMatFile
 		sMatFilePath = sPROJECTFOLDER + "\UserMat" & MatNo & ".3DUM"
 		Dim sMatLine As String = ""
 		If iCANCELBG = 1000 Then
@@ -102,6 +105,7 @@ Public Class FunWriteMatfiles
 			End With
 		End If
 		swMatFile.Close()
+		End Using
 		If iCANCELBG <> 1000 AndAlso File.Exists(sMatFilePath) Then
 			File.Delete(sMatFilePath)
 		End If
@@ -127,6 +131,7 @@ Public Class FunWriteMatfiles
 		sUMFilepath = sPRORUNINPUTFOLDER + "\" + sPRONAME + "_UserMat" + CStr(MatNo) + ".3DUM"
 		sMatFilePath = sPROJECTFOLDER + "\UserMat" & MatNo & ".3DUM"
 		swMatFile = New StreamWriter(sUMFilepath)
+		Using swMatFile
 		Dim sPoiss As String = ""
 		Dim sEstar As String = ""
 		Dim sDampratio As String = ""
@@ -176,6 +181,7 @@ Public Class FunWriteMatfiles
 			End If
 		End If
 		swMatFile.Close()
+		End Using
 		If iCANCELBG <> 1000 AndAlso File.Exists(sMatFilePath) Then
 			File.Delete(sMatFilePath)
 		End If
@@ -198,6 +204,7 @@ ByVal iTLUnit As Integer, ByVal iTFUnit As Integer)
 		sUMFilepath = sPRORUNINPUTFOLDER + "\" + sPRONAME + "_UserMat" + CStr(MatNo) + ".3DUM"
 
 		swMatFile = New StreamWriter(sUMFilepath)
+		Using swMatFile
 		Dim dF As Double = 0.0
 		Dim dEstar As Double = 0.0
 		Dim sEstar As String = ""
@@ -241,6 +248,7 @@ ByVal iTLUnit As Integer, ByVal iTFUnit As Integer)
 			Next ii
 		End With
 		swMatFile.Close()
+		End Using
 	End Sub
 
 	''' <summary>
