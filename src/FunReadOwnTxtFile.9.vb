@@ -51,6 +51,7 @@ Partial Public Class FunReadOwnTxtFile
         ' The parent node is marked complete only once all iNLAYERS layer nodes show image 1. This
         ' requires the tree to hold at least iNLAYERS layer nodes.
         If Count = GlobVar_frm09.iNLAYERS Then
+            frm01NEW.tvInput.Nodes(0).Nodes(3).SelectedImageIndex = 1
             frm01NEW.tvInput.Nodes(0).Nodes(3).ImageIndex = 1
         End If
         frm01NEW.tvInput.SelectedNode = Nothing
