@@ -97,6 +97,14 @@ Partial Public Class frm01_2SaveAsProject
         Dim oldprofilename As String = GlobVar_frm01_1.sPRONAME
         Dim oldproname As Integer = GlobVar_frm01_1.sPRONAME.Length
 #End Region
+        ' MsgBox returns 1 for OK and 2 for Cancel. DefaultButton2 makes Cancel the Enter choice,
+        ' so replacing needs a deliberate click. On Cancel the dialog stays open for another
+        ' folder, before the globals and tree text below change.
+        If System.IO.Directory.Exists(s_profolder & "\" & s_proname) Then
+            msgreult = MsgBox("directory " & s_profolder & "\" & s_proname & " already exists." & vbCrLf & "Click OK To replace all files in folder ,Cancel to select different location", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2, _
+                   "3D-Move Analysis Warning")
+            If msgreult = 2 Then Exit Sub
+        End If
 
         Dim PNode1 As TreeNode = frm01NEW.tvProject.Nodes.Item(0)
         ' The path shown is folder\name\name.3dwp, the same as sPROOWNFILENAMEPATH built below.
@@ -135,12 +143,7 @@ Partial Public Class frm01_2SaveAsProject
 
 #Region "Project Folder Check"
         Dim bdelete As Boolean = True
-        ' MsgBox returns 1 for OK and 2 for Cancel. DefaultButton2 makes Cancel the Enter choice,
-        ' so replacing needs a deliberate click. On Cancel the dialog stays open for another
-        ' folder, but the globals and tree text set above already carry the new name.
         If System.IO.Directory.Exists(GlobVar_frm01_1.sPRORUNFOLDER) Then
-            msgreult = MsgBox("directory " & s_prorunfolder & " already exists." & vbCrLf & "Click OK To replace all files in folder ,Cancel to select different location", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2, _
-                   "3D-Move Analysis Warning")
             If msgreult = 1 Then
 
                 ' The project file stream is released before the folder is cleared and the file is
@@ -342,13 +345,14 @@ DeleteFolder:
     End Sub
 
     ''' <summary>
-    ''' Clearing the box neither clears s_proname nor disables OK, so s_proname keeps the last
-    ''' non-empty text.
+    ''' Clearing the box disables OK; s_proname keeps the last non-empty text.
     ''' </summary>
     Private Sub txtProName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtProName.TextChanged
         If txtProName.Text <> "" Then
             s_proname = txtProName.Text
             btnOK.Enabled = True
+        Else
+            btnOK.Enabled = False
         End If
     End Sub
 
