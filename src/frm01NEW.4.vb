@@ -20,6 +20,7 @@ Partial Public Class frm01NEW
         Dim c As Integer
         ' A cancel request takes priority over the check result. Setting all seven stage flags to
         ' 1 makes the sum test below reach 7 and restore the idle state.
+        If e.Error IsNot Nothing Then Globvar_frm01.iCANCELBG = 1000
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELCHECK = 1
             Globvar_frm01.iCANCELLOADMAT = 1
