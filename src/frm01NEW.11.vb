@@ -22,6 +22,7 @@ Partial Public Class frm01NEW
         ' When cancelling, a stage that has already finished (marker = 1) gets its cancel flag set
         ' here. Stages that are still running set their own flag, as bgw3DMovetxtFile_DoWork does.
         ' The cleanup below needs all seven flags.
+        If e.Error IsNot Nothing Then iCANCELBG = 1000
         If iCANCELBG = 1000 Then
             iCANCELWRITEXLINPUT = 1
             iCANCELCHECK = 1
