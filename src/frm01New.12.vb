@@ -13,6 +13,7 @@ Partial Public Class frm01NEW
 
         ' The results branch below needs this sum to equal exactly 400.
         i_totalprogress = i_checkprogress + i_3dmovewinprogress + i_ExcelInputprogress + i_ExcelOutprogress
+        If e.Error IsNot Nothing Then Globvar_frm01.iCANCELBG = 1000
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELWRITE3DTXT = 1
             Globvar_frm01.iCANCELCHECK = 1
