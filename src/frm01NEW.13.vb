@@ -16,6 +16,7 @@ Partial Public Class frm01NEW
         i_totalprogress = i_checkprogress + i_3dmovewinprogress + i_ExcelInputprogress + i_ExcelOutprogress
         ' On cancel, a stage's cancel flag is raised here only if its i_a entry is 1. The reset
         ' block below needs all seven flags to sum to 7.
+        If e.Error IsNot Nothing Then Globvar_frm01.iCANCELBG = 1000
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELRUN3DMOVE = 1
             Globvar_frm01.iCANCELCHECK = 1
