@@ -8,6 +8,7 @@ Partial Public Class frm01NEW
         ' This is the sum of the four stage counters. The success branch needs exactly 400.
         i_totalprogress = i_checkprogress + i_3dmovewinprogress + i_ExcelInputprogress + i_ExcelOutprogress
         ' A value of 1000 in iCANCELBG marks a cancel request.
+        If e.Error IsNot Nothing Then Globvar_frm01.iCANCELBG = 1000
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELOUTPUT = 1
             Globvar_frm01.iCANCELCHECK = 1
