@@ -14,6 +14,7 @@ Partial Public Class frm01NEW
         i_totalprogress = i_checkprogress + i_3dmovewinprogress + i_ExcelInputprogress + i_ExcelOutprogress
         ' The value 1000 in iCANCELBG marks a cancel request. Output and check are always flagged
         ' as cancelled, and the other stages only if i_a shows they had finished.
+        If e.Error IsNot Nothing Then Globvar_frm01.iCANCELBG = 1000
         If Globvar_frm01.iCANCELBG = 1000 Then
             Globvar_frm01.iCANCELOUTPUT = 1
 
