@@ -57,6 +57,17 @@ Public Class MainTests
                    Assert.Equal("Road1", F.frm01NEW.dgProInfo(1, 0).Value)
                    Assert.True(F.frm01NEW.tvProject.Visible)
                    Assert.True(F.frm01NEW.Enabled)
+                   ' Cancel in the prompt for an existing folder leaves the open project as it was.
+                   F.frm01NEW.mnuNew.PerformClick()
+                   Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(run), "Road9"))
+                   F.frm01_1NewProject.txtProName.Text = "Road9"
+                   F.frm01_1NewProject.txtProFolder.Text = Path.GetDirectoryName(run)
+                   Assert.Equal({"3D-Move Analysis Warning"}, Ui.BoxesShownBy(Sub() F.frm01_1NewProject.btnOK.PerformClick()))
+                   F.frm01_1NewProject.txtProName.Text = ""
+                   Assert.False(F.frm01_1NewProject.btnOK.Enabled)
+                   F.frm01_1NewProject.btnCancel.PerformClick()
+                   Assert.Equal("Road1", F.frm01NEW.dgProInfo(1, 0).Value)
+                   Assert.True(File.Exists(Path.Combine(run, "Road1.3dwp")))
                End Sub)
     End Sub
 
