@@ -758,7 +758,7 @@ GoEndProc:
         fdlg.Title = "Open Loading File "
         fdlg.InitialDirectory = Str
 
-        fdlg.Filter = "Text files (*.txt)|*.*|All files (*.*)|*.*"
+        fdlg.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
         fdlg.FilterIndex = 2
         fdlg.RestoreDirectory = True
 
