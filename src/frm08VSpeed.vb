@@ -1690,7 +1690,7 @@ Public Class frm08VSpeed
         ' The result is shown only while the roughness box holds a positive number. Otherwise the
         ' text colour, the DLC box and OK keep their earlier state.
         If IsNumeric(Me.txtRoadRough.Text) Then
-            If CInt(Me.txtRoadRough.Text) > 0 Then
+            If System.Math.Round(CDbl(Me.txtRoadRough.Text)) > 0 Then
                 If Me.d_dlcr > 0.0 Then
                     Me.txtDLCEq.Text = FormatNumber(d_dlcr, 3)
                     Me.txtRoadRough.ForeColor = Color.Black
@@ -1900,7 +1900,7 @@ Public Class frm08VSpeed
         End If
 
         If IsNumeric(Me.txtRoadRough.Text) Then
-            If CInt(Me.txtRoadRough.Text) > 0 Then
+            If System.Math.Round(CDbl(Me.txtRoadRough.Text)) > 0 Then
                 If Me.d_dlcr > 0.0 Then
                     Me.txtDLCEq.Text = FormatNumber(d_dlcr, 3)
                     Me.txtRoadRough.ForeColor = Color.Black
