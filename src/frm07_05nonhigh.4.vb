@@ -317,10 +317,10 @@ Partial Public Class frm07_05nonhigh
                         d_FrontALoad = ((d_FrontTELoad * i_NoofFTire) + (d_RearTELoad * i_NoofRTire) + d_PayLoad) * d_FrontALoadP / 100
                         d_RearALoad = ((d_FrontTELoad * i_NoofFTire) + (d_RearTELoad * i_NoofRTire) + d_PayLoad) * d_RearALoadP / 100
 
-                        ' FormatNumber adds group separators. Stripping the commas leaves "6120.0"
+                        ' With grouping turned off, FormatNumber gives "6120.0"
                         ' rather than "6,120.0" in the box.
-                        txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-                        txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+                        txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+                        txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
 
                         btnNext.Enabled = True
 
@@ -354,8 +354,8 @@ Partial Public Class frm07_05nonhigh
                             d_RearALoad = d_FrontTELoad * i_NoofFTire + d_PayLoad + _
                             d_RearTELoad * i_NoofRTire - d_FrontALoad
 
-                            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1).Replace(",", "")
-                            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1).Replace(",", "")
+                            txtFrontAxleLoad.Text = FormatNumber(d_FrontALoad, 1, , , TriState.False)
+                            txtRearAxleLoad.Text = FormatNumber(d_RearALoad, 1, , , TriState.False)
 
                             btnNext.Enabled = True
 
