@@ -334,7 +334,7 @@ Partial Public Class frm07_05nonhigh
 
                     'Recalibrating the code for lead 4 case, number differen
                     If i_listProductID = 10 Then
-                        If (a + b + c + g + h) = 5 Then
+                        If (a + b + c + g + h) = 5 And d_L1 <> 0 Then
 
                             d_FrontTELoad = CDbl(txtFrontTireELoad.Text)
                             d_RearTELoad = CDbl(txtRearTireELoad.Text)
