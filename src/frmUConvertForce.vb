@@ -32,7 +32,7 @@ Public Class frmUConvertForce
         dgUNITFORCE(3, 0).Value = "224.809"
         dgUNITFORCE(4, 0).Value = "101.972"
 
-        dgUNITFORCE(1, 1).Value = "9.801"
+        dgUNITFORCE(1, 1).Value = "9.807"
         dgUNITFORCE(2, 1).Value = "1.000"
         dgUNITFORCE(3, 1).Value = "2204.623"
         dgUNITFORCE(4, 1).Value = "1000.000"
