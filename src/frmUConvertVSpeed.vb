@@ -24,7 +24,7 @@ Public Class frmUConvertVSpeed
         Me.dgUNITSPEED.Item(1, 0).Value = "1.000"
         Me.dgUNITSPEED.Item(2, 0).Value = "0.621"
         Me.dgUNITSPEED.Item(3, 0).Value = "0.278"
-        Me.dgUNITSPEED.Item(1, 1).Value = "1.610"
+        Me.dgUNITSPEED.Item(1, 1).Value = "1.609"
         Me.dgUNITSPEED.Item(2, 1).Value = "1.000"
         Me.dgUNITSPEED.Item(3, 1).Value = "0.447"
         Me.dgUNITSPEED.Item(1, 2).Value = "3.600"
