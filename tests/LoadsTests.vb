@@ -87,6 +87,11 @@ Public Class LoadsTests
                    OpenNode("tvncAxleConfigContPressure")
                    Assert.Contains("3", MyProject.Forms.frm05PreLoadCase.lblSelLoadCase.Text)
                    MyProject.Forms.frm05PreLoadCase.btnCancel.PerformClick()
+                   Assert.True(MyProject.Forms.frm01NEW.tvProInfo.Enabled)
+                   Dim center = GlobVar_frm04.dLOADINGAREACENTER
+                   OpenNode("tvncAxleConfigContPressure")
+                   MyProject.Forms.frm05PreLoadCase.btnOK.PerformClick()
+                   Assert.Equal(center, GlobVar_frm04.dLOADINGAREACENTER)
                End Sub)
     End Sub
 
