@@ -227,6 +227,10 @@ Public Class LoadsTests
                    Assert.Equal(1, f5.lbProductID.SelectedIndex)
                    Assert.Equal("1000", f5.txtPayLoad.Text)
                    f5.btnCancel.PerformClick()
+                   OpenNode("tvncAxleConfigContPressure")
+                   MyProject.Forms.frm07_05nonhigh.btnNext.PerformClick()
+                   Assert.True(MyProject.Forms.frm07_06.chbRollFric.Checked)
+                   MyProject.Forms.frm07_06.btnCancel.PerformClick()
                End Sub)
     End Sub
 
