@@ -231,6 +231,13 @@ Public Class LoadsTests
                    MyProject.Forms.frm07_05nonhigh.btnNext.PerformClick()
                    Assert.True(MyProject.Forms.frm07_06.chbRollFric.Checked)
                    MyProject.Forms.frm07_06.btnCancel.PerformClick()
+                   OpenNode("tvncAxleConfigContPressure")
+                   f5 = MyProject.Forms.frm07_05nonhigh
+                   f5.lbTypeVehicle.SelectedIndex = 1 : f5.lbManufact.SelectedIndex = 0 : f5.lbProductID.SelectedIndex = 0
+                   f5.txtLoadCenter.Text = "0.6" : f5.txtPayLoad.Text = "1"
+                   f5.txtL1.Text = "0"
+                   Assert.False(f5.btnNext.Enabled)
+                   f5.btnCancel.PerformClick()
                End Sub)
     End Sub
 
