@@ -433,6 +433,9 @@ End Sub
             If CDbl(txtL1.Text) = 0.0 And CDbl(txtL2.Text) > 0.0 Then
                 txtL2.ForeColor = Color.Red
                 a(1) = 0
+            ElseIf CDbl(txtL2.Text) >= 0.0 Then
+                txtL2.ForeColor = Color.Black
+                a(2) = 1
             End If
         End If
 
