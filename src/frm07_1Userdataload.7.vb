@@ -35,9 +35,12 @@ Partial Public Class frm07_1Userdataload
                 ' type 1, configuration 10, pressure 0 and type 11, configuration 0, pressure 0
                 ' both give 1100. An index of -1 in the first position gives a negative key such
                 ' as -100, which matches no case. An index of -1 in the second or third position
-                ' gives text such as "4-10", which CInt cannot convert, so it throws
-                ' InvalidCastException.
-                selectedload = CInt(CStr(tireindex) & CStr(tireconfig) & CStr(tirepressureindex))
+                ' gives the key -1, which matches no case either.
+                If tireconfig < 0 Or tirepressureindex < 0 Then
+                    selectedload = -1
+                Else
+                    selectedload = CInt(CStr(tireindex) & CStr(tireconfig) & CStr(tirepressureindex))
+                End If
                 ' Every speed change discards the earlier load choice, the custom load state and
                 ' the friction options, so none of them carries over to the new list. The list
                 ' stays disabled until it has been rebuilt.
