@@ -8,7 +8,9 @@ Partial Public Class frm07_4UserLoadVech
 
 #Region "Contact Area Calculation"
     Private Sub txtEllipseCalL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEllipseCalL.TextChanged
-        d_tireload = txtTireLoad1.Text
+        If IsNumeric(txtTireLoad1.Text) Then
+            d_tireload = txtTireLoad1.Text
+        End If
         ' Pressure must be numeric and above zero. Otherwise the active shape's dimensions are set
         ' to zero and shown in red, so no size is computed from a bad pressure.
         If (Not IsNumeric(txtTirePressure.Text) OrElse (IsNumeric(txtTirePressure.Text) And txtTirePressure.Text <= 0)) Then
