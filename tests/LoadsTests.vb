@@ -135,6 +135,8 @@ Public Class LoadsTests
                    ChooseCase(Function(f) f.rbUserLoadCaseData)
                    Dim f1 = MyProject.Forms.frm07_1Userdataload
                    f1.lbTireType.SelectedIndex = 1
+                   f1.lbTireConfig.SelectedIndex = 0 : f1.lbTirePressure.SelectedIndex = 0
+                   f1.lbTireConfig.SelectedIndex = -1 : f1.lbTirePressure.SelectedIndex = 1 : f1.lbSpeed.SelectedIndex = 0
                    f1.lbTireConfig.SelectedIndex = 0
                    f1.lbTirePressure.SelectedItem = f1.lbTirePressure.Items.Cast(Of String).First(Function(s) s.Contains("690"))
                    f1.lbSpeed.SelectedIndex = 0
@@ -142,8 +144,10 @@ Public Class LoadsTests
                    f1.btnNext.PerformClick()
                    Dim f2 = MyProject.Forms.frm07_2Userdataload
                    Assert.True(f2.Visible)
+                   f2.txtL1.Text = "1" : f2.txtL2.Text = "1"
                    f2.txtL1.Text = "0" : f2.txtL2.Text = "0" : f2.txtS1.Text = "0"
                    f2.btnOK.PerformClick()
+                   Assert.False(f2.Visible)
                    Assert.EndsWith("2S_P08L08S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH1)
                    FunWriteLoadFile.GenerateUserDataLoad_LoadFile()
                    Assert.Equal(36, TotalLoad(LoadFile()), 0)
@@ -160,6 +164,16 @@ Public Class LoadsTests
                    Assert.EndsWith("2S_P08L08S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH2)
                    FunWriteLoadFile.GenerateUserDataLoad_LoadFile()
                    Assert.Equal(33, TotalLoad(LoadFile()), 0)
+
+                   OpenNode("tvncAxleConfigContPressure")
+                   f1 = MyProject.Forms.frm07_1Userdataload
+                   f1.chbInterLoad.Checked = True
+                   f1.txtInterLoad.Text = "46"
+                   f1.btnNext.PerformClick()
+                   f2 = MyProject.Forms.frm07_2Userdataload
+                   f2.txtL1.Text = "0" : f2.txtL2.Text = "0" : f2.txtS1.Text = "0"
+                   f2.btnOK.PerformClick()
+                   Assert.EndsWith("2S_P08L12S1_US.txt", GlobVar_frm07_1.sINTERFILENAMEPATH2)
                End Sub)
     End Sub
 
