@@ -8,7 +8,9 @@ Partial Public Class frm13ResPointsDynamic
     ''' OK is enabled only when both the array count and the cell count are complete.
     ''' </summary>
     Private Sub frm13ResPointsDynamic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
-        If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
+        If i_noofarray = 0 And i_noofcell = 0 Then
+            btnOK.Enabled = False
+        ElseIf i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
             btnOK.Enabled = True
         ElseIf i_okenabled <> i_noofarray And totalcountblackcell <> i_noofcell Then
             btnOK.Enabled = False
