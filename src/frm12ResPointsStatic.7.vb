@@ -341,7 +341,7 @@ Partial Public Class frm12ResPointsStatic
         Next
 
         If Globvar_frm01.iANALYSIS = 0 Then
-            If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
+            If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell And (i_noofarray > 0 Or i_noofcell > 0) Then
                 btnOK.Enabled = True
             ElseIf Not (i_okenabled = i_noofarray) And Not (totalcountblackcell = i_noofcell) Then
                 btnOK.Enabled = False
@@ -351,6 +351,8 @@ Partial Public Class frm12ResPointsStatic
             ElseIf i_okenabled = i_noofarray And Not (totalcountblackcell = i_noofcell) Then
                 btnOK.Enabled = False
                 tcResponseStatic.TabPages(1).Select()
+            ElseIf i_noofarray = 0 And i_noofcell = 0 Then
+                btnOK.Enabled = False
             End If
         Else
             btnOK.Enabled = False
