@@ -209,6 +209,8 @@ Partial Public Class frm13ResPointsDynamic
                             d_resdydzmax(i_selectedArray) = txtResDynamicDArrayOriginZmax.Text
                             txtResDynamicDArrayOriginZmax.ForeColor = Drawing.Color.Black
                             i_d(i_selectedArray) = 1
+                            txtResDynamicDArrayN.ReadOnly = True
+                            txtResDynamicDArrayN.ReadOnly = False
                         ElseIf CDbl(txtResDynamicDArrayOriginZmax.Text) = CDbl(txtResDynamicDArrayOriginZmin.Text) Then
                             d_resdydzmin(i_selectedArray) = txtResDynamicDArrayOriginZmin.Text
                             txtResDynamicDArrayOriginZmin.ForeColor = Drawing.Color.Black
@@ -527,6 +529,8 @@ Partial Public Class frm13ResPointsDynamic
                         d_resdydzmin(i_selectedArray) = txtResDynamicDArrayOriginZmin.Text
                         txtResDynamicDArrayOriginZmin.ForeColor = Color.Black
                         i_b(i_selectedArray) = 1
+                        txtResDynamicDArrayN.ReadOnly = True
+                        txtResDynamicDArrayN.ReadOnly = False
                     ElseIf CDbl(txtResDynamicDArrayOriginZmax.Text) = CDbl(txtResDynamicDArrayOriginZmin.Text) Then
                         d_resdydzmax(i_selectedArray) = txtResDynamicDArrayOriginZmax.Text
                         txtResDynamicDArrayOriginZmax.ForeColor = Color.Black
