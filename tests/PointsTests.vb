@@ -34,6 +34,11 @@ Public Class PointsTests
         grid(col, row).Value = value
     End Sub
 
+    ''' <summary>A mouse click on a control's own surface (its Click event, as a user's click raises it).</summary>
+    Private Shared Sub ClickOn(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub StaticOkStoresPointsThenGridPointsInOrder()
         Ui.Run(Sub()
@@ -77,6 +82,11 @@ Public Class PointsTests
                    OpenResponsePoints()
                    Dim f = MyProject.Forms.frm13ResPointsDynamic
                    Assert.True(f.Visible)
+                   ' With no points and no arrays, a click on the first page or on the form leaves OK off.
+                   ClickOn(f.TabPage1)
+                   Assert.False(f.btnOK.Enabled)
+                   ClickOn(f)
+                   Assert.False(f.btnOK.Enabled)
                    ' Two rows through Add Rows on the fresh form, one through Add.
                    f.cmsmAddRows.PerformClick()
                    MyProject.Forms.frmAddRows.txtAddRows.Text = "2"
@@ -109,6 +119,10 @@ Public Class PointsTests
                    OpenResponsePoints()
                    Dim f = MyProject.Forms.frm12ResPointsStatic
                    f.cmsmAddRows.PerformClick()
+                   ' OK with the count box empty adds nothing and leaves the dialog open.
+                   Ui.BoxesShownBy(Sub() MyProject.Forms.frmAddRowsSta.btnOK.PerformClick())
+                   Assert.Equal(0, f.dgResStaticIndi.Rows.Count)
+                   Assert.True(MyProject.Forms.frmAddRowsSta.Visible)
                    MyProject.Forms.frmAddRowsSta.txtAddRows.Text = "2"
                    MyProject.Forms.frmAddRowsSta.btnOK.PerformClick()
                    For r = 0 To 1
@@ -121,6 +135,13 @@ Public Class PointsTests
                    f.btnResDArrayAdd.PerformClick()
                    f.txtResStaticDArrayOriginYmin.Text = "1"
                    Assert.False(f.btnOK.Enabled)
+                   ' Y 1 to 5 at a single Z locks N at 0; lowering Zmin makes Z a range and frees N.
+                   f.txtResStaticDArrayOriginYmax.Text = "5"
+                   f.txtResStaticDArrayOriginZmin.Text = "2"
+                   f.txtResStaticDArrayOriginZmax.Text = "2"
+                   Assert.True(f.txtResStaticDArrayGeoN.ReadOnly)
+                   f.txtResStaticDArrayOriginZmin.Text = "0"
+                   Assert.False(f.txtResStaticDArrayGeoN.ReadOnly)
                    f.btnResDArrayDelete.PerformClick()
                    Assert.Equal(0, f.lsbResStaArrayList.Items.Count)
                    Assert.Equal("", f.txtResStaticDArrayOriginYmin.Text)
