@@ -51,8 +51,8 @@ Partial Public Class frm10AspMat
                 Next
             ElseIf i_dtevdnotemp - cr + 2 < 0 Then
                 For i = 1 To cr - i_dtevdnotemp - 2 Step 1
-                    dgVMatDTEStar.Rows.RemoveAt(cr - i - 1)
-                    dgVMatDTPhaseDamp.Rows.RemoveAt(cr - i - 1)
+                    dgVMatDTEStar.Rows.RemoveAt(cr - i)
+                    dgVMatDTPhaseDamp.Rows.RemoveAt(cr - i)
                 Next
             End If
 
