@@ -62,7 +62,7 @@ Partial Public Class frm10AspMat
                 End If
             ElseIf e.ColumnIndex > 0 And e.RowIndex = 1 Then
                 'Frequencies Edit
-                astr1 = dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Value
+                astr1 = Convert.ToString(dgVMatDTEStar.Item(e.ColumnIndex, e.RowIndex).Value)
                 ' This keeps only digits, the characters . + - , and the double quote, and e or E. It strips
                 ' the " Hz" suffix added below, so a cell that is already formatted can be parsed
                 ' again when it is edited or re-fired.
