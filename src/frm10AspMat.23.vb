@@ -330,9 +330,9 @@ Partial Public Class frm10AspMat
         myPane.YAxis.MinorTic.IsAllTics = False
 
 
-        myPane.XAxis.Scale.FontSpec.Size = 16
-        myPane.XAxis.Scale.FontSpec.Family = "Times New Roman"
-        myPane.XAxis.Scale.FontSpec.IsBold = False
+        myPane.YAxis.Scale.FontSpec.Size = 16
+        myPane.YAxis.Scale.FontSpec.Family = "Times New Roman"
+        myPane.YAxis.Scale.FontSpec.IsBold = False
 
         If myPane.CurveList.Count > 0 Then
             For i As Integer = 0 To myPane.CurveList.Count - 1
