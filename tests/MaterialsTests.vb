@@ -139,6 +139,14 @@ Public Class MaterialsTests
                    a.rbVMatDTPhaseDamp.Checked = True
                    Assert.Equal("4", a.cbbVMatDTEvDNoFreq.SelectedItem)
                    Assert.Equal("3", a.cbbVMatDTEvDNoTemp.SelectedItem)
+                   ' Fewer temperatures remove the last rows and keep the first ones.
+                   a.cbbVMatDTEvDNoTemp.SelectedItem = "4"
+                   For r = 2 To 5
+                       a.dgVMatDTEStar.Item(0, r).Value = CStr(10 * r)
+                   Next
+                   a.cbbVMatDTEvDNoTemp.SelectedItem = "3"
+                   Assert.Equal(5, a.dgVMatDTEStar.RowCount)
+                   Assert.StartsWith("40", CStr(a.dgVMatDTEStar.Item(0, 4).Value))
                    ' A negative frequency stays as typed and is marked invalid.
                    a.dgVMatDTEStar.Item(1, 1).Value = "-5"
                    Assert.Equal("-5", a.dgVMatDTEStar.Item(1, 1).Value)
