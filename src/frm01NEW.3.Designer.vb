@@ -1,4 +1,0 @@
-Partial Class frm01NEW
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Public Class frm12ResPointsStatic
-    Inherits System.Windows.Forms.Form
-
-End Class
