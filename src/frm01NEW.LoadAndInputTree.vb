@@ -1,7 +1,7 @@
 Partial Public Class frm01NEW
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmNEW_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm01NEW_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         sFONTSFOLDER = System.AppDomain.CurrentDomain.BaseDirectory + "\Resources\Fonts\"
         dgProInfo.ClearSelection()

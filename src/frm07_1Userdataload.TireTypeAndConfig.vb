@@ -129,7 +129,7 @@ Partial Public Class frm07_1Userdataload
     End Sub
 
 
-    Private Sub lbTireConfig_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbTireConfig.SelectedIndexChanged
+    Private Sub lbTireConfig_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbTireConfig.SelectedIndexChanged
         ' Both defaults are always overwritten by the unit test below before they are used.
         Dim s_1150Unit As String = " "
         Dim s_1000Unit As String = " "

@@ -511,7 +511,7 @@ Partial Public Class frm07_4UserLoadVech
         Me.Close()
     End Sub
 
-    Private Sub btnCancel_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Load case 4 keeps iFRM07_3DONE because that case marks it done below.
         If iLCASENO <> 4 Then iFRM07_3DONE = 0
         'call specific forms based on iLCASE

@@ -1,7 +1,7 @@
 Partial Public Class frm07_4UserLoadVech
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm07_4UserLoadVech_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.BringToFront()
         frm07_3UserLoadVech.Close()
