@@ -7,7 +7,7 @@ Imports NPOI.HSSF.Util
 ''' GetGenVar, GetNoofTimePoints and GetRespnseVar before any generateXL* routine. Those supply the
 ''' file names, headers and units, the loop bounds, and the data the routines read.
 ''' </summary>
-Public Class FunWriteXLNOPI_DYOutput
+Public Class FunWriteXLNPOI_DYOutput
     ''' <summary>
     ''' 0 means US units (psi, in) and 1 means SI units (kPa, m). It picks the unit labels in
     ''' GetGenVar and the coordinate headers in each generate routine.
