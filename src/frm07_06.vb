@@ -289,9 +289,6 @@ Public Class frm07_06
             ' otherwise the old size text stays.
             If IsNumeric(txtTireLoad.Text) = True And IsNumeric(txtTirePressure.Text) = True Then
                 If CDbl(txtTireLoad.Text) > 0 And CDbl(txtTirePressure.Text) > 0 Then
-                    d_cirr = Math.Sqrt(d_tireload / (CDbl(Math.PI) * d_tirepressure))
-                    ' This uses d_tireload and d_tirepressure, not the displayed load and
-                    ' pressure, which FormatNumber rounded to whole units.
                     d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
                     ' US values show 1 decimal place, others show 3.
                     If iUNITS = 0 Then
@@ -718,7 +715,6 @@ Public Class frm07_06
         If rbCircle.Checked = True Then
             If IsNumeric(txtTireLoad.Text) = True And IsNumeric(txtTirePressure.Text) = True Then
                 If CDbl(txtTireLoad.Text) > 0 And CDbl(txtTirePressure.Text) > 0 Then
-                    d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
                     d_cirr = Math.Sqrt(d_tireload / (Math.PI * d_tirepressure))
                     If iUNITS = 0 Then
                         txtCircleCalR.Text = FormatNumber(d_cirr, 1)

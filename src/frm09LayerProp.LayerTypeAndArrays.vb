@@ -74,13 +74,13 @@ Partial Public Class frm09LayerProp
                     i_monitor(e.RowIndex)(0) = 1
                     ' Unlike first-entry mode, picking Subgrade in this branch writes no default
                     ' thickness.
-                    Dim s_oldtype As String = CStr(s_layertype(e.RowIndex))
+                    Dim s_oldtype As String = s_layertype(e.RowIndex)
                     s_layertype(e.RowIndex) = dgPavement.Item(1, e.RowIndex).Value
 
                     s_nodname(e.RowIndex) = "Layer" & i_layerno(e.RowIndex) & "- " & s_layertype(e.RowIndex)
                     frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(e.RowIndex).Text = s_nodname(e.RowIndex)
 
-                    If s_oldtype <> CStr(s_layertype(e.RowIndex)) Then
+                    If s_oldtype <> s_layertype(e.RowIndex) Then
                         ' These helpers clear the slot at this row index (0 and String.Empty) and
                         ' leave the array length unchanged.
                         i_LastLayerIndex = IArrayModify(e.RowIndex, i_LastLayerIndex)
