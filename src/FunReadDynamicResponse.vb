@@ -31,13 +31,16 @@ Public Class FunReadDynamicResponse
         ReadText.ExtractLayerPointNo()
         ' ExtractVel, ExtractNStress, ExtractSStrain and ExtractDisp all write s_Time at the same
         ' indexes. The values from ExtractDisp, which runs last, are the ones handed on.
-        ReadText.ExtractAcc()
-        ReadText.ExtractVel()
-        ReadText.ExtractNStress()
-        ReadText.ExtractSStress()
-        ReadText.ExtractNStrain()
-        ReadText.ExtractSStrain()
-        ReadText.ExtractDisp()
+        ' With no time steps the result arrays have no columns, so there is nothing to extract.
+        If ReadText.i_Nooftime > 0 Then
+            ReadText.ExtractAcc()
+            ReadText.ExtractVel()
+            ReadText.ExtractNStress()
+            ReadText.ExtractSStress()
+            ReadText.ExtractNStrain()
+            ReadText.ExtractSStrain()
+            ReadText.ExtractDisp()
+        End If
         ' Arrays are handed over by reference, so this must come after every extractor has filled
         ' them.
         ReadText.SetRespnseVar()
@@ -528,7 +531,7 @@ Public Class FunReadDynamicResponse
 
             ' Once every requested point is filled the sub returns, and further blocks are
             ' ignored. If the file has fewer blocks, the remaining entries stay Nothing.
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(AccFileLineText(j1), 4)
                 s_Ax(Pointno, NoofTime) = TempString(1)
@@ -564,7 +567,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(VelFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
@@ -600,7 +603,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(NStressFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
@@ -636,7 +639,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(SStressFileLineText(j1), 4)
                 s_Txy(Pointno, NoofTime) = TempString(1)
@@ -671,7 +674,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(NStrainFileLineText(j1), 4)
                 s_exx(Pointno, NoofTime) = TempString(1)
@@ -706,7 +709,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(SStrainFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
@@ -743,7 +746,7 @@ Public Class FunReadDynamicResponse
         For j1 As Integer = 35 To Nooflines - 1
 
 
-            If Pointno <= i_Noofpoints - 1 AndAlso i_Nooftime > 0 Then
+            If Pointno <= i_Noofpoints - 1 Then
                 NoofTime = NoofTime + 1
                 TempString = ExtractNumbers(DispFileLineText(j1), 4)
                 s_Time(NoofTime) = TempString(0)
