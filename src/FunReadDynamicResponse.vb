@@ -18,7 +18,6 @@ Public Class FunReadDynamicResponse
         ReadText.SetNoofPoints(iNoofPoints)
         ReadText.ReadDynamicAccOutFile()
         ReadText.ReadDynamicVelOutFile()
-        ReadText.ReadDynamicVelOutFile()
         ReadText.ReadDynamicNStressOutFile()
         ReadText.ReadDynamicSStressOutFile()
         ReadText.ReadDynamicNStrainOutFile()
