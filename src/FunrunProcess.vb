@@ -58,10 +58,9 @@ Public Class FunrunProcess
         ' The engine receives the input file path as one line on its standard input.
         sinrun3dmove.Write(file & System.Environment.NewLine)
 
-        Dim errThread As New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf DrainReader))
-        errThread.Start(Globvar_frm01.p3DMOVERUNPROCESS.StandardError)
+        Dim errText = Globvar_frm01.p3DMOVERUNPROCESS.StandardError.ReadToEndAsync()
         Globvar_frm01.p3DMOVERUNPROCESS.StandardOutput.ReadToEnd()
-        errThread.Join()
+        errText.Wait()
         Globvar_frm01.p3DMOVERUNPROCESS.WaitForExit()
         sinrun3dmove.Close()
 
@@ -104,18 +103,13 @@ Public Class FunrunProcess
         sin.Write(file & System.Environment.NewLine)
 
 
-        Dim errThread As New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf DrainReader))
-        errThread.Start(p.StandardError)
+        Dim errText = p.StandardError.ReadToEndAsync()
         p.StandardOutput.ReadToEnd()
-        errThread.Join()
+        errText.Wait()
         p.WaitForExit()
         sin.Close()
         p.Close()
 
-    End Sub
-
-    Private Shared Sub DrainReader(ByVal reader As Object)
-        CType(reader, StreamReader).ReadToEnd()
     End Sub
 
     Public Shared Sub OpenExcelFile(ByVal xlfile As String, ByVal xlsheet As String)
