@@ -27,6 +27,15 @@ Public Class GlobVar_frm01_1
     Friend Shared iFRM01_1DONE As Integer
 
     ''' <summary>
+    ''' Shows the image file from sIMAGESFOLDER in the picture box and disposes the image it replaces.
+    ''' </summary>
+    Friend Shared Sub SetPictureImage(ByVal pb As System.Windows.Forms.PictureBox, ByVal fileName As String)
+        Dim oldImage As System.Drawing.Image = pb.Image
+        pb.Image = New System.Drawing.Bitmap(sIMAGESFOLDER & fileName)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Clears only the project name and path fields. The application folder paths and sESTARFILE
     ''' are left as they are, so they survive a new project.
     ''' </summary>

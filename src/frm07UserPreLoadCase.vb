@@ -868,12 +868,6 @@ Public Class frm07UserPreLoadCase
         System.Runtime.InteropServices.Marshal.FinalReleaseComObject(rcwCache)
     End Sub
 
-    Private Sub SetPictureImage(ByVal pb As System.Windows.Forms.PictureBox, ByVal fileName As String)
-        Dim oldImage As System.Drawing.Image = pb.Image
-        pb.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & fileName)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
-    End Sub
-
     Private Sub txtRectAspRatio_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtRectAspRatio.MouseUp
 
     End Sub

@@ -482,12 +482,12 @@ i_monitor(21) + i_monitor(22) + i_monitor(23) = 24 Then
             ' valid number. The flag returns to 1 only when the text changes again.
             If iSelectedIndex1 = 0 Then
                 '
-                ReplaceAxleImage(pbDriveAxleConfig, GlobVar_frm01_1.sIMAGESFOLDER + "DD.jpg")
+                SetPictureImage(pbDriveAxleConfig, "DD.jpg")
                 txtS1.Enabled = True
                 i_monitor(22) = 0
                 '
             ElseIf iSelectedIndex1 = 1 Then
-                ReplaceAxleImage(pbDriveAxleConfig, GlobVar_frm01_1.sIMAGESFOLDER + "WD.jpg")
+                SetPictureImage(pbDriveAxleConfig, "WD.jpg")
                 txtS1.Enabled = False
                 ' Clearing the text raises txtS1_TextChanged, which sets i_monitor(22) to 0. The
                 ' next line must come after this one so the unused spacing still counts as
@@ -515,12 +515,12 @@ i_monitor(21) + i_monitor(22) + i_monitor(23) = 24 Then
             Dim iSelectedIndex1 As Integer = combo1.SelectedIndex
             If iSelectedIndex1 = 0 Then
                 '
-                ReplaceAxleImage(pbTrailorAxleConfig, GlobVar_frm01_1.sIMAGESFOLDER + "DT.jpg")
+                SetPictureImage(pbTrailorAxleConfig, "DT.jpg")
                 txtS11.Enabled = True
                 i_monitor(20) = 0
                 '
             ElseIf iSelectedIndex1 = 1 Then
-                ReplaceAxleImage(pbTrailorAxleConfig, GlobVar_frm01_1.sIMAGESFOLDER + "WT.jpg")
+                SetPictureImage(pbTrailorAxleConfig, "WT.jpg")
                 txtS11.Enabled = False
                 ' Clearing the text raises txtS11_TextChanged, which sets i_monitor(20) to 0 for
                 ' the empty entry. The flag must be set to 1 after this line, or Next could never
@@ -549,12 +549,6 @@ i_monitor(21) + i_monitor(22) + i_monitor(23) = 24 Then
     '========================================================================================================
 
     Private Sub dgBrake_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgBrake.CellValidating
-    End Sub
-
-    Private Sub ReplaceAxleImage(ByVal pb As PictureBox, ByVal sPath As String)
-        Dim oldImage As Image = pb.Image
-        pb.Image = New Bitmap(sPath)
-        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub dgBrake_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgBrake.CellContentClick

@@ -1737,9 +1737,7 @@ Public Class frm08VSpeed
 
                         d_dlcr = 0.356 - 0.0595 * v_speed_sqrt - 0.00118 * roughness + 0.0000505 * v_speed_sq + 0.0000753 * roughness * v_speed - 0.000342 * v_speed * roughness_sqrt - 0.00000000181 * roughness_sq * v_speed_sq + 0.00000000736 * roughness_sq * v_speed
 
-                        Dim oldImage As System.Drawing.Image = pbSuspension.Image
-                        pbSuspension.Image = New System.Drawing.Bitmap(GlobVar_frm01_1.sIMAGESFOLDER & "rt340.bmp")
-                        If oldImage IsNot Nothing Then oldImage.Dispose()
+                        SetPictureImage(pbSuspension, "rt340.bmp")
 
                     ElseIf cbbVSuspensionr.SelectedIndex = 1 Then
 
