@@ -108,7 +108,9 @@ Partial Public Class frm12ResPointsStatic
 
         ' A nonzero iANALYSIS keeps OK off whatever the entries hold.
         If Globvar_frm01.iANALYSIS = 0 Then
-            If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell And (i_noofarray > 0 Or i_noofcell > 0) Then
+            If i_noofarray = 0 And i_noofcell = 0 Then
+                btnOK.Enabled = False
+            ElseIf i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
                 btnOK.Enabled = True
             ElseIf Not (i_okenabled = i_noofarray) And Not (totalcountblackcell = i_noofcell) Then
                 btnOK.Enabled = False
@@ -121,8 +123,6 @@ Partial Public Class frm12ResPointsStatic
                 ' Cells fail while arrays pass, so the second tab is selected.
                 btnOK.Enabled = False
                 tcResponseStatic.TabPages(1).Select()
-            ElseIf i_noofarray = 0 And i_noofcell = 0 Then
-                btnOK.Enabled = False
             End If
         Else
             btnOK.Enabled = False
@@ -341,7 +341,9 @@ Partial Public Class frm12ResPointsStatic
         Next
 
         If Globvar_frm01.iANALYSIS = 0 Then
-            If i_okenabled = i_noofarray And totalcountblackcell = i_noofcell And (i_noofarray > 0 Or i_noofcell > 0) Then
+            If i_noofarray = 0 And i_noofcell = 0 Then
+                btnOK.Enabled = False
+            ElseIf i_okenabled = i_noofarray And totalcountblackcell = i_noofcell Then
                 btnOK.Enabled = True
             ElseIf Not (i_okenabled = i_noofarray) And Not (totalcountblackcell = i_noofcell) Then
                 btnOK.Enabled = False
@@ -351,8 +353,6 @@ Partial Public Class frm12ResPointsStatic
             ElseIf i_okenabled = i_noofarray And Not (totalcountblackcell = i_noofcell) Then
                 btnOK.Enabled = False
                 tcResponseStatic.TabPages(1).Select()
-            ElseIf i_noofarray = 0 And i_noofcell = 0 Then
-                btnOK.Enabled = False
             End If
         Else
             btnOK.Enabled = False
