@@ -5,22 +5,13 @@ Public Class frmAddRowsSta
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' CInt throws on empty or non-numeric text and rounds halves to even, so "2.5" adds 2
-        ' rows. Rows.Add throws unless the count is at least 1. The rows are in the grid before
-        ' AddRows runs.
-        Dim intRows As Integer
-        Try
-            intRows = CInt(txtAddRows.Text)
-        Catch ex As InvalidCastException
-            intRows = 0
-        Catch ex As OverflowException
-            intRows = 0
-        End Try
-        If intRows < 1 Then
+        ' Empty, non-numeric, out-of-range or below-one input is refused, as in frmAddRows. CInt
+        ' rounds halves to even, so "2.5" adds 2 rows. The rows are in the grid before AddRows runs.
+        If Not IsNumeric(txtAddRows.Text) OrElse Math.Abs(CDbl(txtAddRows.Text)) > Integer.MaxValue OrElse CInt(txtAddRows.Text) < 1 Then
             MessageBox.Show("Enter a whole number of rows greater than zero.")
             Return
         End If
-        CType(My.Forms.frm12ResPointsStatic.dgResStaticIndi, System.Windows.Forms.DataGridView).Rows.Add(intRows)
+        CType(My.Forms.frm12ResPointsStatic.dgResStaticIndi, System.Windows.Forms.DataGridView).Rows.Add(CInt(txtAddRows.Text))
         My.Forms.frm12ResPointsStatic.AddRows()
         Me.Close()
     End Sub
