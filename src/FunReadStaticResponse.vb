@@ -243,14 +243,13 @@ Public Class FunReadStaticResponse
             costheta1 = Math.Cos(y1)
             costheta2 = Math.Cos(y2)
             costheta3 = Math.Cos(y3)
-            ' Results are written when p <= 0, which covers distinct and repeated real roots.
+            ' p is at most 0 after the clamp above, so results are written for distinct and
+            ' repeated real roots alike.
             ' For Sxx=2, Syy=1, all else 0: I1=3, I2=2, I3=0, p=-1/3, t=0, sum=-1/27, giving P1=2,
             ' P2=0, P3=1, so the three are not sorted.
-            If p <= 0 Then
-                P1(j) = CStr(costheta * costheta1 + I1 / 3)
-                P2(j) = CStr(costheta * costheta2 + I1 / 3)
-                P3(j) = CStr(costheta * costheta3 + I1 / 3)
-            End If
+            P1(j) = CStr(costheta * costheta1 + I1 / 3)
+            P2(j) = CStr(costheta * costheta2 + I1 / 3)
+            P3(j) = CStr(costheta * costheta3 + I1 / 3)
         Next j
     End Sub
 
