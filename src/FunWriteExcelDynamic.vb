@@ -1004,6 +1004,24 @@ Public Class FunWriteExcelDynamic
     End Sub
 
     ''' <summary>
+    ''' Opens the output workbook and its sheet. Where that fails it closes what it opened, quits
+    ''' Excel, sets the writer's wait event and returns False.
+    ''' </summary>
+    Private Function OpenOutputSheet(ByVal xlApp As Microsoft.Office.Interop.Excel.Application, ByVal FileName As String, ByVal SheetName As String, ByVal iEvent As Integer, ByRef xlWorkBook As Workbook, ByRef xlSheet As Worksheet) As Boolean
+        Try
+            xlWorkBook = xlApp.Workbooks.Open(FileName)
+            xlSheet = xlWorkBook.Worksheets(SheetName)
+            Return True
+        Catch
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            xlApp.Quit()
+            FinalReleaseComObject(xlApp)
+            WaitAnyEvents2(iEvent).Set()
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Opens the acceleration/velocity workbook in a hidden Excel instance and writes each point
     ''' onto its own run of 46-row pages. On each page, rows 3 and 4 hold the point heading and
     ''' values, rows 6 and 7 the column headings and units, and data starts at row 8, with at most
@@ -1028,17 +1046,7 @@ Public Class FunWriteExcelDynamic
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
         Dim xlWorkBook As Workbook = Nothing
-        Try
-            xlWorkBook = xlApp.Workbooks.Open(ExcelOutAccVelFilename)
-
-            xlSheet = xlWorkBook.Worksheets(ExcelAccVelSheetname)
-        Catch
-            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
-            xlApp.Quit()
-            FinalReleaseComObject(xlApp)
-            WaitAnyEvents2(0).Set()
-            Exit Sub
-        End Try
+        If Not OpenOutputSheet(xlApp, ExcelOutAccVelFilename, ExcelAccVelSheetname, 0, xlWorkBook, xlSheet) Then Exit Sub
         xlSheet.Activate()
 
         For point_num As Integer = 0 To Noofpoints - 1
@@ -1194,17 +1202,7 @@ Public Class FunWriteExcelDynamic
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
         Dim xlWorkBook As Workbook = Nothing
-        Try
-            xlWorkBook = xlApp.Workbooks.Open(ExcelOutStressFilename)
-
-            xlSheet = xlWorkBook.Worksheets(ExcelStressSheetname)
-        Catch
-            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
-            xlApp.Quit()
-            FinalReleaseComObject(xlApp)
-            WaitAnyEvents2(1).Set()
-            Exit Sub
-        End Try
+        If Not OpenOutputSheet(xlApp, ExcelOutStressFilename, ExcelStressSheetname, 1, xlWorkBook, xlSheet) Then Exit Sub
         xlSheet.Activate()
 
         For point_num As Integer = 0 To Noofpoints - 1
@@ -1341,17 +1339,7 @@ Public Class FunWriteExcelDynamic
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
         Dim xlWorkBook As Workbook = Nothing
-        Try
-            xlWorkBook = xlApp.Workbooks.Open(ExcelOutStrainFilename)
-
-            xlSheet = xlWorkBook.Worksheets(ExcelStrainSheetname)
-        Catch
-            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
-            xlApp.Quit()
-            FinalReleaseComObject(xlApp)
-            WaitAnyEvents2(2).Set()
-            Exit Sub
-        End Try
+        If Not OpenOutputSheet(xlApp, ExcelOutStrainFilename, ExcelStrainSheetname, 2, xlWorkBook, xlSheet) Then Exit Sub
         xlSheet.Activate()
 
         For point_num As Integer = 0 To Noofpoints - 1
@@ -1489,17 +1477,7 @@ Public Class FunWriteExcelDynamic
         xlApp = New Microsoft.Office.Interop.Excel.Application()
         xlApp.Visible = False
         Dim xlWorkBook As Workbook = Nothing
-        Try
-            xlWorkBook = xlApp.Workbooks.Open(ExcelOutDispFilename)
-
-            xlSheet = xlWorkBook.Worksheets(ExcelDispSheetname)
-        Catch
-            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
-            xlApp.Quit()
-            FinalReleaseComObject(xlApp)
-            WaitAnyEvents2(3).Set()
-            Exit Sub
-        End Try
+        If Not OpenOutputSheet(xlApp, ExcelOutDispFilename, ExcelDispSheetname, 3, xlWorkBook, xlSheet) Then Exit Sub
         xlSheet.Activate()
         iadd = 0
 
