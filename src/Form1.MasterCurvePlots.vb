@@ -177,6 +177,9 @@ Partial Public Class Form1
                 .CurveList.RemoveAt(1)
             End If
 
+            ' The shift factor of the fit at the analysis temperature, with the temperatures turned
+            ' into kelvin as the solver (built with unit 0) turned them.
+            dShift = 10 ^ (d_vmatampt_dEa / 10000.0 / 19.14714 * (1 / ((5.0 / 9.0) * (d_vmatampt_anatemp - 32.0) + 273.0) - 1 / ((5.0 / 9.0) * (d_vmatampt_reftemp - 32.0) + 273.0)))
             ReDim MasterCurve(0)
             MasterCurve(0) = New PointPairList()
             For k = 0 To 20
