@@ -744,8 +744,8 @@ Public Class FunWriteXMLStaticOut
         Next
     End Sub
     ''' <summary>
-    ''' Reformats one numeric text value for output. The result always has the form sign, "0.", five
-    ''' characters, then the exponent part. For example "-.12345E-03" becomes "-0.12345E-03", and
+    ''' Reformats one numeric text value for output. The result always has the form sign, "0.", up to
+    ''' five characters, then the exponent part. For example "-.12345E-03" becomes "-0.12345E-03", and
     ''' ".1234567E+02" becomes "0.12345E+02".
     ''' </summary>
     Public Function ScientificNumber(ByVal noofdigits As Integer, ByVal Value As String) As String
@@ -775,11 +775,11 @@ Public Class FunWriteXMLStaticOut
                     [partial] = Value.Substring(a, ll - a)
                 End If
             Next
-            ' The character right after the optional sign is always skipped, and the next five
-            ' characters are taken. Extra digits are truncated, not rounded: "-.123456" gives
-            ' "-0.12345". Value needs at least i + 6 characters, or Substring throws
-            ' ArgumentOutOfRangeException.
-            digita = Value.Substring(i + 1, 5)
+            ' The character right after the optional sign is always skipped, and up to five
+            ' characters before the exponent are taken. Extra digits are truncated, not rounded:
+            ' "-.123456" gives "-0.12345". A shorter value takes what there is: ".1E-03" gives
+            ' "0.1E-03" and a plain "0" gives "0.".
+            digita = Value.Substring(i + 1, Math.Min(5, ll - i - 1 - [partial].Length))
 
             ReDim message(0 To 4)
             message(0) = sign

@@ -246,6 +246,45 @@ Public Class RunTests
         Assert.Equal(0.1, CDbl(DynamicResponseVar.sTime(1)), 9)
     End Sub
 
+    ''' <summary>The static workbook, written in the output step's order from a made engine output with a plain 0 and one-digit values.</summary>
+    <Fact>
+    Public Sub StaticWorkbookTakesAPlainZeroAndOneDigitValues()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RunZero" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim out As New List(Of String)(Enumerable.Repeat("", 23))
+        out.AddRange({"  1", " 0 .1E-03 -.5", " .12345E-03 0 -.2 .3E-04 0 0", "-.1E+02 0 -.3E+01 .4E+01 .5 .6E+01"})
+        File.WriteAllLines(Path.Combine(dir, "Z_Output.txt"), out)
+        Dim rs As New FunReadStaticResponse
+        rs.SetNoofPoints(1)
+        rs.ReDefineVar()
+        rs.SetPointXYZ({5.0}, {0.0}, {0.0})
+        rs.ReadStaticOutFile(Path.Combine(dir, "Z_Output.txt"))
+        rs.ExtractStaticResponse()
+        rs.SetRespnseVar()
+        Dim ws As New FunWriteXMLStaticOut
+        ws.GetNooPoints(1)
+        ws.ReDefineVar()
+        ws.GetGenVar(0, dir, "Z")
+        ws.GetStressResponse(StaticResponseVar.sSxx, StaticResponseVar.sSyy, StaticResponseVar.sSzz, StaticResponseVar.sTxy, StaticResponseVar.sTxz, StaticResponseVar.sTyz)
+        ws.GetStrainResponse(StaticResponseVar.sexx, StaticResponseVar.seyy, StaticResponseVar.sezz, StaticResponseVar.sgxy, StaticResponseVar.sgxz, StaticResponseVar.sgyz)
+        ws.GetDispResponse(StaticResponseVar.sdx, StaticResponseVar.sdy, StaticResponseVar.sdz)
+        ws.GetPoints(StaticResponseVar.x, StaticResponseVar.y, StaticResponseVar.z)
+        ws.GetOtherVar(StaticResponseVar.sPointNo)
+        ws.GenerateNstress()
+        ws.GenerateSstress()
+        ws.GenerateNstrain()
+        ws.GenerateSstrain()
+        ws.GenerateDisp()
+        ws.SaveXlsFile()
+        Dim ss As Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+        Dim sheets = Xml.Linq.XDocument.Load(Path.Combine(dir, "Z_Output.xls")).Descendants(ss + "Worksheet").ToArray()
+        Dim want()() As Double = {New Double() {-10, 0, -3}, New Double() {4, 0.5, 6}, New Double() {0.00012345, 0, -0.2}, New Double() {0.00003, 0, 0}, New Double() {0, 0.0001, -0.5}}
+        For s As Integer = 0 To 4
+            Dim v = sheets(s).Descendants(ss + "Row").ElementAt(4).Descendants(ss + "Data").Select(Function(d) CDbl(d.Value)).ToArray()
+            Assert.Equal(want(s), {v(4), v(5), v(6)})
+        Next
+    End Sub
+
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
     <Fact>
     Public Sub GraphicalModeDrawsTheTimeHistoryAndFormatChartRedraws()
