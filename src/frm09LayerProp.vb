@@ -75,7 +75,7 @@ Partial Public Class frm09LayerProp
                     GlobVar_frm10.iNOOFASPMAT = GlobVar_frm10.iNOOFASPMAT + 1
                     ' The tag is the family letter followed by the layer's 1-based position among
                     ' the layers of its family. The preserving branch reads this tag back by its
-                    ' first character and the character after it.
+                    ' first character and the number after it.
                     s_LastLayerIndex(i - 1) = "A" & GlobVar_frm10.iNOOFASPMAT
                 ElseIf s_layertype(i - 1) = "PCC" Then
                     GlobVar_frm10_1.iNOOFPCCMAT = GlobVar_frm10_1.iNOOFPCCMAT + 1
@@ -1044,12 +1044,12 @@ Partial Public Class frm09LayerProp
 
 
                         If s_LastLayerIndex(i).Substring(0, 1) = "A" Then
-                            ' The character after the tag letter, minus one, selects the slot in
+                            ' The number after the tag letter, minus one, selects the slot in
                             ' the _Copy asphalt arrays. k selects the slot in the new main arrays,
                             ' so the two indices can differ when layers were inserted, removed or
                             ' reordered.
                             Dim n As Integer
-                            n = CInt(s_LastLayerIndex(i).Substring(1, 1)) - 1
+                            n = CInt(s_LastLayerIndex(i).Substring(1)) - 1
 
                             GlobVar_frm10.iFRM10NOOFLOAD(k) = GlobVar_frm10_Copy.iFRM10NOOFLOAD(n)
                             GlobVar_frm10.iFRM10DONE(k) = GlobVar_frm10_Copy.iFRM10DONE(n)
@@ -1242,10 +1242,10 @@ Partial Public Class frm09LayerProp
                             'FRM10_1
 
                         ElseIf s_LastLayerIndex(i).Substring(0, 1) = "P" Then
-                            ' PCC layers restore through the _Copy PCC arrays, using the digit
+                            ' PCC layers restore through the _Copy PCC arrays, using the number
                             ' after "P" in the same way as asphalt.
                             Dim N1 As Integer
-                            N1 = CInt(s_LastLayerIndex(i).Substring(1, 1)) - 1
+                            N1 = CInt(s_LastLayerIndex(i).Substring(1)) - 1
 
                             GlobVar_frm10_1.dPCCE(k) = GlobVar_frm10_1_Copy.dPCCE(N1)
                             GlobVar_frm10_1.dPCCPOISS(k) = GlobVar_frm10_1_Copy.dPCCPOISS(N1)
@@ -1253,9 +1253,9 @@ Partial Public Class frm09LayerProp
                             GlobVar_frm10_1.iFRM10_1DONE(k) = GlobVar_frm10_1_Copy.iFRM10_1DONE(N1)
                         ElseIf s_LastLayerIndex(i).Substring(0, 1) = "U" Then
                             ' Unbound layers restore into slot k of the shared frm11 arrays, from
-                            ' the slot named by the digit after "U".
+                            ' the slot named by the number after "U".
                             Dim N2 As Integer
-                            N2 = CInt(s_LastLayerIndex(i).Substring(1, 1)) - 1
+                            N2 = CInt(s_LastLayerIndex(i).Substring(1)) - 1
                             GlobVar_frm11.sUMATSTTYPE(k) = GlobVar_frm11_Copy.sUMATSTTYPE(N2)
                             GlobVar_frm11.iUMATSTTYPE(k) = GlobVar_frm11_Copy.iUMATSTTYPE(N2)
                             GlobVar_frm11.dUMATCBR(k) = GlobVar_frm11_Copy.dUMATCBR(N2)

@@ -57,6 +57,34 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
+    Public Sub TenUnboundLayersReopenedKeepTheTenthLayersMaterial()
+        Ui.Run(Sub()
+                   Ui.NewProject("Mat")
+                   ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
+                   Forms.frm01NEW.tvInput.SelectedNode = Nothing
+                   Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
+                   Dim f = Forms.frm09LayerProp
+                   For i As Integer = 0 To 9
+                       f.btPAVADD.PerformClick()
+                       f.dgPavement.Item(1, i).Value = If(i < 9, "Base", "Subgrade")
+                       f.dgPavement.Item(3, i).Value = "6"
+                   Next
+                   f.cbtOK.PerformClick()
+                   Assert.Equal(10, iNOOFUMAT)
+                   For i As Integer = 0 To 9
+                       dUMATE(i) = 100 + i
+                       iFRM11NOOFLOAD(i) = 1
+                   Next
+                   ' Reopened and confirmed as it is: the tenth unbound layer keeps its own modulus.
+                   f = Forms.frm09LayerProp
+                   f.Show()
+                   f.cbtOK.PerformClick()
+                   Assert.Equal(109.0, dUMATE(9))
+                   Assert.Equal(100.0, dUMATE(0))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnboundModulusFromCbrAndFromR()
         Ui.Run(Sub()
                    NewStructure()
