@@ -1116,7 +1116,7 @@ Partial Public Class frm09LayerProp
                             GlobVar_frm10.iASPDTSUPERTNOTEMP(k) = GlobVar_frm10_Copy.iASPDTSUPERTNOTEMP(n)
 
 
-                            For o = 0 To GlobVar_frm10_Copy.iASPDTSUPERTNOTEMP(k) - 1
+                            For o = 0 To GlobVar_frm10_Copy.iASPDTSUPERTNOTEMP(n) - 1
                                 GlobVar_frm10.dASPDTSUPERTTEMP(k, o) = GlobVar_frm10_Copy.dASPDTSUPERTTEMP(n, o)
                                 GlobVar_frm10.dASPDTSUPERTG(k, o) = GlobVar_frm10_Copy.dASPDTSUPERTG(n, o)
                                 GlobVar_frm10.dASPDTSUPERTPANGLE(k, o) = GlobVar_frm10_Copy.dASPDTSUPERTPANGLE(n, o)

@@ -85,6 +85,40 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
+    Public Sub DeletingTheTopAsphaltLayerKeepsTheSecondAsphaltsBinderData()
+        Ui.Run(Sub()
+                   Ui.NewProject("Mat")
+                   ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
+                   Forms.frm01NEW.tvInput.SelectedNode = Nothing
+                   Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
+                   Dim f = Forms.frm09LayerProp
+                   Dim types() As String = {"Asphalt", "Asphalt", "Base", "Subgrade"}
+                   For i As Integer = 0 To 3
+                       f.btPAVADD.PerformClick()
+                       f.dgPavement.Item(1, i).Value = types(i)
+                       f.dgPavement.Item(3, i).Value = "6"
+                   Next
+                   f.cbtOK.PerformClick()
+                   Assert.Equal(2, iNOOFASPMAT)
+                   ' The top asphalt has a 3-temperature Superpave binder test, the second a 5-temperature one.
+                   iASPDTSUPERTNOTEMP(0) = 3
+                   iASPDTSUPERTNOTEMP(1) = 5
+                   For o As Integer = 0 To 4
+                       dASPDTSUPERTTEMP(1, o) = 40 + 10 * o
+                   Next
+                   ' Reopened, the top asphalt layer is deleted.
+                   f = Forms.frm09LayerProp
+                   f.Show()
+                   f.dgPavement.CurrentCell = f.dgPavement.Item(0, 0)
+                   f.btPAVDELETE.PerformClick()
+                   f.cbtOK.PerformClick()
+                   Assert.Equal(1, iNOOFASPMAT)
+                   Assert.Equal(5, iASPDTSUPERTNOTEMP(0))
+                   Assert.Equal(80.0, dASPDTSUPERTTEMP(0, 4))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnboundModulusFromCbrAndFromR()
         Ui.Run(Sub()
                    NewStructure()
