@@ -725,6 +725,18 @@ Partial Public Class frm01NEW
                                 GoTo L1
                             End If
                             str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
+                        ElseIf iASPWMPOISSTYPE(iAsphaltNo) = 2 Then 'freq dependent pois
+                            If iCANCELBG = 1000 Then
+                                iCANCELWRITE3DWIN = 1
+                                GoTo L1
+                            End If
+                            sFille = sPRONAME & "_AspVMatWFPoiss" & i + 1 & ".3de"
+                            objFunWriteOwnFile.WriteAspVMatWitFreqPoiss(sFille, i, iAsphaltNo)
+                            If iCANCELBG = 1000 Then
+                                iCANCELWRITE3DWIN = 1
+                                GoTo L1
+                            End If
+                            str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
                         End If
 
                         strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2,-10,0,-10"

@@ -165,6 +165,47 @@ Public Class RunTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A Witczak asphalt with a frequency-dependent Poisson's ratio: the project file that the run's
+    ''' project-file step writes, which a run stopped after that step leaves, lists its Poisson file.
+    ''' </summary>
+    <Fact>
+    Public Sub ARunsProjectFileListsAWitczakLayersPoissonFile()
+        Ui.Run(Sub()
+                   NewProject("RunW", True)
+                   GlobVar_frm09.jLNOINDICATOR = 0
+                   GlobVar_frm10.iASPMATINDEX = 0
+                   Dim am = MyProject.Forms.frm10AspMat
+                   am.Show()
+                   am.rbVMat.Checked = True
+                   am.rbVMatWModel.Checked = True
+                   am.txtVMatWMAG34.Text = "5" : am.txtVMatWMAG38.Text = "25" : am.txtVMatWMAG4.Text = "40" : am.txtVMatWMAG200.Text = "6"
+                   am.txtVMatWMVPVbeff.Text = "11" : am.txtVMatWMVPVa.Text = "5" : am.txtVMatWMVPUw.Text = "0.08"
+                   am.rbVmatWMFreqPoiss.Checked = True
+                   For c As Integer = 1 To 3
+                       am.dgWMFreqPoiss(c, 0).Value = {"1", "10", "25"}(c - 1)
+                       am.dgWMFreqPoiss(c, 1).Value = {"0.35", "0.3", "0.25"}(c - 1)
+                   Next
+                   am.txtVMatWMDamp.Text = "4"
+                   am.txtVMatWMAsGenAnaTemp.Text = "70"
+                   am.rbVMatWMAsBPACG.Checked = True
+                   am.rbVMatWMAsBPACG20.Checked = True
+                   Assert.True(am.btnOK.Enabled, "Witczak material not complete")
+                   am.btnOK.PerformClick()
+                   Assert.Equal(2, GlobVar_frm10.iASPWMPOISSTYPE(0))
+                   Dim f = MyProject.Forms.frm01NEW
+                   Dim written() As String = {}
+                   Dim keep As System.ComponentModel.DoWorkEventHandler = Sub(s, e) written = File.ReadAllLines(GlobVar_frm01_1.sPROOWNFILENAMEPATH)
+                   AddHandler f.bgw3DMoveWin.DoWork, keep
+                   Try
+                       RunAndWait()
+                   Finally
+                       RemoveHandler f.bgw3DMoveWin.DoWork, keep
+                   End Try
+                   Assert.Contains("RunW_AspVMatWFPoiss1.3de", written)
+               End Sub)
+    End Sub
+
     ''' <summary>Answers the next message box with the button whose text is answer.</summary>
     Private Shared Sub Answer(ByVal answer As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
