@@ -623,7 +623,7 @@ Partial Public Class frm09LayerProp
 
 
                     ReDim GlobVar_frm10_Copy.sWMPENG(0 To GlobVar_frm10.iNOOFASPMAT - 1)
-                    GlobVar_frm10_Copy.sWMPENG = GlobVar_frm10.sPENG
+                    GlobVar_frm10_Copy.sWMPENG = GlobVar_frm10.sWMPENG
 
 
                     ReDim GlobVar_frm10_Copy.dWMASPANATEMP(0 To GlobVar_frm10.iNOOFASPMAT - 1)
@@ -1203,7 +1203,7 @@ Partial Public Class frm09LayerProp
                             GlobVar_frm10.iWMHTEMPINDEX(k) = GlobVar_frm10_Copy.iWMHTEMPINDEX(n)
                             GlobVar_frm10.iWMLTEMPINDEX(k) = GlobVar_frm10_Copy.iWMLTEMPINDEX(n)
                             GlobVar_frm10.sWMCONVBG(k) = GlobVar_frm10_Copy.sWMCONVBG(n)
-                            GlobVar_frm10.sWMPENG(k) = GlobVar_frm10_Copy.sPENG(n)
+                            GlobVar_frm10.sWMPENG(k) = GlobVar_frm10_Copy.sWMPENG(n)
                             GlobVar_frm10.dWMASPANATEMP(k) = GlobVar_frm10_Copy.dWMASPANATEMP(n)
                             GlobVar_frm10.dWMASPANAVISCO(k) = GlobVar_frm10_Copy.dWMASPANAVISCO(n)
 

@@ -106,6 +106,8 @@ Public Class MaterialsTests
                    For o As Integer = 0 To 4
                        dASPDTSUPERTTEMP(1, o) = 40 + 10 * o
                    Next
+                   ' Its Witczak binder is a penetration grade.
+                   sWMPENG(1) = "60-70"
                    ' Reopened, the top asphalt layer is deleted.
                    f = Forms.frm09LayerProp
                    f.Show()
@@ -115,6 +117,7 @@ Public Class MaterialsTests
                    Assert.Equal(1, iNOOFASPMAT)
                    Assert.Equal(5, iASPDTSUPERTNOTEMP(0))
                    Assert.Equal(80.0, dASPDTSUPERTTEMP(0, 4))
+                   Assert.Equal("60-70", sWMPENG(0))
                End Sub)
     End Sub
 
