@@ -1229,6 +1229,11 @@ Partial Public Class frm09LayerProp
                             GlobVar_frm10.dMESTARSHIFTC(k) = GlobVar_frm10_Copy.dMESTARSHIFTC(n)
 
                             GlobVar_frm10.iASPUMNO(k) = GlobVar_frm10_Copy.iASPUMNO(n)
+                            ' The rebuilt inner arrays hold one entry, so they take the old table's size first.
+                            ReDim GlobVar_frm10.dASPUMFREQ(k)(0 To GlobVar_frm10_Copy.dASPUMFREQ(n).GetUpperBound(0))
+                            ReDim GlobVar_frm10.dASPUMESTAR(k)(0 To GlobVar_frm10_Copy.dASPUMFREQ(n).GetUpperBound(0))
+                            ReDim GlobVar_frm10.dASPUMPOISS(k)(0 To GlobVar_frm10_Copy.dASPUMFREQ(n).GetUpperBound(0))
+                            ReDim GlobVar_frm10.dASPUMDAMP(k)(0 To GlobVar_frm10_Copy.dASPUMFREQ(n).GetUpperBound(0))
 
                             For p = 0 To GlobVar_frm10.iASPUMNO(k) - 1
 

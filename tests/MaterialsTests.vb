@@ -108,6 +108,12 @@ Public Class MaterialsTests
                    Next
                    ' Its Witczak binder is a penetration grade.
                    sWMPENG(1) = "60-70"
+                   ' And it has a two-row user table, sized as the asphalt form's OK sizes it.
+                   iASPUMNO(1) = 2
+                   dASPUMFREQ(1) = New Double() {1, 10, 0}
+                   dASPUMESTAR(1) = New Double() {500000, 600000, 0}
+                   dASPUMPOISS(1) = New Double() {0.35, 0.3, 0}
+                   dASPUMDAMP(1) = New Double() {5, 4, 0}
                    ' Reopened, the top asphalt layer is deleted.
                    f = Forms.frm09LayerProp
                    f.Show()
@@ -118,6 +124,8 @@ Public Class MaterialsTests
                    Assert.Equal(5, iASPDTSUPERTNOTEMP(0))
                    Assert.Equal(80.0, dASPDTSUPERTTEMP(0, 4))
                    Assert.Equal("60-70", sWMPENG(0))
+                   Assert.Equal(10.0, dASPUMFREQ(0)(1))
+                   Assert.Equal(600000.0, dASPUMESTAR(0)(1))
                End Sub)
     End Sub
 
