@@ -739,20 +739,18 @@ Partial Public Class frm01NEW
                             str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
                         End If
 
-                        strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2,-10,0,-10"
-                        If iASPWMPOISSTYPE(iAsphaltNo) = 0 Then 'const damp only
-                            If iCANCELBG = 1000 Then
-                                iCANCELWRITE3DWIN = 1
-                                GoTo L1
-                            End If
-                            sFille = sPRONAME & "_AspVMatWCDamp" & i + 1 & ".3de"
-                            objFunWriteOwnFile.WriteAspVMatWitConstDamp(sFille, i, iAsphaltNo)
-                            If iCANCELBG = 1000 Then
-                                iCANCELWRITE3DWIN = 1
-                                GoTo L1
-                            End If
-                            str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
+                        strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2,-10,0,-10" 'const damp only, whatever the Poisson type
+                        If iCANCELBG = 1000 Then
+                            iCANCELWRITE3DWIN = 1
+                            GoTo L1
                         End If
+                        sFille = sPRONAME & "_AspVMatWCDamp" & i + 1 & ".3de"
+                        objFunWriteOwnFile.WriteAspVMatWitConstDamp(sFille, i, iAsphaltNo)
+                        If iCANCELBG = 1000 Then
+                            iCANCELWRITE3DWIN = 1
+                            GoTo L1
+                        End If
+                        str3DWPFILEWRITER.WriteLine(strS) : str3DWPFILEWRITER.WriteLine(sFille)
 
                         strS = "Mat," & i + 1 & "," & "1," & iAsphaltNo & ",2,-10,-10," & iASPWMBINDERDATATYPE(iAsphaltNo)
                         If iASPWMBINDERDATATYPE(iAsphaltNo) = 1 Then 'binder data  l11

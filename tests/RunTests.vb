@@ -167,10 +167,10 @@ Public Class RunTests
 
     ''' <summary>
     ''' A Witczak asphalt with a frequency-dependent Poisson's ratio: the project file that the run's
-    ''' project-file step writes, which a run stopped after that step leaves, lists its Poisson file.
+    ''' project-file step writes, which a run stopped after that step leaves, lists its Poisson and damping files.
     ''' </summary>
     <Fact>
-    Public Sub ARunsProjectFileListsAWitczakLayersPoissonFile()
+    Public Sub ARunsProjectFileListsAWitczakLayersPoissonAndDampingFiles()
         Ui.Run(Sub()
                    NewProject("RunW", True)
                    GlobVar_frm09.jLNOINDICATOR = 0
@@ -203,6 +203,7 @@ Public Class RunTests
                        RemoveHandler f.bgw3DMoveWin.DoWork, keep
                    End Try
                    Assert.Contains("RunW_AspVMatWFPoiss1.3de", written)
+                   Assert.Contains("RunW_AspVMatWCDamp1.3de", written)
                End Sub)
     End Sub
 
