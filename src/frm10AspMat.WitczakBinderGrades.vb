@@ -30,7 +30,7 @@ Partial Public Class frm10AspMat
             ' material type is not 2, or its binder data type is not 2. Only a loaded type 2 with
             ' binder data type 2 restores the saved test values.
             If iFRM10NOOFLOAD(iASPMATINDEX) = 0 OrElse (iFRM10NOOFLOAD(iASPMATINDEX) > 0 And iASPMATTYPE(iASPMATINDEX) <> 2) OrElse _
-                (iFRM10NOOFLOAD(iASPMATINDEX) > 0 And iASPMATTYPE(iASPMATINDEX) = 2 And iASPDTBINDERDATATYPE(iASPMATINDEX) <> 2) Then
+                (iFRM10NOOFLOAD(iASPMATINDEX) > 0 And iASPMATTYPE(iASPMATINDEX) = 2 And iASPWMBINDERDATATYPE(iASPMATINDEX) <> 2) Then
                 ' Rows are added only the first time this option is shown in the form's life.
                 ' Later selections keep the existing rows and any edits.
                 If nn = 0 Then
@@ -70,7 +70,7 @@ Partial Public Class frm10AspMat
                 ' The counter is raised on each selection, so the default fill above runs only
                 ' once.
                 nn = nn + 1
-            ElseIf (iFRM10NOOFLOAD(iASPMATINDEX) > 0 And iASPMATTYPE(iASPMATINDEX) = 2 And iASPDTBINDERDATATYPE(iASPMATINDEX) = 2) Then
+            ElseIf (iFRM10NOOFLOAD(iASPMATINDEX) > 0 And iASPMATTYPE(iASPMATINDEX) = 2 And iASPWMBINDERDATATYPE(iASPMATINDEX) = 2) Then
                 If nn = 0 Then
                     dgVMatWMAsBPCTestD.Rows.Add(6)
                     dgVMatWMAsBPCTestD.Rows(0).Height = 20

@@ -258,6 +258,28 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
+    Public Sub WitczakConventionalBinderTestReopenedShowsItsStoredValues()
+        Ui.Run(Sub()
+                   NewStructure()
+                   jLNOINDICATOR = 0
+                   iASPMATINDEX = 0
+                   ' A Witczak material stored with conventional binder test data, as its OK stores it.
+                   iFRM10NOOFLOAD(0) = 1
+                   iASPMATTYPE(0) = 2
+                   iASPWMBINDERDATATYPE(0) = 2
+                   dASPWMECONSTPOISS(0) = 0.35
+                   dASPWMCONVBTSPT(0) = 120 : dASPWMCONVBTSPBP(0) = 13000
+                   dASPWMCONVBTAVT(0) = 140 : dASPWMCONVBTAVBP(0) = 2000
+                   Dim a = Forms.frm10AspMat
+                   a.Show()
+                   Assert.True(a.rbVMatWMAsBPConvBT.Checked)
+                   Assert.Equal("120", CStr(a.dgVMatWMAsBPCTestD.Item(1, 0).Value))
+                   Assert.Equal("2000", CStr(a.dgVMatWMAsBPCTestD.Item(2, 1).Value))
+                   a.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AsphaltUserTableReopenedKeepsItsRowsAfterADeleteAndReselect()
         Ui.Run(Sub()
                    NewStructure()
