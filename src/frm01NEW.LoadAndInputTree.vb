@@ -56,7 +56,7 @@ Partial Public Class frm01NEW
             sLENGTHUNITMM = "mm"
             sSPEEDUNIT = "km/h"
             sTEMPUNIT = sDEGCLABEL
-            sSYSUNITS = "US Customary Units"
+            sSYSUNITS = "SI Units"
 
             'Temporary Unit System (Initialize to User defined)
             iTFUNIT = 1
@@ -69,7 +69,7 @@ Partial Public Class frm01NEW
             iTVLUNIT = 7
             iTVTUNIT = 1
 
-            sSYSUNITS = "SI Units"
+            sSYSUNITS = "US Customary Units"
             sSTRESSUNIT = "psi"
             sFORCEUNIT = "lb"
             sLENGTHUNIT = "in"
