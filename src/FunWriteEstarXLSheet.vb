@@ -51,6 +51,7 @@ Public Class FunWriteEstarXLSheet
 
     Public Sub New(ByVal xlfilename As String, ByVal iunit As Integer)
         s_Filename = xlfilename
+        Me.iUnit = iunit
         ' Only 0 selects psi and °F; any other value selects kPa and °C. Only the labels change,
         ' and values are written as given without conversion.
         If iunit = 0 Then
