@@ -471,9 +471,9 @@ Partial Public Class FunWriteXlNPOIInput
             iCANCELWRITEXLINPUT = 1
             Exit Sub
         End If
-        ' iMATEIDENTIFIER picks the stiffness rows. A value of 1 writes Young's Modulus on row 10,
-        ' and 2 writes R on row 10 and Young's Modulus on row 11. Any other value writes no
-        ' stiffness rows and goes straight to damping on row 12.
+        ' iMATEIDENTIFIER picks the stiffness rows. A value of 1 writes Young's Modulus on row 10;
+        ' 2 writes CBR and 3 writes R on row 10, each with Young's Modulus on row 11. Any other
+        ' value writes no stiffness rows and goes straight to damping on row 12.
         If (iMATEIDENTIFIER(MatNo - 1) = 1) Then
             cell = sheet1.GetOrCreateRow(10).CreateCell(2)
             cell.SetCellValue("Young's Modulus")
@@ -509,7 +509,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Exit Sub
             End If
         Else
-            If (iMATEIDENTIFIER(MatNo - 1) = 1) Then
+            If (iMATEIDENTIFIER(MatNo - 1) = 2) Then
                 cell = sheet1.GetOrCreateRow(10).CreateCell(2)
                 cell.SetCellValue("CBR")
                 NormalTextFontL(wb, cell)
@@ -569,7 +569,7 @@ Partial Public Class FunWriteXlNPOIInput
                     Exit Sub
                 End If
             Else
-                If (iMATEIDENTIFIER(MatNo - 1) = 2) Then
+                If (iMATEIDENTIFIER(MatNo - 1) = 3) Then
                     cell = sheet1.GetOrCreateRow(10).CreateCell(2)
                     cell.SetCellValue("R")
                     NormalTextFontL(wb, cell)

@@ -12,9 +12,10 @@ Public Class RunTests
 
     ''' <summary>
     ''' A new project (Ui.NewProject) with predefined load case 1, Asphalt 6 in (linear, 500000 psi) on
-    ''' Subgrade 240 in (20000 psi), two response points under the load, static or dynamic at 30 mph.
+    ''' Subgrade 240 in (20000 psi, or its modulus from a given CBR), two response points under the load,
+    ''' static or dynamic at 30 mph.
     ''' </summary>
-    Private Shared Function NewProject(ByVal name As String, ByVal dynamic As Boolean) As String
+    Private Shared Function NewProject(ByVal name As String, ByVal dynamic As Boolean, Optional ByVal cbr As String = "") As String
         Dim forms = MyProject.Forms
         If Not Listening Then
             AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
@@ -54,7 +55,12 @@ Public Class RunTests
         GlobVar_frm11.iUMATINDEX = 0
         Dim u = forms.frm11UBMat
         u.Show()
-        u.txtUMatE.Text = "20000"
+        If cbr = "" Then
+            u.txtUMatE.Text = "20000"
+        Else
+            u.rbUMatCBR.Checked = True
+            u.txtUMatCBR.Text = cbr
+        End If
         u.txtUMatPoiss.Text = "0.4"
         u.txtUMatDamp.Text = "2"
         u.txtUMatUW.Text = "0.07"
@@ -129,6 +135,22 @@ Public Class RunTests
                            Assert.Equal({p + 1, CDbl(want(3 * s)(p)), CDbl(want(3 * s + 1)(p)), CDbl(want(3 * s + 2)(p))}, {v(0), v(4), v(5), v(6)})
                        Next
                    Next
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The input summary's material sheets show each input in the row of its label: a subgrade by CBR.
+    ''' </summary>
+    <Fact>
+    Public Sub InputSummaryMaterialSheetsShowEachInputInItsRow()
+        Ui.Run(Sub()
+                   Dim pro As String = NewProject("RunM", False, "10")
+                   RunAndWait()
+                   Dim texts = Function(r As NPOI.SS.UserModel.IRow) r.Cells.Select(Function(c) c.ToString()).Where(Function(t) t <> "").ToArray()
+                   Dim summary As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(pro, "InputFiles/RunM_InputSummary.xls")))
+                   Dim ub = summary.GetSheet("Layer2-UnboundMat")
+                   Assert.Equal({"CBR", "=", "10"}, texts(ub.GetRow(10)))
+                   Assert.Equal({"Young's Modulus", "=", CStr(GlobVar_frm11.dUMATE(0)), "psi"}, texts(ub.GetRow(11)))
                End Sub)
     End Sub
 
