@@ -328,7 +328,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' Type 0 writes one constant and type 1 writes a, b and the resulting ratio. Type 2 writes
         ' a frequency table. Any other value writes no Poisson block.
-        If iASPDTPOISSTYPE(MatNo - 1) = 0 Then 'Constant Poisson's ratio
+        If iASPWMPOISSTYPE(MatNo - 1) = 0 Then 'Constant Poisson's ratio
 
             xlCell = xlWorkSheet.GetOrCreateRow(CX + 2).CreateCell(1)
             xlCell.SetCellValue("Poisson's Ratio")
@@ -352,7 +352,7 @@ Partial Public Class FunWriteXlNPOIInput
 
             If iCANCELBG = 1000 Then GoTo FunEXIT
 
-        ElseIf iASPDTPOISSTYPE(MatNo - 1) = 1 Then 'Constant Poisson's Ratio from model  
+        ElseIf iASPWMPOISSTYPE(MatNo - 1) = 1 Then 'Constant Poisson's Ratio from model  
 
             xlCell = xlWorkSheet.GetOrCreateRow(CX + 2).CreateCell(1)
             xlCell.SetCellValue("Poisson's Ratio from Model")
@@ -410,7 +410,7 @@ Partial Public Class FunWriteXlNPOIInput
             If iCANCELBG = 1000 Then GoTo FunEXIT
 
 
-        ElseIf iASPDTPOISSTYPE(MatNo - 1) = 2 Then
+        ElseIf iASPWMPOISSTYPE(MatNo - 1) = 2 Then
 
             xlCell = xlWorkSheet.GetOrCreateRow(CX + 2).CreateCell(1)
             xlCell.SetCellValue("Poisson's Ratio Vs frequency")
@@ -435,12 +435,12 @@ Partial Public Class FunWriteXlNPOIInput
                     xlCell.SetCellValue("")
 
                     MCThinBorderTaTitleCC(xlWorkSheet, CX + 3 + q, 1, CX + 3 + q, 6)
-                    xlCell = xlWorkSheet.GetRow(CX + 3).GetCell(1)
+                    xlCell = xlWorkSheet.GetRow(CX + 3 + q).GetCell(1)
                     xlCell.SetCellValue("Frequency (Hz)")
 
                     'Poisson's ratio
                     MCThinBorderTaTitleCC(xlWorkSheet, CX + 4 + q, 1, CX + 4 + q, 6)
-                    xlCell = xlWorkSheet.GetRow(CX + 4).GetCell(1)
+                    xlCell = xlWorkSheet.GetRow(CX + 4 + q).GetCell(1)
                     xlCell.SetCellValue("Poisson's ratio")
 
                 End If
@@ -453,13 +453,13 @@ Partial Public Class FunWriteXlNPOIInput
                 ' Entry slot qq spans columns 7 + 4*qq to 10 + 4*qq. For example, slot 0 is
                 ' columns 7 to 10 and slot 5 is columns 27 to 30.
                 MCThinBorderTaNText(xlWorkSheet, CX + 3 + q, 7 + qq * 4, CX + 3 + q, 10 + 4 * qq)
-                xlCell = xlWorkSheet.GetRow(CX + 3).GetCell(7 + qq * 4)
+                xlCell = xlWorkSheet.GetRow(CX + 3 + q).GetCell(7 + qq * 4)
                 xlCell.SetCellValue(dASPWMFREQFREQ(MatNo - 1)(j))
 
                 'Poisson's ratio
                 MCThinBorderTaNText(xlWorkSheet, CX + 4 + q, 7 + qq * 4, CX + 4 + q, 10 + 4 * qq)
-                xlCell = xlWorkSheet.GetRow(CX + 3).GetCell(7 + qq * 4)
-                xlCell.SetCellValue(dASPWMFREQFREQ(MatNo - 1)(j))
+                xlCell = xlWorkSheet.GetRow(CX + 4 + q).GetCell(7 + qq * 4)
+                xlCell.SetCellValue(dASPWMFREQPOISS(MatNo - 1)(j))
 
                 p = p + 1
                 qq = qq + 1

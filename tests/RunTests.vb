@@ -139,7 +139,8 @@ Public Class RunTests
     End Sub
 
     ''' <summary>
-    ''' The input summary's material sheets show each input in the row of its label: a subgrade by CBR.
+    ''' The input summary's material sheets show each input in the row of its label: a subgrade by CBR
+    ''' (through a run) and a Witczak mix with ratios at eight frequencies.
     ''' </summary>
     <Fact>
     Public Sub InputSummaryMaterialSheetsShowEachInputInItsRow()
@@ -151,6 +152,28 @@ Public Class RunTests
                    Dim ub = summary.GetSheet("Layer2-UnboundMat")
                    Assert.Equal({"CBR", "=", "10"}, texts(ub.GetRow(10)))
                    Assert.Equal({"Young's Modulus", "=", CStr(GlobVar_frm11.dUMATE(0)), "psi"}, texts(ub.GetRow(11)))
+
+                   ' The asphalt material as frm10AspMat's OK stores a Witczak mix.
+                   Dim fr() As Double = {0.1, 0.5, 1, 2, 5, 10, 20, 25}
+                   Dim nu() As Double = {0.45, 0.44, 0.43, 0.42, 0.41, 0.4, 0.39, 0.38}
+                   GlobVar_frm10.iASPWMPOISSTYPE(0) = 2
+                   GlobVar_frm10.dASPWMFREQFREQ(0) = fr
+                   GlobVar_frm10.dASPWMFREQPOISS(0) = nu
+                   Dim book = Function(write As Action(Of FunWriteXlNPOIInput))
+                                  Dim xl As String = Path.Combine(pro, "InputFiles/Mat.xls")
+                                  Dim w As New FunWriteXlNPOIInput
+                                  w.InitializeWorkbook(xl)
+                                  write(w)
+                                  w.writefile()
+                                  Return New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(xl))
+                              End Function
+                   Dim wm = book(Sub(w) w.WriteXLNP_VMatWitPropInfo(1, 1))
+                   Dim wit = wm.GetSheet("Layer1-AspMat-Wit")
+                   Dim cs = Function(l As String, v As IEnumerable(Of Double)) {l}.Concat(v.Select(Function(x) CStr(x))).ToArray()
+                   Assert.Equal(cs("Frequency (Hz)", fr.Take(6)), texts(wit.GetRow(20)))
+                   Assert.Equal(cs("Poisson's ratio", nu.Take(6)), texts(wit.GetRow(21)))
+                   Assert.Equal(cs("Frequency (Hz)", fr.Skip(6)), texts(wit.GetRow(23)))
+                   Assert.Equal(cs("Poisson's ratio", nu.Skip(6)), texts(wit.GetRow(24)))
                End Sub)
     End Sub
 
