@@ -140,7 +140,7 @@ Public Class RunTests
 
     ''' <summary>
     ''' The input summary's material sheets show each input in the row of its label: a subgrade by CBR
-    ''' (through a run) and a Witczak mix with ratios at eight frequencies.
+    ''' (through a run), a Witczak mix with ratios at eight frequencies and conventional binder tests.
     ''' </summary>
     <Fact>
     Public Sub InputSummaryMaterialSheetsShowEachInputInItsRow()
@@ -159,6 +159,8 @@ Public Class RunTests
                    GlobVar_frm10.iASPWMPOISSTYPE(0) = 2
                    GlobVar_frm10.dASPWMFREQFREQ(0) = fr
                    GlobVar_frm10.dASPWMFREQPOISS(0) = nu
+                   GlobVar_frm10.dASPWMCONVBTSPT(0) = 120 : GlobVar_frm10.dASPWMCONVBTSPBP(0) = 13000
+                   GlobVar_frm10.dASPWMCONVBTPT(0) = 77 : GlobVar_frm10.dASPWMCONVBTPBP(0) = 60
                    Dim book = Function(write As Action(Of FunWriteXlNPOIInput))
                                   Dim xl As String = Path.Combine(pro, "InputFiles/Mat.xls")
                                   Dim w As New FunWriteXlNPOIInput
@@ -167,13 +169,17 @@ Public Class RunTests
                                   w.writefile()
                                   Return New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(xl))
                               End Function
-                   Dim wm = book(Sub(w) w.WriteXLNP_VMatWitPropInfo(1, 1))
+                   Dim wm = book(Sub(w)
+                                     w.WriteXLNP_VMatWitPropInfo(1, 1)
+                                     w.WriteXLNP_VMatWMCBTInfo(1, 1)
+                                 End Sub)
                    Dim wit = wm.GetSheet("Layer1-AspMat-Wit")
                    Dim cs = Function(l As String, v As IEnumerable(Of Double)) {l}.Concat(v.Select(Function(x) CStr(x))).ToArray()
                    Assert.Equal(cs("Frequency (Hz)", fr.Take(6)), texts(wit.GetRow(20)))
                    Assert.Equal(cs("Poisson's ratio", nu.Take(6)), texts(wit.GetRow(21)))
                    Assert.Equal(cs("Frequency (Hz)", fr.Skip(6)), texts(wit.GetRow(23)))
                    Assert.Equal(cs("Poisson's ratio", nu.Skip(6)), texts(wit.GetRow(24)))
+                   Assert.Equal({"Penetration", "77", "60"}, texts(wm.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
                End Sub)
     End Sub
 
