@@ -153,7 +153,7 @@ Public Class RunTests
                    Assert.Equal({"CBR", "=", "10"}, texts(ub.GetRow(10)))
                    Assert.Equal({"Young's Modulus", "=", CStr(GlobVar_frm11.dUMATE(0)), "psi"}, texts(ub.GetRow(11)))
 
-                   ' The asphalt material as frm10AspMat's OK stores a Witczak mix.
+                   ' The asphalt material as frm10AspMat's OK stores a Witczak mix and a tested mix.
                    Dim fr() As Double = {0.1, 0.5, 1, 2, 5, 10, 20, 25}
                    Dim nu() As Double = {0.45, 0.44, 0.43, 0.42, 0.41, 0.4, 0.39, 0.38}
                    GlobVar_frm10.iASPWMPOISSTYPE(0) = 2
@@ -161,6 +161,8 @@ Public Class RunTests
                    GlobVar_frm10.dASPWMFREQPOISS(0) = nu
                    GlobVar_frm10.dASPWMCONVBTSPT(0) = 120 : GlobVar_frm10.dASPWMCONVBTSPBP(0) = 13000
                    GlobVar_frm10.dASPWMCONVBTPT(0) = 77 : GlobVar_frm10.dASPWMCONVBTPBP(0) = 60
+                   GlobVar_frm10.dASPDTCONVBTSPT(0) = 125 : GlobVar_frm10.dASPDTCONVBTSPBP(0) = 13000
+                   GlobVar_frm10.dASPDTCONVBTPT(0) = 77 : GlobVar_frm10.dASPDTCONVBTPBP(0) = 65
                    Dim book = Function(write As Action(Of FunWriteXlNPOIInput))
                                   Dim xl As String = Path.Combine(pro, "InputFiles/Mat.xls")
                                   Dim w As New FunWriteXlNPOIInput
@@ -180,6 +182,8 @@ Public Class RunTests
                    Assert.Equal(cs("Frequency (Hz)", fr.Skip(6)), texts(wit.GetRow(23)))
                    Assert.Equal(cs("Poisson's ratio", nu.Skip(6)), texts(wit.GetRow(24)))
                    Assert.Equal({"Penetration", "77", "60"}, texts(wm.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
+                   Dim dt = book(Sub(w) w.WriteXLNP_VMatDTCBTInfo(1, 1))
+                   Assert.Equal({"Penetration", "77", "65"}, texts(dt.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
                End Sub)
     End Sub
 
