@@ -457,8 +457,8 @@ Public Class FunWriteXLNPOI_DYOutput
                     ' 47 below leaves exactly 40 data rows.
                     rowincr = 7
                     ' Block rowNo occupies rows rowNo * 47 to rowNo * 47 + 46. For rowNo = 2, the
-                    ' title is at row 94, the point values at 97, the column labels at 99 and the
-                    ' data from 101.
+                    ' title is at row 94, the point values at 97, the column labels at 99, their
+                    ' units at 100 and the data from 101.
                     cell = ws.GetOrCreateRow(rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_Sheetname(0))
                     BoldUnTextFontL(wb, cell)
@@ -592,7 +592,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit1(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -600,7 +600,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit1(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -608,7 +608,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit1(2))
 
 
@@ -618,7 +618,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit1(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -626,7 +626,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_ResponseUnit1(4))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -634,7 +634,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_ResponseUnit1(5))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -642,7 +642,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_ResponseUnit1(6))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -980,7 +980,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit2(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -988,7 +988,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit2(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -996,7 +996,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit2(2))
 
 
@@ -1006,7 +1006,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit2(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1014,7 +1014,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_ResponseUnit2(4))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1022,7 +1022,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_ResponseUnit2(5))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1030,7 +1030,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_ResponseUnit2(6))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1354,7 +1354,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit3(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1362,7 +1362,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit3(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1370,7 +1370,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit3(2))
 
 
@@ -1380,7 +1380,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit3(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1388,7 +1388,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(4)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(4)
                     cell.SetCellValue(s_ResponseUnit3(4))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1396,7 +1396,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(5)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(5)
                     cell.SetCellValue(s_ResponseUnit3(5))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1404,7 +1404,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(6)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(6)
                     cell.SetCellValue(s_ResponseUnit3(6))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1694,7 +1694,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_Responsename4(3))
                     ThinTopBorderTaNText(ws, cell)
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(0)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(0)
                     cell.SetCellValue(s_ResponseUnit4(0))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1702,7 +1702,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(1)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(1)
                     cell.SetCellValue(s_ResponseUnit4(1))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
@@ -1710,7 +1710,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(2)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(2)
                     cell.SetCellValue(s_ResponseUnit4(2))
 
 
@@ -1720,7 +1720,7 @@ Public Class FunWriteXLNPOI_DYOutput
                         Globvar_frm01.iCANCELOUTPUT = 1
                         Exit Sub
                     End If
-                    cell = ws.GetOrCreateRow(5 + rowNo * 47).CreateCell(3)
+                    cell = ws.GetOrCreateRow(6 + rowNo * 47).CreateCell(3)
                     cell.SetCellValue(s_ResponseUnit4(3))
                     ThinBottomBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
