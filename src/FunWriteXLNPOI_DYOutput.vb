@@ -521,12 +521,12 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    ' Coordinates pass through CInt as well, so only the rounded whole value
-                    ' reaches the cell. For example, 2.5 becomes 2 and 3.7 becomes 4.
-                    cell.SetCellValue(CInt(s_y(k)))
+                    ' Coordinates pass through CDbl, so a fractional value such as a depth of
+                    ' 0.05 m keeps its decimals.
+                    cell.SetCellValue(CDbl(s_y(k)))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CInt(s_z(k)))
+                    cell.SetCellValue(CDbl(s_z(k)))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -911,10 +911,10 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    cell.SetCellValue(CInt(s_y(k)))
+                    cell.SetCellValue(CDbl(s_y(k)))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CInt(s_z(k)))
+                    cell.SetCellValue(CDbl(s_z(k)))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1285,10 +1285,10 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    cell.SetCellValue(CInt(s_y(k)))
+                    cell.SetCellValue(CDbl(s_y(k)))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CInt(s_z(k)))
+                    cell.SetCellValue(CDbl(s_z(k)))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1653,10 +1653,10 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    cell.SetCellValue(CInt(s_y(k)))
+                    cell.SetCellValue(CDbl(s_y(k)))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CInt(s_z(k)))
+                    cell.SetCellValue(CDbl(s_z(k)))
                     ThinBorderTaNText(ws, cell)
 
                     '--------------------------------------------------------------------
