@@ -1439,11 +1439,11 @@ Public Class FunWriteXMLDynamicOutput
             End If
         Next
 
-        ' The character right after the sign is dropped and the next five are copied. For input
-        ' "-.123456E-02" that dropped character is the decimal point: sign "-", ii = 1,
-        ' Substring(2, 5) = "12345". Any later mantissa digits are cut off without rounding. Input
-        ' shorter than ii + 6 characters throws ArgumentOutOfRangeException.
-        decimalpart = Value.Substring(ii + 1, 5)
+        ' The character right after the sign is dropped and up to five before the exponent are
+        ' copied. For input "-.123456E-02" that dropped character is the decimal point: sign "-",
+        ' ii = 1, Substring(2, 5) = "12345". Any later mantissa digits are cut off without
+        ' rounding. A shorter value takes what there is: ".1E-03" gives "0.1E-03", "0" gives "0.".
+        decimalpart = Value.Substring(ii + 1, Math.Min(5, ivalue - ii - 1 - expPart.Length))
 
         ' For the example above the result is "-0.12345E-02". The exponent is copied unchanged, so
         ' the value keeps its magnitude apart from the dropped digits.

@@ -380,6 +380,9 @@ Public Class RunTests
             Dim v = sheets(s).Descendants(ss + "Row").ElementAt(4).Descendants(ss + "Data").Select(Function(d) CDbl(d.Value)).ToArray()
             Assert.Equal(want(s), {v(4), v(5), v(6)})
         Next
+        ' The dynamic run's writer takes the engine's numbers in the same form.
+        Dim dyn As New FunWriteXMLDynamicOutput
+        Assert.Equal({"0.", "-0.5", "0.1E-03"}, {"0", "-.5", ".1E-03"}.Select(Function(t) dyn.ScientificNumber(5, t)))
     End Sub
 
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
