@@ -13,6 +13,11 @@ Public Class MaterialsTests
     ''' <summary>A new static US project with its loads done, then a structure Asphalt 4 / Base 8 / Subgrade 240
     ''' confirmed in frm09, opened from the input tree.</summary>
     Private Shared Sub NewStructure(Optional ByVal top As String = "Asphalt")
+        NewStructure({top, "Base", "Subgrade"}, {"4", "8", "240"})
+    End Sub
+
+    ''' <summary>A new project whose pavement structure holds the given layers, confirmed with OK.</summary>
+    Private Shared Sub NewStructure(ByVal types() As String, ByVal thick() As String)
         Ui.NewProject("Mat")
         ' The load step is taken as done: the structure step opens only after it.
         ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
@@ -20,9 +25,7 @@ Public Class MaterialsTests
         Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
         Dim f = Forms.frm09LayerProp
         Assert.True(f.Visible)
-        Dim types() As String = {top, "Base", "Subgrade"}
-        Dim thick() As String = {"4", "8", "240"}
-        For i As Integer = 0 To 2
+        For i As Integer = 0 To types.Length - 1
             f.btPAVADD.PerformClick()
             f.dgPavement.Item(1, i).Value = types(i)
             f.dgPavement.Item(3, i).Value = thick(i)
@@ -59,24 +62,14 @@ Public Class MaterialsTests
     <Fact>
     Public Sub TenUnboundLayersReopenedKeepTheTenthLayersMaterial()
         Ui.Run(Sub()
-                   Ui.NewProject("Mat")
-                   ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
-                   Forms.frm01NEW.tvInput.SelectedNode = Nothing
-                   Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
-                   Dim f = Forms.frm09LayerProp
-                   For i As Integer = 0 To 9
-                       f.btPAVADD.PerformClick()
-                       f.dgPavement.Item(1, i).Value = If(i < 9, "Base", "Subgrade")
-                       f.dgPavement.Item(3, i).Value = "6"
-                   Next
-                   f.cbtOK.PerformClick()
+                   NewStructure(Enumerable.Repeat("Base", 9).Concat({"Subgrade"}).ToArray(), Enumerable.Repeat("6", 10).ToArray())
                    Assert.Equal(10, iNOOFUMAT)
                    For i As Integer = 0 To 9
                        dUMATE(i) = 100 + i
                        iFRM11NOOFLOAD(i) = 1
                    Next
                    ' Reopened and confirmed as it is: the tenth unbound layer keeps its own modulus.
-                   f = Forms.frm09LayerProp
+                   Dim f = Forms.frm09LayerProp
                    f.Show()
                    f.cbtOK.PerformClick()
                    Assert.Equal(109.0, dUMATE(9))
@@ -87,18 +80,7 @@ Public Class MaterialsTests
     <Fact>
     Public Sub DeletingTheTopAsphaltLayerKeepsTheSecondAsphaltsBinderData()
         Ui.Run(Sub()
-                   Ui.NewProject("Mat")
-                   ThreeDMoveAnalysis.GlobVar_frm04.iFRMLOADFINISH = 1
-                   Forms.frm01NEW.tvInput.SelectedNode = Nothing
-                   Forms.frm01NEW.tvInput.SelectedNode = Forms.frm01NEW.tvInput.Nodes.Find("tvncPavStruct", True)(0)
-                   Dim f = Forms.frm09LayerProp
-                   Dim types() As String = {"Asphalt", "Asphalt", "Base", "Subgrade"}
-                   For i As Integer = 0 To 3
-                       f.btPAVADD.PerformClick()
-                       f.dgPavement.Item(1, i).Value = types(i)
-                       f.dgPavement.Item(3, i).Value = "6"
-                   Next
-                   f.cbtOK.PerformClick()
+                   NewStructure({"Asphalt", "Asphalt", "Base", "Subgrade"}, {"6", "6", "6", "6"})
                    Assert.Equal(2, iNOOFASPMAT)
                    ' The top asphalt has a 3-temperature Superpave binder test, the second a 5-temperature one.
                    iASPDTSUPERTNOTEMP(0) = 3
@@ -115,7 +97,7 @@ Public Class MaterialsTests
                    dASPUMPOISS(1) = New Double() {0.35, 0.3, 0}
                    dASPUMDAMP(1) = New Double() {5, 4, 0}
                    ' Reopened, the top asphalt layer is deleted.
-                   f = Forms.frm09LayerProp
+                   Dim f = Forms.frm09LayerProp
                    f.Show()
                    f.dgPavement.CurrentCell = f.dgPavement.Item(0, 0)
                    f.btPAVDELETE.PerformClick()
