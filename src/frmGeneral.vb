@@ -21,10 +21,14 @@ Public Class frmGeneral
     End Sub
     ''' <summary>
     ''' Each combo box stores both its text and its SelectedIndex; Load restores the selection from
-    ''' the index. CInt and CDbl throw on empty or non-numeric text, and any setting assigned before
-    ''' the failing line stays changed.
+    ''' the index. An empty or non-numeric margin or title offset box leaves every setting as it
+    ''' was and the dialog open.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        If Not (IsNumeric(txtLeft.Text) And IsNumeric(txtRight.Text) And IsNumeric(txtBottom.Text) And IsNumeric(txtTop.Text) And IsNumeric(txtMTDeltaX.Text) And IsNumeric(txtMTDeltaY.Text)) Then
+            MsgBox("Enter a numeric value for each margin and main title offset.")
+            Exit Sub
+        End If
 
         'Margin
         iLEFT = CInt(txtLeft.Text)

@@ -256,6 +256,26 @@ Public Class PointsTests
                    ' The border's right edge runs at x = 738 - 30 only in the second picture.
                    Assert.Equal(0, CType(first, Drawing.Bitmap).GetPixel(708, 300).A)
                    Assert.Equal(255, CType(g.pbGraph.Image, Drawing.Bitmap).GetPixel(708, 300).A)
+                   ' Format Chart again with a 60 px right margin and the title's X offset left empty:
+                   ' OK says so and applies nothing; Cancel then closes the dialog.
+                   Dim boxes As List(Of String) = Nothing
+                   Dim failure As Exception = Nothing
+                   g.BeginInvoke(Sub()
+                                     Dim fg = MyProject.Forms.frmGeneral
+                                     fg.txtRight.Text = "60"
+                                     fg.txtMTDeltaX.Text = ""
+                                     Try
+                                         boxes = Ui.BoxesShownBy(Sub() fg.btnOK.PerformClick())
+                                         Assert.True(fg.Visible)
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                     fg.btnCANCEL.PerformClick()
+                                 End Sub)
+                   g.btnFormat.PerformClick()
+                   Assert.Null(failure)
+                   Assert.Equal(1, boxes.Count)
+                   Assert.Equal(30, Genvar.iRIGHT)
                    g.pbGraph.Image.Save("/tmp/graph.png")
                    Dim bm As New Drawing.Bitmap(g.Width, g.Height)
                    g.DrawToBitmap(bm, New Drawing.Rectangle(0, 0, g.Width, g.Height))
