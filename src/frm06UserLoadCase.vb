@@ -223,6 +223,8 @@ GoEndProc:
                 ' arrays, so these must be assigned before this line.
                 rbUserLoadDirect.Checked = True
             Else
+                ' The file's points are not grid rows, so direct input starts from an empty grid.
+                i_noofpoints = 0
                 s_loadtxtfile = sLOADTXTFILE                                        ' Define The Point Load Type - Load from Text
                 rbUserLoadBrowse.Checked = True
             End If

@@ -279,6 +279,25 @@ Public Class LoadsTests
                    Assert.Equal(New Integer() {1, 2}, GlobVar_frm06.iPOINTY)
                    FunWriteLoadFile.GenerateUserLoad_LoadFile()
                    Assert.Equal(0.08, TotalLoad(LoadFile()), 3)
+
+                   ' The same points saved as a load from a file, as Open reads it back: reopened,
+                   ' direct input gives an empty grid to fill.
+                   Dim pts As String = Path.Combine(Dir, "points.txt")
+                   IO.File.WriteAllLines(pts, {"3,1,500,0,0", "1,2,300,0,0"})
+                   GlobVar_frm06.iLOADTXTTYPE = 1 : GlobVar_frm06.sLOADTXTFILE = pts
+                   OpenNode("tvncAxleConfigContPressure")
+                   f6 = MyProject.Forms.frm06UserLoadCase
+                   Assert.True(f6.rbUserLoadBrowse.Checked)
+                   f6.rbUserLoadDirect.Checked = True
+                   Assert.Equal(0, f6.dgUserContactPressDist.RowCount)
+                   Assert.False(f6.btnOK.Enabled)
+                   f6.btnAdd.PerformClick()
+                   For c = 0 To 4
+                       f6.dgUserContactPressDist(c + 1, 0).Value = {"2", "2", "400", "0", "0"}(c)
+                   Next
+                   f6.btnOK.PerformClick()
+                   Assert.Equal(0, GlobVar_frm06.iLOADTXTTYPE)
+                   Assert.Equal(New Integer() {2}, GlobVar_frm06.iPOINTX)
                End Sub)
     End Sub
 
