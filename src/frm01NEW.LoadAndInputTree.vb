@@ -385,8 +385,8 @@ Partial Public Class frm01NEW
         Dim countcheck As Integer
 
         ' i_checkinput records how far the checks got: 1 after all asphalt materials, 22 after all
-        ' unbound materials, 2 after the PCC count matches, 3 after response points and output for
-        ' the analysis type.
+        ' unbound materials, 2 after those and all PCC materials, 3 after response points and output
+        ' for the analysis type.
         i_checkinput = 0
         countcheck = 0
 
@@ -523,8 +523,8 @@ Partial Public Class frm01NEW
                             End If
 
                             ' With no PCC materials the loop is skipped and countcheck is compared
-                            ' against 0.
-                            If countcheck = iNOOFPCCMAT Then
+                            ' against 0. Stage 2 also needs every unbound material (stage 22).
+                            If countcheck = iNOOFPCCMAT And i_checkinput = 22 Then
                                 i_checkinput = 2
                                 countcheck = 0
                             End If

@@ -330,6 +330,60 @@ Public Class MainTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Run Analysis verifies the inputs again: a project of asphalt on a base and a subgrade whose
+    ''' base material is not finished while the button is offered is sent back to the inputs.
+    ''' </summary>
+    <Fact>
+    Public Sub RunAnalysisRefusesAnUnfinishedUnboundMaterial()
+        Ui.Run(Sub()
+                   NewProject("Idle")
+                   Ui.NewProject("Road11", 30)
+                   F.frm04LoadCases.Show()
+                   F.frm04LoadCases.rbPreLoadCase.Checked = True
+                   F.frm04LoadCases.btnOK.PerformClick()
+                   F.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
+                   F.frm05PreLoadCase.btnOK.PerformClick()
+                   F.frm08VSpeed.Show()
+                   F.frm08VSpeed.btnOK.PerformClick()
+                   F.frm09LayerProp.Show()
+                   For i As Integer = 0 To 2
+                       F.frm09LayerProp.btPAVADD.PerformClick()
+                       F.frm09LayerProp.dgPavement.Item(1, i).Value = {"Asphalt", "Base", "Subgrade"}(i)
+                       F.frm09LayerProp.dgPavement.Item(3, i).Value = {"6", "10", "240"}(i)
+                   Next
+                   F.frm09LayerProp.cbtOK.PerformClick()
+                   GlobVar_frm09.jLNOINDICATOR = 0 : GlobVar_frm10.iASPMATINDEX = 0
+                   F.frm10AspMat.Show()
+                   F.frm10AspMat.rbLMat.Checked = True
+                   F.frm10AspMat.txtLMatE.Text = "500000" : F.frm10AspMat.txtLMatDamp.Text = "5"
+                   F.frm10AspMat.txtLMatConstPoiss.Text = "0.35" : F.frm10AspMat.txtLMatUW.Text = "0.08"
+                   F.frm10AspMat.btnOK.PerformClick()
+                   For u As Integer = 0 To 1
+                       GlobVar_frm09.jLNOINDICATOR = u + 1 : GlobVar_frm11.iUMATINDEX = u
+                       F.frm11UBMat.Show()
+                       F.frm11UBMat.txtUMatE.Text = "20000" : F.frm11UBMat.txtUMatPoiss.Text = "0.4" : F.frm11UBMat.txtUMatDamp.Text = "2" : F.frm11UBMat.txtUMatUW.Text = "0.07"
+                       F.frm11UBMat.btnOK.PerformClick()
+                   Next
+                   Dim d = F.frm13ResPointsDynamic
+                   d.Show()
+                   d.btnResDyAdd.PerformClick()
+                   d.dgResDynamicIndi(1, 0).Value = "0" : d.dgResDynamicIndi(2, 0).Value = "0"
+                   d.btnOK.PerformClick()
+                   F.frm14OUTPUT.Show()
+                   F.frm14OUTPUT.btnOK.PerformClick()
+                   Assert.True(F.frm01NEW.btnRunAnalysis.Enabled, "project not complete")
+                   GlobVar_frm11.iFRM11DONE(0) = 0
+                   Dim shown = Ui.BoxesShownBy(Sub()
+                                                   F.frm01NEW.btnRunAnalysis.PerformClick()
+                                                   Ui.PumpUntil(Function() Not F.frm01NEW.bgwCheck.IsBusy)
+                                               End Sub)
+                   Assert.Equal(1, shown.Count)
+                   Assert.False(F.frm01NEW.bgwLoadMatFile.IsBusy)
+                   Assert.Equal("     Run Analysis", F.frm01NEW.btnRunAnalysis.Text)
+               End Sub)
+    End Sub
+
     ''' <summary>Closes the next message box, as a user clicks its button; returns the watching timer.</summary>
     Private Shared Function AnswerMessageBox() As Timer
         Dim t As New Timer With {.Interval = 500}
