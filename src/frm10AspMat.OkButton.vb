@@ -366,15 +366,15 @@ Partial Public Class frm10AspMat
             ' at least that many entries.
             iASPUMNO(iASPMATINDEX) = dgVMatUser.Rows.Count
 
-            ' The outer arrays are resized to end at iASPMATINDEX, keeping the lower entries. Each
-            ' inner array gets iASPUMNO + 1 slots, and the loop fills one fewer.
-            ReDim Preserve dASPUMFREQ(iASPMATINDEX)
+            ' The outer arrays keep one entry for every asphalt material, so the other materials'
+            ' tables stay. Each inner array gets iASPUMNO + 1 slots, and the loop fills one fewer.
+            ReDim Preserve dASPUMFREQ(iNOOFASPMAT - 1)
             ReDim Preserve dASPUMFREQ(iASPMATINDEX)(iASPUMNO(iASPMATINDEX))
-            ReDim Preserve dASPUMESTAR(iASPMATINDEX)
+            ReDim Preserve dASPUMESTAR(iNOOFASPMAT - 1)
             ReDim Preserve dASPUMESTAR(iASPMATINDEX)(iASPUMNO(iASPMATINDEX))
-            ReDim Preserve dASPUMPOISS(iASPMATINDEX)
+            ReDim Preserve dASPUMPOISS(iNOOFASPMAT - 1)
             ReDim Preserve dASPUMPOISS(iASPMATINDEX)(iASPUMNO(iASPMATINDEX))
-            ReDim Preserve dASPUMDAMP(iASPMATINDEX)
+            ReDim Preserve dASPUMDAMP(iNOOFASPMAT - 1)
             ReDim Preserve dASPUMDAMP(iASPMATINDEX)(iASPUMNO(iASPMATINDEX))
 
             For ii = 0 To iASPUMNO(iASPMATINDEX) - 1

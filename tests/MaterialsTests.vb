@@ -293,6 +293,33 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
+    Public Sub AsphaltUserTableSavedForTheTopLayerKeepsTheSecondLayersTable()
+        Ui.Run(Sub()
+                   NewStructure({"Asphalt", "Asphalt", "Base", "Subgrade"}, {"6", "6", "6", "6"})
+                   ' The second asphalt layer's two-row user table is saved first, then the top layer's.
+                   For Each m As Integer In {1, 0}
+                       jLNOINDICATOR = m
+                       iASPMATINDEX = m
+                       Dim a = Forms.frm10AspMat
+                       a.Show()
+                       a.rbVMat.Checked = True
+                       a.rbVMatUser.Checked = True
+                       For i As Integer = 0 To 1
+                           a.btVMatUserAdd.PerformClick()
+                           a.dgVMatUser.Item(0, i).Value = CStr(10 ^ i)
+                           a.dgVMatUser.Item(1, i).Value = CStr(500000 + 100000 * m)
+                           a.dgVMatUser.Item(2, i).Value = "0.35"
+                           a.dgVMatUser.Item(3, i).Value = "5"
+                       Next
+                       a.btnOK.PerformClick()
+                   Next
+                   Assert.Equal(2, dASPUMFREQ.Length)
+                   Assert.Equal(10.0, dASPUMFREQ(1)(1))
+                   Assert.Equal(600000.0, dASPUMESTAR(1)(1))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PccLayerOkStoresItsValuesAndReopenShowsThem()
         Ui.Run(Sub()
                    NewStructure("PCC")
