@@ -375,10 +375,10 @@ Partial Public Class frm10AspMat
             ReDim Preserve Me.i_mon_vmatdtestatfreq(Me.i_dtevdnofreq - 1)
             ReDim Preserve Me.i_mon_vmatdtestar(Me.i_dtevdnotemp - 1)
             ReDim Preserve Me.i_mon_vmatdtpdamp(Me.i_dtevdnotemp - 1)
-            ' Every frequency is marked as entered, since each grid column carries a frequency in
-            ' row 1.
+            ' A frequency counts as entered only when its column holds a valid one (a blank or
+            ' new column holds 0; a new column's default is counted when it is written below).
             For jjjj = 0 To Me.i_dtevdnofreq - 1
-                Me.i_mon_vmatdtestatfreq(jjjj) = 1
+                Me.i_mon_vmatdtestatfreq(jjjj) = If(Me.d_dtevdfreq(jjjj) <> 0, 1, 0)
             Next
             For ij = 0 To Me.i_dtevdnotemp - 1
                 ReDim Preserve Me.i_mon_vmatdtestar(ij)(Me.i_dtevdnofreq - 1)
@@ -480,7 +480,7 @@ Partial Public Class frm10AspMat
                 ReDim Preserve Me.i_mon_vmatdtestar(Me.i_dtevdnotemp - 1)
                 ReDim Preserve Me.i_mon_vmatdtpdamp(Me.i_dtevdnotemp - 1)
                 For jjjj = 0 To Me.i_dtevdnofreq - 1
-                    Me.i_mon_vmatdtestatfreq(jjjj) = 1
+                    Me.i_mon_vmatdtestatfreq(jjjj) = If(Me.d_dtevdfreq(jjjj) <> 0, 1, 0)
                 Next
                 For ij = 0 To Me.i_dtevdnotemp - 1
                     ReDim Preserve Me.i_mon_vmatdtestar(ij)(Me.i_dtevdnofreq - 1)

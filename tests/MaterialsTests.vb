@@ -211,6 +211,34 @@ Public Class MaterialsTests
     End Sub
 
     <Fact>
+    Public Sub EStarTableWithABlankFrequencyIsNotCompleteAfterTheFrequencyCountChanges()
+        Ui.Run(Sub()
+                   NewStructure()
+                   jLNOINDICATOR = 0
+                   iASPMATINDEX = 0
+                   Dim a = Forms.frm10AspMat
+                   a.Show()
+                   a.rbVMat.Checked = True
+                   a.rbVMatDTest.Checked = True
+                   ' Four frequencies (the new fourth one shows 5 Hz); the first is left blank.
+                   a.cbbVMatDTEvDNoFreq.SelectedItem = "4"
+                   a.dgVMatDTEStar.Item(2, 1).Value = "1"
+                   a.dgVMatDTEStar.Item(3, 1).Value = "2"
+                   For r = 2 To 4
+                       a.dgVMatDTEStar.Item(0, r).Value = CStr(20 * r)
+                       For c = 1 To 4
+                           a.dgVMatDTEStar.Item(c, r).Value = CStr(100000 * (7 - r) + 10000 * c)
+                       Next
+                   Next
+                   ' The E* data plot is drawn only for a complete table.
+                   Assert.Equal(0, a.zchtEStarCurve.GraphPane.CurveList.Count)
+                   a.dgVMatDTEStar.Item(1, 1).Value = "0.5"
+                   Assert.Equal(3, a.zchtEStarCurve.GraphPane.CurveList.Count)
+                   a.cbtCANCEL.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AsphaltLinearElasticOkStoresAndReopenShowsIt()
         Ui.Run(Sub()
                    NewStructure()
