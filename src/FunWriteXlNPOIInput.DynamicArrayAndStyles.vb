@@ -127,30 +127,30 @@ Partial Public Class FunWriteXlNPOIInput
                 picture.LineStyle = HSSFShape.LINESTYLE_SOLID
             End If
 
-            cells = ws.GetOrCreateRow(6 + panels1_3).CreateCell(1)
+            cells = ws.GetOrCreateRow(6 + panels1_3 + TotalSpACol1).CreateCell(1)
             cells.SetCellValue("Response Data Array No " & CStr(L + 1))
             SubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.GetOrCreateRow(7 + panels1_3).CreateCell(1)
+            cells = ws.GetOrCreateRow(7 + panels1_3 + TotalSpACol1).CreateCell(1)
             cells.SetCellValue(" Location of Data Array")
             SubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.GetOrCreateRow(8 + panels1_3).CreateCell(2)
+            cells = ws.GetOrCreateRow(8 + panels1_3 + TotalSpACol1).CreateCell(2)
             cells.SetCellValue("Global Coor of the Local Origin O'")
             SubSubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
-            cells = ws.GetOrCreateRow(9 + panels1_3).CreateCell(2)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(2)
             cells.SetCellValue("Ymin")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            cells = ws.GetOrCreateRow(9 + panels1_3).CreateCell(4)
+            cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(4)
             cells.SetCellValue("=")
             NormalTextFontL(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
-            ' Value rows include TotalSpACol1. For the third array in the first block (panels4_6 =
-            ' 2, TotalSpACol1 = 20), Ymin/Zmin go to row 29 and Ymax/Zmax to row 32.
+            ' Every row of the array includes TotalSpACol1. For the third array in the first block
+            ' (panels4_6 = 2, TotalSpACol1 = 20), Ymin/Zmin go to row 29 and Ymax/Zmax to row 32.
             NMergeCellsCAlign(ws, 9 + panels1_3 + TotalSpACol1, 5, 9 + panels1_3 + TotalSpACol1, 7)
             cells = ws.GetOrCreateRow(9 + panels1_3 + TotalSpACol1).CreateCell(5)
             ' CStr formats with the current culture, so the decimal separator follows the
@@ -183,7 +183,7 @@ Partial Public Class FunWriteXlNPOIInput
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event
 
             '-----
-            cells = ws.GetOrCreateRow(12 + panels1_3 + TotalSpACol1).CreateCell(2)
+            cells = ws.GetOrCreateRow(11 + panels1_3 + TotalSpACol1).CreateCell(2)
             cells.SetCellValue("Global Coordinate of the End Point of Response Data Array")
             SubSubHeadingFont(wb, cells)
             If iCANCELBG = 1000 Then iCANCELWRITEXLINPUT = 1 : Exit Sub      ' check for cancel event

@@ -319,7 +319,7 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            Dim row0101 As HSSFRow = sheet1.GetOrCreateRow(6 + RowAddOn01)
+            Dim row0101 As HSSFRow = sheet1.GetOrCreateRow(6 + RowAddOn01 + YIncrement02)
             Dim cell0101 As HSSFCell = row0101.CreateCell(1)
             cell0101.SetCellValue("Response Data Array No " & CStr(NumStaticDArray + 1))
             SubHeadingFont(wb, cell0101)
@@ -328,7 +328,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0102 As HSSFRow = sheet1.GetOrCreateRow(7 + RowAddOn01)
+            Dim row0102 As HSSFRow = sheet1.GetOrCreateRow(7 + RowAddOn01 + YIncrement02)
             Dim cell0102 As HSSFCell = row0102.CreateCell(1)
             cell0102.SetCellValue(" Location of Data Array")
             SubHeadingFont(wb, cell0102)
@@ -337,7 +337,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0103 As HSSFRow = sheet1.GetOrCreateRow(8 + RowAddOn01)
+            Dim row0103 As HSSFRow = sheet1.GetOrCreateRow(8 + RowAddOn01 + YIncrement02)
             Dim cell0103 As HSSFCell = row0103.CreateCell(2)
             cell0103.SetCellValue("Global Coor of the Local Origin O'")
             SubSubHeadingFont(wb, cell0103)
@@ -346,7 +346,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0104 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01)
+            Dim row0104 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0104 As HSSFCell = row0104.CreateCell(2)
             cell0104.SetCellValue("Ymin")
             NormalTextFontL(wb, cell0104)
@@ -355,7 +355,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0105 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01)
+            Dim row0105 As HSSFRow = sheet1.GetOrCreateRow(9 + RowAddOn01 + YIncrement02)
             Dim cell0105 As HSSFCell = row0105.CreateCell(4)
             cell0105.SetCellValue("=")
             NormalTextFontL(wb, cell0105)
@@ -423,7 +423,7 @@ Partial Public Class FunWriteXlNPOIInput
                 Return
             End If
 
-            Dim row0112 As HSSFRow = sheet1.GetOrCreateRow(12 + RowAddOn01 + YIncrement02)
+            Dim row0112 As HSSFRow = sheet1.GetOrCreateRow(11 + RowAddOn01 + YIncrement02)
             Dim cell0112 As HSSFCell = row0112.CreateCell(2)
             cell0112.SetCellValue("Global Coordinate of the End Point of Response Data Array")
             SubSubHeadingFont(wb, cell0112)

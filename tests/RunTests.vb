@@ -147,11 +147,10 @@ Public Class RunTests
         Ui.Run(Sub()
                    Dim pro As String = NewProject("RunM", False, "10")
                    RunAndWait()
-                   Dim texts = Function(r As NPOI.SS.UserModel.IRow) r.Cells.Select(Function(c) c.ToString()).Where(Function(t) t <> "").ToArray()
                    Dim summary As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(pro, "InputFiles/RunM_InputSummary.xls")))
                    Dim ub = summary.GetSheet("Layer2-UnboundMat")
-                   Assert.Equal({"CBR", "=", "10"}, texts(ub.GetRow(10)))
-                   Assert.Equal({"Young's Modulus", "=", CStr(GlobVar_frm11.dUMATE(0)), "psi"}, texts(ub.GetRow(11)))
+                   Assert.Equal({"CBR", "=", "10"}, Texts(ub.GetRow(10)))
+                   Assert.Equal({"Young's Modulus", "=", CStr(GlobVar_frm11.dUMATE(0)), "psi"}, Texts(ub.GetRow(11)))
 
                    ' The asphalt material as frm10AspMat's OK stores a Witczak mix and a tested mix.
                    Dim fr() As Double = {0.1, 0.5, 1, 2, 5, 10, 20, 25}
@@ -163,29 +162,69 @@ Public Class RunTests
                    GlobVar_frm10.dASPWMCONVBTPT(0) = 77 : GlobVar_frm10.dASPWMCONVBTPBP(0) = 60
                    GlobVar_frm10.dASPDTCONVBTSPT(0) = 125 : GlobVar_frm10.dASPDTCONVBTSPBP(0) = 13000
                    GlobVar_frm10.dASPDTCONVBTPT(0) = 77 : GlobVar_frm10.dASPDTCONVBTPBP(0) = 65
-                   Dim book = Function(write As Action(Of FunWriteXlNPOIInput))
-                                  Dim xl As String = Path.Combine(pro, "InputFiles/Mat.xls")
-                                  Dim w As New FunWriteXlNPOIInput
-                                  w.InitializeWorkbook(xl)
-                                  write(w)
-                                  w.writefile()
-                                  Return New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(xl))
-                              End Function
-                   Dim wm = book(Sub(w)
-                                     w.WriteXLNP_VMatWitPropInfo(1, 1)
-                                     w.WriteXLNP_VMatWMCBTInfo(1, 1)
-                                 End Sub)
+                   Dim wm = SummaryBook(pro, Sub(w)
+                                                 w.WriteXLNP_VMatWitPropInfo(1, 1)
+                                                 w.WriteXLNP_VMatWMCBTInfo(1, 1)
+                                             End Sub)
                    Dim wit = wm.GetSheet("Layer1-AspMat-Wit")
                    Dim cs = Function(l As String, v As IEnumerable(Of Double)) {l}.Concat(v.Select(Function(x) CStr(x))).ToArray()
-                   Assert.Equal(cs("Frequency (Hz)", fr.Take(6)), texts(wit.GetRow(20)))
-                   Assert.Equal(cs("Poisson's ratio", nu.Take(6)), texts(wit.GetRow(21)))
-                   Assert.Equal(cs("Frequency (Hz)", fr.Skip(6)), texts(wit.GetRow(23)))
-                   Assert.Equal(cs("Poisson's ratio", nu.Skip(6)), texts(wit.GetRow(24)))
-                   Assert.Equal({"Penetration", "77", "60"}, texts(wm.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
-                   Dim dt = book(Sub(w) w.WriteXLNP_VMatDTCBTInfo(1, 1))
-                   Assert.Equal({"Penetration", "77", "65"}, texts(dt.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
+                   Assert.Equal(cs("Frequency (Hz)", fr.Take(6)), Texts(wit.GetRow(20)))
+                   Assert.Equal(cs("Poisson's ratio", nu.Take(6)), Texts(wit.GetRow(21)))
+                   Assert.Equal(cs("Frequency (Hz)", fr.Skip(6)), Texts(wit.GetRow(23)))
+                   Assert.Equal(cs("Poisson's ratio", nu.Skip(6)), Texts(wit.GetRow(24)))
+                   Assert.Equal({"Penetration", "77", "60"}, Texts(wm.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
+                   Dim dt = SummaryBook(pro, Sub(w) w.WriteXLNP_VMatDTCBTInfo(1, 1))
+                   Assert.Equal({"Penetration", "77", "65"}, Texts(dt.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' The static and dynamic data-array sheets with two arrays in one block: each array under its own
+    ''' heading, its start point in its own labelled row and its end point under its own heading.
+    ''' </summary>
+    <Fact>
+    Public Sub InputSummaryDataArraySheetsShowEachArrayInItsRows()
+        Ui.Run(Sub()
+                   Dim pro As String = Ui.NewProject("RunA")
+                   GlobVar_frm12.iRESSTATICNOOFARRAY = 2
+                   GlobVar_frm12.dRESSTATICDYMIN = {1, 2} : GlobVar_frm12.dRESSTATICDZMIN = {5, 6}
+                   GlobVar_frm12.dRESSTATICDYMAX = {3, 4} : GlobVar_frm12.dRESSTATICDZMAX = {7, 8} : GlobVar_frm12.dRESSTATICDXOFF = {9, 10}
+                   GlobVar_frm13.iNOOFARRAY = 2
+                   GlobVar_frm13.dRESDYDYMIN = {1, 2} : GlobVar_frm13.dRESDYDZMIN = {5, 6}
+                   GlobVar_frm13.dRESDYDYMAX = {3, 4} : GlobVar_frm13.dRESDYDZMAX = {7, 8}
+                   Dim wb = SummaryBook(pro, Sub(w)
+                                                 w.WriteXLNP_ResStaticDArray()
+                                                 w.WriteXLNP_ResDYDArray()
+                                             End Sub)
+                   For Each name As String In {"Response- Static DArray", "Response- Dynamic DArray"}
+                       Dim sh = wb.GetSheet(name)
+                       For a As Integer = 0 To 1
+                           Dim r As Integer = 10 * a
+                           Assert.Equal({"Response Data Array No " & (a + 1)}, Texts(sh.GetRow(6 + r)))
+                           Assert.Equal({" Location of Data Array"}, Texts(sh.GetRow(7 + r)))
+                           Assert.Equal({"Global Coor of the Local Origin O'"}, Texts(sh.GetRow(8 + r)))
+                           Assert.Equal({"Ymin", "=", CStr(1 + a), "in", "Zmin", "=", CStr(5 + a), "in"}, Texts(sh.GetRow(9 + r)))
+                           Assert.Equal({"Global Coordinate of the End Point of Response Data Array"}, Texts(sh.GetRow(11 + r)))
+                           Assert.Equal({"Ymax", "=", CStr(3 + a), "in", "Zmax", "=", CStr(7 + a), "in"}, Texts(sh.GetRow(12 + r)))
+                       Next
+                   Next
+               End Sub)
+    End Sub
+
+    ''' <summary>A workbook of the input summary's writer holding the sheets that write makes.</summary>
+    Private Shared Function SummaryBook(ByVal pro As String, ByVal write As Action(Of FunWriteXlNPOIInput)) As NPOI.HSSF.UserModel.HSSFWorkbook
+        Dim xl As String = Path.Combine(pro, "InputFiles/Sheets.xls")
+        Dim w As New FunWriteXlNPOIInput
+        w.InitializeWorkbook(xl)
+        write(w)
+        w.writefile()
+        Return New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(xl))
+    End Function
+
+    ''' <summary>The texts a summary row shows, its blank cells left out.</summary>
+    Private Shared Function Texts(ByVal r As NPOI.SS.UserModel.IRow) As String()
+        Return r.Cells.Select(Function(c) c.ToString()).Where(Function(t) t <> "").ToArray()
+    End Function
 
     <Fact>
     Public Sub DynamicRunWritesTheTimeHistoriesAndTheirWorkbooks()
