@@ -17,8 +17,9 @@ Partial Public Class FunWriteXlNPOIInput
         MergeAlikeStyles(wb)
         ws.AddMergedRegion(cellAddresses)
         ' Only the top-left cell of a merged region is displayed, so its style governs the whole
-        ' block.
+        ' block. A new cell shares the workbook's default style, so it takes a style of its own.
         Dim arngro As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
+        arngro.CellStyle = NewStyle(wb)
         arngro.CellStyle.Alignment = CellHorizontalAlignment.RIGHT
         arngro.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
     End Sub
@@ -55,8 +56,9 @@ Partial Public Class FunWriteXlNPOIInput
         HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
 
-        ' CShort throws an OverflowException if FCol exceeds 32767.
-        Dim Title As New HSSFCell(wb, ws, FRow, CShort(FCol))
+        ' The region's top-left cell takes a copy of its border style, which other cells share.
+        Dim Title As HSSFCell = ws.GetRow(FRow).GetCell(FCol)
+        Dim TitleStyle As HSSFCellStyle = NewStyle(wb) : TitleStyle.CloneStyleFrom(Title.CellStyle) : Title.CellStyle = TitleStyle
         ' Each call adds another font to the workbook; font15 keeps only the latest one.
         font15 = wb.CreateFont
         font15.FontName = "Calibri"
@@ -77,7 +79,8 @@ Partial Public Class FunWriteXlNPOIInput
         HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
 
-        Dim Title As New HSSFCell(wb, ws, FRow, CShort(FCol))
+        Dim Title As HSSFCell = ws.GetRow(FRow).GetCell(FCol)
+        Dim TitleStyle As HSSFCellStyle = NewStyle(wb) : TitleStyle.CloneStyleFrom(Title.CellStyle) : Title.CellStyle = TitleStyle
         font16 = wb.CreateFont
         font16.FontName = "Calibri"
         font16.Color = HSSFColor.BLACK.index
@@ -99,7 +102,8 @@ Partial Public Class FunWriteXlNPOIInput
         HSSFRegionUtil.SetBorderRight(CellBorderType.THIN, cellAddresses, ws, wb)
         HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
 
-        Dim Title As New HSSFCell(wb, ws, FRow, CShort(FCol))
+        Dim Title As HSSFCell = ws.GetRow(FRow).GetCell(FCol)
+        Dim TitleStyle As HSSFCellStyle = NewStyle(wb) : TitleStyle.CloneStyleFrom(Title.CellStyle) : Title.CellStyle = TitleStyle
         font17 = wb.CreateFont
         font17.FontName = "Calibri"
         font17.Color = HSSFColor.BLACK.index

@@ -599,9 +599,11 @@ Partial Public Class FunWriteXlNPOIInput
 
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
 
-        ' Alignment is set on the region's top-left cell because that cell is the one displayed. A
-        ' caller that later assigns a new style to this cell replaces this alignment.
+        ' Alignment is set on the region's top-left cell because that cell is the one displayed, in a
+        ' style of its own (a new cell shares the workbook's default style). A caller that later
+        ' assigns a new style to this cell replaces this alignment.
         Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
+        cell.CellStyle = NewStyle(wb)
         cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
 
@@ -612,6 +614,7 @@ Partial Public Class FunWriteXlNPOIInput
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
 
         Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
+        cell.CellStyle = NewStyle(wb)
         cell.CellStyle.Alignment = CellHorizontalAlignment.LEFT
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
 

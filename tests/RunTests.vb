@@ -211,6 +211,42 @@ Public Class RunTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The summary styles only the cells it writes: a truck's rectangle labels (right-aligned) and the
+    ''' conventional binder table (bold headings, plain test names) leave the workbook's default style,
+    ''' which every blank cell shows, as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub InputSummaryStylesOnlyTheCellsItWrites()
+        Ui.Run(Sub()
+                   Dim pro As String = NewProject("RunY", False)
+                   Dim forms = MyProject.Forms
+                   forms.frm04LoadCases.Show()
+                   forms.frm04LoadCases.rbVehicleDyna.Checked = True
+                   forms.frm04LoadCases.btnOK.PerformClick()
+                   forms.frm07_3UserLoadVech.btnNext.PerformClick()
+                   Dim f4 = forms.frm07_4UserLoadVech
+                   f4.txtTirePressure.Text = "100"
+                   f4.rbRectangle.Checked = True
+                   f4.txtRectAspRatio.Text = "0.6"
+                   f4.btnOK.PerformClick()
+                   Dim wb = SummaryBook(pro, Sub(w)
+                                                 w.WriteXLNP_TruckLoadcaseInfo()
+                                                 w.WriteXLNP_VMatDTCBTInfo(1, 1)
+                                             End Sub)
+                   Dim truck = wb.GetSheet("Vehicle Dynamic Load")
+                   Dim avts = wb.GetSheet("Layer1-AspMat-AVTS")
+                   Assert.Equal({"a", "=", "11.93", "in"}, Texts(truck.GetRow(40)))
+                   Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.Right, truck.GetRow(40).GetCell(1).CellStyle.Alignment)
+                   For Each sh In {truck, avts}
+                       Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.General, sh.GetRow(45).GetCell(40).CellStyle.Alignment)
+                   Next
+                   Dim weight = Function(r As Integer, c As Integer) CInt(avts.GetRow(r).GetCell(c).CellStyle.GetFont(wb).Boldweight)
+                   Assert.Equal({700, 700, 700}, {weight(13, 2), weight(13, 11), weight(13, 20)})
+                   Assert.All(Enumerable.Range(15, 7), Sub(r) Assert.InRange(weight(r, 2), 0, 400))
+               End Sub)
+    End Sub
+
     ''' <summary>A workbook of the input summary's writer holding the sheets that write makes.</summary>
     Private Shared Function SummaryBook(ByVal pro As String, ByVal write As Action(Of FunWriteXlNPOIInput)) As NPOI.HSSF.UserModel.HSSFWorkbook
         Dim xl As String = Path.Combine(pro, "InputFiles/Sheets.xls")
