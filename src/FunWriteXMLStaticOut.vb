@@ -146,8 +146,8 @@ Public Class FunWriteXMLStaticOut
         s_d1 = dx : s_d2 = dy : s_d3 = dz
     End Sub
     ''' <summary>
-    ''' Coordinates are Doubles and are converted with CStr, not ScientificNumber. They keep full
-    ''' precision and never use the five-digit mantissa.
+    ''' Coordinates are Doubles and are written in the invariant form (a point for the decimals),
+    ''' not through ScientificNumber. They keep full precision and never use the five-digit mantissa.
     ''' </summary>
     Public Sub GetPoints(ByVal x As Double(), ByVal y As Double(), ByVal z As Double())
         s_x = x : s_y = y : s_z = z
@@ -480,11 +480,10 @@ Public Class FunWriteXMLStaticOut
             ' Point numbers are written as Number-typed cells, so each s_PointNo entry must be
             ' numeric text.
             TempCellArray(0) = s_PointNo(i)
-            ' CStr formats the Double with the current culture. The cell text therefore carries
-            ' that culture's decimal separator.
-            TempCellArray(1) = CStr(s_x(i))
-            TempCellArray(2) = CStr(s_y(i))
-            TempCellArray(3) = CStr(s_z(i))
+            ' Number cells take the invariant form, whatever the current culture's decimal separator.
+            TempCellArray(1) = s_x(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(2) = s_y(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(3) = s_z(i).ToString(Globalization.CultureInfo.InvariantCulture)
             ' s_N1 to s_N3 must each hold at least i_Noofpoints entries, and so must s_x, s_y, s_z
             ' and s_PointNo. Otherwise the indexing throws IndexOutOfRangeException partway
             ' through the sheet.
@@ -548,9 +547,9 @@ Public Class FunWriteXMLStaticOut
             Dim r26 As CarlosAg.ExcelXmlWriter.WorksheetRow = sheet2.Table.Rows.Add()
             r26.AutoFitHeight = False
             TempCellArray(0) = s_PointNo(i)
-            TempCellArray(1) = CStr(s_x(i))
-            TempCellArray(2) = CStr(s_y(i))
-            TempCellArray(3) = CStr(s_z(i))
+            TempCellArray(1) = s_x(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(2) = s_y(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(3) = s_z(i).ToString(Globalization.CultureInfo.InvariantCulture)
             TempCellArray(4) = ScientificNumber(4, s_S1(i))
             TempCellArray(5) = ScientificNumber(4, s_S2(i))
             TempCellArray(6) = ScientificNumber(4, s_S3(i))
@@ -608,9 +607,9 @@ Public Class FunWriteXMLStaticOut
             Dim r26 As CarlosAg.ExcelXmlWriter.WorksheetRow = sheet3.Table.Rows.Add()
             r26.AutoFitHeight = False
             TempCellArray(0) = s_PointNo(i)
-            TempCellArray(1) = CStr(s_x(i))
-            TempCellArray(2) = CStr(s_y(i))
-            TempCellArray(3) = CStr(s_z(i))
+            TempCellArray(1) = s_x(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(2) = s_y(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(3) = s_z(i).ToString(Globalization.CultureInfo.InvariantCulture)
             TempCellArray(4) = ScientificNumber(4, s_E1(i))
             TempCellArray(5) = ScientificNumber(4, s_E2(i))
             TempCellArray(6) = ScientificNumber(4, s_E3(i))
@@ -666,9 +665,9 @@ Public Class FunWriteXMLStaticOut
             Dim r26 As CarlosAg.ExcelXmlWriter.WorksheetRow = sheet4.Table.Rows.Add()
             r26.AutoFitHeight = False
             TempCellArray(0) = s_PointNo(i)
-            TempCellArray(1) = CStr(s_x(i))
-            TempCellArray(2) = CStr(s_y(i))
-            TempCellArray(3) = CStr(s_z(i))
+            TempCellArray(1) = s_x(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(2) = s_y(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(3) = s_z(i).ToString(Globalization.CultureInfo.InvariantCulture)
             TempCellArray(4) = ScientificNumber(4, s_G1(i))
             TempCellArray(5) = ScientificNumber(4, s_G2(i))
             TempCellArray(6) = ScientificNumber(4, s_G3(i))
@@ -724,9 +723,9 @@ Public Class FunWriteXMLStaticOut
             Dim r26 As CarlosAg.ExcelXmlWriter.WorksheetRow = sheet5.Table.Rows.Add()
             r26.AutoFitHeight = False
             TempCellArray(0) = s_PointNo(i)
-            TempCellArray(1) = CStr(s_x(i))
-            TempCellArray(2) = CStr(s_y(i))
-            TempCellArray(3) = CStr(s_z(i))
+            TempCellArray(1) = s_x(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(2) = s_y(i).ToString(Globalization.CultureInfo.InvariantCulture)
+            TempCellArray(3) = s_z(i).ToString(Globalization.CultureInfo.InvariantCulture)
             TempCellArray(4) = ScientificNumber(4, s_d1(i))
             TempCellArray(5) = ScientificNumber(4, s_d2(i))
             TempCellArray(6) = ScientificNumber(4, s_d3(i))
@@ -750,9 +749,9 @@ Public Class FunWriteXMLStaticOut
     ''' </summary>
     Public Function ScientificNumber(ByVal noofdigits As Integer, ByVal Value As String) As String
         Dim Number As String = ""
-        ' Text that IsNumeric rejects, including an empty string, returns "" unchanged. That empty
-        ' text is then written into a Number-typed cell.
-        If IsNumeric(Value) Then
+        ' Text that is no number in the invariant form the engine writes, including an empty string,
+        ' returns "" unchanged. That empty text is then written into a Number-typed cell.
+        If Double.TryParse(Value, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Nothing) Then
             Dim ll, i As Integer, end_char, digita, exponente, [partial], sign As String
             Dim message() As String
             ll = Value.Length

@@ -460,6 +460,40 @@ Public Class RunTests
         Assert.Equal({"0.", "-0.5", "0.1E-03"}, {"0", "-.5", ".1E-03"}.Select(Function(t) dyn.ScientificNumber(5, t)))
     End Sub
 
+    ''' <summary>The static workbook written under a culture whose decimal separator is a comma: each Number cell holds its number.</summary>
+    <Fact>
+    Public Sub StaticWorkbookUnderACommaCultureHoldsNumbers()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RunComma" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim v = Function() New String() {"-.25E+01"}
+        Dim ws As New FunWriteXMLStaticOut
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            ws.GetNooPoints(1)
+            ws.ReDefineVar()
+            ws.GetGenVar(0, dir, "C")
+            ws.GetStressResponse(v(), v(), v(), v(), v(), v())
+            ws.GetStrainResponse(v(), v(), v(), v(), v(), v())
+            ws.GetDispResponse(v(), v(), v())
+            ws.GetPoints({5.5}, {0.0}, {2.5})
+            ws.GetOtherVar({"1"})
+            ws.GenerateNstress()
+            ws.GenerateSstress()
+            ws.GenerateNstrain()
+            ws.GenerateSstrain()
+            ws.GenerateDisp()
+            ws.SaveXlsFile()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Dim ss As Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+        For Each sheet In Xml.Linq.XDocument.Load(Path.Combine(dir, "C_Output.xls")).Descendants(ss + "Worksheet")
+            Dim row = sheet.Descendants(ss + "Row").ElementAt(4).Descendants(ss + "Data").Select(Function(d) Double.Parse(d.Value, Globalization.CultureInfo.InvariantCulture))
+            Assert.Equal({1, 5.5, 0, 2.5, -2.5, -2.5, -2.5}, row)
+        Next
+    End Sub
+
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
     <Fact>
     Public Sub GraphicalModeDrawsTheTimeHistoryAndFormatChartRedraws()
