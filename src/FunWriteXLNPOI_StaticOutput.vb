@@ -535,9 +535,8 @@ Public Class FunWriteXLNPOI_StaticOutput
                     iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                ' The header rows sit at 2 + nPageOffset * 47 and 3 + nPageOffset * 47.
-                ' nPageOffset stays 0 in this method, so these evaluate to rows 2 and 3. Row 0
-                ' holds the title and row 1 stays blank.
+                ' The header rows sit at 2 + nPageOffset * 47 and 3 + nPageOffset * 47, so on the
+                ' first 47-row page at rows 2 and 3. Row 0 holds the title and row 1 stays blank.
                 cell = ws.GetOrCreateRow(2 + nPageOffset * 47).CreateCell(0)
                 cell.SetCellValue(s_Responsename1(0))
                 ThinTopBorderTaNText(ws, cell)
@@ -729,11 +728,12 @@ Public Class FunWriteXLNPOI_StaticOutput
             ' nchkpagebreak and nmaxrow rise together, one per point written.
             nchkpagebreak = nchkpagebreak + 1
             nmaxrow = nmaxrow + 1
-            ' After 47 points both counters go back to 0, so the next pass rewrites the header
-            ' block before it writes its point.
-            If nchkpagebreak = 47 Then
+            ' After 43 points (rows 4 to 46 of the page) both counters go back to 0 and the next
+            ' 47-row page begins, so the next pass writes the header there before its point.
+            If nchkpagebreak = 43 Then
                 nchkpagebreak = 0
                 nmaxrow = 0
+                nPageOffset = nPageOffset + 1
             Else
 
             End If
@@ -1010,10 +1010,11 @@ Public Class FunWriteXLNPOI_StaticOutput
 
             nchkpagebreak = nchkpagebreak + 1
             nmaxrow = nmaxrow + 1
-            ' After 47 points the header block is written again, as on the stress sheet.
-            If nchkpagebreak = 47 Then
+            ' After 43 points the header is written again on the next page, as on the stress sheet.
+            If nchkpagebreak = 43 Then
                 nchkpagebreak = 0
                 nmaxrow = 0
+                nPageOffset = nPageOffset + 1
             Else
 
             End If
@@ -1023,7 +1024,7 @@ Public Class FunWriteXLNPOI_StaticOutput
 
     ''' <summary>
     ''' Writes the normal strain sheet from s_E1 to s_E3 with the same layout, cancel checks and
-    ''' 47-row header cycle as GenerateXLNStress.
+    ''' 47-row page cycle as GenerateXLNStress.
     ''' </summary>
     Public Sub GenerateXLNStrain()
         Dim width As Integer = 256
@@ -1287,10 +1288,11 @@ Public Class FunWriteXLNPOI_StaticOutput
 
             nchkpagebreak = nchkpagebreak + 1
             nmaxrow = nmaxrow + 1
-            ' After 47 points the header block is written again.
-            If nchkpagebreak = 47 Then
+            ' After 43 points the header block is written again on the next page.
+            If nchkpagebreak = 43 Then
                 nchkpagebreak = 0
                 nmaxrow = 0
+                nPageOffset = nPageOffset + 1
             Else
 
             End If
@@ -1561,10 +1563,11 @@ Public Class FunWriteXLNPOI_StaticOutput
 
             nchkpagebreak = nchkpagebreak + 1
             nmaxrow = nmaxrow + 1
-            ' After 47 points the header block is written again.
-            If nchkpagebreak = 47 Then
+            ' After 43 points the header block is written again on the next page.
+            If nchkpagebreak = 43 Then
                 nchkpagebreak = 0
                 nmaxrow = 0
+                nPageOffset = nPageOffset + 1
             Else
 
             End If
@@ -1841,10 +1844,11 @@ Public Class FunWriteXLNPOI_StaticOutput
 
             nchkpagebreak = nchkpagebreak + 1
             nmaxrow = nmaxrow + 1
-            ' After 47 points the header block is written again.
-            If nchkpagebreak = 47 Then
+            ' After 43 points the header block is written again on the next page.
+            If nchkpagebreak = 43 Then
                 nchkpagebreak = 0
                 nmaxrow = 0
+                nPageOffset = nPageOffset + 1
             Else
 
             End If

@@ -494,6 +494,46 @@ Public Class RunTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' The NPOI static workbook of 50 points: on each sheet every point in its own row, 43 to a
+    ''' 47-row page under the page's header, with its values as given.
+    ''' </summary>
+    <Fact>
+    Public Sub StaticNpoiWorkbookKeepsEachPointInItsRow()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "RunNpoi" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Const n As Integer = 50
+        Dim v = Function(t As String) Enumerable.Repeat(t, n).ToArray()
+        Dim w As New FunWriteXLNPOI_StaticOutput
+        w.GetNooPoints(n)
+        w.ReDefineVar()
+        w.GetGenVar(0, dir, "N")
+        w.GetStressResponse(v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"))
+        w.GetStrainResponse(v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"))
+        w.GetDispResponse(v("-.20000E+01"), v("-.20000E+01"), v("-.20000E+01"))
+        w.GetPoints(Enumerable.Repeat(2.0, n).ToArray(), New Double(n - 1) {}, Enumerable.Repeat(1.0, n).ToArray())
+        w.GetOtherVar(Enumerable.Range(1, n).Select(Function(p) CStr(p)).ToArray())
+        w.InitializeWorkbook(Path.Combine(dir, "N.xls"))
+        w.SetFont()
+        w.GenerateXLNStress()
+        w.GenerateXLSStress()
+        w.GenerateXLNStrain()
+        w.GenerateXLSStrain()
+        w.GenerateXLDisp()
+        w.SaveFile()
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(dir, "N.xls")))
+        ' The shear stress sheet writes its first five columns as text.
+        Dim num = Function(c As NPOI.SS.UserModel.ICell) If(c.CellType = NPOI.SS.UserModel.CellType.String, Double.Parse(c.StringCellValue, Globalization.CultureInfo.InvariantCulture), c.NumericCellValue)
+        For s As Integer = 0 To 4
+            Dim sheet = book.GetSheetAt(s)
+            For p As Integer = 0 To n - 1
+                Assert.Equal("Point No", sheet.GetRow(2 + (p \ 43) * 47).GetCell(0).StringCellValue)
+                Dim row = sheet.GetRow(4 + (p \ 43) * 47 + p Mod 43)
+                Assert.Equal({p + 1, 2, 0, 1, -2, -2, -2}, Enumerable.Range(0, 7).Select(Function(c) num(row.GetCell(c))))
+            Next
+        Next
+    End Sub
+
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
     <Fact>
     Public Sub GraphicalModeDrawsTheTimeHistoryAndFormatChartRedraws()
