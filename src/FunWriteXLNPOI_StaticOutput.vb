@@ -676,7 +676,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
-            cell.SetCellValue(CInt(Arg(1)))
+            cell.SetCellValue(CDbl(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -684,7 +684,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
-            cell.SetCellValue(CInt(Arg(2)))
+            cell.SetCellValue(CDbl(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -692,7 +692,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
-            cell.SetCellValue(CInt(Arg(3)))
+            cell.SetCellValue(CDbl(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -700,7 +700,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CInt(Arg(4)))
+            cell.SetCellValue(CDbl(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -708,7 +708,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CInt(Arg(5)))
+            cell.SetCellValue(CDbl(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -716,7 +716,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CInt(Arg(6)))
+            cell.SetCellValue(CDbl(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1237,7 +1237,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
-            cell.SetCellValue(CInt(Arg(1)))
+            cell.SetCellValue(CDbl(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1245,7 +1245,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
-            cell.SetCellValue(CInt(Arg(2)))
+            cell.SetCellValue(CDbl(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1253,7 +1253,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
-            cell.SetCellValue(CInt(Arg(3)))
+            cell.SetCellValue(CDbl(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1261,7 +1261,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CInt(Arg(4)))
+            cell.SetCellValue(CDbl(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1269,7 +1269,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CInt(Arg(5)))
+            cell.SetCellValue(CDbl(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1277,7 +1277,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CInt(Arg(6)))
+            cell.SetCellValue(CDbl(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1513,7 +1513,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
-            cell.SetCellValue(CInt(Arg(1)))
+            cell.SetCellValue(CDbl(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1521,7 +1521,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
-            cell.SetCellValue(CInt(Arg(2)))
+            cell.SetCellValue(CDbl(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1529,7 +1529,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
-            cell.SetCellValue(CInt(Arg(3)))
+            cell.SetCellValue(CDbl(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1537,7 +1537,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CInt(Arg(4)))
+            cell.SetCellValue(CDbl(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1545,7 +1545,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CInt(Arg(5)))
+            cell.SetCellValue(CDbl(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1553,7 +1553,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CInt(Arg(6)))
+            cell.SetCellValue(CDbl(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1793,7 +1793,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(1)
-            cell.SetCellValue(CInt(Arg(1)))
+            cell.SetCellValue(CDbl(Arg(1)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1801,7 +1801,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(2)
-            cell.SetCellValue(CInt(Arg(2)))
+            cell.SetCellValue(CDbl(Arg(2)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1809,7 +1809,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(3)
-            cell.SetCellValue(CInt(Arg(3)))
+            cell.SetCellValue(CDbl(Arg(3)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1817,7 +1817,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CInt(Arg(4)))
+            cell.SetCellValue(CDbl(Arg(4)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1825,7 +1825,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CInt(Arg(5)))
+            cell.SetCellValue(CDbl(Arg(5)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1833,7 +1833,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CInt(Arg(6)))
+            cell.SetCellValue(CDbl(Arg(6)))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
