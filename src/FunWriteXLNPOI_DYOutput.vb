@@ -1948,9 +1948,9 @@ Public Class FunWriteXLNPOI_DYOutput
 
     End Sub
     ''' <summary>
-    ''' Rebuilds a numeric string as sign, "0.", four mantissa characters and the exponent, for CDbl
-    ''' to parse in the generateXL* routines. The result is text, so a malformed input only fails
-    ''' later, when CDbl cannot convert it.
+    ''' Rebuilds a numeric string as sign, "0.", up to four mantissa characters and the exponent,
+    ''' for CDbl to parse in the generateXL* routines. The result is text, so a malformed input only
+    ''' fails later, when CDbl cannot convert it.
     ''' </summary>
     Function ScientificNumber(ByVal noofdigits As Integer, ByVal Value As String) As String
         Dim s_Sign, s_DecimalPoint, s_Exponent As String
@@ -1980,12 +1980,13 @@ Public Class FunWriteXLNPOI_DYOutput
                 s_Exponent = Value.Substring(i, L - i)
             End If
         Next
-        ' The character at index j is skipped and the next four are kept. The input must therefore
-        ' be a mantissa whose decimal point sits right after the optional sign. For example,
+        ' The character at index j is skipped and up to the next four are kept. The input must
+        ' therefore be a mantissa whose decimal point sits right after the optional sign. For example,
         ' "-.12345E+02" gives sign "-", digits "1234" and exponent "E+02", so the result is
-        ' "-0.1234E+02", which is -12.34. The fifth mantissa digit is cut off, not rounded. The
-        ' input needs at least j + 5 characters, or Substring throws ArgumentOutOfRangeException.
-        s_Digits = Value.Substring(j + 1, 4)
+        ' "-0.1234E+02", which is -12.34. The fifth mantissa digit is cut off, not rounded. A
+        ' shorter value takes what there is before the exponent: ".1E-03" gives "0.1E-03" and a
+        ' plain "0" gives "0.".
+        s_Digits = Value.Substring(j + 1, Math.Min(4, L - j - 1 - s_Exponent.Length))
         s_stringvalue = s_Sign & "0" & s_DecimalPoint & s_Digits & s_Exponent
         Return s_stringvalue
 

@@ -1221,8 +1221,6 @@ Public Class FunWriteXLNPOI_StaticOutput
             Arg(1) = s_x(nloopcount)
             Arg(2) = s_y(nloopcount)
             Arg(3) = s_z(nloopcount)
-            ' Each strain string must meet the length rule of ScientificNumber, or this line
-            ' throws.
             Arg(4) = ScientificNumber(4, s_E1(nloopcount))
             Arg(5) = ScientificNumber(4, s_E2(nloopcount))
             Arg(6) = ScientificNumber(4, s_E3(nloopcount))
@@ -1499,7 +1497,6 @@ Public Class FunWriteXLNPOI_StaticOutput
             Arg(1) = s_x(nloopcount)
             Arg(2) = s_y(nloopcount)
             Arg(3) = s_z(nloopcount)
-            ' Each shear strain string must meet the length rule of ScientificNumber.
             Arg(4) = ScientificNumber(4, s_G1(nloopcount))
             Arg(5) = ScientificNumber(4, s_G2(nloopcount))
             Arg(6) = ScientificNumber(4, s_G3(nloopcount))
@@ -1779,7 +1776,6 @@ Public Class FunWriteXLNPOI_StaticOutput
             Arg(1) = s_x(nloopcount)
             Arg(2) = s_y(nloopcount)
             Arg(3) = s_z(nloopcount)
-            ' Each displacement string must meet the length rule of ScientificNumber.
             Arg(4) = ScientificNumber(4, s_d1(nloopcount))
             Arg(5) = ScientificNumber(4, s_d2(nloopcount))
             Arg(6) = ScientificNumber(4, s_d3(nloopcount))
@@ -2145,11 +2141,11 @@ Public Class FunWriteXLNPOI_StaticOutput
 
     End Sub
     ''' <summary>
-    ''' Turns a number string into the form sign, "0.", four fraction characters, exponent. An
+    ''' Turns a number string into the form sign, "0.", up to four fraction characters, exponent. An
     ''' optional leading "-" or "+" is kept as is. The one character right after it is skipped, and
-    ''' the next four characters become the fraction digits. Example: "-.12345E+03" keeps "-", skips
-    ''' ".", takes "1234", keeps "E+03" and returns "-0.1234E+03". noofdigits does not change the
-    ''' output, which always has four fraction characters.
+    ''' up to four characters before the exponent become the fraction digits. Example: "-.12345E+03"
+    ''' keeps "-", skips ".", takes "1234", keeps "E+03" and returns "-0.1234E+03". noofdigits does
+    ''' not change the output.
     ''' </summary>
     Public Function ScientificNumber(ByVal noofdigits As Integer, ByVal Value As String) As String
         Dim ScienNum = ""
@@ -2180,10 +2176,9 @@ Public Class FunWriteXLNPOI_StaticOutput
         For n As Integer = 0 To Len - 1
             If Value.Substring(n, 1) = "E" Then PowNum = Value.Substring(n, Len - n)
         Next n
-        ' Value needs at least i + 5 characters, which is five unsigned or six signed, or
-        ' Substring throws ArgumentOutOfRangeException. The four characters are taken by position,
-        ' so any shorter mantissa pulls exponent characters into the fraction.
-        RemDig = Value.Substring(i + 1, 4)
+        ' Up to four characters before the exponent are taken. A shorter value takes what there
+        ' is: ".1E-03" gives "0.1E-03" and a plain "0" gives "0.".
+        RemDig = Value.Substring(i + 1, Math.Min(4, Len - i - 1 - PowNum.Length))
 
         ' The result always starts with "0." after the sign, whatever digit the input had before
         ' its point.

@@ -508,9 +508,9 @@ Public Class RunTests
         w.GetNooPoints(n)
         w.ReDefineVar()
         w.GetGenVar(0, dir, "N")
-        w.GetStressResponse(v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"))
-        w.GetStrainResponse(v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"))
-        w.GetDispResponse(v("-.25000E+01"), v("-.25000E+01"), v("-.25000E+01"))
+        w.GetStressResponse(v("-.25000E+01"), v("0"), v(".1E-03"), v("-.25000E+01"), v("0"), v(".1E-03"))
+        w.GetStrainResponse(v("-.25000E+01"), v("0"), v(".1E-03"), v("-.25000E+01"), v("0"), v(".1E-03"))
+        w.GetDispResponse(v("-.25000E+01"), v("0"), v(".1E-03"))
         w.GetPoints(Enumerable.Repeat(2.5, n).ToArray(), New Double(n - 1) {}, Enumerable.Repeat(0.5, n).ToArray())
         w.GetOtherVar(Enumerable.Range(1, n).Select(Function(p) CStr(p)).ToArray())
         w.InitializeWorkbook(Path.Combine(dir, "N.xls"))
@@ -529,7 +529,7 @@ Public Class RunTests
             For p As Integer = 0 To n - 1
                 Assert.Equal("Point No", sheet.GetRow(2 + (p \ 43) * 47).GetCell(0).StringCellValue)
                 Dim row = sheet.GetRow(4 + (p \ 43) * 47 + p Mod 43)
-                Assert.Equal({p + 1, 2.5, 0, 0.5, -2.5, -2.5, -2.5}, Enumerable.Range(0, 7).Select(Function(c) num(row.GetCell(c))))
+                Assert.Equal({p + 1, 2.5, 0, 0.5, -2.5, 0, 0.0001}, Enumerable.Range(0, 7).Select(Function(c) num(row.GetCell(c))))
             Next
         Next
     End Sub
