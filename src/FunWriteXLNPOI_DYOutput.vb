@@ -1809,12 +1809,13 @@ Public Class FunWriteXLNPOI_DYOutput
         NPOI.HSSF.Util.HSSFRegionUtil.SetBorderLeft(1, cellRangeAddress, ws, wb)
         NPOI.HSSF.Util.HSSFRegionUtil.SetBorderRight(1, cellRangeAddress, ws, wb)
         NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(1, cellRangeAddress, ws, wb)
-        cell = New HSSFCell(wb, ws, FRow, FCol)
+        cell = ws.GetRow(FRow).GetCell(FCol)
         font3.FontName = "Segoe UI"
         font3.Color = HSSFColor.BLACK.index
         font3.Boldweight = 1
         font3.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font3.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font3)
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
         cell.CellStyle.Alignment = CellHorizontalAlignment.CENTER
@@ -1835,6 +1836,7 @@ Public Class FunWriteXLNPOI_DYOutput
         font4.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font4.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font4.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font4)
         cell.CellStyle.FillForegroundColor = HSSFColor.Grey25Percent.index
         cell.CellStyle.FillPattern = NPOI.SS.UserModel.FillPattern.SolidForeground
@@ -1860,6 +1862,7 @@ Public Class FunWriteXLNPOI_DYOutput
         font5.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font5.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font5.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font5)
         cell.CellStyle.FillForegroundColor = HSSFColor.Grey25Percent.index
         cell.CellStyle.FillPattern = NPOI.SS.UserModel.FillPattern.SolidForeground
@@ -1886,6 +1889,7 @@ Public Class FunWriteXLNPOI_DYOutput
         font6.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font6.FontHeightInPoints = 11
 
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font6)
 
 
@@ -1910,6 +1914,7 @@ Public Class FunWriteXLNPOI_DYOutput
         font7.Underline = NPOI.SS.UserModel.FontUnderlineType.None
         font7.FontHeightInPoints = 10
 
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font7)
 
 
@@ -1930,10 +1935,21 @@ Public Class FunWriteXLNPOI_DYOutput
         font8.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font8.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font8.FontHeightInPoints = 11
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font8)
 
         cell.CellStyle.VerticalAlignment = CellVerticalAlignment.CENTER
         cell.CellStyle.Alignment = CellHorizontalAlignment.LEFT
+    End Sub
+    ''' <summary>
+    ''' Gives the cell a style of its own, a copy of the one it holds, so that a helper's font, fill
+    ''' and alignment reach this cell alone: a new cell holds the workbook's default style, which
+    ''' every plain cell shares.
+    ''' </summary>
+    Private Sub OwnStyle(ByVal cell As HSSFCell)
+        Dim style As HSSFCellStyle = wb.CreateCellStyle()
+        style.CloneStyleFrom(cell.CellStyle)
+        cell.CellStyle = style
     End Sub
     ''' <summary>
     ''' Draws medium borders on the outer edges of the range only. Interior cell borders are left as

@@ -1877,7 +1877,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
 
         'mergert cell 
-        cell = New HSSFCell(wb, ws, FRow, FCol)
+        cell = ws.GetRow(FRow).GetCell(FCol)
 
         'font size and format 
         font1.FontName = "Segoe UI"
@@ -1886,6 +1886,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font1.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font1.Underline = 0
         font1.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font1)
 
         'alignment style 
@@ -1914,7 +1915,7 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
         'mergert cell 
-        cell = New HSSFCell(wb, ws, FRow, FCol)
+        cell = ws.GetRow(FRow).GetCell(FCol)
 
         'font cau truc
         font2.FontName = "Segoe UI"
@@ -1922,6 +1923,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font2.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font2.Underline = 0
         font2.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font2)
 
 
@@ -1953,7 +1955,7 @@ Public Class FunWriteXLNPOI_StaticOutput
 
         NPOI.HSSF.Util.HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, region, ws, wb)
         'mergert cell 
-        cell = New HSSFCell(wb, ws, FRow, FCol)
+        cell = ws.GetRow(FRow).GetCell(FCol)
 
         'font cau truc
         font3.FontName = "Segoe UI"
@@ -1961,6 +1963,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font3.Boldweight = 1
         font3.Underline = 0
         font3.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font3)
 
 
@@ -1993,6 +1996,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font4.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font4.Underline = 0
         font4.FontHeightInPoints = 10
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font4)
 
         'cau truc mau 'backgraound 
@@ -2029,6 +2033,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font5.Underline = 0
         font5.FontHeightInPoints = 10
         ' font5 is shared by every unit cell.
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font5)
 
         'cau truc mau 'backgraound 
@@ -2063,6 +2068,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font6.Boldweight = NPOI.SS.UserModel.FontBoldWeight.Bold
         font6.Underline = 0
         font6.FontHeightInPoints = 11
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font6)
 
         'alignment
@@ -2094,6 +2100,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         font7.Underline = 0
         font7.FontHeightInPoints = 10
         ' font7 is shared by every data cell on every sheet.
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font7)
 
         'alignment
@@ -2112,6 +2119,7 @@ Public Class FunWriteXLNPOI_StaticOutput
         ' Single underline together with bold and 11-point size marks the sheet title in row 0.
         font8.Underline = NPOI.SS.UserModel.FontUnderlineType.Single
         font8.FontHeightInPoints = 11
+        OwnStyle(cell)
         cell.CellStyle.SetFont(font8)
 
         'alignment
@@ -2122,6 +2130,16 @@ Public Class FunWriteXLNPOI_StaticOutput
     End Sub
 
 
+    ''' <summary>
+    ''' Gives the cell a style of its own, a copy of the one it holds, so that a helper's font, fill
+    ''' and alignment reach this cell alone: a new cell holds the workbook's default style, which
+    ''' every plain cell shares.
+    ''' </summary>
+    Private Sub OwnStyle(ByVal cell As HSSFCell)
+        Dim style As HSSFCellStyle = wb.CreateCellStyle()
+        style.CloneStyleFrom(cell.CellStyle)
+        cell.CellStyle = style
+    End Sub
     ''' <summary>
     ''' Draws a medium border around the outer edge of a rectangle without merging it. Cells inside
     ''' the rectangle keep their own borders.

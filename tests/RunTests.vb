@@ -496,10 +496,11 @@ Public Class RunTests
 
     ''' <summary>
     ''' The NPOI static workbook of 50 points: on each sheet every point in its own row, 43 to a
-    ''' 47-row page under the page's header, with its values as given.
+    ''' 47-row page under the page's header, with its values as given; the plain cells keep the
+    ''' workbook's plain style while the title and the data take their own.
     ''' </summary>
     <Fact>
-    Public Sub StaticNpoiWorkbookKeepsEachPointInItsRow()
+    Public Sub StaticNpoiWorkbookKeepsEachPointInItsRowAndEachStyleOnItsCell()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "RunNpoi" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Const n As Integer = 50
@@ -532,6 +533,15 @@ Public Class RunTests
                 Assert.Equal({p + 1, 2.5, 0, 0.5, -2.5, 0, 0.0001}, Enumerable.Range(0, 7).Select(Function(c) num(row.GetCell(c))))
             Next
         Next
+        ' The shear stress sheet's blank cells, made ahead of its rows, hold the default style.
+        Dim sheet1 = book.GetSheetAt(1)
+        Dim font = Function(r As Integer, c As Integer) sheet1.GetRow(r).GetCell(c).CellStyle.GetFont(book)
+        Assert.Equal(NPOI.SS.UserModel.FontUnderlineType.Single, CType(font(0, 0).Underline, NPOI.SS.UserModel.FontUnderlineType))
+        Assert.Equal(NPOI.SS.UserModel.FontUnderlineType.None, CType(font(1, 0).Underline, NPOI.SS.UserModel.FontUnderlineType))
+        Assert.False(font(1, 0).IsBold)
+        Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.General, sheet1.GetRow(1).GetCell(0).CellStyle.Alignment)
+        Assert.Equal(NPOI.SS.UserModel.FillPattern.SolidForeground, sheet1.GetRow(2).GetCell(0).CellStyle.FillPattern)
+        Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.Center, sheet1.GetRow(4).GetCell(4).CellStyle.Alignment)
     End Sub
 
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
