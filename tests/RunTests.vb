@@ -495,7 +495,7 @@ Public Class RunTests
     End Sub
 
     ''' <summary>
-    ''' The NPOI static workbook of 50 points: on each sheet every point in its own row, 43 to a
+    ''' The NPOI static workbook of 120 points: on each sheet every point in its own row, 43 to a
     ''' 47-row page under the page's header, with its values as given; the plain cells keep the
     ''' workbook's plain style while the title and the data take their own.
     ''' </summary>
@@ -503,7 +503,7 @@ Public Class RunTests
     Public Sub StaticNpoiWorkbookKeepsEachPointInItsRowAndEachStyleOnItsCell()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "RunNpoi" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        Const n As Integer = 50
+        Const n As Integer = 120
         Dim v = Function(t As String) Enumerable.Repeat(t, n).ToArray()
         Dim w As New FunWriteXLNPOI_StaticOutput
         w.GetNooPoints(n)
