@@ -183,6 +183,7 @@ Public Class LoadsTests
     Public Sub TruckNextAndOkGiveTheSteeringTireLoad()
         Ui.Run(Sub()
                    Start(1)
+                   GlobVar_frm07_3.Reinitialze()
                    ChooseCase(Function(f) f.rbVehicleDyna)
                    MyProject.Forms.frm07_3UserLoadVech.btnNext.PerformClick()
                    Dim f4 = MyProject.Forms.frm07_4UserLoadVech
