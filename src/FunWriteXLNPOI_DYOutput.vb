@@ -1942,18 +1942,6 @@ Public Class FunWriteXLNPOI_DYOutput
         cell.CellStyle.Alignment = CellHorizontalAlignment.LEFT
     End Sub
     ''' <summary>
-    ''' Gives the cell a style of its own, a copy of the one it holds, so that a helper's font, fill
-    ''' and alignment reach this cell alone: a new cell holds the workbook's default style, which
-    ''' every plain cell shares. Alike copies are merged once the workbook nears the 4000 styles an
-    ''' .xls can hold.
-    ''' </summary>
-    Private Sub OwnStyle(ByVal cell As HSSFCell)
-        If wb.NumCellStyles > 3000 Then HSSFOptimiser.OptimiseCellStyles(wb)
-        Dim style As HSSFCellStyle = wb.CreateCellStyle()
-        style.CloneStyleFrom(cell.CellStyle)
-        cell.CellStyle = style
-    End Sub
-    ''' <summary>
     ''' Draws medium borders on the outer edges of the range only. Interior cell borders are left as
     ''' they are.
     ''' </summary>

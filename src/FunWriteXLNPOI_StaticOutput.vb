@@ -2131,18 +2131,6 @@ Public Class FunWriteXLNPOI_StaticOutput
 
 
     ''' <summary>
-    ''' Gives the cell a style of its own, a copy of the one it holds, so that a helper's font, fill
-    ''' and alignment reach this cell alone: a new cell holds the workbook's default style, which
-    ''' every plain cell shares. Alike copies are merged once the workbook nears the 4000 styles an
-    ''' .xls can hold.
-    ''' </summary>
-    Private Sub OwnStyle(ByVal cell As HSSFCell)
-        If wb.NumCellStyles > 3000 Then HSSFOptimiser.OptimiseCellStyles(wb)
-        Dim style As HSSFCellStyle = wb.CreateCellStyle()
-        style.CloneStyleFrom(cell.CellStyle)
-        cell.CellStyle = style
-    End Sub
-    ''' <summary>
     ''' Draws a medium border around the outer edge of a rectangle without merging it. Cells inside
     ''' the rectangle keep their own borders.
     ''' </summary>

@@ -58,7 +58,7 @@ Partial Public Class FunWriteXlNPOIInput
 
         ' The region's top-left cell takes a copy of its border style, which other cells share.
         Dim Title As HSSFCell = ws.GetRow(FRow).GetCell(FCol)
-        Dim TitleStyle As HSSFCellStyle = NewStyle(wb) : TitleStyle.CloneStyleFrom(Title.CellStyle) : Title.CellStyle = TitleStyle
+        OwnStyle(Title)
         ' Each call adds another font to the workbook; font15 keeps only the latest one.
         font15 = wb.CreateFont
         font15.FontName = "Calibri"
@@ -80,7 +80,7 @@ Partial Public Class FunWriteXlNPOIInput
         HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
 
         Dim Title As HSSFCell = ws.GetRow(FRow).GetCell(FCol)
-        Dim TitleStyle As HSSFCellStyle = NewStyle(wb) : TitleStyle.CloneStyleFrom(Title.CellStyle) : Title.CellStyle = TitleStyle
+        OwnStyle(Title)
         font16 = wb.CreateFont
         font16.FontName = "Calibri"
         font16.Color = HSSFColor.BLACK.index
@@ -103,7 +103,7 @@ Partial Public Class FunWriteXlNPOIInput
         HSSFRegionUtil.SetBorderTop(CellBorderType.THIN, cellAddresses, ws, wb)
 
         Dim Title As HSSFCell = ws.GetRow(FRow).GetCell(FCol)
-        Dim TitleStyle As HSSFCellStyle = NewStyle(wb) : TitleStyle.CloneStyleFrom(Title.CellStyle) : Title.CellStyle = TitleStyle
+        OwnStyle(Title)
         font17 = wb.CreateFont
         font17.FontName = "Calibri"
         font17.Color = HSSFColor.BLACK.index
@@ -163,4 +163,18 @@ Module NPOIRows
     Public Function GetOrCreateRow(ByVal sheet As NPOI.SS.UserModel.ISheet, ByVal n As Integer) As NPOI.SS.UserModel.IRow
         Return If(sheet.GetRow(n), sheet.CreateRow(n))
     End Function
+
+    ''' <summary>
+    ''' Gives the cell a style of its own, a copy of the one it holds, so that a helper's font, fill
+    ''' and alignment reach this cell alone: a new cell holds the workbook's default style, which
+    ''' every plain cell shares. Alike copies are merged once the workbook nears the 4000 styles an
+    ''' .xls can hold.
+    ''' </summary>
+    Public Sub OwnStyle(ByVal cell As NPOI.SS.UserModel.ICell)
+        Dim wb As HSSFWorkbook = cell.Sheet.Workbook
+        If wb.NumCellStyles > 3000 Then HSSFOptimiser.OptimiseCellStyles(wb)
+        Dim style As HSSFCellStyle = wb.CreateCellStyle()
+        style.CloneStyleFrom(cell.CellStyle)
+        cell.CellStyle = style
+    End Sub
 End Module
