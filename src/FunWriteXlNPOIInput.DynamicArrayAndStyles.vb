@@ -114,9 +114,9 @@ Partial Public Class FunWriteXlNPOIInput
                 filename = sIMAGESFOLDER & "ResDYDP.jpg"
                 patriarch = ws.CreateDrawingPatriarch()
                 ' Arguments are dx1, dy1, dx2, dy2, col1, row1, col2, row2. The top-left corner is
-                ' at column 2, row 9. In HSSF, dy runs 0 to 255 within a row, so 255 is the row's
-                ' bottom edge.
-                anchor = New HSSFClientAnchor(0, 0, 0, 255I, 2I, 9I, 17I, 15I)
+                ' at column 2, row 9 of the block. In HSSF, dy runs 0 to 255 within a row, so 255 is
+                ' the row's bottom edge.
+                anchor = New HSSFClientAnchor(0, 0, 0, 255I, 2I, 9I + panels1_3, 17I, 15I + panels1_3)
                 anchor.AnchorType = 2
                 ' LoadImage adds the file's bytes to the workbook and returns the picture index
                 ' that CreatePicture needs.

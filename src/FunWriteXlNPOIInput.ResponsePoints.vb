@@ -309,11 +309,11 @@ Partial Public Class FunWriteXlNPOIInput
                 Dim sName1 As String
                 sName1 = GlobVar_frm01_1.sIMAGESFOLDER & "ResSTDP.jpg"
                 Dim patriarch1 As HSSFPatriarch = sheet1.CreateDrawingPatriarch()
-                Dim anchor1 As New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                Dim anchor1 As New HSSFClientAnchor(0, 0, 0, 255, 2, 9 + RowAddOn01, 17, 15 + RowAddOn01)
                 anchor1.AnchorType = 2
                 Dim picture1 As HSSFPicture = patriarch1.CreatePicture(anchor1, LoadImage(sName1, wb))
                 ' Resize() recomputes the lower-right corner from the image's own size, so only
-                ' the top-left anchor at column 2, row 9 is kept from the values above.
+                ' the top-left anchor at column 2, row 9 of the block is kept from the values above.
                 picture1.Resize()
                 picture1.LineStyle = HSSFShape.LINESTYLE_SOLID
             End If

@@ -179,19 +179,19 @@ Public Class RunTests
     End Sub
 
     ''' <summary>
-    ''' The static and dynamic data-array sheets with two arrays in one block: each array under its own
-    ''' heading, its start point in its own labelled row and its end point under its own heading.
+    ''' The static and dynamic data-array sheets with five arrays, the fifth in a second block: each array under its own
+    ''' heading, its start point in its own labelled row and its end point under its own heading; each block's diagram in it.
     ''' </summary>
     <Fact>
     Public Sub InputSummaryDataArraySheetsShowEachArrayInItsRows()
         Ui.Run(Sub()
                    Dim pro As String = Ui.NewProject("RunA")
-                   GlobVar_frm12.iRESSTATICNOOFARRAY = 2
-                   GlobVar_frm12.dRESSTATICDYMIN = {1, 2} : GlobVar_frm12.dRESSTATICDZMIN = {5, 6}
-                   GlobVar_frm12.dRESSTATICDYMAX = {3, 4} : GlobVar_frm12.dRESSTATICDZMAX = {7, 8} : GlobVar_frm12.dRESSTATICDXOFF = {9, 10}
-                   GlobVar_frm13.iNOOFARRAY = 2
-                   GlobVar_frm13.dRESDYDYMIN = {1, 2} : GlobVar_frm13.dRESDYDZMIN = {5, 6}
-                   GlobVar_frm13.dRESDYDYMAX = {3, 4} : GlobVar_frm13.dRESDYDZMAX = {7, 8}
+                   GlobVar_frm12.iRESSTATICNOOFARRAY = 5
+                   GlobVar_frm12.dRESSTATICDYMIN = {1, 2, 0, 0, 0} : GlobVar_frm12.dRESSTATICDZMIN = {5, 6, 0, 0, 0}
+                   GlobVar_frm12.dRESSTATICDYMAX = {3, 4, 0, 0, 0} : GlobVar_frm12.dRESSTATICDZMAX = {7, 8, 0, 0, 0} : GlobVar_frm12.dRESSTATICDXOFF = {9, 10, 0, 0, 0}
+                   GlobVar_frm13.iNOOFARRAY = 5
+                   GlobVar_frm13.dRESDYDYMIN = {1, 2, 0, 0, 0} : GlobVar_frm13.dRESDYDZMIN = {5, 6, 0, 0, 0}
+                   GlobVar_frm13.dRESDYDYMAX = {3, 4, 0, 0, 0} : GlobVar_frm13.dRESDYDZMAX = {7, 8, 0, 0, 0}
                    Dim wb = SummaryBook(pro, Sub(w)
                                                  w.WriteXLNP_ResStaticDArray()
                                                  w.WriteXLNP_ResDYDArray()
@@ -207,6 +207,8 @@ Public Class RunTests
                            Assert.Equal({"Global Coordinate of the End Point of Response Data Array"}, Texts(sh.GetRow(11 + r)))
                            Assert.Equal({"Ymax", "=", CStr(3 + a), "in", "Zmax", "=", CStr(7 + a), "in"}, Texts(sh.GetRow(12 + r)))
                        Next
+                       ' The fifth array starts a second block 47 rows down, its diagram with it.
+                       Assert.Equal({9, 56}, CType(sh.DrawingPatriarch, NPOI.HSSF.UserModel.HSSFPatriarch).Children.Select(Function(p) CType(p.Anchor, NPOI.HSSF.UserModel.HSSFClientAnchor).Row1))
                    Next
                End Sub)
     End Sub
