@@ -1624,11 +1624,12 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            ' Friction section on rows 43–44. Type -1 writes the text "0" as the coefficient
-            ' instead of dFRIC. Types 0 and 1 write dFRIC under their own labels. Any other type
-            ' leaves both rows empty. None of these cells are followed by a cancel check, so a
-            ' cancel requested from here on is not reported by this method.
-            If GlobVar_frm07_06.iFRICTYPE = -1 Then
+            ' Friction section on rows 43–44. Type 0 (no friction) writes the text "0" as the
+            ' coefficient instead of dFRIC. Types 1 (rolling) and 2 (braking) write dFRIC under
+            ' their own labels, as row 34 does. Any other type leaves both rows empty. None of
+            ' these cells are followed by a cancel check, so a cancel requested from here on is
+            ' not reported by this method.
+            If GlobVar_frm07_06.iFRICTYPE = 0 Then
 
                 oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
@@ -1648,7 +1649,7 @@ Partial Public Class FunWriteXlNPOIInput
                 oCell.SetCellValue("0")
                 NormalTextFontC(wb, oCell)
 
-            ElseIf GlobVar_frm07_06.iFRICTYPE = 0 Then
+            ElseIf GlobVar_frm07_06.iFRICTYPE = 1 Then
 
                 oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
@@ -1668,7 +1669,7 @@ Partial Public Class FunWriteXlNPOIInput
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontC(wb, oCell)
 
-            ElseIf GlobVar_frm07_06.iFRICTYPE = 1 Then
+            ElseIf GlobVar_frm07_06.iFRICTYPE = 2 Then
 
                 oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
@@ -2807,9 +2808,9 @@ Partial Public Class FunWriteXlNPOIInput
             End If
 
 
-            ' Same friction rules as the end dump truck block. Type -1 shows the text "0", and
-            ' types 0 and 1 show dFRIC. None of these cells are followed by a cancel check.
-            If GlobVar_frm07_06.iFRICTYPE = -1 Then
+            ' Same friction rules as the end dump truck block. Type 0 shows the text "0", and
+            ' types 1 and 2 show dFRIC. None of these cells are followed by a cancel check.
+            If GlobVar_frm07_06.iFRICTYPE = 0 Then
 
                 oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
@@ -2828,7 +2829,7 @@ Partial Public Class FunWriteXlNPOIInput
                 oCell.SetCellValue("0")
                 NormalTextFontC(wb, oCell)
 
-            ElseIf GlobVar_frm07_06.iFRICTYPE = 0 Then
+            ElseIf GlobVar_frm07_06.iFRICTYPE = 1 Then
 
                 oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")
@@ -2848,7 +2849,7 @@ Partial Public Class FunWriteXlNPOIInput
                 oCell.SetCellValue(GlobVar_frm07_06.dFRIC)
                 NormalTextFontC(wb, oCell)
 
-            ElseIf GlobVar_frm07_06.iFRICTYPE = 1 Then
+            ElseIf GlobVar_frm07_06.iFRICTYPE = 2 Then
 
                 oCell = oSheet.GetOrCreateRow(43).CreateCell(1)
                 oCell.SetCellValue("Friction")

@@ -140,7 +140,8 @@ Public Class RunTests
 
     ''' <summary>
     ''' The input summary's material sheets show each input in the row of its label: a subgrade by CBR
-    ''' (through a run), a Witczak mix with ratios at eight frequencies and conventional binder tests.
+    ''' (through a run), a Witczak mix with ratios at eight frequencies and conventional binder tests;
+    ''' so does the non-highway load sheet's friction.
     ''' </summary>
     <Fact>
     Public Sub InputSummaryMaterialSheetsShowEachInputInItsRow()
@@ -175,6 +176,14 @@ Public Class RunTests
                    Assert.Equal({"Penetration", "77", "60"}, Texts(wm.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
                    Dim dt = SummaryBook(pro, Sub(w) w.WriteXLNP_VMatDTCBTInfo(1, 1))
                    Assert.Equal({"Penetration", "77", "65"}, Texts(dt.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
+                   ' A non-highway end dump truck and forklift with rolling friction (type 1, as frm07_06's OK stores it).
+                   GlobVar_frm07_06.iFRICTYPE = 1 : GlobVar_frm07_06.dFRIC = 0.3
+                   For t As Integer = 0 To 1
+                       GlobVar_frm07_05.iVEHICLETYPEINDEX = t
+                       Dim nh = SummaryBook(pro, Sub(w) w.WriteXLNP_NonHighLoadcaseInfo()).GetSheet("NonHighLoadInfo")
+                       Assert.Equal({"Rolling Friction", "=", "0.3"}, Texts(nh.GetRow(34)))
+                       Assert.StartsWith("Rol", Texts(nh.GetRow(44))(0))
+                   Next
                End Sub)
     End Sub
 
