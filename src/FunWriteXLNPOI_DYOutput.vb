@@ -99,9 +99,9 @@ Public Class FunWriteXLNPOI_DYOutput
         '   Stress History
         '---------------------------------------------------------------------------------
         s_Sheetname(0) = "Stress History"
-        ' The four workbooks are written to these fixed paths. FileMode.Create in SaveXLFile
+        ' The four workbooks go to Outpath under the project's name. FileMode.Create in SaveXLFile
         ' replaces any file already there on every run.
-        s_Filename(0) = "D:\111s.xls"
+        s_Filename(0) = Outpath & "\" & s_ProjectName & "_Stress.xls"
 
         '   Stress Excel Column title Parameter
         s_Responsename1(0) = "Time"
@@ -134,7 +134,7 @@ Public Class FunWriteXLNPOI_DYOutput
         '   Strain History
         '---------------------------------------------------------------------------------
         s_Sheetname(1) = "Strain History"
-        s_Filename(1) = "D:\222s.xls"
+        s_Filename(1) = Outpath & "\" & s_ProjectName & "_Strain.xls"
 
         '   Strain Excel Column title Parameter
         s_Responsename2(0) = "Time"
@@ -157,7 +157,7 @@ Public Class FunWriteXLNPOI_DYOutput
         '   Velocity Acceleration History
         '-----------------------------------------------------------------------------------
         s_Sheetname(2) = "Accelaration and Velocity History"
-        s_Filename(2) = "D:\333s.xls"
+        s_Filename(2) = Outpath & "\" & s_ProjectName & "_AccVel.xls"
 
         '   Acceleration Excel Column title Parameter
         s_Responsename3(0) = "Time"
@@ -190,7 +190,7 @@ Public Class FunWriteXLNPOI_DYOutput
         '   Displacement History
         '---------------------------------------------------------------------------------
         s_Sheetname(3) = "Displacement History"
-        s_Filename(3) = "D:\444s.xls"
+        s_Filename(3) = Outpath & "\" & s_ProjectName & "_Disp.xls"
 
         '   Displacement Excel Column title Parameter
         s_Responsename4(0) = "Time"
