@@ -1416,17 +1416,17 @@ Public Class FunWriteXLNPOI_DYOutput
 
                 End If
                 s_data(0) = ScientificNumber(4, s_Time(l))
-                s_data(1) = ScientificNumber(4, s_Ax(k, l))
-                s_data(2) = ScientificNumber(4, s_Ay(k, l))
-                s_data(3) = ScientificNumber(4, s_Az(k, l))
+                s_data(1) = ScientificNumber(4, s_Vx(k, l))
+                s_data(2) = ScientificNumber(4, s_Vy(k, l))
+                s_data(3) = ScientificNumber(4, s_Vz(k, l))
                 '---------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
                     Globvar_frm01.iCANCELOUTPUT = 1
                     Exit Sub
                 End If
-                s_data(4) = ScientificNumber(4, s_Vx(k, l))
-                s_data(5) = ScientificNumber(4, s_Vy(k, l))
-                s_data(6) = ScientificNumber(4, s_Vz(k, l))
+                s_data(4) = ScientificNumber(4, s_Ax(k, l))
+                s_data(5) = ScientificNumber(4, s_Ay(k, l))
+                s_data(6) = ScientificNumber(4, s_Az(k, l))
                 '---------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
                     Globvar_frm01.iCANCELOUTPUT = 1

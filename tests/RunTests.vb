@@ -553,7 +553,8 @@ Public Class RunTests
         Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.General, sheet1.GetRow(1).GetCell(0).CellStyle.Alignment)
         Assert.Equal(NPOI.SS.UserModel.FillPattern.SolidForeground, sheet1.GetRow(2).GetCell(0).CellStyle.FillPattern)
         Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.Center, sheet1.GetRow(4).GetCell(4).CellStyle.Alignment)
-        ' The time-history writer's AccVel workbook goes to the given folder under the project's name.
+        ' The time-history writer's AccVel workbook goes to the given folder under the project's name,
+        ' each value under its own header (accelerations 1, velocities 2).
         DynamicResponseVar.iNoofPoints = 1 : DynamicResponseVar.iNoofTime = 1
         DynamicResponseVar.sTime = {"0"} : DynamicResponseVar.sPointNo = {"1"} : DynamicResponseVar.sLayerNo = {"1"}
         DynamicResponseVar.sY = {"0"} : DynamicResponseVar.sZ = {"0"}
@@ -561,7 +562,10 @@ Public Class RunTests
         DynamicResponseVar.sVx = {{".2E+01"}} : DynamicResponseVar.sVy = {{".2E+01"}} : DynamicResponseVar.sVz = {{".2E+01"}}
         Dim d As New FunWriteXLNPOI_DYOutput
         d.GetGenVar(0, dir, "N") : d.GetNoofTimePoints() : d.ReDefineVar() : d.GetRespnseVar() : d.generateXLAccVel()
-        Assert.True(File.Exists(Path.Combine(dir, "N_AccVel.xls")))
+        Dim av = New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(dir, "N_AccVel.xls"))).GetSheetAt(0)
+        For c As Integer = 1 To 6
+            Assert.Equal(If(av.GetRow(5).GetCell(c).StringCellValue.StartsWith("Acc"), 1.0, 2.0), av.GetRow(7).GetCell(c).NumericCellValue)
+        Next
     End Sub
 
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
