@@ -154,8 +154,10 @@ Partial Public Class frm01_2SaveAsProject
                 End If
                 Dim noofinputfiles As Integer
                 Dim file2 As Integer = 0
-                ' The count is taken in the new input subfolder. Streams recorded in FileAccess
-                ' are closed only when that folder has files.
+                ' The count is taken in the new input subfolder, which an existing folder may
+                ' lack, so it is made first. Streams recorded in FileAccess are closed only when
+                ' that folder has files.
+                System.IO.Directory.CreateDirectory(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 noofinputfiles = GetFileCount(GlobVar_frm01_1.sPRORUNINPUTSUBFOLDER)
                 If noofinputfiles > 0 And Globvar_frm01.FileAccess Is Nothing = False Then
                     If Globvar_frm01.FileAccess.GetUpperBound(0) >= 0 Then

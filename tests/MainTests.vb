@@ -178,6 +178,20 @@ Public Class MainTests
                    Assert.True(File.Exists(Path.Combine(folder, "Road7b", "OutputFiles", "Road7b_Out.txt")))
                    Assert.Equal("Road7b", F.frm01NEW.dgProInfo(1, 0).Value)
                    Assert.True(F.frm01NEW.Enabled)
+                   ' Replacing an existing folder that has no InputFiles\Inputdata, answered OK.
+                   Directory.CreateDirectory(Path.Combine(folder, "Road7c"))
+                   F.frm01NEW.mnuSaveas.PerformClick()
+                   F.frm01_2SaveAsProject.txtProName.Text = "Road7c"
+                   Dim ok As New Timer With {.Interval = 200}
+                   AddHandler ok.Tick, Sub()
+                                           For Each b As Button In Application.OpenForms.Cast(Of Form)().Where(Function(fm) fm.GetType().Name = "MessageBoxForm").SelectMany(Function(fm) fm.Controls.OfType(Of Button)()).ToArray()
+                                               If b.Text.Replace("&", "") = "OK" Then ok.Stop() : b.PerformClick()
+                                           Next
+                                       End Sub
+                   ok.Start()
+                   F.frm01_2SaveAsProject.btnOK.PerformClick()
+                   Assert.True(File.Exists(Path.Combine(folder, "Road7c", "InputFiles", "Inputdata", "Road7c_Site.3de")))
+                   Assert.True(F.frm01NEW.Enabled)
                End Sub)
     End Sub
 
