@@ -328,6 +328,7 @@ Partial Public Class frm12ResPointsStatic
                         countblackcell(e.RowIndex)(e.ColumnIndex - 1) = 1
                     Else
                         dgResStaticIndi.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Red
+                        countblackcell(e.RowIndex)(e.ColumnIndex - 1) = 0
                     End If
                 End If
                 totalcountblackcell = 0

@@ -64,6 +64,10 @@ Public Class PointsTests
                    f.txtResStaticDArrayGeoM.Text = "2"
                    f.txtResStaticDArrayOffset.Text = "2.5"
                    Assert.True(f.btnOK.Enabled)
+                   ' A Z below the layers (4 + 6) turns OK off until it is put back.
+                   SetCell(f.dgResStaticIndi, 3, 1, "20")
+                   Assert.False(f.btnOK.Enabled)
+                   SetCell(f.dgResStaticIndi, 3, 1, "6")
                    f.btnOK.PerformClick()
                    Assert.True(f.IsDisposed)
                    Assert.Equal(5, GlobVar_frm12.iSTATICNOOFPOINTS)
