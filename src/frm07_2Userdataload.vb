@@ -405,7 +405,7 @@ End Sub
 
         ' This only re-evaluates the flags. Blanking the name turns it red but still leaves OK
         ' enabled, and OK then stores "Axle 1".
-        If a(0) + a(1) + a(2) + a(3) = 4 Then
+        If a(0) + a(1) + a(2) + a(3) = 4 And Globvar_frm01.iANALYSIS = 0 Then
             btnOK.Enabled = True
         Else
             btnOK.Enabled = False
@@ -439,7 +439,7 @@ End Sub
             End If
         End If
 
-        If a(0) + a(1) + a(2) + a(3) = 4 Then
+        If a(0) + a(1) + a(2) + a(3) = 4 And Globvar_frm01.iANALYSIS = 0 Then
             btnOK.Enabled = True
         Else
             btnOK.Enabled = False
@@ -471,8 +471,7 @@ End Sub
             End If
         End If
 
-        ' The L2 and S1 handlers also require iANALYSIS = 0. The name and L1 handlers do not check
-        ' it.
+        ' Every handler also requires iANALYSIS = 0.
         If a(0) + a(1) + a(2) + a(3) = 4 And Globvar_frm01.iANALYSIS = 0 Then
             btnOK.Enabled = True
         Else

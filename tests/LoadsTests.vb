@@ -145,6 +145,13 @@ Public Class LoadsTests
                    Dim f2 = MyProject.Forms.frm07_2Userdataload
                    Assert.True(f2.Visible)
                    f2.txtL1.Text = "1" : f2.txtL2.Text = "1"
+                   ' After a run (iANALYSIS 1000) no edit turns OK on.
+                   Globvar_frm01.iANALYSIS = 1000
+                   f2.txtS1.Text = "0" : f2.txtL1.Text = "2"
+                   Assert.False(f2.btnOK.Enabled)
+                   f2.txtAXLENAME.Text = "A1"
+                   Assert.False(f2.btnOK.Enabled)
+                   Globvar_frm01.iANALYSIS = 0
                    f2.txtL1.Text = "0" : f2.txtL2.Text = "0" : f2.txtS1.Text = "0"
                    f2.btnOK.PerformClick()
                    Assert.False(f2.Visible)
