@@ -882,7 +882,7 @@ GoEndProc:
     ''' <summary>
     ''' Splits a file line on commas, or on tabs if there are fewer than five comma fields. Fields
     ''' that don't parse are skipped, not rejected. The first two values kept must be integers above
-    ''' 0, and the next three may be any Double. res is True only when five values are found.
+    ''' 0, and the next three may be any Double. res is True only when exactly five values are found.
     ''' Example: "0,3,2,100,0,0" skips the leading 0 and gives {"3","2","100","0","0"}. A blank line
     ''' gives no values, so it is reported as wrong.
     ''' </summary>
@@ -912,7 +912,8 @@ GoEndProc:
                 End If
             ElseIf k > 1 Then
                 If Double.TryParse(tempstring(z), d) Then 'ignore if not
-                    test(k) = tempstring(z)
+                    ' A value past the fifth is counted but not kept, so the line is reported wrong.
+                    If k < 5 Then test(k) = tempstring(z)
                     k += 1
                 End If
             End If

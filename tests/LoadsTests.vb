@@ -296,6 +296,8 @@ Public Class LoadsTests
                    OpenNode("tvncAxleConfigContPressure")
                    f6 = MyProject.Forms.frm06UserLoadCase
                    Assert.True(f6.rbUserLoadBrowse.Checked)
+                   IO.File.WriteAllLines(pts, {"1,3,1,500,0,0"})
+                   Assert.Equal({"Error"}, Ui.BoxesShownBy(Sub() f6.btnOK.PerformClick()))
                    f6.rbUserLoadDirect.Checked = True
                    Assert.Equal(0, f6.dgUserContactPressDist.RowCount)
                    Assert.False(f6.btnOK.Enabled)
