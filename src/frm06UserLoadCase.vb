@@ -817,6 +817,7 @@ GoEndProc:
                 ' again and sets the valid-cell flags. The arrays must hold at least i_noofpoints
                 ' elements.
                 dgUserContactPressDist.Rows.Add(i_noofpoints)
+                noofcell = i_noofpoints * 5
                 For i As Integer = 0 To i_noofpoints - 1
                     dgUserContactPressDist.Item(0, i).Value = CStr(i + 1)
 
