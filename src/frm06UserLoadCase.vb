@@ -214,11 +214,11 @@ GoEndProc:
                 ReDim countblackcell4(i_noofpoints - 1)
                 ReDim countblackcell5(i_noofpoints - 1)
 
-                i_pointx = iPOINTX
-                i_pointy = iPOINTY
-                d_szz = dSZZ
-                d_sxz = dSXZ
-                d_syz = dSYZ
+                i_pointx = iPOINTX.Clone()
+                i_pointy = iPOINTY.Clone()
+                d_szz = dSZZ.Clone()
+                d_sxz = dSXZ.Clone()
+                d_syz = dSYZ.Clone()
                 ' The direct-input handler rebuilds the grid from i_noofpoints and the point
                 ' arrays, so these must be assigned before this line.
                 rbUserLoadDirect.Checked = True

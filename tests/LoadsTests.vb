@@ -287,12 +287,13 @@ Public Class LoadsTests
                    Assert.Equal(New Integer() {1, 2}, GlobVar_frm06.iPOINTY)
                    FunWriteLoadFile.GenerateUserLoad_LoadFile()
                    Assert.Equal(0.08, TotalLoad(LoadFile()), 3)
-                   ' Reopened, the saved points take an edit: OK turns on.
+                   ' Reopened, the saved points take an edit: OK turns on, and Cancel keeps them.
                    OpenNode("tvncAxleConfigContPressure")
                    f6 = MyProject.Forms.frm06UserLoadCase
                    f6.dgUserContactPressDist(3, 0).Value = "900"
                    Assert.True(f6.btnOK.Enabled)
                    f6.btnCancel.PerformClick()
+                   Assert.Equal(500.0, GlobVar_frm06.dSZZ(0))
 
                    ' The same points saved as a load from a file, as Open reads it back: reopened,
                    ' direct input gives an empty grid to fill.
