@@ -316,10 +316,14 @@ GoEndProc:
             exists = System.IO.File.Exists(s_loadtxtfile)
             If exists = True Then
 
+                ' CheckandAssign refills the shared arrays, so a file with a wrong line gets the
+                ' saved points back.
+                Dim savedpoints() As Object = {iPOINTX, iPOINTY, dSZZ, dSXZ, dSYZ}
                 ReadFile()
                 CheckandAssign()
 
                 If res = False Then
+                    iPOINTX = savedpoints(0) : iPOINTY = savedpoints(1) : dSZZ = savedpoints(2) : dSXZ = savedpoints(3) : dSYZ = savedpoints(4)
                     MsgBox("Check the line no " & i_wronglineno & ".", MsgBoxStyle.Critical, "Error")
                     Exit Sub
                 Else
