@@ -463,7 +463,8 @@ GoEndProc:
                 countblackcell4t = countblackcell4t + countblackcell4(x)
                 countblackcell5t = countblackcell5t + countblackcell5(x)
             Next
-            If countblackcell1t + countblackcell2t + countblackcell3t + countblackcell4t + countblackcell5t = noofcell And iANALYSIS = 0 Then
+            ' As in CellValueChanged, an empty grid leaves OK off.
+            If countblackcell1t + countblackcell2t + countblackcell3t + countblackcell4t + countblackcell5t = noofcell And noofcell > 0 And iANALYSIS = 0 Then
                 btnOK.Enabled = True
             Else
                 btnOK.Enabled = False

@@ -275,6 +275,9 @@ Public Class LoadsTests
                    f6.rbUserLoadDirect.Checked = True
                    f6.txtEleSizeDX.Text = "0.01" : f6.txtEleSizeDY.Text = "0.01"
                    f6.btnAdd.PerformClick()
+                   f6.btnDelete.PerformClick()
+                   Assert.False(f6.btnOK.Enabled)
+                   f6.btnAdd.PerformClick()
                    f6.btnAdd.PerformClick()
                    Dim rows = {{"3", "1", "500", "0", "0"}, {"1", "2", "300", "0", "0"}}
                    For r = 0 To 1
