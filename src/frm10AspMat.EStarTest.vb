@@ -211,13 +211,13 @@ Partial Public Class frm10AspMat
                     Call drawEvsfreq() 'plot Dynamic Modulus vs Frequency at each Refrence Temperature
                 End If
 
-                ' OK needs every input flag set and iANALYSIS at 0. This sum has no h, frequency
-                ' Poisson or column terms. Example: 5 temperatures, 4 frequencies and supertest
-                ' count 2 give 20+4+5+3+20+1+6+6+1 = 66.
-                If Me.i_mon_vmatdtestatt + Me.i_mon_vmatdtestatfreqt + Me.i_mon_vmatdtestattempt + _
-                Me.i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + i_mon_vmatdtpdampt + _
+                ' OK needs every input flag set and iANALYSIS at 0, as in the other handlers.
+                ' Example: 5 temperatures, 4 frequencies, i_vmatdtfreqnoofcol 3 and supertest count
+                ' 2 give 1+20+4+5+3+4+20+1+6+6+1 = 71.
+                If Me.h + Me.i_mon_vmatdtestatt + Me.i_mon_vmatdtestatfreqt + Me.i_mon_vmatdtestattempt + _
+                Me.i_mon_vmatdtreftemp + i_mon_vmatdtpoiss(0) + i_mon_vmatdtpoiss(1) + Me.i_mon_vmatdtfreqpoisst + i_mon_vmatdtpdampt + _
                 Me.i_mon_vmatdtuw + Me.i_mon_vmatdtsbtt + Me.i_mon_vmatdtcbtt + Me.i_mon_vmatdtanatemp = _
-                    Me.i_dtevdnotemp * Me.i_dtevdnofreq + Me.i_dtevdnofreq + Me.i_dtevdnotemp + 1 + 1 + 1 + _
+                    1 + Me.i_dtevdnotemp * Me.i_dtevdnofreq + Me.i_dtevdnofreq + Me.i_dtevdnotemp + 1 + 1 + 1 + (Me.i_vmatdtfreqnoofcol - 1) * 2 + _
                     Me.i_dtevdnotemp * Me.i_dtevdnofreq + 1 + Me.i_vmatdt_supertest_nooftemp * 3 + 6 + 1 _
                     And Globvar_frm01.iANALYSIS = 0 Then
                     .btnOK.Enabled = True

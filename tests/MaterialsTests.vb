@@ -234,6 +234,17 @@ Public Class MaterialsTests
                    Assert.Equal(0, a.zchtEStarCurve.GraphPane.CurveList.Count)
                    a.dgVMatDTEStar.Item(1, 1).Value = "0.5"
                    Assert.Equal(3, a.zchtEStarCurve.GraphPane.CurveList.Count)
+                   ' The rest is entered, but the Poisson's ratio by frequency table is left empty.
+                   a.txtVMatDTEvDRefTemp.Text = "70"
+                   a.rbVMatDTFreqPoiss.Checked = True
+                   a.txtVMatDTCostDamp.Text = "5"
+                   a.rbVMatDTAsBPSuperBG.Checked = True
+                   a.txtVMatDTAsGenAnaTemp.Text = "70"
+                   Assert.False(a.btnOK.Enabled)
+                   ' Another option, then the dynamic test again: OK still waits for the table.
+                   a.rbVMatWModel.Checked = True
+                   a.rbVMatDTest.Checked = True
+                   Assert.False(a.btnOK.Enabled)
                    a.cbtCANCEL.PerformClick()
                End Sub)
     End Sub
