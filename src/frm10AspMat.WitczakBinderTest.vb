@@ -211,8 +211,9 @@ Partial Public Class frm10AspMat
             Next m
             DrawMasterCurveWit(d_wfreq, d_westar)
 
-            ' OK is enabled only when all inputs are complete and iANALYSIS is 0.
-            If iANALYSIS = 0 Then
+            ' OK is enabled only when all inputs are complete, the Poisson's ratio by frequency
+            ' table too, and iANALYSIS is 0.
+            If h + i_mon_vmatwmuw + i_mon_vmatwmpoiss(0) + i_mon_vmatwmpoiss(1) + i_mon_vmatwmfreqpoisst + i_mon_vmatwmpdamp = 5 + (i_vmatwmfreqnoofcol - 1) * 2 And iANALYSIS = 0 Then
                 btnOK.Enabled = True
             Else
                 btnOK.Enabled = False

@@ -245,6 +245,24 @@ Public Class MaterialsTests
                    a.rbVMatWModel.Checked = True
                    a.rbVMatDTest.Checked = True
                    Assert.False(a.btnOK.Enabled)
+                   ' The same for a Witczak material whose Superpave binder test is typed in last.
+                   a.rbVMatWModel.Checked = True
+                   For Each t In {a.txtVMatWMAG34, a.txtVMatWMAG38, a.txtVMatWMAG4, a.txtVMatWMAG200, a.txtVMatWMVPVbeff, a.txtVMatWMVPVa, a.txtVMatWMDamp, a.txtVMatWMAsGenAnaTemp}
+                       t.Text = "5"
+                   Next
+                   a.rbVmatWMFreqPoiss.Checked = True
+                   a.rbVMatWMAsBPSuperBT.Checked = True
+                   Dim g = a.dgVMatWMAsBPSuperBTD
+                   For r = 0 To 2
+                       g.Item(0, r).Value = CStr(58 + 6 * r)
+                       g.Item(1, r).Value = CStr(5000 / (r + 1))
+                       If r < 2 Then g.Item(2, r).Value = "85"
+                   Next
+                   g.CurrentCell = g.Item(2, 2)
+                   g.BeginEdit(True)
+                   g.EditingControl.Text = "86"
+                   Assert.False(a.btnOK.Enabled)
+                   g.CancelEdit()
                    a.cbtCANCEL.PerformClick()
                End Sub)
     End Sub
