@@ -2865,8 +2865,7 @@ Public Class FunWriteLoadFile
             If (idenotifer <= 1) Then  ' Condition for Integer value
 
                 ' Until two indices are found, tokens that are not positive integers are skipped
-                ' rather than rejected. A line with seven or more numeric values throws
-                ' IndexOutOfRangeException once the index passes 5.
+                ' rather than rejected.
                 iresult = Integer.TryParse(arrayValue(iy), iINT)
                 If (iresult = True) Then
                     If CInt(arrayValue(iy)) > 0 Then
@@ -2879,7 +2878,8 @@ Public Class FunWriteLoadFile
 
                 iresult = Double.TryParse(arrayValue(iy), _dresult)
                 If (iresult = True) Then
-                    Arraytxt(idenotifer) = arrayValue(iy)
+                    ' A value past the fifth is counted but not kept, so the line is reported wrong.
+                    If idenotifer < 5 Then Arraytxt(idenotifer) = arrayValue(iy)
                     idenotifer = idenotifer + 1
                 End If
 
