@@ -57,13 +57,13 @@ Partial Public Class FunReadOwnTxtFile
         TempFreq = ExtractNumbers(TextSubLine(Lineno)(5), ",", iASPDTENOOFFREQ(AspMatNo - 1))
 
         For i = 0 To iASPDTENOOFFREQ(AspMatNo - 1) - 1
-            dASPDTEFREQ(AspMatNo - 1, i) = TempFreq(i)
+            dASPDTEFREQ(AspMatNo - 1, i) = Double.Parse(TempFreq(i), Globalization.CultureInfo.InvariantCulture)
         Next i
 
         ReDim TempFreq(0 To iASPDTENOOFTEMP(AspMatNo - 1) - 1)
         TempFreq = ExtractNumbers(TextSubLine(Lineno)(6), ",", iASPDTENOOFTEMP(AspMatNo - 1))
         For i = 0 To iASPDTENOOFTEMP(AspMatNo - 1) - 1
-            dASPDTETEMP(AspMatNo - 1, i) = TempFreq(i)
+            dASPDTETEMP(AspMatNo - 1, i) = Double.Parse(TempFreq(i), Globalization.CultureInfo.InvariantCulture)
         Next i
 
         ' Each temperature has its own field, starting at field 7, holding one modulus per
@@ -71,7 +71,7 @@ Partial Public Class FunReadOwnTxtFile
         For i = 0 To iASPDTENOOFTEMP(AspMatNo - 1) - 1
             TempFreq = ExtractNumbers(TextSubLine(Lineno)(7 + i), ",", iASPDTENOOFFREQ(AspMatNo - 1) - 1)
             For j = 0 To iASPDTENOOFFREQ(AspMatNo - 1) - 1
-                dASPDTESTAR(AspMatNo - 1, i, j) = TempFreq(j)
+                dASPDTESTAR(AspMatNo - 1, i, j) = Double.Parse(TempFreq(j), Globalization.CultureInfo.InvariantCulture)
             Next j
         Next i
 
@@ -103,9 +103,9 @@ Partial Public Class FunReadOwnTxtFile
         ' The field must hold at least three comma-separated values, or indexing throws.
         TempFreq = TextSubLine(Lineno)(4).Split(",")
 
-        dASPDTEMODELPOISS(AspMatNo - 1) = TempFreq(0)
-        dASPDTEMODELPOISSa(AspMatNo - 1) = TempFreq(1)
-        dASPDTEMODELPOISSb(AspMatNo - 1) = TempFreq(2)
+        dASPDTEMODELPOISS(AspMatNo - 1) = Double.Parse(TempFreq(0), Globalization.CultureInfo.InvariantCulture)
+        dASPDTEMODELPOISSa(AspMatNo - 1) = Double.Parse(TempFreq(1), Globalization.CultureInfo.InvariantCulture)
+        dASPDTEMODELPOISSb(AspMatNo - 1) = Double.Parse(TempFreq(2), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 
@@ -126,16 +126,16 @@ Partial Public Class FunReadOwnTxtFile
         For i = 0 To Values.GetUpperBound(0)
             ' Non-numeric pieces, such as the empty one left by a trailing comma, are skipped.
             ' "1,10,25," stores 3 values.
-            If IsNumeric(Values(i)) Then
-                dASPDTFREQFREQ(AspMatNo - 1)(Counter) = Values(i)
+            If Double.TryParse(Values(i), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Nothing) Then
+                dASPDTFREQFREQ(AspMatNo - 1)(Counter) = Double.Parse(Values(i), Globalization.CultureInfo.InvariantCulture)
                 Counter = Counter + 1
             End If
         Next
         Values = TextSubLine(Lineno)(6).Split(",")
         Counter = 0
         For i = 0 To Values.GetUpperBound(0)
-            If IsNumeric(Values(i)) Then
-                dASPDTFREQPOISS(AspMatNo - 1)(Counter) = Values(i)
+            If Double.TryParse(Values(i), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Nothing) Then
+                dASPDTFREQPOISS(AspMatNo - 1)(Counter) = Double.Parse(Values(i), Globalization.CultureInfo.InvariantCulture)
                 Counter = Counter + 1
             End If
         Next
@@ -166,7 +166,7 @@ Partial Public Class FunReadOwnTxtFile
             TempFreq = TextSubLine(Lineno)(i + 4).Split(",")
 
             For j = 0 To iASPDTENOOFFREQ(AspMatNo - 1) - 1
-                dASPDTEPHASEDAMP(AspMatNo - 1, i, j) = TempFreq(j)
+                dASPDTEPHASEDAMP(AspMatNo - 1, i, j) = Double.Parse(TempFreq(j), Globalization.CultureInfo.InvariantCulture)
             Next j
         Next i
     End Sub
@@ -183,24 +183,24 @@ Partial Public Class FunReadOwnTxtFile
         ReDim TempFreq(0 To iASPDTSUPERTNOTEMP(MatNo - 1) - 1)
         TempFreq = TextSubLine(Lineno)(5).Split(",")
         For i = 0 To iASPDTSUPERTNOTEMP(MatNo - 1) - 1
-            dASPDTSUPERTTEMP(MatNo - 1, i) = TempFreq(i)
+            dASPDTSUPERTTEMP(MatNo - 1, i) = Double.Parse(TempFreq(i), Globalization.CultureInfo.InvariantCulture)
         Next
         TempFreq = TextSubLine(Lineno)(6).Split(",")
         For i = 0 To iASPDTSUPERTNOTEMP(MatNo - 1) - 1
-            dASPDTSUPERTG(MatNo - 1, i) = TempFreq(i)
+            dASPDTSUPERTG(MatNo - 1, i) = Double.Parse(TempFreq(i), Globalization.CultureInfo.InvariantCulture)
         Next
         TempFreq = TextSubLine(Lineno)(7).Split(",")
         For j = 0 To iASPDTSUPERTNOTEMP(MatNo - 1) - 1
-            dASPDTSUPERTPANGLE(MatNo - 1, j) = TempFreq(j)
+            dASPDTSUPERTPANGLE(MatNo - 1, j) = Double.Parse(TempFreq(j), Globalization.CultureInfo.InvariantCulture)
         Next
         ReDim TempFreq(0 To 3)
         ' The field holds four values in this order: dA, dVTS, analysis temperature, analysis
         ' viscosity. The other binder readers read the same layout from their last field.
         TempFreq = TextSubLine(Lineno)(8).Split(",")
-        dA(MatNo - 1) = TempFreq(0)
-        dVTS(MatNo - 1) = TempFreq(1)
-        dASPANATEMP(MatNo - 1) = TempFreq(2)
-        dASPANAVISCO(MatNo - 1) = TempFreq(3)
+        dA(MatNo - 1) = Double.Parse(TempFreq(0), Globalization.CultureInfo.InvariantCulture)
+        dVTS(MatNo - 1) = Double.Parse(TempFreq(1), Globalization.CultureInfo.InvariantCulture)
+        dASPANATEMP(MatNo - 1) = Double.Parse(TempFreq(2), Globalization.CultureInfo.InvariantCulture)
+        dASPANAVISCO(MatNo - 1) = Double.Parse(TempFreq(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "ReadASPVMatBinderL12()"
@@ -222,10 +222,10 @@ Partial Public Class FunReadOwnTxtFile
         dASPDTCONVBTSGBP(AspMatNo - 1) = TextSubLine(Lineno)(15)
         ReDim TempFreq(0 To 3)
         TempFreq = TextSubLine(Lineno)(16).Split(",")
-        dA(AspMatNo - 1) = TempFreq(0)
-        dVTS(AspMatNo - 1) = TempFreq(1)
-        dASPANATEMP(AspMatNo - 1) = TempFreq(2)
-        dASPANAVISCO(AspMatNo - 1) = TempFreq(3)
+        dA(AspMatNo - 1) = Double.Parse(TempFreq(0), Globalization.CultureInfo.InvariantCulture)
+        dVTS(AspMatNo - 1) = Double.Parse(TempFreq(1), Globalization.CultureInfo.InvariantCulture)
+        dASPANATEMP(AspMatNo - 1) = Double.Parse(TempFreq(2), Globalization.CultureInfo.InvariantCulture)
+        dASPANAVISCO(AspMatNo - 1) = Double.Parse(TempFreq(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 
@@ -243,10 +243,10 @@ Partial Public Class FunReadOwnTxtFile
 
         ReDim TempFreq(0 To 3)
         TempFreq = TextSubLine(Lineno)(6).Split(",")
-        dA(MatNo - 1) = TempFreq(0)
-        dVTS(MatNo - 1) = TempFreq(1)
-        dASPANATEMP(MatNo - 1) = TempFreq(2)
-        dASPANAVISCO(MatNo - 1) = TempFreq(3)
+        dA(MatNo - 1) = Double.Parse(TempFreq(0), Globalization.CultureInfo.InvariantCulture)
+        dVTS(MatNo - 1) = Double.Parse(TempFreq(1), Globalization.CultureInfo.InvariantCulture)
+        dASPANATEMP(MatNo - 1) = Double.Parse(TempFreq(2), Globalization.CultureInfo.InvariantCulture)
+        dASPANAVISCO(MatNo - 1) = Double.Parse(TempFreq(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "ReadAspVmatBinderL22()"
@@ -257,10 +257,10 @@ Partial Public Class FunReadOwnTxtFile
         sCONVBG(MatNo - 1) = TextSubLine(Lineno)(4)
 
         TempFreq = TextSubLine(Lineno)(5).Split(",")
-        dA(MatNo - 1) = TempFreq(0)
-        dVTS(MatNo - 1) = TempFreq(1)
-        dASPANATEMP(MatNo - 1) = TempFreq(2)
-        dASPANAVISCO(MatNo - 1) = TempFreq(3)
+        dA(MatNo - 1) = Double.Parse(TempFreq(0), Globalization.CultureInfo.InvariantCulture)
+        dVTS(MatNo - 1) = Double.Parse(TempFreq(1), Globalization.CultureInfo.InvariantCulture)
+        dASPANATEMP(MatNo - 1) = Double.Parse(TempFreq(2), Globalization.CultureInfo.InvariantCulture)
+        dASPANAVISCO(MatNo - 1) = Double.Parse(TempFreq(3), Globalization.CultureInfo.InvariantCulture)
 
     End Sub
 #End Region
@@ -274,10 +274,10 @@ Partial Public Class FunReadOwnTxtFile
         sPENG(MatNo - 1) = TextSubLine(Lineno)(4)
 
         TempFreq = TextSubLine(Lineno)(5).Split(",")
-        dA(MatNo - 1) = TempFreq(0)
-        dVTS(MatNo - 1) = TempFreq(1)
-        dASPANATEMP(MatNo - 1) = TempFreq(2)
-        dASPANAVISCO(MatNo - 1) = TempFreq(3)
+        dA(MatNo - 1) = Double.Parse(TempFreq(0), Globalization.CultureInfo.InvariantCulture)
+        dVTS(MatNo - 1) = Double.Parse(TempFreq(1), Globalization.CultureInfo.InvariantCulture)
+        dASPANATEMP(MatNo - 1) = Double.Parse(TempFreq(2), Globalization.CultureInfo.InvariantCulture)
+        dASPANAVISCO(MatNo - 1) = Double.Parse(TempFreq(3), Globalization.CultureInfo.InvariantCulture)
 
     End Sub
 #End Region
@@ -380,10 +380,10 @@ Partial Public Class FunReadOwnTxtFile
         ' already hold at least 21 entries.
         For i = 0 To 20
             Temp = TextSubLine(Lineno)(17 + i).Split(",")
-            dMESTARE(MatNo - 1)(i) = Temp(0)
-            dMESTARANAFREQ(MatNo - 1)(i) = Temp(1)
-            dMESTAERDAMP(MatNo - 1)(i) = Temp(2)
-            dMESTAERPOISS(MatNo - 1)(i) = Temp(3)
+            dMESTARE(MatNo - 1)(i) = Double.Parse(Temp(0), Globalization.CultureInfo.InvariantCulture)
+            dMESTARANAFREQ(MatNo - 1)(i) = Double.Parse(Temp(1), Globalization.CultureInfo.InvariantCulture)
+            dMESTAERDAMP(MatNo - 1)(i) = Double.Parse(Temp(2), Globalization.CultureInfo.InvariantCulture)
+            dMESTAERPOISS(MatNo - 1)(i) = Double.Parse(Temp(3), Globalization.CultureInfo.InvariantCulture)
         Next i
 
 

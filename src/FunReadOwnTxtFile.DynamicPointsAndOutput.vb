@@ -45,10 +45,10 @@ Partial Public Class FunReadOwnTxtFile
         For i As Integer = 0 To iNOOFARRAY - 1
             _sResNumeric = ExtractNumbers(TextSubLine(Lineno)(5 + i), ",", 7)
             sRESDYARRAYNAME(i) = _sResNumeric(0)
-            dRESDYDYMIN(i) = _sResNumeric(1)
-            dRESDYDYMAX(i) = _sResNumeric(2)
-            dRESDYDZMIN(i) = _sResNumeric(3)
-            dRESDYDZMAX(i) = _sResNumeric(4)
+            dRESDYDYMIN(i) = Double.Parse(_sResNumeric(1), Globalization.CultureInfo.InvariantCulture)
+            dRESDYDYMAX(i) = Double.Parse(_sResNumeric(2), Globalization.CultureInfo.InvariantCulture)
+            dRESDYDZMIN(i) = Double.Parse(_sResNumeric(3), Globalization.CultureInfo.InvariantCulture)
+            dRESDYDZMAX(i) = Double.Parse(_sResNumeric(4), Globalization.CultureInfo.InvariantCulture)
             iRESDYDM(i) = _sResNumeric(5)
             iRESDYDN(i) = _sResNumeric(6)
         Next
@@ -64,14 +64,14 @@ Partial Public Class FunReadOwnTxtFile
             ' rows, Z rows, point rows and layer rows.
             _sResNumeric = ExtractNumbers(TextSubLine(Lineno)(6 + iNOOFARRAY + i), ",", iRESDYYDIM1(i) + 1)
             For j As Integer = 0 To iRESDYYDIM1(i) - 1
-                dRESDYY(i)(j) = _sResNumeric(j)
+                dRESDYY(i)(j) = Double.Parse(_sResNumeric(j), Globalization.CultureInfo.InvariantCulture)
             Next
         Next
 
         For i As Integer = 0 To iRESDYYDIM0
             _sResNumeric = ExtractNumbers(TextSubLine(Lineno)(7 + iNOOFARRAY + iRESDYYDIM0 + i), ",", iRESDYYDIM1(i) + 1)
             For j As Integer = 0 To iRESDYYDIM1(i) - 1
-                dRESDYZ(i)(j) = _sResNumeric(j)
+                dRESDYZ(i)(j) = Double.Parse(_sResNumeric(j), Globalization.CultureInfo.InvariantCulture)
             Next
         Next
 

@@ -47,8 +47,8 @@ Partial Public Class FunReadOwnTxtFile
             GlobVar_frm09.iLAYERNO(i) = myarray(0)
             sLAYERTYPE(i) = myarray(1)
             sLAYERMAT(i) = myarray(2)
-            dLAYERTHICKNESS(i) = myarray(3)
-            dMATUNITWEIGHT(i) = myarray(4)
+            dLAYERTHICKNESS(i) = Double.Parse(myarray(3), Globalization.CultureInfo.InvariantCulture)
+            dMATUNITWEIGHT(i) = Double.Parse(myarray(4), Globalization.CultureInfo.InvariantCulture)
         Next
 
         ' A count of zero skips all the ReDims for that group, so those arrays keep whatever size

@@ -80,17 +80,17 @@ Partial Public Class FunReadOwnTxtFile
         iReturn = ExtractNumbers(TextSubLine(Lineno)(5), ",", GlobVar_frm12.iRESSTATICINO)
 
         For i = 0 To GlobVar_frm12.iRESSTATICINO - 1
-            GlobVar_frm12.dRESSTATICIX(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICIX(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(6), ",", GlobVar_frm12.iRESSTATICINO)
         For i = 0 To GlobVar_frm12.iRESSTATICINO - 1
-            GlobVar_frm12.dRESSTATICIY(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICIY(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(7), ",", GlobVar_frm12.iRESSTATICINO)
         For i = 0 To GlobVar_frm12.iRESSTATICINO - 1
-            GlobVar_frm12.dRESSTATICIZ(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICIZ(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
@@ -100,19 +100,19 @@ Partial Public Class FunReadOwnTxtFile
         iReturn = ExtractNumbers(TextSubLine(Lineno)(8), ",", GlobVar_frm12.iSTATICNOOFPOINTS)
 
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            GlobVar_frm12.dRESSTATICX(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICX(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(9), ",", GlobVar_frm12.iSTATICNOOFPOINTS)
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            GlobVar_frm12.dRESSTATICY(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICY(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(10), ",", GlobVar_frm12.iSTATICNOOFPOINTS)
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            GlobVar_frm12.dRESSTATICZ(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICZ(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
@@ -148,31 +148,31 @@ Partial Public Class FunReadOwnTxtFile
             ' min, Y max, Z min, Z max, M, N and X offset.
             iReturn = ExtractNumbers(TextSubLine(Lineno)(i + 3), ",", 8)
             GlobVar_frm12.sRESSTATICARRAYNAME(i) = CStr(iReturn(0))
-            GlobVar_frm12.dRESSTATICDYMIN(i) = CDbl(iReturn(1))
-            GlobVar_frm12.dRESSTATICDYMAX(i) = CDbl(iReturn(2))
-            GlobVar_frm12.dRESSTATICDZMIN(i) = CDbl(iReturn(3))
-            GlobVar_frm12.dRESSTATICDZMAX(i) = CDbl(iReturn(4))
+            GlobVar_frm12.dRESSTATICDYMIN(i) = Double.Parse(iReturn(1), Globalization.CultureInfo.InvariantCulture)
+            GlobVar_frm12.dRESSTATICDYMAX(i) = Double.Parse(iReturn(2), Globalization.CultureInfo.InvariantCulture)
+            GlobVar_frm12.dRESSTATICDZMIN(i) = Double.Parse(iReturn(3), Globalization.CultureInfo.InvariantCulture)
+            GlobVar_frm12.dRESSTATICDZMAX(i) = Double.Parse(iReturn(4), Globalization.CultureInfo.InvariantCulture)
             GlobVar_frm12.iRESSTATICDM(i) = CInt(iReturn(5))
             GlobVar_frm12.iRESSTATICDN(i) = CInt(iReturn(6))
-            GlobVar_frm12.dRESSTATICDXOFF(i) = CDbl(iReturn(7))
+            GlobVar_frm12.dRESSTATICDXOFF(i) = Double.Parse(iReturn(7), Globalization.CultureInfo.InvariantCulture)
         Next
 
         ReDim iReturn(GlobVar_frm12.iSTATICNOOFPOINTS - 1)
         iReturn = ExtractNumbers(TextSubLine(Lineno)(GlobVar_frm12.iRESSTATICNOOFARRAY + 3), ",", GlobVar_frm12.iSTATICNOOFPOINTS)
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            GlobVar_frm12.dRESSTATICX(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICX(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(GlobVar_frm12.iRESSTATICNOOFARRAY + 4), ",", GlobVar_frm12.iSTATICNOOFPOINTS)
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            GlobVar_frm12.dRESSTATICY(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICY(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(GlobVar_frm12.iRESSTATICNOOFARRAY + 5), ",", GlobVar_frm12.iSTATICNOOFPOINTS)
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            GlobVar_frm12.dRESSTATICZ(i) = CDbl(iReturn(i))
+            GlobVar_frm12.dRESSTATICZ(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
@@ -237,13 +237,13 @@ Partial Public Class FunReadOwnTxtFile
         iReturn = ExtractNumbers(TextSubLine(Lineno)(9), ",", GlobVar_frm13.iRESDYINO)
 
         For i = 0 To GlobVar_frm13.iRESDYINO - 1
-            GlobVar_frm13.dRESDYIY(i) = CDbl(iReturn(i))
+            GlobVar_frm13.dRESDYIY(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
         iReturn = ExtractNumbers(TextSubLine(Lineno)(10), ",", GlobVar_frm13.iRESDYINO)
         For i = 0 To GlobVar_frm13.iRESDYINO - 1
-            GlobVar_frm13.dRESDYIZ(i) = CDbl(iReturn(i))
+            GlobVar_frm13.dRESDYIZ(i) = Double.Parse(iReturn(i), Globalization.CultureInfo.InvariantCulture)
 
         Next
 
@@ -257,7 +257,7 @@ Partial Public Class FunReadOwnTxtFile
         For i = 0 To GlobVar_frm13.iRESDYYDIM0
             iReturn = ExtractNumbers(TextSubLine(Lineno)(12 + i), ",", GlobVar_frm13.iRESDYYDIM1(i))
             For j = 0 To GlobVar_frm13.iRESDYYDIM1(i) - 1
-                GlobVar_frm13.dRESDYY(i)(j) = CDbl(iReturn(j))
+                GlobVar_frm13.dRESDYY(i)(j) = Double.Parse(iReturn(j), Globalization.CultureInfo.InvariantCulture)
 
             Next
         Next
@@ -266,7 +266,7 @@ Partial Public Class FunReadOwnTxtFile
         For i = 0 To GlobVar_frm13.iRESDYYDIM0
             iReturn = ExtractNumbers(TextSubLine(Lineno)(13 + GlobVar_frm13.iRESDYYDIM0 + i), ",", GlobVar_frm13.iRESDYYDIM1(i))
             For j = 0 To GlobVar_frm13.iRESDYYDIM1(i) - 1
-                GlobVar_frm13.dRESDYZ(i)(j) = CDbl(iReturn(j))
+                GlobVar_frm13.dRESDYZ(i)(j) = Double.Parse(iReturn(j), Globalization.CultureInfo.InvariantCulture)
 
             Next
         Next

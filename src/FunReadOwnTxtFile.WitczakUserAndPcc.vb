@@ -48,9 +48,9 @@ Partial Public Class FunReadOwnTxtFile
         ' Field 4 must hold at least three comma-separated values, or sTxt(2) throws
         ' IndexOutOfRangeException. The Split result replaces the array declared above.
         sTxt = TextSubLine(Lineno)(4).Split(",")
-        GlobVar_frm10.dASPWMMODELPOISS(AspMatNo - 1) = sTxt(0)
-        GlobVar_frm10.dASPWMMODELPOISSa(AspMatNo - 1) = sTxt(1)
-        GlobVar_frm10.dASPWMMODELPOISSb(AspMatNo - 1) = sTxt(2)
+        GlobVar_frm10.dASPWMMODELPOISS(AspMatNo - 1) = Double.Parse(sTxt(0), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dASPWMMODELPOISSa(AspMatNo - 1) = Double.Parse(sTxt(1), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dASPWMMODELPOISSb(AspMatNo - 1) = Double.Parse(sTxt(2), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "StiffModGdd method with freq a poiss"
@@ -73,8 +73,8 @@ Partial Public Class FunReadOwnTxtFile
         ' Numeric values are packed from slot 0 with no gaps. More than intervalLCount + 1 numeric
         ' values overflow the array.
         For DataInsert = 0 To sTxt.GetUpperBound(0)
-            If IsNumeric(sTxt(DataInsert)) = True Then
-                GlobVar_frm10.dASPWMFREQPOISS(AspMatNo - 1)(count) = sTxt(DataInsert)
+            If Double.TryParse(sTxt(DataInsert), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Nothing) = True Then
+                GlobVar_frm10.dASPWMFREQPOISS(AspMatNo - 1)(count) = Double.Parse(sTxt(DataInsert), Globalization.CultureInfo.InvariantCulture)
                 count = count + 1
             End If
         Next
@@ -82,8 +82,8 @@ Partial Public Class FunReadOwnTxtFile
         ' count is reset here because the frequency list fills its own array from slot 0.
         count = 0
         For DataInsert = 0 To sTxt.GetUpperBound(0)
-            If IsNumeric(sTxt(DataInsert)) = True Then
-                GlobVar_frm10.dASPWMFREQFREQ(AspMatNo - 1)(count) = sTxt(DataInsert)
+            If Double.TryParse(sTxt(DataInsert), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Nothing) = True Then
+                GlobVar_frm10.dASPWMFREQFREQ(AspMatNo - 1)(count) = Double.Parse(sTxt(DataInsert), Globalization.CultureInfo.InvariantCulture)
                 count = count + 1
             End If
         Next
@@ -112,17 +112,17 @@ Partial Public Class FunReadOwnTxtFile
         ReDim sBinderGdd(GlobVar_frm10.iASPWMSUPERTNOTEMP(MatNo - 1) - 1)
         sBinderGdd = TextSubLine(Lineno)(5).Split(",")
         For count = 0 To GlobVar_frm10.iASPWMSUPERTNOTEMP(MatNo - 1) - 1
-            GlobVar_frm10.dASPWMSUPERTTEMP(MatNo - 1, count) = sBinderGdd(count)
+            GlobVar_frm10.dASPWMSUPERTTEMP(MatNo - 1, count) = Double.Parse(sBinderGdd(count), Globalization.CultureInfo.InvariantCulture)
         Next
         'Read Individual G*
         sBinderGdd = TextSubLine(Lineno)(6).Split(",")
         For count = 0 To GlobVar_frm10.iASPWMSUPERTNOTEMP(MatNo - 1) - 1
-            GlobVar_frm10.dASPWMSUPERTG(MatNo - 1, count) = sBinderGdd(count)
+            GlobVar_frm10.dASPWMSUPERTG(MatNo - 1, count) = Double.Parse(sBinderGdd(count), Globalization.CultureInfo.InvariantCulture)
         Next
         'Read Individual Phase Angle
         sBinderGdd = TextSubLine(Lineno)(7).Split(",")
         For count = 0 To GlobVar_frm10.iASPWMSUPERTNOTEMP(MatNo - 1) - 1
-            GlobVar_frm10.dASPWMSUPERTPANGLE(MatNo - 1, count) = sBinderGdd(count)
+            GlobVar_frm10.dASPWMSUPERTPANGLE(MatNo - 1, count) = Double.Parse(sBinderGdd(count), Globalization.CultureInfo.InvariantCulture)
         Next
         'Read WMNA
 
@@ -131,10 +131,10 @@ Partial Public Class FunReadOwnTxtFile
         ' temperature, viscosity. Here it is field 8; L12 uses field 16, L21 field 6, and L22 and
         ' L23 field 5.
         sBinderGdd = TextSubLine(Lineno)(8).Split(",")
-        GlobVar_frm10.dA(MatNo - 1) = sBinderGdd(0)
-        GlobVar_frm10.dVTS(MatNo - 1) = sBinderGdd(1)
-        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = sBinderGdd(2)
-        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = sBinderGdd(3)
+        GlobVar_frm10.dA(MatNo - 1) = Double.Parse(sBinderGdd(0), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dVTS(MatNo - 1) = Double.Parse(sBinderGdd(1), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = Double.Parse(sBinderGdd(2), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = Double.Parse(sBinderGdd(3), Globalization.CultureInfo.InvariantCulture)
 
     End Sub
 #End Region
@@ -162,10 +162,10 @@ Partial Public Class FunReadOwnTxtFile
         'Read WMNA Coeff
         ReDim sConvBinderGdd(3)
         sConvBinderGdd = TextSubLine(Lineno)(16).Split(",")
-        GlobVar_frm10.dA(AspMatNo - 1) = sConvBinderGdd(0)
-        GlobVar_frm10.dVTS(AspMatNo - 1) = sConvBinderGdd(1)
-        GlobVar_frm10.dWMASPANATEMP(AspMatNo - 1) = sConvBinderGdd(2)
-        GlobVar_frm10.dWMASPANAVISCO(AspMatNo - 1) = sConvBinderGdd(3)
+        GlobVar_frm10.dA(AspMatNo - 1) = Double.Parse(sConvBinderGdd(0), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dVTS(AspMatNo - 1) = Double.Parse(sConvBinderGdd(1), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANATEMP(AspMatNo - 1) = Double.Parse(sConvBinderGdd(2), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANAVISCO(AspMatNo - 1) = Double.Parse(sConvBinderGdd(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "StiffModGdd method with Binder L21"
@@ -189,10 +189,10 @@ Partial Public Class FunReadOwnTxtFile
         'Read WMNA Coeff
         ReDim strGsum(3)
         strGsum = TextSubLine(Lineno)(6).Split(",")
-        GlobVar_frm10.dA(MatNo - 1) = strGsum(0)
-        GlobVar_frm10.dVTS(MatNo - 1) = strGsum(1)
-        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = strGsum(2)
-        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = strGsum(3)
+        GlobVar_frm10.dA(MatNo - 1) = Double.Parse(strGsum(0), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dVTS(MatNo - 1) = Double.Parse(strGsum(1), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = Double.Parse(strGsum(2), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = Double.Parse(strGsum(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "StiffModGdd method with Binder L22"
@@ -204,10 +204,10 @@ Partial Public Class FunReadOwnTxtFile
         GlobVar_frm10.sWMCONVBG(MatNo - 1) = TextSubLine(Lineno)(4)
         'Read WMNA Coeff
         strGsum = TextSubLine(Lineno)(5).Split(",")
-        GlobVar_frm10.dA(MatNo - 1) = strGsum(0)
-        GlobVar_frm10.dVTS(MatNo - 1) = strGsum(1)
-        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = strGsum(2)
-        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = strGsum(3)
+        GlobVar_frm10.dA(MatNo - 1) = Double.Parse(strGsum(0), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dVTS(MatNo - 1) = Double.Parse(strGsum(1), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = Double.Parse(strGsum(2), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = Double.Parse(strGsum(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "StiffModGdd method with Binder L23"
@@ -219,10 +219,10 @@ Partial Public Class FunReadOwnTxtFile
         GlobVar_frm10.sWMPENG(MatNo - 1) = TextSubLine(Lineno)(4)
         'Read WMNA Coeff
         strGsum = TextSubLine(Lineno)(5).Split(",")
-        GlobVar_frm10.dA(MatNo - 1) = strGsum(0)
-        GlobVar_frm10.dVTS(MatNo - 1) = strGsum(1)
-        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = strGsum(2)
-        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = strGsum(3)
+        GlobVar_frm10.dA(MatNo - 1) = Double.Parse(strGsum(0), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dVTS(MatNo - 1) = Double.Parse(strGsum(1), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANATEMP(MatNo - 1) = Double.Parse(strGsum(2), Globalization.CultureInfo.InvariantCulture)
+        GlobVar_frm10.dWMASPANAVISCO(MatNo - 1) = Double.Parse(strGsum(3), Globalization.CultureInfo.InvariantCulture)
     End Sub
 #End Region
 #Region "StiffModGdd method with Estar Curve data"
@@ -236,10 +236,10 @@ Partial Public Class FunReadOwnTxtFile
         Dim cc As Integer
         For cc = 0 To 20
             strVMatCurve = TextSubLine(Lineno)(9 + cc).Split(",")
-            GlobVar_frm10.dMESTARE(MatNo - 1)(cc) = strVMatCurve(0)
-            GlobVar_frm10.dMESTARANAFREQ(MatNo - 1)(cc) = strVMatCurve(1)
-            GlobVar_frm10.dMESTAERDAMP(MatNo - 1)(cc) = strVMatCurve(2)
-            GlobVar_frm10.dMESTAERPOISS(MatNo - 1)(cc) = strVMatCurve(3)
+            GlobVar_frm10.dMESTARE(MatNo - 1)(cc) = Double.Parse(strVMatCurve(0), Globalization.CultureInfo.InvariantCulture)
+            GlobVar_frm10.dMESTARANAFREQ(MatNo - 1)(cc) = Double.Parse(strVMatCurve(1), Globalization.CultureInfo.InvariantCulture)
+            GlobVar_frm10.dMESTAERDAMP(MatNo - 1)(cc) = Double.Parse(strVMatCurve(2), Globalization.CultureInfo.InvariantCulture)
+            GlobVar_frm10.dMESTAERPOISS(MatNo - 1)(cc) = Double.Parse(strVMatCurve(3), Globalization.CultureInfo.InvariantCulture)
         Next
     End Sub
 #End Region
@@ -338,23 +338,23 @@ Partial Public Class FunReadOwnTxtFile
         ' than N values in any field throws.
         sTxt = TextSubLine(Lineno)(5).Split(",")
         For AspUmo = 0 To GlobVar_frm10.iASPUMNO(AspMatNo - 1) - 1
-            GlobVar_frm10.dASPUMESTAR(AspMatNo - 1)(AspUmo) = sTxt(AspUmo)
+            GlobVar_frm10.dASPUMESTAR(AspMatNo - 1)(AspUmo) = Double.Parse(sTxt(AspUmo), Globalization.CultureInfo.InvariantCulture)
         Next
 
         'Read Freq Data
         sTxt = TextSubLine(Lineno)(6).Split(",")
         For AspUmo = 0 To GlobVar_frm10.iASPUMNO(AspMatNo - 1) - 1
-            GlobVar_frm10.dASPUMFREQ(AspMatNo - 1)(AspUmo) = sTxt(AspUmo)
+            GlobVar_frm10.dASPUMFREQ(AspMatNo - 1)(AspUmo) = Double.Parse(sTxt(AspUmo), Globalization.CultureInfo.InvariantCulture)
         Next
         'Read D Data
         sTxt = TextSubLine(Lineno)(7).Split(",")
         For AspUmo = 0 To GlobVar_frm10.iASPUMNO(AspMatNo - 1) - 1
-            GlobVar_frm10.dASPUMDAMP(AspMatNo - 1)(AspUmo) = sTxt(AspUmo)
+            GlobVar_frm10.dASPUMDAMP(AspMatNo - 1)(AspUmo) = Double.Parse(sTxt(AspUmo), Globalization.CultureInfo.InvariantCulture)
         Next
         'Read Poiss Data
         sTxt = TextSubLine(Lineno)(8).Split(",")
         For AspUmo = 0 To GlobVar_frm10.iASPUMNO(AspMatNo - 1) - 1
-            GlobVar_frm10.dASPUMPOISS(AspMatNo - 1)(AspUmo) = sTxt(AspUmo)
+            GlobVar_frm10.dASPUMPOISS(AspMatNo - 1)(AspUmo) = Double.Parse(sTxt(AspUmo), Globalization.CultureInfo.InvariantCulture)
         Next
     End Sub
     ''' <summary>

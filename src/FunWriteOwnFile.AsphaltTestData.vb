@@ -56,10 +56,9 @@ Partial Public Class FunWriteOwnFile
         oWriter.WriteLine(CStr(GlobVar_frm10.iTMTYPE(MatIndex)))  'Material Type AspMat or TriaxAsphalt
         'Loading-Freq Values
         For j = 0 To GlobVar_frm10.iASPDTENOOFFREQ(AspMatIndex) - 1
-            ' Values are joined with commas, and CStr formats numbers with the current culture.
-            ' Under a culture that uses a comma as the decimal separator, each number would split
-            ' into extra fields.
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTEFREQ(AspMatIndex, j)))
+            ' Values are joined with commas, so numbers are written in the invariant culture; a
+            ' decimal comma would split each number into extra fields.
+            oWriter.Write(GlobVar_frm10.dASPDTEFREQ(AspMatIndex, j).ToString(Globalization.CultureInfo.InvariantCulture))
             If j <> GlobVar_frm10.iASPDTENOOFFREQ(AspMatIndex) - 1 Then
                 oWriter.Write(",")
             End If
@@ -67,7 +66,7 @@ Partial Public Class FunWriteOwnFile
         oWriter.WriteLine()
         'Loading-Temp Values
         For j = 0 To GlobVar_frm10.iASPDTENOOFTEMP(AspMatIndex) - 1
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTETEMP(AspMatIndex, j)))
+            oWriter.Write(GlobVar_frm10.dASPDTETEMP(AspMatIndex, j).ToString(Globalization.CultureInfo.InvariantCulture))
             If j <> GlobVar_frm10.iASPDTENOOFTEMP(AspMatIndex) - 1 Then
                 oWriter.Write(",")
             End If
@@ -76,7 +75,7 @@ Partial Public Class FunWriteOwnFile
         'Estar-Temp Values
         For j = 0 To GlobVar_frm10.iASPDTENOOFTEMP(AspMatIndex) - 1
             For k = 0 To GlobVar_frm10.iASPDTENOOFFREQ(AspMatIndex) - 1
-                oWriter.Write(CStr(GlobVar_frm10.dASPDTESTAR(AspMatIndex, j, k)))
+                oWriter.Write(GlobVar_frm10.dASPDTESTAR(AspMatIndex, j, k).ToString(Globalization.CultureInfo.InvariantCulture))
                 If k <> GlobVar_frm10.iASPDTENOOFFREQ(AspMatIndex) - 1 Then
                     oWriter.Write(",")
                 End If
@@ -136,14 +135,14 @@ Partial Public Class FunWriteOwnFile
                 oWriter.Write("0")
                 oWriter.Write(",")
             Else
-                oWriter.Write(CStr(GlobVar_frm10.dASPDTEMODELPOISS(AspMatIndex)))
+                oWriter.Write(GlobVar_frm10.dASPDTEMODELPOISS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
                 oWriter.Write(",")
             End If
             ' The order on this line is ratio, a, b. The linear elastic file puts a and b first
             ' and the ratio last.
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTEMODELPOISSa(AspMatIndex)))
+            oWriter.Write(GlobVar_frm10.dASPDTEMODELPOISSa(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             oWriter.Write(",")
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTEMODELPOISSb(AspMatIndex)))
+            oWriter.Write(GlobVar_frm10.dASPDTEMODELPOISSb(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         End If
         oWriter.Close()
     End Sub
@@ -164,7 +163,7 @@ Partial Public Class FunWriteOwnFile
             ' get the number of values.
             oWriter.WriteLine(CStr(GlobVar_frm10.dASPDTFREQFREQ(AspMatIndex).GetUpperBound(0)))
             For j = 0 To GlobVar_frm10.dASPDTFREQFREQ(AspMatIndex).GetUpperBound(0)
-                oWriter.Write(CStr(GlobVar_frm10.dASPDTFREQFREQ(AspMatIndex)(j)))
+                oWriter.Write(GlobVar_frm10.dASPDTFREQFREQ(AspMatIndex)(j).ToString(Globalization.CultureInfo.InvariantCulture))
                 If j < GlobVar_frm10.dASPDTFREQFREQ(AspMatIndex).GetUpperBound(0) Then
                     oWriter.Write(",")
                 End If
@@ -173,7 +172,7 @@ Partial Public Class FunWriteOwnFile
             ' The Poisson row is bounded by its own array, not by the frequency array. The two
             ' rows line up only when both arrays are the same length.
             For j = 0 To GlobVar_frm10.dASPDTFREQPOISS(AspMatIndex).GetUpperBound(0)
-                oWriter.Write(CStr(GlobVar_frm10.dASPDTFREQPOISS(AspMatIndex)(j)))
+                oWriter.Write(GlobVar_frm10.dASPDTFREQPOISS(AspMatIndex)(j).ToString(Globalization.CultureInfo.InvariantCulture))
                 If j < GlobVar_frm10.dASPDTFREQPOISS(AspMatIndex).GetUpperBound(0) Then
                     oWriter.Write(",")
                 End If
@@ -216,7 +215,7 @@ Partial Public Class FunWriteOwnFile
             'Phase Damp-Temp Values
             For j = 0 To GlobVar_frm10.iASPDTENOOFTEMP(AspMatIndex) - 1
                 For k = 0 To GlobVar_frm10.iASPDTENOOFFREQ(AspMatIndex) - 1
-                    oWriter.Write(CStr(GlobVar_frm10.dASPDTEPHASEDAMP(AspMatIndex, j, k)))
+                    oWriter.Write(GlobVar_frm10.dASPDTEPHASEDAMP(AspMatIndex, j, k).ToString(Globalization.CultureInfo.InvariantCulture))
                     If k <> GlobVar_frm10.iASPDTENOOFFREQ(AspMatIndex) - 1 Then
                         oWriter.Write(",")
                     End If
@@ -247,36 +246,36 @@ Partial Public Class FunWriteOwnFile
         ' The temperature, modulus and phase angle rows all use the same count, so the three rows
         ' always have equal length.
         For j = 0 To GlobVar_frm10.iASPDTSUPERTNOTEMP(AspMatIndex) - 1
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTSUPERTTEMP(AspMatIndex, j)))
+            oWriter.Write(GlobVar_frm10.dASPDTSUPERTTEMP(AspMatIndex, j).ToString(Globalization.CultureInfo.InvariantCulture))
             If j <> GlobVar_frm10.iASPDTSUPERTNOTEMP(AspMatIndex) - 1 Then
                 oWriter.Write(",")
             End If
         Next
         oWriter.WriteLine()
         For j = 0 To GlobVar_frm10.iASPDTSUPERTNOTEMP(AspMatIndex) - 1
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTSUPERTG(AspMatIndex, j)))
+            oWriter.Write(GlobVar_frm10.dASPDTSUPERTG(AspMatIndex, j).ToString(Globalization.CultureInfo.InvariantCulture))
             If j <> GlobVar_frm10.iASPDTSUPERTNOTEMP(AspMatIndex) - 1 Then
                 oWriter.Write(",")
             End If
         Next
         oWriter.WriteLine()
         For j = 0 To GlobVar_frm10.iASPDTSUPERTNOTEMP(AspMatIndex) - 1
-            oWriter.Write(CStr(GlobVar_frm10.dASPDTSUPERTPANGLE(AspMatIndex, j)))
+            oWriter.Write(GlobVar_frm10.dASPDTSUPERTPANGLE(AspMatIndex, j).ToString(Globalization.CultureInfo.InvariantCulture))
             If j <> GlobVar_frm10.iASPDTSUPERTNOTEMP(AspMatIndex) - 1 Then
                 oWriter.Write(",")
             End If
         Next
         oWriter.WriteLine()
         ' This last line is common to all binder files: A, VTS, analysis temperature, analysis
-        ' viscosity. The overloads without CStr also format with the current culture.
-        oWriter.Write(GlobVar_frm10.dA(AspMatIndex))
+        ' viscosity.
+        oWriter.Write(GlobVar_frm10.dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
 
-        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANATEMP(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANAVISCO(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Close()
 
     End Sub
@@ -305,14 +304,14 @@ Partial Public Class FunWriteOwnFile
         oWriter.WriteLine(CStr(GlobVar_frm10.dASPDTCONVBTBVBP(AspMatIndex)))
         oWriter.WriteLine(CStr(GlobVar_frm10.dASPDTCONVBTSGT(AspMatIndex)))
         oWriter.WriteLine(CStr(GlobVar_frm10.dASPDTCONVBTSGBP(AspMatIndex)))
-        oWriter.Write(GlobVar_frm10.dA(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
 
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANATEMP(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANAVISCO(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Close()
         oWriter.Close()
 
@@ -339,14 +338,14 @@ Partial Public Class FunWriteOwnFile
         oWriter.Write(",")
         oWriter.WriteLine(GlobVar_frm10.sLTEMP(AspMatIndex))
 
-        oWriter.Write(GlobVar_frm10.dA(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
 
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANATEMP(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANAVISCO(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Close()
 
     End Sub
@@ -365,14 +364,14 @@ Partial Public Class FunWriteOwnFile
         ' The grade string is written exactly as stored. A comma inside it would add a field.
         oWriter.WriteLine(GlobVar_frm10.sCONVBG(AspMatIndex))
 
-        oWriter.Write(GlobVar_frm10.dA(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
 
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANATEMP(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANAVISCO(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Close()
 
     End Sub
@@ -390,14 +389,14 @@ Partial Public Class FunWriteOwnFile
         oWriter.WriteLine(CStr(GlobVar_frm10.iASPDTBINDERDATATYPE(AspMatIndex)))
         oWriter.WriteLine(GlobVar_frm10.sPENG(AspMatIndex))
 
-        oWriter.Write(GlobVar_frm10.dA(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex))
+        oWriter.Write(GlobVar_frm10.dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
 
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANATEMP(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Write(",")
-        oWriter.Write(CStr(GlobVar_frm10.dASPANAVISCO(AspMatIndex)))
+        oWriter.Write(GlobVar_frm10.dASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         oWriter.Close()
 
     End Sub
@@ -434,7 +433,7 @@ Partial Public Class FunWriteOwnFile
         ' The curve always has exactly 21 rows (indices 0 to 20). Each of the four arrays must
         ' hold at least 21 values. Each row is modulus, frequency, damping, Poisson's ratio.
         For j As Integer = 0 To 20
-            Frmstr = CStr(GlobVar_frm10.dMESTARE(AspMatIndex)(j)) + "," + CStr(GlobVar_frm10.dMESTARANAFREQ(AspMatIndex)(j)) + "," + CStr(GlobVar_frm10.dMESTAERDAMP(AspMatIndex)(j)) + "," + CStr(GlobVar_frm10.dMESTAERPOISS(AspMatIndex)(j))
+            Frmstr = GlobVar_frm10.dMESTARE(AspMatIndex)(j).ToString(Globalization.CultureInfo.InvariantCulture) + "," + GlobVar_frm10.dMESTARANAFREQ(AspMatIndex)(j).ToString(Globalization.CultureInfo.InvariantCulture) + "," + GlobVar_frm10.dMESTAERDAMP(AspMatIndex)(j).ToString(Globalization.CultureInfo.InvariantCulture) + "," + GlobVar_frm10.dMESTAERPOISS(AspMatIndex)(j).ToString(Globalization.CultureInfo.InvariantCulture)
             oWriter.Write(Frmstr)
             ' The last row gets no newline, so the file ends without a trailing line break.
             If j < 20 Then

@@ -22,25 +22,23 @@ Partial Public Class FunWriteOwnFile
         For i = 0 To GlobVar_frm12.iRESSTATICNOOFARRAY - 1
             objWriter.Write(GlobVar_frm12.sRESSTATICARRAYNAME(i))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICDYMIN(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICDYMIN(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICDYMAX(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICDYMAX(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICDZMIN(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICDZMIN(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICDZMAX(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICDZMAX(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
             objWriter.Write(CStr(GlobVar_frm12.iRESSTATICDM(i)))
             objWriter.Write(",")
             objWriter.Write(CStr(GlobVar_frm12.iRESSTATICDN(i)))
             objWriter.Write(",")
-            ' CStr formats with the current culture, so the reader must parse numbers with the
-            ' same culture.
-            objWriter.WriteLine(CStr(GlobVar_frm12.dRESSTATICDXOFF(i)))
+            objWriter.WriteLine(GlobVar_frm12.dRESSTATICDXOFF(i).ToString(Globalization.CultureInfo.InvariantCulture))
         Next
         'Line1:x-coordinate
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICX(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICX(i).ToString(Globalization.CultureInfo.InvariantCulture))
             ' The comma goes only between values, so no line ends in a separator; with zero points
             ' the line is empty.
             If i < GlobVar_frm12.iSTATICNOOFPOINTS - 1 Then
@@ -50,7 +48,7 @@ Partial Public Class FunWriteOwnFile
         objWriter.WriteLine() 'Need to give to the start of the next line
         'Line2:y-coordinate
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICY(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICY(i).ToString(Globalization.CultureInfo.InvariantCulture))
             If i < GlobVar_frm12.iSTATICNOOFPOINTS - 1 Then
                 objWriter.Write(",")
             End If
@@ -58,7 +56,7 @@ Partial Public Class FunWriteOwnFile
         objWriter.WriteLine() 'Need to give to the start of the next line
         'Line3: z-coordinate
         For i = 0 To GlobVar_frm12.iSTATICNOOFPOINTS - 1
-            objWriter.Write(CStr(GlobVar_frm12.dRESSTATICZ(i)))
+            objWriter.Write(GlobVar_frm12.dRESSTATICZ(i).ToString(Globalization.CultureInfo.InvariantCulture))
             If i < GlobVar_frm12.iSTATICNOOFPOINTS - 1 Then
                 objWriter.Write(",")
             End If
@@ -112,7 +110,7 @@ Partial Public Class FunWriteOwnFile
         objWriter.WriteLine() 'Need to give to the start of the next line
 
         For i = 0 To GlobVar_frm13.iRESDYINO - 1
-            objWriter.Write(CStr(GlobVar_frm13.dRESDYIY(i)))
+            objWriter.Write(GlobVar_frm13.dRESDYIY(i).ToString(Globalization.CultureInfo.InvariantCulture))
             If i < GlobVar_frm13.iRESDYINO - 1 Then
                 objWriter.Write(",")
             End If
@@ -120,7 +118,7 @@ Partial Public Class FunWriteOwnFile
         objWriter.WriteLine() 'Need to give to the start of the next line
 
         For i = 0 To GlobVar_frm13.iRESDYINO - 1
-            objWriter.Write(CStr(GlobVar_frm13.dRESDYIZ(i)))
+            objWriter.Write(GlobVar_frm13.dRESDYIZ(i).ToString(Globalization.CultureInfo.InvariantCulture))
             If i < GlobVar_frm13.iRESDYINO - 1 Then
                 objWriter.Write(",")
             End If
@@ -135,7 +133,7 @@ Partial Public Class FunWriteOwnFile
             ' Each inner array must hold at least iRESDYYDIM1(i) items; a group of size zero still
             ' yields an empty line.
             For m = 0 To GlobVar_frm13.iRESDYYDIM1(i) - 1
-                objWriter.Write(CStr(GlobVar_frm13.dRESDYY(i)(m)))
+                objWriter.Write(GlobVar_frm13.dRESDYY(i)(m).ToString(Globalization.CultureInfo.InvariantCulture))
                 If m < GlobVar_frm13.iRESDYYDIM1(i) - 1 Then
                     objWriter.Write(",")
                 End If
@@ -151,7 +149,7 @@ Partial Public Class FunWriteOwnFile
 
         For j = 0 To GlobVar_frm13.iRESDYYDIM0
             For m = 0 To GlobVar_frm13.iRESDYYDIM1(j) - 1
-                objWriter.Write(CStr(GlobVar_frm13.dRESDYZ(j)(m)))
+                objWriter.Write(GlobVar_frm13.dRESDYZ(j)(m).ToString(Globalization.CultureInfo.InvariantCulture))
                 If m < GlobVar_frm13.iRESDYYDIM1(j) - 1 Then
                     objWriter.Write(",")
                 End If
@@ -227,13 +225,13 @@ Partial Public Class FunWriteOwnFile
         For i = 0 To GlobVar_frm13.iNOOFARRAY - 1
             objWriter.Write(GlobVar_frm13.sRESDYARRAYNAME(i))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm13.dRESDYDYMIN(i)))
+            objWriter.Write(GlobVar_frm13.dRESDYDYMIN(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm13.dRESDYDYMAX(i)))
+            objWriter.Write(GlobVar_frm13.dRESDYDYMAX(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm13.dRESDYDZMIN(i)))
+            objWriter.Write(GlobVar_frm13.dRESDYDZMIN(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
-            objWriter.Write(CStr(GlobVar_frm13.dRESDYDZMAX(i)))
+            objWriter.Write(GlobVar_frm13.dRESDYDZMAX(i).ToString(Globalization.CultureInfo.InvariantCulture))
             objWriter.Write(",")
             objWriter.Write(CStr(GlobVar_frm13.iRESDYDM(i)))
             objWriter.Write(",")
@@ -247,7 +245,7 @@ Partial Public Class FunWriteOwnFile
 
         For i = 0 To GlobVar_frm13.iRESDYYDIM0
             For m = 0 To GlobVar_frm13.iRESDYYDIM1(i) - 1
-                objWriter.Write(CStr(GlobVar_frm13.dRESDYY(i)(m)))
+                objWriter.Write(GlobVar_frm13.dRESDYY(i)(m).ToString(Globalization.CultureInfo.InvariantCulture))
                 If m < GlobVar_frm13.iRESDYYDIM1(i) - 1 Then
                     objWriter.Write(",")
                 End If
@@ -259,7 +257,7 @@ Partial Public Class FunWriteOwnFile
 
         For j = 0 To GlobVar_frm13.iRESDYYDIM0
             For m = 0 To GlobVar_frm13.iRESDYYDIM1(j) - 1
-                objWriter.Write(CStr(GlobVar_frm13.dRESDYZ(j)(m)))
+                objWriter.Write(GlobVar_frm13.dRESDYZ(j)(m).ToString(Globalization.CultureInfo.InvariantCulture))
                 If m < GlobVar_frm13.iRESDYYDIM1(j) - 1 Then
                     objWriter.Write(",")
                 End If

@@ -411,9 +411,9 @@ Partial Public Class FunWriteOwnFile
                 LayertxtFileStream.Write(",")
                 LayertxtFileStream.Write((sLAYERMAT(i)))
                 LayertxtFileStream.Write(",")
-                LayertxtFileStream.Write((CStr(dLAYERTHICKNESS(i))))
+                LayertxtFileStream.Write(dLAYERTHICKNESS(i).ToString(Globalization.CultureInfo.InvariantCulture))
                 LayertxtFileStream.Write(",")
-                LayertxtFileStream.Write((CStr(dMATUNITWEIGHT(i))))
+                LayertxtFileStream.Write(dMATUNITWEIGHT(i).ToString(Globalization.CultureInfo.InvariantCulture))
                 ' Breaks go only between rows: with 4 layers, rows 0 to 2 get one and the last row
                 ' ends the file.
                 If i <= iNLAYERS - 2 Then

@@ -79,12 +79,12 @@ Partial Public Class FunWriteOwnFile
                 backWriter.Write("0")
                 backWriter.Write(",")
             Else
-                backWriter.Write(CStr(dASPWMMODELPOISS(AspMatIndex)))
+                backWriter.Write(dASPWMMODELPOISS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
                 backWriter.Write(",")
             End If
-            backWriter.Write(CStr(dASPWMMODELPOISSa(AspMatIndex)))
+            backWriter.Write(dASPWMMODELPOISSa(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             backWriter.Write(",")
-            backWriter.Write(CStr(dASPWMMODELPOISSb(AspMatIndex)))
+            backWriter.Write(dASPWMMODELPOISSb(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         End If
         backWriter.Close()
     End Sub
@@ -101,8 +101,8 @@ Partial Public Class FunWriteOwnFile
         ' ReadAspVMatWitfreqPoiss takes the last index, then the Poisson row, then the frequency row.
         backWriter.WriteLine("Poission's Ratio vs Frequency")
         backWriter.WriteLine(CStr(dASPWMFREQPOISS(AspMatIndex).GetUpperBound(0)))
-        backWriter.WriteLine(String.Join(",", Array.ConvertAll(dASPWMFREQPOISS(AspMatIndex), Function(v) CStr(v))))
-        backWriter.Write(String.Join(",", Array.ConvertAll(dASPWMFREQFREQ(AspMatIndex), Function(v) CStr(v))))
+        backWriter.WriteLine(String.Join(",", Array.ConvertAll(dASPWMFREQPOISS(AspMatIndex), Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture))))
+        backWriter.Write(String.Join(",", Array.ConvertAll(dASPWMFREQFREQ(AspMatIndex), Function(v) v.ToString(Globalization.CultureInfo.InvariantCulture))))
         backWriter.Close()
     End Sub
 
@@ -135,7 +135,7 @@ Partial Public Class FunWriteOwnFile
         ' iASPWMSUPERTNOTEMP values, with commas between and none trailing, so 3 temperatures give
         ' "t1,t2,t3". A count of 0 leaves three empty lines.
         For iLayNo = 0 To iASPWMSUPERTNOTEMP(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPWMSUPERTTEMP(AspMatIndex, iLayNo)))
+            backWriter.Write(dASPWMSUPERTTEMP(AspMatIndex, iLayNo).ToString(Globalization.CultureInfo.InvariantCulture))
             If iLayNo <> iASPWMSUPERTNOTEMP(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
@@ -144,7 +144,7 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine()
 
         For iLayNo = 0 To iASPWMSUPERTNOTEMP(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPWMSUPERTG(AspMatIndex, iLayNo)))
+            backWriter.Write(dASPWMSUPERTG(AspMatIndex, iLayNo).ToString(Globalization.CultureInfo.InvariantCulture))
             If iLayNo <> iASPWMSUPERTNOTEMP(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
@@ -153,7 +153,7 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine()
 
         For iLayNo = 0 To iASPWMSUPERTNOTEMP(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPWMSUPERTPANGLE(AspMatIndex, iLayNo)))
+            backWriter.Write(dASPWMSUPERTPANGLE(AspMatIndex, iLayNo).ToString(Globalization.CultureInfo.InvariantCulture))
             If iLayNo <> iASPWMSUPERTNOTEMP(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
@@ -161,16 +161,15 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine()
 
         ' This closing line is shared by all binder writers: dA, dVTS, analysis temperature and
-        ' analysis viscosity, comma-joined, with no trailing newline. Write and CStr format with
-        ' the current culture, so the commas mark field boundaries only where the decimal
-        ' separator is not a comma.
-        backWriter.Write(dA(AspMatIndex))
+        ' analysis viscosity, comma-joined, with no trailing newline, in the invariant culture so
+        ' that a decimal comma adds no fields.
+        backWriter.Write(dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(dVTS(AspMatIndex))
+        backWriter.Write(dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANATEMP(AspMatIndex)))
+        backWriter.Write(dWMASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANAVISCO(AspMatIndex)))
+        backWriter.Write(dWMASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Close()
     End Sub
 
@@ -198,13 +197,13 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine(CStr(dASPWMCONVBTSGBP(AspMatIndex)))
 
         ' Same closing line as the SuperPave binder data file.
-        backWriter.Write(dA(AspMatIndex))
+        backWriter.Write(dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(dVTS(AspMatIndex))
+        backWriter.Write(dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANATEMP(AspMatIndex)))
+        backWriter.Write(dWMASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANAVISCO(AspMatIndex)))
+        backWriter.Write(dWMASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Close()
     End Sub
 
@@ -228,13 +227,13 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine(sWMLTEMP(AspMatIndex))
 
         ' Same closing line as the SuperPave binder data file.
-        backWriter.Write(dA(AspMatIndex))
+        backWriter.Write(dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(dVTS(AspMatIndex))
+        backWriter.Write(dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANATEMP(AspMatIndex)))
+        backWriter.Write(dWMASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANAVISCO(AspMatIndex)))
+        backWriter.Write(dWMASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Close()
     End Sub
 
@@ -251,13 +250,13 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine(sWMCONVBG(AspMatIndex))
 
         ' Same closing line as the SuperPave binder data file.
-        backWriter.Write(dA(AspMatIndex))
+        backWriter.Write(dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(dVTS(AspMatIndex))
+        backWriter.Write(dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANATEMP(AspMatIndex)))
+        backWriter.Write(dWMASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANAVISCO(AspMatIndex)))
+        backWriter.Write(dWMASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Close()
     End Sub
 
@@ -273,13 +272,13 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine(sWMPENG(AspMatIndex))
 
         ' Same closing line as the SuperPave binder data file.
-        backWriter.Write(dA(AspMatIndex))
+        backWriter.Write(dA(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(dVTS(AspMatIndex))
+        backWriter.Write(dVTS(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANATEMP(AspMatIndex)))
+        backWriter.Write(dWMASPANATEMP(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Write(",")
-        backWriter.Write(CStr(dWMASPANAVISCO(AspMatIndex)))
+        backWriter.Write(dWMASPANAVISCO(AspMatIndex).ToString(Globalization.CultureInfo.InvariantCulture))
         backWriter.Close()
     End Sub
 
@@ -313,10 +312,10 @@ Partial Public Class FunWriteOwnFile
         ' must hold at least 21 entries or indexing throws. Rows are newline-separated, with none
         ' after row 20.
         For iRow = 0 To 20
-            MYLINE = dMESTARE(AspMatIndex)(iRow) & "," & _
-                     dMESTARANAFREQ(AspMatIndex)(iRow) & "," & _
-                     dMESTAERDAMP(AspMatIndex)(iRow) & "," & _
-                     dMESTAERPOISS(AspMatIndex)(iRow)
+            MYLINE = dMESTARE(AspMatIndex)(iRow).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                     dMESTARANAFREQ(AspMatIndex)(iRow).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                     dMESTAERDAMP(AspMatIndex)(iRow).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                     dMESTAERPOISS(AspMatIndex)(iRow).ToString(Globalization.CultureInfo.InvariantCulture)
             backWriter.Write(MYLINE)
             If iRow < 20 Then
                 backWriter.WriteLine()
@@ -341,28 +340,28 @@ Partial Public Class FunWriteOwnFile
         ' Four rows of iASPUMNO values each: E*, frequency, damping and Poisson. The last row has
         ' no trailing newline, and a count of 0 leaves three empty lines after the count.
         For index = 0 To iASPUMNO(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPUMESTAR(AspMatIndex)(index)))
+            backWriter.Write(dASPUMESTAR(AspMatIndex)(index).ToString(Globalization.CultureInfo.InvariantCulture))
             If index < iASPUMNO(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
         Next
         backWriter.WriteLine()
         For index = 0 To iASPUMNO(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPUMFREQ(AspMatIndex)(index)))
+            backWriter.Write(dASPUMFREQ(AspMatIndex)(index).ToString(Globalization.CultureInfo.InvariantCulture))
             If index < iASPUMNO(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
         Next
         backWriter.WriteLine()
         For index = 0 To iASPUMNO(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPUMDAMP(AspMatIndex)(index)))
+            backWriter.Write(dASPUMDAMP(AspMatIndex)(index).ToString(Globalization.CultureInfo.InvariantCulture))
             If index < iASPUMNO(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
         Next
         backWriter.WriteLine()
         For index = 0 To iASPUMNO(AspMatIndex) - 1
-            backWriter.Write(CStr(dASPUMPOISS(AspMatIndex)(index)))
+            backWriter.Write(dASPUMPOISS(AspMatIndex)(index).ToString(Globalization.CultureInfo.InvariantCulture))
             If index < iASPUMNO(AspMatIndex) - 1 Then
                 backWriter.Write(",")
             End If
@@ -445,7 +444,7 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine(CStr(iFRM12NOOFLOAD))
         ' IX
         For iPoiIndex = 0 To iRESSTATICINO - 1
-            backWriter.Write(CStr(dRESSTATICIX(iPoiIndex)))
+            backWriter.Write(dRESSTATICIX(iPoiIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             If iPoiIndex < iRESSTATICINO - 1 Then
                 backWriter.Write(",")
             End If
@@ -454,7 +453,7 @@ Partial Public Class FunWriteOwnFile
         backWriter.WriteLine()
         ' IY
         For iPoiIndex = 0 To iRESSTATICINO - 1
-            backWriter.Write(CStr(dRESSTATICIY(iPoiIndex)))
+            backWriter.Write(dRESSTATICIY(iPoiIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             If iPoiIndex < iRESSTATICINO - 1 Then
                 backWriter.Write(",")
             End If
@@ -463,7 +462,7 @@ Partial Public Class FunWriteOwnFile
 
         ' IZ
         For iPoiIndex = 0 To iRESSTATICINO - 1
-            backWriter.Write(CStr(dRESSTATICIZ(iPoiIndex)))
+            backWriter.Write(dRESSTATICIZ(iPoiIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             If iPoiIndex < iRESSTATICINO - 1 Then
                 backWriter.Write(",")
             End If
@@ -473,7 +472,7 @@ Partial Public Class FunWriteOwnFile
 
         ' X
         For iPoiIndex = 0 To iSTATICNOOFPOINTS - 1
-            backWriter.Write(CStr(dRESSTATICX(iPoiIndex)))
+            backWriter.Write(dRESSTATICX(iPoiIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             If iPoiIndex < iSTATICNOOFPOINTS - 1 Then
                 backWriter.Write(",")
             End If
@@ -483,7 +482,7 @@ Partial Public Class FunWriteOwnFile
 
         ' Y
         For iPoiIndex = 0 To iSTATICNOOFPOINTS - 1
-            backWriter.Write(CStr(dRESSTATICY(iPoiIndex)))
+            backWriter.Write(dRESSTATICY(iPoiIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             If iPoiIndex < iSTATICNOOFPOINTS - 1 Then
                 backWriter.Write(",")
             End If
@@ -493,7 +492,7 @@ Partial Public Class FunWriteOwnFile
 
         ' Z
         For iPoiIndex = 0 To iSTATICNOOFPOINTS - 1
-            backWriter.Write(CStr(dRESSTATICZ(iPoiIndex)))
+            backWriter.Write(dRESSTATICZ(iPoiIndex).ToString(Globalization.CultureInfo.InvariantCulture))
             If iPoiIndex < iSTATICNOOFPOINTS - 1 Then
                 backWriter.Write(",")
             End If

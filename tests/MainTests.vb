@@ -313,7 +313,7 @@ Public Class MainTests
                    d.btnResDyAdd.PerformClick()
                    d.btnResDyAdd.PerformClick()
                    d.dgResDynamicIndi(1, 0).Value = "0" : d.dgResDynamicIndi(2, 0).Value = "0"
-                   d.dgResDynamicIndi(1, 1).Value = "0" : d.dgResDynamicIndi(2, 1).Value = "10"
+                   d.dgResDynamicIndi(1, 1).Value = "0" : d.dgResDynamicIndi(2, 1).Value = "10.5"
                    d.btnOK.PerformClick()
                    F.frm14OUTPUT.Show()
                    F.frm14OUTPUT.chkPStrain.Checked = True
@@ -332,7 +332,7 @@ Public Class MainTests
                    Assert.Equal(-0.4, GlobVar_frm10.dASPWMMODELPOISSb(0))
                    Assert.Equal(4.0, GlobVar_frm10.dASPWMCONSTDAMP(0))
                    Assert.Equal(20000.0, GlobVar_frm11.dUMATE(0))
-                   Assert.Equal(New Double() {0, 10}, GlobVar_frm13.dRESDYIZ)
+                   Assert.Equal(New Double() {0, 10.5}, GlobVar_frm13.dRESDYIZ)
                    Assert.Equal(1, GlobVar_frm14.iPSTRAIN)
                    F.frm01NEW.tvInput.SelectedNode = Nothing
                    F.frm01NEW.tvInput.SelectedNode = F.frm01NEW.tvInput.Nodes(0).Nodes(3).Nodes(0)
@@ -341,6 +341,24 @@ Public Class MainTests
                    Assert.Equal("-0.4", F.frm10AspMat.txtVMatWMPoissModelb.Text)
                    Assert.True(F.frm10AspMat.btnOK.Enabled)
                    F.frm10AspMat.cbtCANCEL.PerformClick()
+
+                   ' Saved and opened again where the decimal separator is a comma, the comma-joined lines keep their fields.
+                   Dim keep = Threading.Thread.CurrentThread.CurrentCulture
+                   Dim saved As Double() = {1.6, -0.4, 0.08, GlobVar_frm10.dVTS(0), GlobVar_frm10.dMESTARE(0)(20)}
+                   Try
+                       Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                       Globalization.CultureInfo.DefaultThreadCurrentCulture = Threading.Thread.CurrentThread.CurrentCulture
+                       F.frm01NEW.mnuSave.PerformClick()
+                       F.frm01NEW.mnuClose.PerformClick()
+                       answer = AnswerMessageBox()
+                       OpenThroughTheDialog(Path.Combine(run, "Road10.3dwp"))
+                       answer.Stop()
+                       Assert.Equal(saved, {GlobVar_frm10.dASPWMMODELPOISSa(0), GlobVar_frm10.dASPWMMODELPOISSb(0), GlobVar_frm09.dMATUNITWEIGHT(0), GlobVar_frm10.dVTS(0), GlobVar_frm10.dMESTARE(0)(20)})
+                       Assert.Equal(New Double() {0, 10.5}, GlobVar_frm13.dRESDYIZ)
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = keep
+                       Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+                   End Try
                End Sub)
     End Sub
 
