@@ -146,11 +146,11 @@ Partial Public Class FunReadOwnTxtFile
         Dim valueInion As Integer
         Dim _i As Integer = 0
         Dim isitNumeric As Boolean
-        ' The separator is tried as comma, then tab, then space. A single piece means none of them
-        ' matched.
-        _splittedtext = _sTextString.Split(",")
+        ' The separator is tried as tab, then comma, then space. A single piece means none of them
+        ' matched. Tab comes first, as a decimal comma can sit in a tab-separated row.
+        _splittedtext = _sTextString.Split(vbTab)
         If _splittedtext.GetUpperBound(0) = 0 Then
-            _splittedtext = _sTextString.Split(vbTab)
+            _splittedtext = _sTextString.Split(",")
         End If
         If _splittedtext.GetUpperBound(0) = 0 Then
             _splittedtext = _sTextString.Split(" ")

@@ -342,7 +342,7 @@ Public Class MainTests
                    Assert.True(F.frm10AspMat.btnOK.Enabled)
                    F.frm10AspMat.cbtCANCEL.PerformClick()
 
-                   ' Saved and opened again where the decimal separator is a comma, the comma-joined lines keep their fields.
+                   ' Saved and opened again where the decimal separator is a comma, lines of joined numbers keep their fields, as does a user load row.
                    Dim keep = Threading.Thread.CurrentThread.CurrentCulture
                    Dim saved As Double() = {1.6, -0.4, 0.08, GlobVar_frm10.dVTS(0), GlobVar_frm10.dMESTARE(0)(20)}
                    Try
@@ -355,6 +355,7 @@ Public Class MainTests
                        answer.Stop()
                        Assert.Equal(saved, {GlobVar_frm10.dASPWMMODELPOISSa(0), GlobVar_frm10.dASPWMMODELPOISSb(0), GlobVar_frm09.dMATUNITWEIGHT(0), GlobVar_frm10.dVTS(0), GlobVar_frm10.dMESTARE(0)(20)})
                        Assert.Equal(New Double() {0, 10.5}, GlobVar_frm13.dRESDYIZ)
+                       Assert.True(FunReadOwnTxtFile.ExtractNumbersLoadtext(String.Join(vbTab, {"1", "2", CStr(0.5), "0", "0"}), New String(4) {}))
                    Finally
                        Threading.Thread.CurrentThread.CurrentCulture = keep
                        Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
