@@ -275,21 +275,7 @@ Public Class MainTests
     Public Sub SaveCloseAndOpenBringACompleteDynamicProjectBack()
         Ui.Run(Sub()
                    NewProject("Idle")
-                   Dim run As String = Ui.NewProject("Road10", 30)
-                   F.frm04LoadCases.Show()
-                   F.frm04LoadCases.rbPreLoadCase.Checked = True
-                   F.frm04LoadCases.btnOK.PerformClick()
-                   F.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
-                   F.frm05PreLoadCase.btnOK.PerformClick()
-                   F.frm08VSpeed.Show()
-                   F.frm08VSpeed.btnOK.PerformClick()
-                   F.frm09LayerProp.Show()
-                   For i As Integer = 0 To 1
-                       F.frm09LayerProp.btPAVADD.PerformClick()
-                       F.frm09LayerProp.dgPavement.Item(1, i).Value = {"Asphalt", "Subgrade"}(i)
-                       F.frm09LayerProp.dgPavement.Item(3, i).Value = {"6", "240"}(i)
-                   Next
-                   F.frm09LayerProp.cbtOK.PerformClick()
+                   Dim run As String = Ui.NewProjectOnLayers("Road10", 30, {"Asphalt", "Subgrade"}, {"6", "240"})
                    GlobVar_frm09.jLNOINDICATOR = 0 : GlobVar_frm10.iASPMATINDEX = 0
                    Dim am = F.frm10AspMat
                    am.Show()
@@ -371,21 +357,7 @@ Public Class MainTests
     Public Sub RunAnalysisRefusesAnUnfinishedUnboundMaterial()
         Ui.Run(Sub()
                    NewProject("Idle")
-                   Ui.NewProject("Road11", 30)
-                   F.frm04LoadCases.Show()
-                   F.frm04LoadCases.rbPreLoadCase.Checked = True
-                   F.frm04LoadCases.btnOK.PerformClick()
-                   F.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
-                   F.frm05PreLoadCase.btnOK.PerformClick()
-                   F.frm08VSpeed.Show()
-                   F.frm08VSpeed.btnOK.PerformClick()
-                   F.frm09LayerProp.Show()
-                   For i As Integer = 0 To 2
-                       F.frm09LayerProp.btPAVADD.PerformClick()
-                       F.frm09LayerProp.dgPavement.Item(1, i).Value = {"Asphalt", "Base", "Subgrade"}(i)
-                       F.frm09LayerProp.dgPavement.Item(3, i).Value = {"6", "10", "240"}(i)
-                   Next
-                   F.frm09LayerProp.cbtOK.PerformClick()
+                   Ui.NewProjectOnLayers("Road11", 30, {"Asphalt", "Base", "Subgrade"}, {"6", "10", "240"})
                    GlobVar_frm09.jLNOINDICATOR = 0 : GlobVar_frm10.iASPMATINDEX = 0
                    F.frm10AspMat.Show()
                    F.frm10AspMat.rbLMat.Checked = True

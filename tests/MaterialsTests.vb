@@ -34,6 +34,15 @@ Public Class MaterialsTests
         f.cbtOK.PerformClick()
     End Sub
 
+    ''' <summary>NewStructure, then the top asphalt layer's material form shown.</summary>
+    Private Shared Function NewStructureWithAsphaltFormOpen() As ThreeDMoveAnalysis.frm10AspMat
+        NewStructure()
+        jLNOINDICATOR = 0
+        iASPMATINDEX = 0
+        Forms.frm10AspMat.Show()
+        Return Forms.frm10AspMat
+    End Function
+
     <Fact>
     Public Sub PavementStructureOkSizesMaterialArraysAndReopenKeepsEachLayersMaterial()
         Ui.Run(Sub()
@@ -182,11 +191,7 @@ Public Class MaterialsTests
     <Fact>
     Public Sub PhaseAngleDampingKeepsTheTestDataCounts()
         Ui.Run(Sub()
-                   NewStructure()
-                   jLNOINDICATOR = 0
-                   iASPMATINDEX = 0
-                   Dim a = Forms.frm10AspMat
-                   a.Show()
+                   Dim a = NewStructureWithAsphaltFormOpen()
                    a.rbVMat.Checked = True
                    a.rbVMatDTest.Checked = True
                    a.cbbVMatDTEvDNoFreq.SelectedItem = "4"
@@ -213,11 +218,7 @@ Public Class MaterialsTests
     <Fact>
     Public Sub EStarTableWithABlankFrequencyIsNotCompleteAfterTheFrequencyCountChanges()
         Ui.Run(Sub()
-                   NewStructure()
-                   jLNOINDICATOR = 0
-                   iASPMATINDEX = 0
-                   Dim a = Forms.frm10AspMat
-                   a.Show()
+                   Dim a = NewStructureWithAsphaltFormOpen()
                    a.rbVMat.Checked = True
                    a.rbVMatDTest.Checked = True
                    ' Four frequencies (the new fourth one shows 5 Hz); the first is left blank.
@@ -270,11 +271,7 @@ Public Class MaterialsTests
     <Fact>
     Public Sub AsphaltLinearElasticOkStoresAndReopenShowsIt()
         Ui.Run(Sub()
-                   NewStructure()
-                   jLNOINDICATOR = 0
-                   iASPMATINDEX = 0
-                   Dim a = Forms.frm10AspMat
-                   a.Show()
+                   Dim a = NewStructureWithAsphaltFormOpen()
                    a.rbLMat.Checked = True
                    a.txtLMatE.Text = "500000"
                    a.txtLMatDamp.Text = "5"
@@ -321,11 +318,7 @@ Public Class MaterialsTests
     <Fact>
     Public Sub AsphaltUserTableReopenedKeepsItsRowsAfterADeleteAndReselect()
         Ui.Run(Sub()
-                   NewStructure()
-                   jLNOINDICATOR = 0
-                   iASPMATINDEX = 0
-                   Dim a = Forms.frm10AspMat
-                   a.Show()
+                   Dim a = NewStructureWithAsphaltFormOpen()
                    a.rbVMat.Checked = True
                    a.rbVMatUser.Checked = True
                    For i As Integer = 0 To 1

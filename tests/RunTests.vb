@@ -21,25 +21,7 @@ Public Class RunTests
             AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
             Listening = True
         End If
-        Dim pro As String = Ui.NewProject(name, If(dynamic, 30, 0))
-        forms.frm04LoadCases.Show()
-        forms.frm04LoadCases.rbPreLoadCase.Checked = True
-        forms.frm04LoadCases.btnOK.PerformClick()
-        forms.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
-        forms.frm05PreLoadCase.btnOK.PerformClick()
-        forms.frm08VSpeed.Show()
-        forms.frm08VSpeed.btnOK.PerformClick()
-
-        Dim lp = forms.frm09LayerProp
-        lp.Show()
-        Dim types() As String = {"Asphalt", "Subgrade"}
-        Dim thick() As String = {"6", "240"}
-        For i As Integer = 0 To 1
-            lp.btPAVADD.PerformClick()
-            lp.dgPavement.Item(1, i).Value = types(i)
-            lp.dgPavement.Item(3, i).Value = thick(i)
-        Next
-        lp.cbtOK.PerformClick()
+        Dim pro As String = Ui.NewProjectOnLayers(name, If(dynamic, 30, 0), {"Asphalt", "Subgrade"}, {"6", "240"})
 
         GlobVar_frm09.jLNOINDICATOR = 0
         GlobVar_frm10.iASPMATINDEX = 0

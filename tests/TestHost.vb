@@ -112,6 +112,30 @@ Public Module Ui
         Return run
     End Function
 
+    ''' <summary>
+    ''' NewProject with predefined load case 1 and the vehicle speed step confirmed, then a pavement
+    ''' structure of the given layers and thicknesses confirmed with OK. Returns the run folder.
+    ''' </summary>
+    Public Function NewProjectOnLayers(ByVal name As String, ByVal speed As Double, ByVal types() As String, ByVal thick() As String) As String
+        Dim f = ThreeDMoveAnalysis.My.MyProject.Forms
+        Dim run As String = NewProject(name, speed)
+        f.frm04LoadCases.Show()
+        f.frm04LoadCases.rbPreLoadCase.Checked = True
+        f.frm04LoadCases.btnOK.PerformClick()
+        f.frm05PreLoadCase.btnPreLoadCase1.PerformClick()
+        f.frm05PreLoadCase.btnOK.PerformClick()
+        f.frm08VSpeed.Show()
+        f.frm08VSpeed.btnOK.PerformClick()
+        f.frm09LayerProp.Show()
+        For i As Integer = 0 To types.Length - 1
+            f.frm09LayerProp.btPAVADD.PerformClick()
+            f.frm09LayerProp.dgPavement.Item(1, i).Value = types(i)
+            f.frm09LayerProp.dgPavement.Item(3, i).Value = thick(i)
+        Next
+        f.frm09LayerProp.cbtOK.PerformClick()
+        Return run
+    End Function
+
     ''' <summary>File > New with the given name in a new folder; returns the project's run folder.</summary>
     Public Function NewProjectFile(ByVal name As String) As String
         Dim f = ThreeDMoveAnalysis.My.MyProject.Forms
