@@ -18,7 +18,7 @@ Public Class FunWriteXLNPOI_DYOutput
     Dim s_Filename(3) As String
     ''' <summary>
     ''' Response histories as strings, indexed (point, time step). They are set by GetRespnseVar and
-    ''' parsed through ScientificNumber and CDbl when written.
+    ''' parsed through ScientificNumber and Double.Parse when written.
     ''' </summary>
     Dim s_Sxx(,) As String
     Dim s_Syy(,) As String
@@ -521,12 +521,12 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    ' Coordinates pass through CDbl, so a fractional value such as a depth of
-                    ' 0.05 m keeps its decimals.
-                    cell.SetCellValue(CDbl(s_y(k)))
+                    ' Coordinates are parsed in the invariant culture, the engine's form, so a
+                    ' fractional value such as a depth of 0.05 m keeps its decimals in any culture.
+                    cell.SetCellValue(Double.Parse(s_y(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CDbl(s_z(k)))
+                    cell.SetCellValue(Double.Parse(s_z(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -655,7 +655,7 @@ Public Class FunWriteXLNPOI_DYOutput
                 End If
                 ' Every value goes through ScientificNumber, so each time and response string must
                 ' have the "[sign].digits[E±exp]" shape that function expects. Any other shape
-                ' throws there or in the CDbl calls below.
+                ' throws there or in the Double.Parse calls below.
                 s_data(0) = ScientificNumber(4, s_Time(l))
                 s_data(1) = ScientificNumber(4, s_Sxx(k, l))
                 s_data(2) = ScientificNumber(4, s_Syy(k, l))
@@ -677,10 +677,10 @@ Public Class FunWriteXLNPOI_DYOutput
                 ' new block. Row 7 + rowNo * 47 + dataincr therefore never reaches the next
                 ' block's title row.
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
-                ' CDbl turns the rebuilt string into a number, so Excel stores a numeric cell
-                ' rather than text. A string CDbl cannot parse throws InvalidCastException and
-                ' ends the export without saving.
-                cell.SetCellValue(CDbl(s_data(0)))
+                ' Double.Parse turns the rebuilt string, whose decimal point is always ".", into a
+                ' number in the invariant culture, so Excel stores a numeric cell rather than text.
+                ' A string it cannot parse throws FormatException and ends the export without saving.
+                cell.SetCellValue(Double.Parse(s_data(0), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -688,7 +688,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
-                cell.SetCellValue(CDbl(s_data(1)))
+                cell.SetCellValue(Double.Parse(s_data(1), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -696,7 +696,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
-                cell.SetCellValue(CDbl(s_data(2)))
+                cell.SetCellValue(Double.Parse(s_data(2), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -704,7 +704,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
-                cell.SetCellValue(CDbl(s_data(3)))
+                cell.SetCellValue(Double.Parse(s_data(3), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -712,7 +712,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
-                cell.SetCellValue(CDbl(s_data(4)))
+                cell.SetCellValue(Double.Parse(s_data(4), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -720,7 +720,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
-                cell.SetCellValue(CDbl(s_data(5)))
+                cell.SetCellValue(Double.Parse(s_data(5), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -728,7 +728,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
-                cell.SetCellValue(CDbl(s_data(6)))
+                cell.SetCellValue(Double.Parse(s_data(6), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -911,10 +911,10 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    cell.SetCellValue(CDbl(s_y(k)))
+                    cell.SetCellValue(Double.Parse(s_y(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CDbl(s_z(k)))
+                    cell.SetCellValue(Double.Parse(s_z(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1059,7 +1059,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
-                cell.SetCellValue(CDbl(s_data(0)))
+                cell.SetCellValue(Double.Parse(s_data(0), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1067,7 +1067,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
-                cell.SetCellValue(CDbl(s_data(1)))
+                cell.SetCellValue(Double.Parse(s_data(1), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1075,7 +1075,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
-                cell.SetCellValue(CDbl(s_data(2)))
+                cell.SetCellValue(Double.Parse(s_data(2), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1083,7 +1083,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
-                cell.SetCellValue(CDbl(s_data(3)))
+                cell.SetCellValue(Double.Parse(s_data(3), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1091,7 +1091,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
-                cell.SetCellValue(CDbl(s_data(4)))
+                cell.SetCellValue(Double.Parse(s_data(4), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1099,7 +1099,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
-                cell.SetCellValue(CDbl(s_data(5)))
+                cell.SetCellValue(Double.Parse(s_data(5), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1107,7 +1107,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
-                cell.SetCellValue(CDbl(s_data(6)))
+                cell.SetCellValue(Double.Parse(s_data(6), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1285,10 +1285,10 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    cell.SetCellValue(CDbl(s_y(k)))
+                    cell.SetCellValue(Double.Parse(s_y(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CDbl(s_z(k)))
+                    cell.SetCellValue(Double.Parse(s_z(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     '--------------------------------------------------------------------
                     If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1433,7 +1433,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
-                cell.SetCellValue(CDbl(s_data(0)))
+                cell.SetCellValue(Double.Parse(s_data(0), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1441,7 +1441,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
-                cell.SetCellValue(CDbl(s_data(1)))
+                cell.SetCellValue(Double.Parse(s_data(1), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1449,7 +1449,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
-                cell.SetCellValue(CDbl(s_data(2)))
+                cell.SetCellValue(Double.Parse(s_data(2), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1457,7 +1457,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
-                cell.SetCellValue(CDbl(s_data(3)))
+                cell.SetCellValue(Double.Parse(s_data(3), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1465,7 +1465,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(4)
-                cell.SetCellValue(CDbl(s_data(4)))
+                cell.SetCellValue(Double.Parse(s_data(4), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1473,7 +1473,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(5)
-                cell.SetCellValue(CDbl(s_data(5)))
+                cell.SetCellValue(Double.Parse(s_data(5), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1481,7 +1481,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(6)
-                cell.SetCellValue(CDbl(s_data(6)))
+                cell.SetCellValue(Double.Parse(s_data(6), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1653,10 +1653,10 @@ Public Class FunWriteXLNPOI_DYOutput
                     ThinBorderTaNText(ws, cell)
 
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(2)
-                    cell.SetCellValue(CDbl(s_y(k)))
+                    cell.SetCellValue(Double.Parse(s_y(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
                     cell = ws.GetOrCreateRow(3 + rowNo * 47).CreateCell(3)
-                    cell.SetCellValue(CDbl(s_z(k)))
+                    cell.SetCellValue(Double.Parse(s_z(k), Globalization.CultureInfo.InvariantCulture))
                     ThinBorderTaNText(ws, cell)
 
                     '--------------------------------------------------------------------
@@ -1748,7 +1748,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(0)
-                cell.SetCellValue(CDbl(s_data(0)))
+                cell.SetCellValue(Double.Parse(s_data(0), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1756,7 +1756,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(1)
-                cell.SetCellValue(CDbl(s_data(1)))
+                cell.SetCellValue(Double.Parse(s_data(1), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1764,7 +1764,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(2)
-                cell.SetCellValue(CDbl(s_data(2)))
+                cell.SetCellValue(Double.Parse(s_data(2), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
                 '--------------------------------------------------------------------
                 If Globvar_frm01.iCANCELBG = 1000 Then
@@ -1772,7 +1772,7 @@ Public Class FunWriteXLNPOI_DYOutput
                     Exit Sub
                 End If
                 cell = ws.GetOrCreateRow(7 + rowNo * 47 + dataincr).CreateCell(3)
-                cell.SetCellValue(CDbl(s_data(3)))
+                cell.SetCellValue(Double.Parse(s_data(3), Globalization.CultureInfo.InvariantCulture))
                 ThinBorderTaNText(ws, cell)
 
                 dataincr = dataincr + 1
@@ -1955,8 +1955,8 @@ Public Class FunWriteXLNPOI_DYOutput
     End Sub
     ''' <summary>
     ''' Rebuilds a numeric string as sign, "0.", up to four mantissa characters and the exponent,
-    ''' for CDbl to parse in the generateXL* routines. The result is text, so a malformed input only
-    ''' fails later, when CDbl cannot convert it.
+    ''' for Double.Parse to read in the invariant culture in the generateXL* routines. The result is
+    ''' text, so a malformed input only fails later, when Double.Parse cannot convert it.
     ''' </summary>
     Function ScientificNumber(ByVal noofdigits As Integer, ByVal Value As String) As String
         Dim s_Sign, s_DecimalPoint, s_Exponent As String

@@ -700,7 +700,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CDbl(Arg(4)))
+            cell.SetCellValue(Double.Parse(Arg(4), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -708,7 +708,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CDbl(Arg(5)))
+            cell.SetCellValue(Double.Parse(Arg(5), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -716,7 +716,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CDbl(Arg(6)))
+            cell.SetCellValue(Double.Parse(Arg(6), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -743,8 +743,8 @@ Public Class FunWriteXLNPOI_StaticOutput
 
     ''' <summary>
     ''' Writes the shear stress sheet from s_S1 to s_S3 with the same row layout as
-    ''' GenerateXLNStress. Here columns 0 to 4 receive the strings as text, and columns 5 and 6 go
-    ''' through CDbl.
+    ''' GenerateXLNStress. Here columns 0 to 4 receive the strings as text, and columns 5 and 6 are
+    ''' parsed as numbers in the invariant culture.
     ''' </summary>
     Public Sub GenerateXLSStress()
         Dim width As Integer = 256
@@ -991,7 +991,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CDbl(Arg(5)))
+            cell.SetCellValue(Double.Parse(Arg(5), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -999,7 +999,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CDbl(Arg(6)))
+            cell.SetCellValue(Double.Parse(Arg(6), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1259,7 +1259,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CDbl(Arg(4)))
+            cell.SetCellValue(Double.Parse(Arg(4), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1267,7 +1267,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CDbl(Arg(5)))
+            cell.SetCellValue(Double.Parse(Arg(5), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1275,7 +1275,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CDbl(Arg(6)))
+            cell.SetCellValue(Double.Parse(Arg(6), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1534,7 +1534,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CDbl(Arg(4)))
+            cell.SetCellValue(Double.Parse(Arg(4), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1542,7 +1542,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CDbl(Arg(5)))
+            cell.SetCellValue(Double.Parse(Arg(5), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1550,7 +1550,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CDbl(Arg(6)))
+            cell.SetCellValue(Double.Parse(Arg(6), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1813,7 +1813,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(4)
-            cell.SetCellValue(CDbl(Arg(4)))
+            cell.SetCellValue(Double.Parse(Arg(4), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1821,7 +1821,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(5)
-            cell.SetCellValue(CDbl(Arg(5)))
+            cell.SetCellValue(Double.Parse(Arg(5), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then
@@ -1829,7 +1829,7 @@ Public Class FunWriteXLNPOI_StaticOutput
                 Exit Sub
             End If
             cell = ws.GetOrCreateRow(4 + nPageOffset * 47 + nmaxrow).CreateCell(6)
-            cell.SetCellValue(CDbl(Arg(6)))
+            cell.SetCellValue(Double.Parse(Arg(6), Globalization.CultureInfo.InvariantCulture))
             ThinBorderTaNText(ws, cell)
 
             If iCANCELBG = 1000 Then

@@ -548,6 +548,31 @@ Public Class RunTests
         For c As Integer = 1 To 6
             Assert.Equal(If(av.GetRow(5).GetCell(c).StringCellValue.StartsWith("Acc"), 1.0, 2.0), av.GetRow(7).GetCell(c).NumericCellValue)
         Next
+        ' Under a culture whose decimal separator is a comma both writers keep the engine's values
+        ' and the time-history coordinates as given.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            w.InitializeWorkbook(Path.Combine(dir, "C.xls")) : w.SetFont() : w.GenerateXLNStress() : w.GenerateXLSStress() : w.GenerateXLNStrain() : w.GenerateXLSStrain() : w.GenerateXLDisp() : w.SaveFile()
+            Dim r = {{"-.25E+01"}}
+            DynamicResponseVar.sSxx = r : DynamicResponseVar.sSyy = r : DynamicResponseVar.sSzz = r : DynamicResponseVar.sTxy = r : DynamicResponseVar.sTxz = r : DynamicResponseVar.sTyz = r : DynamicResponseVar.sexx = r : DynamicResponseVar.seyy = r : DynamicResponseVar.sezz = r : DynamicResponseVar.sgxy = r : DynamicResponseVar.sgxz = r
+            DynamicResponseVar.sgyz = r : DynamicResponseVar.sAx = r : DynamicResponseVar.sAy = r : DynamicResponseVar.sAz = r : DynamicResponseVar.sVx = r : DynamicResponseVar.sVy = r : DynamicResponseVar.sVz = r : DynamicResponseVar.sDx = r : DynamicResponseVar.sDy = r : DynamicResponseVar.sDz = r
+            DynamicResponseVar.sTime = {".5E-01"} : DynamicResponseVar.sY = {"0.05"} : DynamicResponseVar.sZ = {"2.5"}
+            d = New FunWriteXLNPOI_DYOutput
+            d.GetGenVar(0, dir, "C") : d.GetNoofTimePoints() : d.ReDefineVar() : d.GetRespnseVar()
+            d.generateXLStress() : d.generateXLStrain() : d.generateXLAccVel() : d.generateXLDisp()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        book = New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(dir, "C.xls")))
+        For s As Integer = 0 To 4
+            Dim row = book.GetSheetAt(s).GetRow(4)
+            Assert.Equal({-2.5, 0, 0.0001}, Enumerable.Range(4, 3).Select(Function(c) num(row.GetCell(c))))
+        Next
+        For Each f In {"Stress", "Strain", "AccVel", "Disp"}
+            Dim h = New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(dir, "C_" & f & ".xls"))).GetSheetAt(0)
+            Assert.Equal({0.05, 2.5, 0.05, -2.5}, {h.GetRow(3).GetCell(2).NumericCellValue, h.GetRow(3).GetCell(3).NumericCellValue, h.GetRow(7).GetCell(0).NumericCellValue, h.GetRow(7).GetCell(1).NumericCellValue})
+        Next
     End Sub
 
     ''' <summary>Graphical Mode draws a point's time history from the engine's output; Format Chart's OK draws it again.</summary>
