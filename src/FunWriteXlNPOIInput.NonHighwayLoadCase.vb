@@ -1341,7 +1341,7 @@ Partial Public Class FunWriteXlNPOIInput
 
 
             ' The loaded-area picture goes through its own patriarch10. It is anchored at column
-            ' 2, row 9 and sized by Resize() like the others.
+            ' 21, row 37, beside its section, and sized by Resize() like the others.
             sPicPath4 = ""
 
             patriarch10 = oSheet.CreateDrawingPatriarch()
@@ -1412,7 +1412,7 @@ Partial Public Class FunWriteXlNPOIInput
                 sPicPath4 = GlobVar_frm01_1.sIMAGESFOLDER & "CIRCLE.jpg"
 
 
-                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 41)
                 anchor10.AnchorType = 2
                 picture10 = patriarch10.CreatePicture(anchor10, LoadImage(sPicPath4, wb))
                 picture10.Resize()
@@ -1471,7 +1471,7 @@ Partial Public Class FunWriteXlNPOIInput
                 sPicPath4 = GlobVar_frm01_1.sIMAGESFOLDER & "ELLIPSE.jpg"
 
 
-                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 41)
                 anchor10.AnchorType = 2
                 picture10 = patriarch10.CreatePicture(anchor10, LoadImage(sPicPath4, wb))
                 picture10.Resize()
@@ -1614,7 +1614,7 @@ Partial Public Class FunWriteXlNPOIInput
                 sPicPath4 = GlobVar_frm01_1.sIMAGESFOLDER & "rectangle.jpg"
 
 
-                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 41)
                 anchor10.AnchorType = 2
                 picture10 = patriarch10.CreatePicture(anchor10, LoadImage(sPicPath4, wb))
                 picture10.Resize()
@@ -2598,7 +2598,7 @@ Partial Public Class FunWriteXlNPOIInput
                 sPicPath4 = GlobVar_frm01_1.sIMAGESFOLDER & "CIRCLE.jpg"
 
 
-                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 41)
                 anchor10.AnchorType = 2
                 picture10 = patriarch10.CreatePicture(anchor10, LoadImage(sPicPath4, wb))
                 picture10.Resize()
@@ -2658,7 +2658,7 @@ Partial Public Class FunWriteXlNPOIInput
                 sPicPath4 = GlobVar_frm01_1.sIMAGESFOLDER & "ELLIPSE.jpg"
 
 
-                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 41)
                 anchor10.AnchorType = 2
                 picture10 = patriarch10.CreatePicture(anchor10, LoadImage(sPicPath4, wb))
                 picture10.Resize()
@@ -2798,7 +2798,7 @@ Partial Public Class FunWriteXlNPOIInput
                 sPicPath4 = GlobVar_frm01_1.sIMAGESFOLDER & "rectangle.jpg"
 
 
-                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                anchor10 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 41)
                 anchor10.AnchorType = 2
                 picture10 = patriarch10.CreatePicture(anchor10, LoadImage(sPicPath4, wb))
                 picture10.Resize()

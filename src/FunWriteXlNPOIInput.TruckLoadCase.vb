@@ -1177,10 +1177,9 @@ Partial Public Class FunWriteXlNPOIInput
 
                     ser_path1 = sIMAGESFOLDER & "CIRCLE.jpg"
 
-                    ' This uses the same corner settings as the truck picture except that it
-                    ' starts at row 9. Resize again replaces the end corner with the image's own
-                    ' size.
-                    anchor1 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                    ' The picture starts at column 21, row 37, beside its own section. Resize
+                    ' again replaces the end corner with the image's own size.
+                    anchor1 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 42)
                     anchor1.AnchorType = 2
                     picture1 = drawing1.CreatePicture(anchor1, LoadImage(ser_path1, wb))
                     picture1.Resize()
@@ -1225,7 +1224,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                     ser_path1 = sIMAGESFOLDER & "ELLIPSE.jpg"
 
-                    anchor1 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                    anchor1 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 42)
                     anchor1.AnchorType = 2
                     picture1 = drawing1.CreatePicture(anchor1, LoadImage(ser_path1, wb))
                     picture1.Resize()
@@ -1331,7 +1330,7 @@ Partial Public Class FunWriteXlNPOIInput
 
                     ser_path1 = sIMAGESFOLDER & "rectangle.jpg"
 
-                    anchor1 = New HSSFClientAnchor(0, 0, 0, 255, 2, 9, 17, 15)
+                    anchor1 = New HSSFClientAnchor(0, 0, 0, 255, 21, 37, 31, 42)
                     anchor1.AnchorType = 2
                     picture1 = drawing1.CreatePicture(anchor1, LoadImage(ser_path1, wb))
                     picture1.Resize()

@@ -165,6 +165,8 @@ Public Class RunTests
                        Dim nh = SummaryBook(pro, Sub(w) w.WriteXLNP_NonHighLoadcaseInfo()).GetSheet("NonHighLoadInfo")
                        Assert.Equal({"Rolling Friction", "=", "0.3"}, Texts(nh.GetRow(34)))
                        Assert.StartsWith("Rol", Texts(nh.GetRow(44))(0))
+                       ' The circle's picture beside its section (column 21, row 37), not over the vehicle's dimensions at row 9.
+                       Assert.Contains("21,37", CType(nh.DrawingPatriarch, NPOI.HSSF.UserModel.HSSFPatriarch).Children.Select(Function(p) CType(p.Anchor, NPOI.HSSF.UserModel.HSSFClientAnchor)).Select(Function(a) a.Col1 & "," & a.Row1))
                    Next
                End Sub)
     End Sub
@@ -231,6 +233,8 @@ Public Class RunTests
                    Dim avts = wb.GetSheet("Layer1-AspMat-AVTS")
                    Assert.Equal({"a", "=", "11.93", "in"}, Texts(truck.GetRow(40)))
                    Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.Right, truck.GetRow(40).GetCell(1).CellStyle.Alignment)
+                   ' The truck's picture stays at row 5; the rectangle's sits beside its section from row 37.
+                   Assert.Equal({"2,5", "21,37"}, CType(truck.DrawingPatriarch, NPOI.HSSF.UserModel.HSSFPatriarch).Children.Select(Function(p) CType(p.Anchor, NPOI.HSSF.UserModel.HSSFClientAnchor)).Select(Function(a) a.Col1 & "," & a.Row1))
                    For Each sh In {truck, avts}
                        Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.General, sh.GetRow(45).GetCell(40).CellStyle.Alignment)
                    Next
