@@ -158,6 +158,11 @@ Public Class RunTests
                    Assert.Equal({"Penetration", "77", "60"}, Texts(wm.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
                    Dim dt = SummaryBook(pro, Sub(w) w.WriteXLNP_VMatDTCBTInfo(1, 1))
                    Assert.Equal({"Penetration", "77", "65"}, Texts(dt.GetSheet("Layer1-AspMat-AVTS").GetRow(19)))
+                   ' A conventional AC grade keeps each row's label and colon beside its value.
+                   GlobVar_frm10.sCONVBG(0) = "AC-20"
+                   Dim acg = SummaryBook(pro, Sub(w) w.WriteXLNP_VMatDTACGInfo(1, 1)).GetSheet("Layer1-AspMat-AVTS")
+                   Assert.Equal({"Type of Material ", ":", "Viscoelastic Material - Dynamic Modulus"}, Texts(acg.GetRow(3)))
+                   Assert.Equal({"Grade", ":", "AC-20"}, Texts(acg.GetRow(12)))
                    ' A non-highway end dump truck and forklift with rolling friction (type 1, as frm07_06's OK stores it).
                    GlobVar_frm07_06.iFRICTYPE = 1 : GlobVar_frm07_06.dFRIC = 0.3
                    For t As Integer = 0 To 1
