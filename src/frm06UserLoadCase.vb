@@ -75,10 +75,12 @@ Public Class frm06UserLoadCase
     ''' <summary>
     ''' Converts each text line into the shared point and stress arrays, which are sized to one
     ''' element per line. It stops at the first line without five values. At that point res is False
-    ''' and i_wronglineno holds that line's 1-based number, and lines after it stay zero.
+    ''' and i_wronglineno holds that line's 1-based number, and lines after it stay zero. An empty
+    ''' file has no point, so it is refused as a wrong line 1.
     ''' </summary>
     Private Sub CheckandAssign()
-        res = True
+        res = lineno >= 0
+        i_wronglineno = 1
 
         'To Increase Array upper bound based on a total number of Text lines in Text File.
         ReDim GlobVar_frm06.iPOINTX(lineno)

@@ -309,6 +309,10 @@ Public Class LoadsTests
                    IO.File.WriteAllLines(pts, {"1,3,1,500,0,0"})
                    Assert.Equal({"Error"}, Ui.BoxesShownBy(Sub() f6.btnOK.PerformClick()))
                    Assert.Equal(New Integer() {3, 1}, GlobVar_frm06.iPOINTX)
+                   ' An empty file is refused the same way.
+                   IO.File.WriteAllText(pts, "")
+                   Assert.Equal({"Error"}, Ui.BoxesShownBy(Sub() f6.btnOK.PerformClick()))
+                   Assert.Equal(New Integer() {3, 1}, GlobVar_frm06.iPOINTX)
                    f6.rbUserLoadDirect.Checked = True
                    Assert.Equal(0, f6.dgUserContactPressDist.RowCount)
                    Assert.False(f6.btnOK.Enabled)
