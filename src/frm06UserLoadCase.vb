@@ -314,6 +314,8 @@ GoEndProc:
             d_syz = Nothing
 
         ElseIf txtUserLoadFile.Text <> "" Then
+            ' The box shows the browsed name and takes a typed one, so its text is the file read.
+            s_loadtxtfile = txtUserLoadFile.Text
             Dim exists As Boolean
             exists = System.IO.File.Exists(s_loadtxtfile)
             If exists = True Then

@@ -323,6 +323,15 @@ Public Class LoadsTests
                    f6.btnOK.PerformClick()
                    Assert.Equal(0, GlobVar_frm06.iLOADTXTTYPE)
                    Assert.Equal(New Integer() {2}, GlobVar_frm06.iPOINTX)
+                   ' Reopened, a path typed into the file box is the file OK reads.
+                   OpenNode("tvncAxleConfigContPressure")
+                   f6 = MyProject.Forms.frm06UserLoadCase
+                   f6.rbUserLoadBrowse.Checked = True
+                   pts = Path.Combine(Dir, "typed.txt")
+                   IO.File.WriteAllLines(pts, {"4,1,500,0,0"})
+                   f6.txtUserLoadFile.Text = pts
+                   Assert.Empty(Ui.BoxesShownBy(Sub() f6.btnOK.PerformClick()))
+                   Assert.Equal(New Integer() {4}, GlobVar_frm06.iPOINTX)
                End Sub)
     End Sub
 
