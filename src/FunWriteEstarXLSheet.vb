@@ -1211,7 +1211,7 @@ Public Class FunWriteEstarXLSheet
         'Merge a cell range and then align it to center
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
         Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
-
+        OwnStyle(cell)
         Dim cs As HSSFCellStyle = cell.CellStyle
         cs.Alignment = CellHorizontalAlignment.CENTER
         cs.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -1222,7 +1222,7 @@ Public Class FunWriteEstarXLSheet
         'Merge a cell range and then align it to left
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
         Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
-
+        OwnStyle(cell)
         Dim cs As HSSFCellStyle = cell.CellStyle
         cs.Alignment = CellHorizontalAlignment.LEFT
         cs.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -1233,7 +1233,7 @@ Public Class FunWriteEstarXLSheet
         'Merge a cell range and then align it to right
         ws.AddMergedRegion(New CellRangeAddress(FRow, LRow, FCol, LCol))
         Dim cell As HSSFCell = ws.GetOrCreateRow(FRow).CreateCell(FCol)
-
+        OwnStyle(cell)
         Dim cs As HSSFCellStyle = cell.CellStyle
         cs.Alignment = CellHorizontalAlignment.RIGHT
         cs.VerticalAlignment = CellVerticalAlignment.CENTER
@@ -1262,7 +1262,7 @@ Public Class FunWriteEstarXLSheet
 
     ''' <summary>
     ''' Merges a title region, gives it thin borders, then builds a bold, centred font and style for
-    ''' its first cell.
+    ''' its first cell, on a copy of that cell's border style, which other cells share.
     ''' </summary>
     Sub MCThinBorderTaTitleCC(ByVal ws As NPOI.HSSF.UserModel.HSSFSheet, ByVal FRow As Integer, ByVal FCol As Integer, ByVal LRow As Integer, ByVal LCol As Integer)
         Dim region As New CellRangeAddress(FRow, LRow, FCol, LCol)
@@ -1274,7 +1274,8 @@ Public Class FunWriteEstarXLSheet
 
 
         Dim cell As HSSFCell
-        cell = New HSSFCell(wb, ws, FRow, CType(FCol, Short))
+        cell = ws.GetRow(FRow).GetCell(FCol)
+        OwnStyle(cell)
         Dim cs As HSSFCellStyle = cell.CellStyle
         Dim font1 As HSSFFont
 
@@ -1303,7 +1304,8 @@ Public Class FunWriteEstarXLSheet
 
 
         Dim cell As HSSFCell
-        cell = New HSSFCell(wb, ws, FRow, CType(FCol, Short))
+        cell = ws.GetRow(FRow).GetCell(FCol)
+        OwnStyle(cell)
         Dim cs As HSSFCellStyle = cell.CellStyle
         Dim font1 As HSSFFont
 
@@ -1335,7 +1337,8 @@ Public Class FunWriteEstarXLSheet
 
 
         Dim cell As HSSFCell
-        cell = New HSSFCell(wb, ws, FRow, CType(FCol, Short))
+        cell = ws.GetRow(FRow).GetCell(FCol)
+        OwnStyle(cell)
         Dim cs As HSSFCellStyle = cell.CellStyle
         Dim font1 As HSSFFont
 

@@ -391,4 +391,36 @@ Public Class MaterialsTests
                    p.btnCancel.PerformClick()
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' The E* sheet's frequency heading, a merged region, is bold and centred alone: the workbook's
+    ''' default style, which the template's plain cells show, stays as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub EStarSheetStylesItsFrequencyHeadingAlone()
+        Dim xl As String = Path.Combine(Path.GetTempPath(), "EStar" & Guid.NewGuid().ToString("N") & ".xls")
+        Dim template As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim sheet = template.CreateSheet("Input-EStar")
+        For r As Integer = 0 To 46
+            Dim row = sheet.CreateRow(r)
+            For c As Integer = 0 To 32 : row.CreateCell(c) : Next
+        Next
+        Using fs As New FileStream(xl, FileMode.Create) : template.Write(fs) : End Using
+        Dim w As New FunWriteEstarXLSheet(xl, 0)
+        w.InitializeWorkbook()
+        w.SetVarE({40.0, 70.0}, {1.0, 10.0}, {New Double() {900000, 1200000}, New Double() {400000, 600000}}, 70.0)
+        w.WriteXLNP_EStarInput()
+        w.writefile()
+        Dim wb As NPOI.HSSF.UserModel.HSSFWorkbook
+        Using fs As New FileStream(xl, FileMode.Open, FileAccess.Read) : wb = New NPOI.HSSF.UserModel.HSSFWorkbook(fs) : End Using
+        File.Delete(xl)
+        Dim ws = wb.GetSheet("Input-EStar")
+        Dim heading = ws.GetRow(5).GetCell(2)
+        Assert.Equal("Frequency (Hz)", heading.StringCellValue)
+        Assert.True(heading.CellStyle.GetFont(wb).IsBold)
+        Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.Center, heading.CellStyle.Alignment)
+        Dim plain = ws.GetRow(20).GetCell(20)
+        Assert.False(plain.CellStyle.GetFont(wb).IsBold)
+        Assert.Equal(NPOI.SS.UserModel.HorizontalAlignment.General, plain.CellStyle.Alignment)
+    End Sub
 End Class
