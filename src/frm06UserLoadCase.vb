@@ -762,8 +762,9 @@ GoEndProc:
         Dim Str As String = ""
 
         ' The dialog opens at the root of the drive that holds the system directory.
+        ' Mono gives an empty system folder; the separator makes its root the file system's root.
         Str1 = System.Environment.SystemDirectory
-        Str = System.IO.Directory.GetDirectoryRoot(Str1)
+        Str = System.IO.Directory.GetDirectoryRoot(Str1 & System.IO.Path.DirectorySeparatorChar)
 
 
         fdlg.Title = "Open Loading File "

@@ -327,6 +327,8 @@ Public Class LoadsTests
                    OpenNode("tvncAxleConfigContPressure")
                    f6 = MyProject.Forms.frm06UserLoadCase
                    f6.rbUserLoadBrowse.Checked = True
+                   ' Browse opens its dialog (under Mono the system folder is empty).
+                   Assert.Equal({"Open Loading File "}, Ui.BoxesShownBy(Sub() f6.btnBrowse.PerformClick()))
                    pts = Path.Combine(Dir, "typed.txt")
                    IO.File.WriteAllLines(pts, {"4,1,500,0,0"})
                    f6.txtUserLoadFile.Text = pts

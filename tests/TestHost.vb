@@ -148,13 +148,13 @@ Public Module Ui
         Return Path.Combine(folder, name)
     End Function
 
-    ''' <summary>Message boxes shown while act runs: each is closed and its caption kept.</summary>
+    ''' <summary>Message boxes and file dialogs shown while act runs: each is closed (a dialog as Cancel) and its caption kept.</summary>
     Public Function BoxesShownBy(ByVal act As Action) As List(Of String)
         Dim shown As New List(Of String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToArray()
-                                   If f.GetType().Name.Contains("MessageBox") Then
+                                   If f.GetType().Name.Contains("MessageBox") OrElse f.GetType().Name = "DialogForm" Then
                                        shown.Add(f.Text)
                                        f.Close()
                                    End If
