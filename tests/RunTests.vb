@@ -516,14 +516,18 @@ Public Class RunTests
         w.GetDispResponse(v("-.25000E+01"), v("0"), v(".1E-03"))
         w.GetPoints(Enumerable.Repeat(2.5, n).ToArray(), New Double(n - 1) {}, Enumerable.Repeat(0.5, n).ToArray())
         w.GetOtherVar(Enumerable.Range(1, n).Select(Function(p) CStr(p)).ToArray())
-        w.InitializeWorkbook(Path.Combine(dir, "N.xls"))
-        w.SetFont()
-        w.GenerateXLNStress()
-        w.GenerateXLSStress()
-        w.GenerateXLNStrain()
-        w.GenerateXLSStrain()
-        w.GenerateXLDisp()
-        w.SaveFile()
+        ' The five sheets, written as the run writes them, to <dir>\<name>.xls.
+        Dim writeStatic = Sub(name As String)
+                              w.InitializeWorkbook(Path.Combine(dir, name & ".xls"))
+                              w.SetFont()
+                              w.GenerateXLNStress()
+                              w.GenerateXLSStress()
+                              w.GenerateXLNStrain()
+                              w.GenerateXLSStrain()
+                              w.GenerateXLDisp()
+                              w.SaveFile()
+                          End Sub
+        writeStatic("N")
         Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(dir, "N.xls")))
         ' The shear stress sheet writes its first five columns as text.
         Dim num = Function(c As NPOI.SS.UserModel.ICell) If(c.CellType = NPOI.SS.UserModel.CellType.String, Double.Parse(c.StringCellValue, Globalization.CultureInfo.InvariantCulture), c.NumericCellValue)
@@ -551,8 +555,13 @@ Public Class RunTests
         DynamicResponseVar.sY = {"0"} : DynamicResponseVar.sZ = {"0"}
         DynamicResponseVar.sAx = {{".1E+01"}} : DynamicResponseVar.sAy = {{".1E+01"}} : DynamicResponseVar.sAz = {{".1E+01"}}
         DynamicResponseVar.sVx = {{".2E+01"}} : DynamicResponseVar.sVy = {{".2E+01"}} : DynamicResponseVar.sVz = {{".2E+01"}}
-        Dim d As New FunWriteXLNPOI_DYOutput
-        d.GetGenVar(0, dir, "N") : d.GetNoofTimePoints() : d.ReDefineVar() : d.GetRespnseVar() : d.generateXLAccVel()
+        ' A time-history writer for project <name> that has taken DynamicResponseVar's values.
+        Dim newDY = Function(name As String)
+                        Dim x As New FunWriteXLNPOI_DYOutput
+                        x.GetGenVar(0, dir, name) : x.GetNoofTimePoints() : x.ReDefineVar() : x.GetRespnseVar()
+                        Return x
+                    End Function
+        newDY("N").generateXLAccVel()
         Dim av = New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(dir, "N_AccVel.xls"))).GetSheetAt(0)
         For c As Integer = 1 To 6
             Assert.Equal(If(av.GetRow(5).GetCell(c).StringCellValue.StartsWith("Acc"), 1.0, 2.0), av.GetRow(7).GetCell(c).NumericCellValue)
@@ -562,13 +571,12 @@ Public Class RunTests
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Try
-            w.InitializeWorkbook(Path.Combine(dir, "C.xls")) : w.SetFont() : w.GenerateXLNStress() : w.GenerateXLSStress() : w.GenerateXLNStrain() : w.GenerateXLSStrain() : w.GenerateXLDisp() : w.SaveFile()
+            writeStatic("C")
             Dim r = {{"-.25E+01"}}
             DynamicResponseVar.sSxx = r : DynamicResponseVar.sSyy = r : DynamicResponseVar.sSzz = r : DynamicResponseVar.sTxy = r : DynamicResponseVar.sTxz = r : DynamicResponseVar.sTyz = r : DynamicResponseVar.sexx = r : DynamicResponseVar.seyy = r : DynamicResponseVar.sezz = r : DynamicResponseVar.sgxy = r : DynamicResponseVar.sgxz = r
             DynamicResponseVar.sgyz = r : DynamicResponseVar.sAx = r : DynamicResponseVar.sAy = r : DynamicResponseVar.sAz = r : DynamicResponseVar.sVx = r : DynamicResponseVar.sVy = r : DynamicResponseVar.sVz = r : DynamicResponseVar.sDx = r : DynamicResponseVar.sDy = r : DynamicResponseVar.sDz = r
             DynamicResponseVar.sTime = {".5E-01"} : DynamicResponseVar.sY = {"0.05"} : DynamicResponseVar.sZ = {"2.5"}
-            d = New FunWriteXLNPOI_DYOutput
-            d.GetGenVar(0, dir, "C") : d.GetNoofTimePoints() : d.ReDefineVar() : d.GetRespnseVar()
+            Dim d = newDY("C")
             d.generateXLStress() : d.generateXLStrain() : d.generateXLAccVel() : d.generateXLDisp()
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
